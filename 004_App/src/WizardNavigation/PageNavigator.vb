@@ -1,0 +1,53 @@
+Imports Options
+
+Namespace WizardNavigation
+    Partial Friend Class PageNavigator
+        Inherits WizardNavigator
+
+        Private mutableTaskSettings As OptionFlags
+        Private wizardHost As App.Tasks.ICompletionNotifier
+
+        Sub New(ByVal containerPanel As Panel, ByVal objListItemCleanerSettings As OptionFlags, ByVal taskDialogHost As App.Tasks.ICompletionNotifier)
+            MyBase.New(containerPanel)
+            MyBase.AllowRestartFromFirstView(True)
+            mutableTaskSettings = objListItemCleanerSettings
+            wizardHost = taskDialogHost
+        End Sub
+
+        'setup the view names 
+        Protected Overrides Sub Initialize()
+            ' The order added here is the page order: folder, options, progress.
+            MyBase.ViewNames.AddLast(EmbeddedStrings.FolderPageName())
+            MyBase.ViewNames.AddLast(EmbeddedStrings.OptionsPageName())
+            MyBase.ViewNames.AddLast(EmbeddedStrings.ProgressPageName())
+        End Sub
+
+        Protected Overrides Function CreateFormView(ByVal viewName As String) As WizardPageBase
+            Dim resultView As WizardPageBase = Nothing
+            Select Case viewName
+                Case EmbeddedStrings.FolderPageName()
+                    resultView = New FolderPage(viewName, mutableTaskSettings)
+                Case EmbeddedStrings.OptionsPageName()
+                    resultView = New OptionsPage(viewName, mutableTaskSettings)
+                Case EmbeddedStrings.ProgressPageName()
+                    ' The progress page is kept so ExecuteInstall can start it. ExecuteInstall
+                    ' relies on this page having been created here first.
+                    SetDeleteParametersView = New ProgressPage(viewName, mutableTaskSettings, wizardHost)
+                    resultView = SetDeleteParametersView
+            End Select
+            ' An unknown view name returns Nothing.
+            Return resultView
+        End Function
+
+        Public Sub ExecuteInstall()
+            ' Errors are only logged here, so the caller's Catch never sees them and no message
+            ' box appears.
+            Try
+                SetDeleteParametersView.StartWork()
+            Catch ex As Exception
+                Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.NavigatorLogSource(), EmbeddedStrings.ExecuteErrorMessage(), ex.Message)
+            End Try
+        End Sub
+
+    End Class
+End Namespace

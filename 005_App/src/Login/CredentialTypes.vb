@@ -1,0 +1,25 @@
+Namespace Login
+''' <summary>
+''' Windows is zero, so it is the value of any unset CredentialSource.
+''' </summary>
+Public Enum CredentialSource As Integer
+    Windows = 0
+    Custom = 1
+End Enum
+
+Public Enum StatusKind As Integer
+    Unknown = 0
+    Pending = 1
+    Running = 2
+    Failed = 3
+End Enum
+
+Public Interface ICredentialProvider
+    ReadOnly Property Credential() As System.Net.ICredentials
+End Interface
+
+Public Interface ICredentialStore
+    Inherits ICredentialProvider
+    Property StoreCurrentUserCredential() As Boolean
+End Interface
+End Namespace

@@ -1,0 +1,490 @@
+Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
+
+Namespace Menus
+
+    Partial Public Class SharePointTreeView
+        Inherits TreeView
+
+        ''' <summary>
+        ''' Turns each page result into a site node under the parent node, reporting progress and
+        ''' mirroring the node into the results grid when that grid is active.
+        ''' </summary>
+        Private Class PageCollector
+            Implements CollectorTask
+
+            Public Sub New(ByVal browser As SharePointTreeView, ByVal parentItem As SiteNode)
+                m_browser = browser
+                m_parentItem = parentItem
+                ' Progress continues from the browser's current count instead of restarting at
+                ' zero.
+                m_nodeIndex = m_browser._progressCount
+            End Sub
+
+            Public Sub OnCollect(ByVal result As CollectResult) Implements CollectorTask.OnCollect
+                Dim areasResult As PageResult
+                areasResult = result
+                Try
+                    Try
+                        m_nodeIndex = (m_nodeIndex + 1)
+                        m_browser.processStatusUpdater.UpdateInfo(True)
+                        ' Percent is the running index over the total. For example, a start count
+                        ' of 2 with a total of 8 gives 3/8*100 = 37 for the first result. A total
+                        ' of zero makes the quotient infinite or NaN, CInt throws, and the inner
+                        ' Catch reports it.
+                        m_browser.processStatusUpdater.UpdateStatus((App.Login.Strings.LoadingSiteStatus + (areasResult.Title + App.Login.Strings.StatusSuffix)), CInt(((CType(m_nodeIndex, Double) _
+                                                        / CType(m_browser._progressTotal, Double)) _
+                                                        * CType(100, Double))))
+                        ' IIf evaluates both arguments; both are plain strings here, so that has
+                        ' no side effect.
+                        m_currentNode = New SiteNode(AccessFlags.Web, CType(IIf(m_browser.UseDisplayName, areasResult.Title, areasResult.RawUrl), String), areasResult.Url, areasResult.RawUrl, App.Login.Strings.PathSeparator, App.Login.Strings.PathSeparator)
+                        ' The child node makes the TreeView show this node as expandable.
+                        m_currentNode.Nodes.Add(New SiteNode(AccessFlags.TmpNode, App.Login.Strings.TemporaryNodeText))
+                        m_currentNode.ToolTipText = (App.Login.Strings.ToolTipTitleLabel + (areasResult.RawUrl + (App.Login.Strings.ToolTipNameLabel + (areasResult.Title + (App.Login.Strings.ToolTipUrlLabel + areasResult.RawUrl)))))
+                        ' OnCollect runs on a collector thread, so the add is marshalled to the UI
+                        ' thread. Invoke blocks until the node is in the tree, and only then is
+                        ' the grid row added for it.
+                        m_browser.Invoke(New AddNodeHandler(AddressOf m_parentItem.Nodes.Add), New Object() {m_currentNode})
+                        If m_browser.IsResultsActive Then
+                            m_browser.ResultsView.AddRowToGridViewWithNode(m_currentNode)
+                        End If
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, LoggerHost.AppHost.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End Try
+                Finally
+                    If m_browser.processStatusUpdater.NeedUpdateProgress Then
+                        m_browser.processStatusUpdater.VisualizeProcessStatus()
+                    End If
+                    m_currentNode = Nothing
+                End Try
+            End Sub
+
+            ReadOnly Property AreaGuid() As Guid Implements CollectorTask.AreaGuid
+                Get
+                    Return m_parentItem.ObjectGuid
+                End Get
+            End Property
+
+            ReadOnly Property Url() As String Implements CollectorTask.Url
+                Get
+                    Return m_parentItem.Url
+                End Get
+            End Property
+
+            Private m_browser As SharePointTreeView
+
+            Private m_parentItem As SiteNode
+
+            Private m_currentNode As SiteNode
+
+            Private m_nodeIndex As Integer = 0
+        End Class
+
+        ''' <summary>
+        ''' Turns each item result into a title node under the parent node, with the same progress
+        ''' and grid handling as PageCollector.
+        ''' </summary>
+        Private Class FolderLoader
+            Implements ItemCollectorBase
+
+            Public Sub New(ByVal browser As SharePointTreeView, ByVal parentItem As SiteNode)
+                m_browser = browser
+                m_parentItem = parentItem
+                m_nodeIndex = m_browser._progressCount
+            End Sub
+
+            Public Sub OnCollect(ByVal result As CollectResult) Implements ItemCollectorBase.OnCollect
+                Dim titleResult As ItemResult
+                titleResult = result
+                Try
+                    Try
+                        m_rawUrl = titleResult.RawUrl
+                        m_title = titleResult.Title
+                        ' The relative URL is the raw URL, so the node text is the raw URL
+                        ' whichever way UseDisplayName is set.
+                        m_relativeUrl = m_rawUrl
+                        m_nodeIndex = (m_nodeIndex + 1)
+                        m_browser.processStatusUpdater.UpdateInfo(True)
+                        m_browser.processStatusUpdater.UpdateStatus((App.Login.Strings.LoadingFolderStatus + (m_title + App.Login.Strings.StatusSuffix)), CInt(((CType(m_nodeIndex, Double) _
+                                                        / CType(m_browser._progressTotal, Double)) _
+                                                        * CType(100, Double))))
+                        m_currentNode = New SiteNode(AccessFlags.Title, CType(IIf(m_browser.UseDisplayName, m_rawUrl, m_relativeUrl), String), m_title)
+                        m_currentNode.Nodes.Add(New SiteNode(AccessFlags.TmpNode, App.Login.Strings.TemporaryNodeText))
+                        m_currentNode.ToolTipText = (App.Login.Strings.ToolTipTitleLabel + (m_title + (App.Login.Strings.ToolTipNameLabel + (m_rawUrl + (App.Login.Strings.ToolTipUrlLabel + m_relativeUrl)))))
+                        m_currentNode.SetNodeType(AccessFlags.Title)
+                        m_browser.Invoke(New AddNodeHandler(AddressOf m_parentItem.Nodes.Add), New Object() {m_currentNode})
+                        If m_browser.IsResultsActive Then
+                            m_browser.ResultsView.AddRowToGridViewWithNode(m_currentNode)
+                        End If
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, LoggerHost.AppHost.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End Try
+                Finally
+                    If m_browser.processStatusUpdater.NeedUpdateProgress Then
+                        m_browser.processStatusUpdater.VisualizeProcessStatus()
+                    End If
+                    m_currentNode = Nothing
+                End Try
+            End Sub
+
+            ReadOnly Property Url() As String Implements ItemCollectorBase.Url
+                Get
+                    Return m_parentItem.Url
+                End Get
+            End Property
+
+            Private m_browser As SharePointTreeView
+
+            Private m_parentItem As SiteNode
+
+            Private m_currentNode As SiteNode
+
+            Private m_nodeIndex As Integer = 0
+
+            Private m_rawUrl As String
+
+            Private m_title As String
+
+            Private m_relativeUrl As String
+        End Class
+
+        ''' <summary>
+        ''' Supplies the parent node's URL for library collection. Libraries-only mode follows the
+        ''' browser's _isRefreshEnabled flag.
+        ''' </summary>
+        Private Class DocumentLoader
+            Implements LibraryCollectorBase
+
+            Public Sub New(ByVal browser As SharePointTreeView, ByVal parentItem As SiteNode)
+                m_browser = browser
+                m_parentItem = parentItem
+                m_nodeIndex = m_browser._progressCount
+            End Sub
+
+            ReadOnly Property CollectLibrariesOnly() As Boolean Implements LibraryCollectorBase.CollectLibrariesOnly
+                Get
+                    Return m_browser._isRefreshEnabled
+                End Get
+            End Property
+
+            ReadOnly Property Url() As String Implements LibraryCollectorBase.Url
+                Get
+                    Return m_parentItem.Url
+                End Get
+            End Property
+
+            Private m_browser As SharePointTreeView
+
+            Private m_parentItem As SiteNode
+
+            Private m_nodeIndex As Integer = 0
+
+            Private m_dir As Object = Nothing
+        End Class
+
+        ''' <summary>
+        ''' Lists the parent node's items through the browser's last result view and handled fields.
+        ''' </summary>
+        Private Class ListViewCollector
+            Implements ListCollectorBase
+
+            Public Sub New(ByVal browser As SharePointTreeView, ByVal parentItem As SiteNode)
+                m_browser = browser
+                m_parentItem = parentItem
+                m_startSeachIndex = 0
+            End Sub
+
+            ReadOnly Property RelativeUrl() As String Implements ListCollectorBase.RelativeUrl
+                Get
+                    Return m_parentItem.RelativeUrl
+                End Get
+            End Property
+
+            ReadOnly Property Url() As String Implements ListCollectorBase.Url
+                Get
+                    Return m_parentItem.Url
+                End Get
+            End Property
+
+            ReadOnly Property ListGuid() As Guid Implements ListCollectorBase.ListGuid
+                Get
+                    Return m_parentItem.ObjectGuid
+                End Get
+            End Property
+
+            ReadOnly Property ViewGuid() As Guid Implements ListCollectorBase.ViewGuid
+                Get
+                    Return m_browser.LastResultId
+                End Get
+            End Property
+
+            ReadOnly Property ViewQuery() As ContextInfo Implements ListCollectorBase.ViewQuery
+                Get
+                    ' A new query is built on every read, so changes a caller makes to it do not
+                    ' carry over to the next read.
+                    Dim camlQr As ContextInfo
+                    camlQr = New ContextInfo
+                    camlQr.ViewFields = m_browser.ResultHandled
+                    ' Only the immediate level is queried, not nested folders.
+                    camlQr.RecursiveAll = False
+                    camlQr.RowLimit = App.Login.Strings.DefaultRowLimit
+                    camlQr.OrderBy = App.Login.Strings.DefaultOrderBy
+                    camlQr.ShowPath = True
+                    Return camlQr
+                End Get
+            End Property
+
+            ReadOnly Property CollectFolderOnly() As Boolean Implements ListCollectorBase.CollectFolderOnly
+                Get
+                    ' Restricted to folders only when the browser displays down to folder level.
+                    Return (m_browser.DisplayLevel = AccessFlags.Folder)
+                End Get
+            End Property
+
+            Private m_browser As SharePointTreeView
+
+            Private m_parentItem As SiteNode
+
+            Private m_startSeachIndex As Integer
+
+            Private m_isSeachingComplete As Boolean = True
+        End Class
+    End Class
+End Namespace
+Namespace Login
+
+    Partial Friend Class ListCollectionFactory
+        ''' <summary>
+        ''' Collects folder items, reports the configured column's value to ColumnValueChanged, and
+        ''' sends status notifications.
+        ''' </summary>
+        Private Class FolderCollector
+            Implements ListCollectorBase
+
+            Friend Sub New(ByVal fmeToolBar As ListCollectionFactory, ByVal url As String, ByVal relativeUrl As String, ByVal folderGuid As Guid)
+                MyBase.New
+                Me.m_fmeToolBar = fmeToolBar
+                m_url = url
+                m_relativeUrl = relativeUrl
+                m_folderListGuid = folderGuid
+                ' The query is built once, sorted by the configured column, and returned unchanged
+                ' by ViewQuery.
+                m_viewQuery = New ContextInfo
+                m_viewQuery.RowLimit = Strings.FolderRowLimit
+                m_viewQuery.OrderBy = (Strings.OrderByPrefix + (m_fmeToolBar._settings.ColumnName + Strings.OrderBySuffix))
+                m_viewQuery.RecursiveAll = False
+            End Sub
+
+            Public Sub OnCollect(ByVal result As CollectResult) Implements ListCollectorBase.OnCollect
+                Dim icrResult As QueryResult
+                icrResult = result
+                Dim dr As FolderLink
+                dr = Nothing
+                ' Copied before the Try so the timeout is updated even when handling this result
+                ' fails.
+                m_fmeToolBar.TimeoutSeconds = CType(icrResult, CollectResult).TimeoutSeconds
+                Try
+                    If m_fmeToolBar._showErrors Then
+                        ' VB And does not short-circuit, so both conditions are evaluated. Only
+                        ' the first row's value is used.
+                        If (icrResult.ItemsAvailable And Not (m_fmeToolBar._settings.Status = StatusKind.ItemName)) Then
+                            Dim currentValue As String
+                            currentValue = CType(icrResult.ItemsResult.Rows(0).Item(m_fmeToolBar._settings.ColumnName), String)
+                            dr = m_fmeToolBar._linkProvider.GetFolderLink(icrResult.FileID, icrResult.FileRevision)
+                            If (m_fmeToolBar._settings.Source = CredentialSource.TemplateToProperty) Then
+                                m_fmeToolBar.ColumnValueChanged.Invoke(dr.Url, currentValue)
+                            ElseIf (m_fmeToolBar._settings.Source = CredentialSource.FolderToProperty) Then
+                                ' Keeps everything before the last path separator, which is the
+                                ' containing folder. A URL with no separator makes LastIndexOf
+                                ' return -1, so Substring throws and the Catch below only logs it.
+                                m_fmeToolBar.ColumnValueChanged.Invoke(dr.Url.Substring(0, dr.Url.LastIndexOf(Strings.PathSeparator)), currentValue)
+                            End If
+                        End If
+                        ' Notifications go out whenever a status is set, including when no items
+                        ' came back.
+                        If (m_fmeToolBar._settings.Status <> StatusKind.None) Then
+                            m_fmeToolBar.SendNotifications(icrResult.FileRevision)
+                        End If
+                    Else
+                        ' With errors not shown, the result is not processed and the request is
+                        ' released instead.
+                        m_fmeToolBar._requestManager.ReleaseRequest(CType(6, RequestType))
+                    End If
+                Catch ex As System.Exception
+                    LoggerHost.AppHost.GetInstance().WriteToLog(Strings.FolderCollectorLogSource, Strings.FolderCollectorLogMessage, ex.Message)
+                Finally
+                    If (Not (dr) Is Nothing) Then
+                        dr.Dispose()
+                        dr = Nothing
+                    End If
+                End Try
+            End Sub
+
+            ReadOnly Property CollectFolderOnly() As Boolean Implements ListCollectorBase.CollectFolderOnly
+                Get
+                    Return True
+                End Get
+            End Property
+
+            ''' <summary>
+            ''' Resets the start index before each collection pass.
+            ''' </summary>
+            Public Sub OnPrepareCollect() Implements ListCollectorBase.OnPrepareCollect
+                m_startIndex = 0
+            End Sub
+
+            ReadOnly Property RelativeUrl() As String Implements ListCollectorBase.RelativeUrl
+                Get
+                    Return m_relativeUrl
+                End Get
+            End Property
+
+            ReadOnly Property ViewGuid() As Guid Implements ListCollectorBase.ViewGuid
+                Get
+                    Return Guid.Empty
+                End Get
+            End Property
+
+            ReadOnly Property ViewQuery() As ContextInfo Implements ListCollectorBase.ViewQuery
+                Get
+                    Return m_viewQuery
+                End Get
+            End Property
+
+            ReadOnly Property ListGuid() As Guid Implements ListCollectorBase.ListGuid
+                Get
+                    Return m_folderListGuid
+                End Get
+            End Property
+
+            ReadOnly Property Url() As String Implements ListCollectorBase.Url
+                Get
+                    Return m_url
+                End Get
+            End Property
+
+            Private m_fmeToolBar As ListCollectionFactory
+
+            Private m_url As String = String.Empty
+
+            Private m_relativeUrl As String = String.Empty
+
+            Private m_folderListGuid As Guid = Guid.Empty
+
+            Private m_viewQuery As ContextInfo = Nothing
+
+            Private m_startIndex As Integer = 0
+
+            Private m_itemIndex As Integer = 0
+        End Class
+
+        ''' <summary>
+        ''' Collects document items and reports the configured column's value for the document or
+        ''' its parent folder.
+        ''' </summary>
+        Private Class DocumentCollector
+            Implements ListCollectorBase
+
+            Friend Sub New(ByVal fmeToolBar As ListCollectionFactory, ByVal url As String, ByVal relativeUrl As String, ByVal libraryListGuid As Guid)
+                MyBase.New
+                Me.m_fmeToolBar = fmeToolBar
+                m_url = url
+                m_relativeUrl = relativeUrl
+                m_libraryListGuid = libraryListGuid
+                m_viewQuery = New ContextInfo
+                m_viewQuery.RowLimit = Strings.DocumentRowLimit
+                m_viewQuery.OrderBy = (Strings.OrderByPrefix + (m_fmeToolBar._settings.ColumnName + Strings.OrderBySuffix))
+                m_viewQuery.RecursiveAll = False
+            End Sub
+
+            Public Sub OnCollect(ByVal result As CollectResult) Implements ListCollectorBase.OnCollect
+                Dim icrResult As QueryResult
+                icrResult = result
+                Dim dr As DocumentLink
+                dr = Nothing
+                m_fmeToolBar.TimeoutSeconds = CType(icrResult, CollectResult).TimeoutSeconds
+                Try
+                    ' While the status is Running, or errors are off, the result is skipped and
+                    ' the request is released.
+                    If (m_fmeToolBar._showErrors And Not (m_fmeToolBar._settings.Status = StatusKind.Running)) Then
+                        dr = m_fmeToolBar._linkProvider.GetDocumentLink(icrResult.FileID, icrResult.FileRevision)
+                        Dim currentValue As String
+                        ' Reads the first row without checking ItemsAvailable, so an empty result
+                        ' throws here and is only logged. The link is fetched first so that the
+                        ' Finally still disposes it when this read fails.
+                        currentValue = CType(icrResult.ItemsResult.Rows(0).Item(m_fmeToolBar._settings.ColumnName), String)
+                        If (m_fmeToolBar._settings.Source = CredentialSource.TemplateToProperty) Then
+                            m_fmeToolBar.ColumnValueChanged.Invoke(dr.Url, currentValue)
+                        ElseIf (m_fmeToolBar._settings.Source = CredentialSource.FolderToProperty) Then
+                            ' For folder targets the value goes to the document's parent folder
+                            ' URL.
+                            m_fmeToolBar.ColumnValueChanged.Invoke(dr.ParentFolder.Url, currentValue)
+                        End If
+                    Else
+                        m_fmeToolBar._connection.RequestManager.ReleaseRequest(CType(7, RequestType))
+                    End If
+                Catch ex As System.Exception
+                    LoggerHost.AppHost.GetInstance().WriteToLog(Strings.DocumentCollectorLogSource, Strings.DocumentCollectorLogMessage, ex.Message)
+                Finally
+                    If (Not (dr) Is Nothing) Then
+                        dr.Dispose()
+                        dr = Nothing
+                    End If
+                End Try
+            End Sub
+
+            ReadOnly Property CollectFolderOnly() As Boolean Implements ListCollectorBase.CollectFolderOnly
+                Get
+                    Return False
+                End Get
+            End Property
+
+            Public Sub OnPrepareCollect() Implements ListCollectorBase.OnPrepareCollect
+                m_startIndex = 0
+            End Sub
+
+            ReadOnly Property RelativeUrl() As String Implements ListCollectorBase.RelativeUrl
+                Get
+                    Return m_relativeUrl
+                End Get
+            End Property
+
+            ReadOnly Property ViewGuid() As Guid Implements ListCollectorBase.ViewGuid
+                Get
+                    Return Guid.Empty
+                End Get
+            End Property
+
+            ReadOnly Property ViewQuery() As ContextInfo Implements ListCollectorBase.ViewQuery
+                Get
+                    Return m_viewQuery
+                End Get
+            End Property
+
+            ReadOnly Property ListGuid() As Guid Implements ListCollectorBase.ListGuid
+                Get
+                    Return m_libraryListGuid
+                End Get
+            End Property
+
+            ReadOnly Property Url() As String Implements ListCollectorBase.Url
+                Get
+                    Return m_url
+                End Get
+            End Property
+
+            Private m_fmeToolBar As ListCollectionFactory
+
+            Private m_url As String = String.Empty
+
+            Private m_relativeUrl As String = String.Empty
+
+            Private m_libraryListGuid As Guid = Guid.Empty
+
+            Private m_viewQuery As ContextInfo = Nothing
+
+            Private m_startIndex As Integer = 0
+
+            Private m_itemIndex As Integer = 0
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,4 @@
+namespace App.Core
+{
+    public delegate void CancelPermissionHandler(object sender, bool canAllowCancel);
+}

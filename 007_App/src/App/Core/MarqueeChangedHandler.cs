@@ -1,0 +1,4 @@
+namespace App.Core
+{
+    public delegate void MarqueeChangedHandler(object sender, bool marquee);
+}

@@ -1,0 +1,4 @@
+namespace App.Core
+{
+    public delegate void TaskActivityEventHandler(object sender, ImportEventArgs e);
+}

@@ -1,0 +1,1280 @@
+using System;
+using System.IO;
+using System.Data;
+using System.Text;
+using System.Web;
+using System.Web.UI;
+using System.Web.Services;
+using System.Web.SessionState;
+using System.Web.Security;
+using System.Web.Services.Protocols;
+using System.Xml.Serialization;
+using Pelvera.SPListM.Updating.SPListMListManagement;
+using Pelvera.SPListM.Updating.Model;
+
+namespace Pelvera.SPListM.Updating
+{
+	public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
+	{
+        /// <summary>
+        /// Runs one item end to end: gates it (hy, then ib), then deletes it, removes its
+        /// attachments or updates it according to eo. Items rejected by hy only set ex and are not
+        /// counted or logged here.
+        /// </summary>
+        private void ProcessItem(r61hVZ.__n5b65c8d2f999be42dfda165b item, string itemName, double itemSize)
+        {
+            bool updated = false;
+            if (hy(item, itemName, itemSize))
+            {
+                if (ib(item, itemSize))
+                {
+                    try
+                    {
+                        // The counter rises for every item that passes both gates, including those
+                        // that end up skipped or failed, so it counts attempts rather than
+                        // successes.
+                        VQ4KzZ++;
+
+                        // eq is the rule outcome set by PrepareItem; when it is false the item is
+                        // counted as skipped (status 20) rather than failed.
+                        if (eq)
+                        {
+                            // es is set when required values are missing or mapping flagged a
+                            // problem; such items get status -10 and no write is attempted.
+                            if (es)
+                            {
+                                bWxRE = -10;
+                                dc = c.s.aaw();
+                            }
+                            else if (eo == ItemActionOptions.Delete)
+                            {
+                                iu(item);
+                            }
+                            else if (eo == ItemActionOptions.DeleteAttachments)
+                            {
+                                b1ClYZ(item);
+                            }
+                            else
+                            {
+                                try
+                                {
+                                    // Update the list item
+                                    item.ResetStatus();
+                                    updated = it(item, out df, out de);
+                                    item.ResetStatus();
+                                    // Attachments are only added after the metadata update, and
+                                    // only in the mode compared through wu(); the folder path list
+                                    // comes from G9UG9.
+                                    if (dz.Metadata.AttachmentOption && ZLQ3L == c.s.wu())
+                                    {
+                                        // When the check on ec fails, the attachment step is
+                                        // skipped and a warning is appended instead of stopping
+                                        // the update.
+                                        if (ec != null && ec.gZyGOZ())
+                                        {
+                                            AddAttachments(item);
+                                        }
+                                        else
+                                        {
+                                            xmw2z = c.s.aax();
+
+                                            RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.xx(), c.s.aay(), c.s.aax());
+                                        }
+                                    }
+                                    // A successful update sets status 1 and adds ey to the running
+                                    // total di.
+                                    if (updated)
+                                    {
+                                        bWxRE = 1;
+
+                                        di += ey;
+                                        WgTMFZ++;
+                                        dk++;
+                                    }
+                                    // dk is raised on success and then lowered again straight
+                                    // away, so across one call it never ends up higher than
+                                    // before; the guard keeps it from going below zero.
+                                    if (dk > 0)
+                                    {
+                                        dk--;
+                                    }
+                                    __n0b908ba614f01a12a4faf90b.__nb572e6d50f507556cf64d7e2.__n7de03e01a18803236d03966f();
+                                }
+                                catch (System.Exception error)
+                                {
+                                    // A failure anywhere in the update, including the attachment
+                                    // step, marks the item -7 and overrides an earlier success.
+                                    updated = false;
+
+                                    bWxRE = -7;
+
+                                    xmw2z = error.Message;
+                                    dc = c.s.aaz();
+
+                                    // Log that the list item was not updated successfully and the error message
+                                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.aba(), error.Message);
+                                }
+                                finally
+                                {
+                                    item.ResetStatus();
+                                    // df is refreshed in the finally block, so it holds the item's
+                                    // current value even after an exception.
+                                    df = item.__nb51a80b70327edd44be69cbd().ToString();
+                                }
+                            }
+                        }
+                        else
+                        {
+                            updated = false;
+                            bWxRE = 20;
+
+                            dc = c.s.abb();
+
+                            dn++;
+                        }
+                    }
+                    catch (System.Exception error)
+                    {
+                        // This outer handler catches failures in the delete and attachment-removal
+                        // branches, which have no handler of their own.
+                        updated = false;
+
+                        bWxRE = -7;
+                        xmw2z = error.Message;
+
+                        dc = c.s.aaz();
+
+                        // Log that the list item was not updated successfully and the error message
+                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.abc(), error.Message);
+                    }
+                    finally
+                    {
+                        // The size is added in finally, so ara grows for every item that passed
+                        // the gates, whether it failed or succeeded.
+                        ara += itemSize;
+                        // ubryP means the item has a mapping or required-column message in LzuhVZ;
+                        // that text is appended to the item's message and recorded against the
+                        // metadata row fv.
+                        if (ubryP)
+                        {
+                            // ef ensures gn() runs at most once per job, and only for the first
+                            // item that actually matched a metadata row (et).
+                            if (!ef && et)
+                            {
+                                ef = true;
+                                gn();
+                            }
+
+                            // Messages are joined with a terminator check, so that each message
+                            // part ends with the wr() marker before the next part is appended.
+                            if (xmw2z != string.Empty && !xmw2z.EndsWith(c.s.wr()))
+                            {
+                                xmw2z += c.s.ws();
+                            }
+                            xmw2z = xmw2z + c.s.wq() + LzuhVZ;
+
+                            gh(fv, LzuhVZ);
+                        }
+                        if (eu)
+                        {
+                            if (xmw2z != string.Empty && !xmw2z.EndsWith(c.s.wr()))
+                            {
+                                xmw2z += c.s.ws();
+                            }
+                            xmw2z = xmw2z + c.s.wt() + fu;
+                        }
+
+                        // itg8QZ holds a folder approval error from InitializeItemMetadata; it is
+                        // merged into the message after the other parts.
+                        if (itg8QZ != "")
+                        {
+                            xmw2z = ho(xmw2z, c.s.abd() + itg8QZ);
+                        }
+
+                        // A positive status with a non-empty message means the item succeeded with
+                        // warnings, so a suffix is added to the status text.
+                        if (bWxRE > 0 && xmw2z.Trim() != string.Empty)
+                        {
+                            dc += c.s.abe();
+                        }
+
+                        // ZmeCY and eaBt run for every gated item, in this order, after all
+                        // message text is final.
+                        ZmeCY();
+                        eaBt();
+                    }
+                }
+            }
+            else
+            {
+                ex = true;
+            }
+        }
+        /// <summary>
+        /// Adds every path in the semicolon-separated list G9UG9 as an attachment. A directory
+        /// contributes all of its top-level files; any other entry is tried as a single file. Empty
+        /// entries, for example from "a;;b" or a trailing ';', are skipped.
+        /// </summary>
+        private void AddAttachments(r61hVZ.__n5b65c8d2f999be42dfda165b item)
+        {
+            System.IO.FileInfo file = null;
+            System.IO.DirectoryInfo directory = null;
+            System.Text.StringBuilder messages = new System.Text.StringBuilder();
+            string folderMessage = "";
+            string fileMessage = string.Empty;
+            try
+            {
+                // Collected per-file messages are merged into xmw2z once at the end, so one bad
+                // file does not stop the rest of the list.
+                if (!string.IsNullOrEmpty(G9UG9))
+                {
+                    string[] paths = G9UG9.Split(new char[] { ';' });
+                    foreach (string path in paths)
+                    {
+                        if (!string.IsNullOrEmpty(path))
+                        {
+                            directory = new System.IO.DirectoryInfo(path);
+                            if (directory != null && directory.Exists)
+                            {
+                                AddAttachmentsFromFolder(item, directory.FullName, out folderMessage);
+                                if (!string.IsNullOrEmpty(folderMessage))
+                                {
+                                    messages.AppendLine(folderMessage);
+                                }
+                            }
+                            else
+                            {
+                                file = new System.IO.FileInfo(path);
+
+                                fileMessage = AddAttachmentFile(item, file);
+
+                                if (!string.IsNullOrEmpty(fileMessage))
+                                {
+                                    messages.AppendLine(fileMessage);
+                                }
+                            }
+                        }
+                    }
+                    if (messages.Length > 0)
+                    {
+                        xmw2z = ho(xmw2z, c.s.yt() + messages.ToString());
+                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.xx(), c.s.aav(), xmw2z);
+                    }
+                }
+            }
+            catch (System.Exception error)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.aav(), error.Message);
+            }
+            finally
+            {
+                file = null;
+                directory = null;
+            }
+        }
+        /// <summary>
+        /// Attaches each file directly in folderPath, without subfolders. An empty folder returns
+        /// the aat() message and writes a log entry, but it is not treated as an exception.
+        /// </summary>
+        private void AddAttachmentsFromFolder(r61hVZ.__n5b65c8d2f999be42dfda165b item, string folderPath, out string message)
+        {
+            string[] files = null;
+            string fileMessage = string.Empty;
+            System.IO.FileInfo file = null;
+            System.Text.StringBuilder messages = new System.Text.StringBuilder();
+            try
+            {
+                // message is assigned after GetFiles, so if GetFiles throws, the catch block is
+                // what gives the out parameter its value.
+                files = System.IO.Directory.GetFiles(folderPath);
+                message = string.Empty;
+                if (files != null && files.Length > 0)
+                {
+                    foreach (string path in files)
+                    {
+                        file = new System.IO.FileInfo(path);
+
+                        fileMessage = AddAttachmentFile(item, file);
+
+                        if (!string.IsNullOrEmpty(fileMessage))
+                        {
+                            messages.AppendLine(fileMessage);
+                        }
+                    }
+                    message = messages.ToString();
+                }
+                else
+                {
+                    message = c.s.aat();
+                    RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                    logger.WriteToLog(c.s.ry(), c.s.aau(), new object[] { c.s.aat(), folderPath, item.__na125081a0ea7a5c88b26f709() });
+                }
+            }
+            catch (System.Exception error)
+            {
+                message = error.Message;
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.aau(), error.Message);
+            }
+        }
+        /// <summary>
+        /// Uploads one file as an attachment and returns the error text, or an empty string on
+        /// success. A missing file gives a not-found message rather than an exception.
+        /// </summary>
+        private string AddAttachmentFile(r61hVZ.__n5b65c8d2f999be42dfda165b item, System.IO.FileInfo file)
+        {
+            System.IO.FileStream stream = null;
+            string message = string.Empty;
+            byte[] content = null;
+            try
+            {
+                if (file != null && file.Exists)
+                {
+                    // FileShare.Read lets other readers keep the file open while it is being
+                    // uploaded.
+                    using (stream = System.IO.File.Open(file.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read))
+                    {
+                        // The byte-array upload through ee is used only when arc is set and the
+                        // length fits in an int, because ReadBytes takes an int count. Larger
+                        // files, or arc being false, use the stream upload instead.
+                        if (int.MaxValue > stream.Length && arc)
+                        {
+                            using (System.IO.BinaryReader reader = new System.IO.BinaryReader(stream))
+                            {
+                                content = reader.ReadBytes((int)stream.Length);
+
+                                message = ee.CUCwG(item, file.Name, content);
+
+                                if (!string.IsNullOrEmpty(message))
+                                {
+                                    message = message + c.s.xm() + file.Name + c.s.aan();
+                                }
+                                // The buffer reference is dropped straight after the upload, so a
+                                // large file's bytes are not kept alive for the rest of the
+                                // method.
+                                content = null;
+                            }
+                        }
+                        else
+                        {
+                            message = item.__nfc0d25438ea2676ecba47270().__n138185cae3d844996c13fdf7(file.Name, stream);
+                            if (!string.IsNullOrEmpty(message))
+                            {
+                                message = message + c.s.xm() + file.Name + c.s.aan();
+                            }
+                        }
+                    }
+
+                    if (!string.IsNullOrEmpty(message))
+                    {
+                        RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                        logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { message, file.FullName, item.__na125081a0ea7a5c88b26f709() });
+                    }
+                }
+                else
+                {
+                    message = c.s.aap() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(file.FullName) + c.s.wr();
+                    RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                    logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { c.s.aaq(), file.FullName, item.__na125081a0ea7a5c88b26f709() });
+                }
+            }
+            catch (System.Exception error)
+            {
+                message = c.s.aar() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(file.FullName) + c.s.aas() + error.Message + c.s.wr();
+                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { error.Message, file.FullName, item.__na125081a0ea7a5c88b26f709() });
+            }
+            finally
+            {
+                // The stream is already disposed by the using block; disposing it again here is
+                // harmless and only matters if an exception was thrown before the using took
+                // ownership.
+                if (stream != null)
+                {
+                    stream.Dispose();
+                    stream.Close();
+                    stream = null;
+                }
+                file = null;
+            }
+            return message;
+        }
+        /// <summary>
+        /// The three ApplyItemName overloads share the same logic for different item types. A name
+        /// that contains the aab() marker is refused with a message and counts as success; an empty
+        /// name is a no-op that also counts as success. Any failure sets status -705.
+        /// </summary>
+        private bool ApplyItemName(r61hVZ.__n39ffb7a14bf91d51421f087a item, string name)
+        {
+            bool succeeded = true;
+            string errorMessage = string.Empty;
+            try
+            {
+                if (!string.IsNullOrEmpty(name))
+                {
+                    if (name.Contains(c.s.aab()))
+                    {
+                        // The refusal text is placed ahead of the existing message, not after it.
+                        xmw2z = ho(c.s.aak() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name) + c.s.aah(), xmw2z);
+                    }
+                    else
+                    {
+                        succeeded = item.__n751e1d710104b7dcb595cd24(name);
+
+                        if (succeeded)
+                        {
+                            dc = c.s.aal() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                        }
+                    }
+                }
+            }
+            catch (System.Web.Services.Protocols.SoapException error)
+            {
+                // For SOAP faults the server's detail text is more useful than Message. Detail is
+                // assumed to be non-null here.
+                errorMessage = error.Detail.InnerText;
+                succeeded = false;
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    bWxRE = -705;
+                    dc = c.s.aam() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = ho(xmw2z, errorMessage);
+                    }
+                }
+            }
+            return succeeded;
+        }
+        private bool ApplyItemName(r61hVZ.__n5b65c8d2f999be42dfda165b item, string name)
+        {
+            bool succeeded = true;
+            string errorMessage = string.Empty;
+            try
+            {
+                if (!string.IsNullOrEmpty(name))
+                {
+                    if (name.Contains(c.s.aab()))
+                    {
+                        xmw2z = ho(c.s.aag() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name) + c.s.aah(), xmw2z);
+                    }
+                    else
+                    {
+                        succeeded = item.__n751e1d710104b7dcb595cd24(name);
+
+                        if (succeeded)
+                        {
+                            dc = c.s.aai() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                        }
+                    }
+                }
+            }
+            catch (System.Web.Services.Protocols.SoapException error)
+            {
+                errorMessage = error.Detail.InnerText;
+                succeeded = false;
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    bWxRE = -705;
+                    dc = c.s.aaj() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = ho(xmw2z, errorMessage);
+                    }
+                }
+            }
+
+            return succeeded;
+        }
+        private bool ApplyItemName(r61hVZ.__na01460f4534938b7c36e111a item, string name)
+        {
+            bool succeeded = true;
+            string errorMessage = string.Empty;
+            try
+            {
+                if (!string.IsNullOrEmpty(name))
+                {
+                    if (name.Contains(c.s.aab()))
+                    {
+                        xmw2z = ho(c.s.aac() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name) + c.s.aad(), xmw2z);
+                    }
+                    else
+                    {
+                        succeeded = item.__n751e1d710104b7dcb595cd24(name);
+
+                        if (succeeded)
+                        {
+                            dc = c.s.aae() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                        }
+                    }
+                }
+            }
+            catch (System.Web.Services.Protocols.SoapException error)
+            {
+                errorMessage = error.Detail.InnerText;
+                succeeded = false;
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    bWxRE = -705;
+                    dc = c.s.aaf() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = ho(xmw2z, errorMessage);
+                    }
+                }
+            }
+            return succeeded;
+        }
+
+        /// <summary>
+        /// Commits a checked-out file that is not yet committed. When file approval is on and
+        /// ee.aqv holds, approval is set to Pending with comment fx before the commit.
+        /// </summary>
+        private bool FinalizeFileItem(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        {
+            bool succeeded = true;
+            if (item.__ncaf97de34d89f8a7e0b0c006() && !item.__n3a58cf484cbab43c1b6169c8())
+            {
+                if (ee != null && ee.aqv && ec.__ne8c9393ff2519c6b3e0ef511() && dz.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
+                {
+                    SPMetadataUpdateDetails details = new SPMetadataUpdateDetails();
+                    details.UpdateType = SPMetadataUpdateType.UpdateApprovalStatus;
+                    details.ApprovalStatusType = SPContentApprovalStatusType.Pending;
+                    details.Comment = fx;
+
+                    ee.uc8pi(item.__na125081a0ea7a5c88b26f709(), details);
+                }
+                succeeded = CommitFile(item);
+            }
+            return succeeded;
+        }
+        // Initialize all item-related variables to their default values
+        private void ResetItemState()
+        {
+            // Every per-item flag and value is cleared here so that nothing carries over from the
+            // previous item; PrepareItem calls this before it reads any metadata.
+            eq = false;
+            es = false;
+            er = false;
+            et = false;
+            ubryP = false;
+            eu = false;
+            ev = false;
+            fs = "";
+
+            qPBhn = System.DateTime.UtcNow;
+            fb = System.DateTime.MinValue;
+            fc = System.DateTime.UtcNow;
+            fd = System.DateTime.MinValue;
+
+            fp = c.s.vf();
+            fr = string.Empty;
+            fq = c.s.vf();
+            Lg3ShZ = string.Empty;
+
+            LzuhVZ = "";
+            fu = "";
+
+            fv = null;
+
+            // Reset the content approval status and comments
+            fw = SPContentApprovalStatusType.Pending;
+            fx = "";
+
+            itg8QZ = "";
+        }
+
+        /// <summary>
+        /// Finds the metadata rows for an item. When the batch file doubles as the lookup file, or
+        /// in sb() mode with a single-row table, the first row is used for every item. Returns null
+        /// on error or when there is no source.
+        /// </summary>
+        private System.Data.DataRow[] GetMetadataRows(string itemKey)
+        {
+            System.Data.DataRow[] rows = null;
+
+            try
+            {
+                if (ooBIY != null)
+                {
+                    if (dz.IsBatchFileUsedAsLookupFile)
+                    {
+                        // Rows[0] throws when the table is empty; the catch block then logs the
+                        // error and null is returned.
+                        rows = new System.Data.DataRow[] { ooBIY.Rows[0] };
+                    }
+                    else
+                    {
+                        // The key is passed through the escaping helper before it goes into the
+                        // Select filter, so quote characters in item keys do not break the filter
+                        // expression.
+                        rows = ooBIY.Select(string.Format(c.s.zz(), __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(itemKey)));
+                    }
+                }
+                else if (ZLQ3L == c.s.sb() && mEDxvZ != null && mEDxvZ.Rows.Count > 0)
+                {
+                    rows = new System.Data.DataRow[] { mEDxvZ.Rows[0] };
+                }
+            }
+            catch (System.Exception error)
+            {
+                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                logger.WriteToLog(c.s.ry(), c.s.aaa(), new object[] { error.Message, itemKey });
+            }
+
+            return rows;
+        }
+
+        /// <summary>
+        /// Matches the item to its batch row (et, fv), flags unmatched items when a batch file
+        /// exists (ubryP), maps values, and works out the folder approval status and comment.
+        /// Delete jobs skip everything after the item is loaded.
+        /// </summary>
+        private void InitializeItemMetadata(r61hVZ.__na01460f4534938b7c36e111a item, bool useFileItem)
+        {
+            System.Data.DataRow[] rows = null;
+            rows = GetMetadataRows(item.__na125081a0ea7a5c88b26f709());
+
+            if (ZLQ3L == c.s.wu())
+            {
+                if (rows != null && rows.Length != 0)
+                {
+                    et = true;
+                    fv = rows[0];
+                    // R18Bs runs only in the wu() mode; that is the only difference between the
+                    // two branches.
+                    R18Bs(fv);
+                }
+                else if (ooBIY != null)
+                {
+                    et = false;
+                    ubryP = true;
+                }
+
+                jj(KUZEz, fe, 0d, ff, Rvpqe, fh, "", WEw05, fg, qnBPAZ, AXP7rZ, true);
+            }
+            else
+            {
+                if (rows != null && rows.Length != 0)
+                {
+                    et = true;
+                    fv = rows[0];
+                }
+                else if (ooBIY != null)
+                {
+                    et = false;
+                    ubryP = true;
+                }
+
+                jj(KUZEz, fe, 0d, ff, Rvpqe, fh, "", WEw05, fg, qnBPAZ, AXP7rZ, true);
+            }
+
+            if (useFileItem)
+            {
+                pjszUZ(item.__n0e1977c003de40bf4804af25());
+            }
+            else
+            {
+                jk(item);
+            }
+
+            if (eo != ItemActionOptions.Delete)
+            {
+                if (useFileItem)
+                {
+                    Hd6Am(item.__n0e1977c003de40bf4804af25(), true);
+                }
+                else
+                {
+                    Hd6Am(item);
+                }
+
+                if (et && fv != null)
+                {
+                    if (useFileItem)
+                    {
+                        LzuhVZ = PZzPXZ(item.__n0e1977c003de40bf4804af25(), fv, out es, true);
+                    }
+                    else
+                    {
+                        LzuhVZ = PZzPXZ(item, fv, out es);
+                    }
+
+                    // ubryP stays set once it is set; a mapping message sets it, and an empty one
+                    // never clears it.
+                    ubryP = ubryP || LzuhVZ != string.Empty;
+                }
+
+                iz(item);
+                ja(item);
+
+                itg8QZ = "";
+                // A non-empty result from jf is an approval error, and it stops the folder
+                // approval from being derived below.
+                itg8QZ = jf(false);
+
+                try
+                {
+                    // Determine the folder approval status
+                    if (itg8QZ == "")
+                    {
+                        switch (dz.Metadata.FolderContentApprovalStatus)
+                        {
+                            case ContentApprovalStatusOptions.None:
+                                itg8QZ = "";
+                                fw = SPContentApprovalStatusType.Pending;
+                                fx = "";
+                                break;
+                            case ContentApprovalStatusOptions.MetadataFileColumn:
+                                // With the column option, fw is left at its reset default and only
+                                // itg8QZ is set from jc. With no matching row, nothing changes.
+                                if (rows != null && rows.Length != 0)
+                                {
+                                    itg8QZ = jc(rows[0][dz.Metadata.FolderContentApprovalStatusColumnName].ToString(), true);
+                                    fx = "";
+                                }
+                                break;
+                            default:
+                                itg8QZ = "";
+                                // Every other option value is cast directly, which relies on the
+                                // option enum values lining up with SPContentApprovalStatusType.
+                                fw = (SPContentApprovalStatusType)dz.Metadata.FolderContentApprovalStatus;
+                                fx = "";
+                                break;
+                        }
+
+                        // Determine the approval comment
+                        if (dz.Metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None)
+                        {
+                            switch (dz.Metadata.FolderApproverCommentsOption)
+                            {
+                                case ApproverCommentOptions.None:
+                                    fx = "";
+                                    break;
+                                case ApproverCommentOptions.MetadataFileColumn:
+                                    if (rows != null && rows.Length != 0)
+                                    {
+                                        // The comment is read from the column named by
+                                        // FolderContentApprovalStatusComment; the default branch
+                                        // uses the same setting as literal text.
+                                        fx = rows[0][dz.Metadata.FolderContentApprovalStatusComment].ToString();
+                                    }
+                                    break;
+                                default:
+                                    fx = dz.Metadata.FolderContentApprovalStatusComment;
+                                    break;
+                            }
+                        }
+                    }
+                }
+                catch (System.Exception error)
+                {
+                    RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                    logger.WriteToLog(c.s.ry(), c.s.zx(), new object[] { c.s.zy(), error.Message });
+                }
+            }
+
+            rows = null;
+        }
+        /// <summary>
+        /// Marks the item as failing (es) when a required column in the ei set has no default
+        /// value, is not mapped in eb.ars, and is empty on the item. Each such column is added to
+        /// the message in LzuhVZ.
+        /// </summary>
+        private void AddMissingRequiredColumns(r61hVZ.__na01460f4534938b7c36e111a item)
+        {
+            if (LzuhVZ != string.Empty && !LzuhVZ.EndsWith(c.s.wr()))
+            {
+                LzuhVZ += c.s.ws();
+            }
+
+            try
+            {
+                if (ei != null)
+                {
+                    foreach (r61hVZ.__nd840af5e531319a76129f339 column in ec.__nec6e1c77fb34b500939e1aa0())
+                    {
+                        if (column != null && column.q4CKF()
+                            && ei.__n52f93d682d7c9df3b8bd9705.Contains(column.d6vDpZ()) && column.rtMrnZ() == string.Empty
+                            && !eb.ars.ContainsValue(column) && item != null && IsColumnValueEmpty(item, column.d6vDpZ()))
+                        {
+                            es = true;
+
+                            if (LzuhVZ != string.Empty && !LzuhVZ.EndsWith(c.s.wr()))
+                            {
+                                LzuhVZ += c.s.wr();
+                            }
+
+                            LzuhVZ = LzuhVZ + c.s.tq() + column.ytPx1Z() + c.s.zu();
+                            ubryP = ubryP || LzuhVZ != string.Empty;
+                        }
+                    }
+                }
+            }
+            catch (System.Exception error)
+            {
+                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                logger.WriteToLog(c.s.ri(), c.s.zv(), new object[] { c.s.zw(), error.Message });
+            }
+        }
+        /// <summary>
+        /// A failed read counts as empty, so a column that cannot be read is reported as missing.
+        /// </summary>
+        private bool IsColumnValueEmpty(r61hVZ.__na01460f4534938b7c36e111a item, string columnName)
+        {
+            bool isEmpty = true;
+            try
+            {
+                isEmpty = item.TqrxlZ()[columnName] == null || string.IsNullOrEmpty(item.TqrxlZ()[columnName].ToString());
+            }
+            catch (System.Exception error)
+            {
+                isEmpty = true;
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.uv(), c.s.zt(), error.Message);
+            }
+            return isEmpty;
+        }
+
+        /// <summary>
+        /// Sets B7msN from the zq() column of the lookup row, or to an empty string when there is
+        /// no row or column. DBNull becomes an empty string. On an exception, B7msN keeps its
+        /// previous value.
+        /// </summary>
+        private void ReadLookupColumnValue(string itemKey)
+        {
+            System.Data.DataRow[] rows = null;
+
+            System.Data.DataRow row = null;
+
+            try
+            {
+                rows = hu(itemKey);
+
+                if (rows != null && rows.Length != 0)
+                {
+                    row = rows[0];
+                }
+
+                if (row != null && row.Table.Columns.IndexOf(c.s.zq()) != -1)
+                {
+                    B7msN = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
+                }
+                else
+                {
+                    B7msN = string.Empty;
+                }
+            }
+            catch (System.Exception error)
+            {
+                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                logger.WriteToLog(c.s.ry(), c.s.zs(), new object[] { error.Message, itemKey });
+            }
+            finally
+            {
+                rows = null;
+                row = null;
+            }
+        }
+
+        private void ReadMetadataColumnValue(string itemKey)
+        {
+            System.Data.DataRow[] rows = null;
+
+            System.Data.DataRow row = null;
+
+            try
+            {
+                rows = GetMetadataRows(itemKey);
+
+                if (rows != null && rows.Length != 0)
+                {
+                    row = rows[0];
+                }
+
+                if (row != null && row.Table.Columns.IndexOf(c.s.zq()) != -1)
+                {
+                    B7msN = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
+                }
+                else
+                {
+                    B7msN = string.Empty;
+                }
+            }
+            catch (System.Exception error)
+            {
+                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                logger.WriteToLog(c.s.ry(), c.s.zr(), new object[] { error.Message, itemKey });
+            }
+            finally
+            {
+                rows = null;
+                row = null;
+            }
+        }
+
+        /// <summary>
+        /// Resets and loads the per-item state, then decides from the rules whether to process the
+        /// item. Returns false for skipped, rule-error and es items, after ZmeCY has recorded them.
+        /// </summary>
+        private bool PrepareItem(r61hVZ.__na01460f4534938b7c36e111a item, string itemName, bool useFileItem)
+        {
+            // The return value is discarded; the call is made only for its side effects, before
+            // the state is reset.
+            item.__na125081a0ea7a5c88b26f709();
+
+            // Set item-related variables to their default values
+            ResetItemState();
+
+            gj(item);
+            ht(item, useFileItem);
+
+            da = c.s.wm();
+            db = item.__na125081a0ea7a5c88b26f709();
+            bWxRE = 0;
+            xmw2z = "";
+            dc = "";
+            dd = System.DateTime.Now;
+
+            eaBt();
+            pXiaR();
+
+            if (useFileItem)
+            {
+                InitializeItemMetadata(item, true);
+            }
+            else
+            {
+                InitializeItemMetadata(item, false);
+            }
+
+            AddMissingRequiredColumns(item);
+
+            MetadataRuleValidationResult ruleResult = MetadataRuleValidationResult.ErrorOccurred;
+            string ruleMessage = "";
+
+            // Determine whether the item should be processed based on the rule settings
+            if (fy || ZISES)
+            {
+                if (umLokZ)
+                {
+                    ruleResult = jl(out ruleMessage);
+                    if (ruleResult == MetadataRuleValidationResult.Satisfied)
+                    {
+                        // Satisfied rules proceed only if import-on-satisfied is set for update or
+                        // for delete.
+                        if (dz.UpdateRuleSettings.ImportIfRuleSatisfied || dz.DeleteRuleSettings.ImportIfRuleSatisfied)
+                        {
+                            eq = true;
+                        }
+                    }
+                    else if (ruleResult == MetadataRuleValidationResult.NotSatisfied)
+                    {
+                        // In sb() mode, the rule settings for a delete job are taken from
+                        // DeleteRuleSettings; in every other case UpdateRuleSettings is used.
+                        if (ZLQ3L == c.s.sb())
+                        {
+                            if (eo == ItemActionOptions.Delete)
+                            {
+                                if (!dz.DeleteRuleSettings.ImportIfRuleSatisfied)
+                                {
+                                    eq = true;
+                                }
+                            }
+                            else if (!dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                            {
+                                eq = true;
+                            }
+                        }
+                        else if (!dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                        {
+                            eq = true;
+                        }
+                    }
+                    else if (ruleResult == MetadataRuleValidationResult.ErrorOccurred)
+                    {
+                        eq = false;
+                    }
+                }
+                else
+                {
+                    // When rules are configured but umLokZ is off, ruleResult stays ErrorOccurred,
+                    // so eq stays false and the item gets status -704 with the message ek.
+                    umLokZ = false;
+                }
+            }
+            else
+            {
+                eq = true;
+            }
+
+            if (!eq)
+            {
+                if (ruleResult == MetadataRuleValidationResult.ErrorOccurred)
+                {
+                    bWxRE = -704;
+                    dc = c.s.zk();
+                    if (umLokZ)
+                    {
+                        xmw2z = ruleMessage;
+                    }
+                    else
+                    {
+                        xmw2z = ek;
+                    }
+                }
+                else
+                {
+                    bWxRE = 20;
+                    dc = c.s.zl();
+                    dn++;
+                }
+            }
+
+            // An es item that was not already skipped or in error gets status -10 here, and is
+            // never sent on for processing.
+            if (yVWHu && dc == "")
+            {
+                bWxRE = -10;
+                dc = c.s.zm();
+                dc += c.s.zn();
+            }
+
+            if (!eq || yVWHu)
+            {
+                // A note is placed in front of the message for items with no batch row, and its
+                // wording depends on whether required values are also missing.
+                if (ubryP && !et && ooBIY != null)
+                {
+                    if (es)
+                    {
+                        LzuhVZ = ho(c.s.zo(), LzuhVZ);
+                    }
+                    else
+                    {
+                        LzuhVZ = ho(c.s.zp(), LzuhVZ);
+                    }
+                }
+
+                ZmeCY();
+                return false;
+            }
+
+            return true;
+        }
+
+        private bool CommitFile(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        {
+            bool succeeded = true;
+
+            string errorMessage = string.Empty;
+
+            try
+            {
+                succeeded = item.__nf22d5e8c1c3e0d020680362b();
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    xmw2z = c.s.zj();
+
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                    }
+                }
+            }
+            return succeeded;
+        }
+        private bool SubmitItem(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        {
+            bool succeeded = true;
+
+            string errorMessage = string.Empty;
+
+            try
+            {
+                succeeded = item.__nb35b0913b14336cc9dd2c929();
+            }
+            catch (System.Web.Services.Protocols.SoapException error)
+            {
+                errorMessage = error.Detail.InnerText;
+                succeeded = false;
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    xmw2z = c.s.zi();
+
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                    }
+                }
+            }
+            return succeeded;
+        }
+        /// <summary>
+        /// Applies metadata with the first option on. On any failure it rebuilds the metadata with
+        /// the option off and tries once more. The first error is still reported if the retry fails
+        /// too.
+        /// </summary>
+        private bool ApplyMetadataWithFallback(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        {
+            bool succeeded = true;
+            string errorMessage = string.Empty;
+            string metadata = "";
+
+            try
+            {
+                if (!string.IsNullOrEmpty(fm))
+                {
+                    metadata = xNtNZZ(fm, true);
+                }
+
+                item.__n36ae2ca89cc5856aeffc43a5(metadata, true);
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+
+                // Retry without the first option
+                metadata = xNtNZZ(fm, false);
+                try
+                {
+                    item.__n36ae2ca89cc5856aeffc43a5(metadata, false);
+                    succeeded = true;
+                }
+                catch (System.Exception)
+                {
+                    succeeded = false;
+                }
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    xmw2z = c.s.zh();
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                    }
+                }
+            }
+            return succeeded;
+        }
+        private bool ApplyMetadata(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        {
+            bool succeeded = true;
+            string errorMessage = string.Empty;
+            string metadata = "";
+
+            try
+            {
+                if (!string.IsNullOrEmpty(fm))
+                {
+                    metadata = xNtNZZ(fm, false);
+                }
+
+                item.__n778109c20e81a12f59e8cadf(metadata);
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.xx(), c.s.zf(), error.Message);
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    xmw2z = c.s.zg();
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                    }
+                }
+            }
+            return succeeded;
+        }
+
+        /// <summary>
+        /// Runs the item's action. On success the action counter is incremented and the message is
+        /// cleared; on failure it holds the zc() text and the error.
+        /// </summary>
+        private bool RunItemAction(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        {
+            bool succeeded = true;
+            string errorMessage = string.Empty;
+            try
+            {
+                dd = System.DateTime.Now;
+                da = c.s.zb();
+                db = item.__na125081a0ea7a5c88b26f709();
+
+                item.ResetStatus();
+                succeeded = item.JDuol();
+            }
+            catch (System.Exception error)
+            {
+                errorMessage = error.Message;
+                succeeded = false;
+            }
+            finally
+            {
+                if (!succeeded)
+                {
+                    xmw2z = c.s.zc();
+                    if (errorMessage != string.Empty)
+                    {
+                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                    }
+                }
+                else
+                {
+                    dq++;
+                    xmw2z = "";
+                    dc = c.s.ze();
+
+                    __n0b908ba614f01a12a4faf90b.__nb572e6d50f507556cf64d7e2.__n7de03e01a18803236d03966f();
+                }
+            }
+            return succeeded;
+        }
+    }
+}

@@ -1,0 +1,323 @@
+using System;
+using Pelvera.Office.SharePoint.Remoting;
+using SPListM.Properties;
+using Pelvera.Office.SharePoint.Remoting.RequestManagement;
+using Pelvera.SPListM.Services;
+
+
+namespace a
+{
+    public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
+    {
+           private partial class j : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+                {
+         
+                    public void OnCollect(__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7 serverResult)
+                    {
+
+                            __n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b e = (__n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b)serverResult;
+
+                            bool loaded = true;
+
+                            r61hVZ.__n5b65c8d2f999be42dfda165b view = null;
+
+                            try
+                            {
+
+
+                                loaded = true;
+
+
+                                // The first call only (kj is 0) seeds kp from this result. kp.ara
+                                // = kj++ stores the old value, so ara stays 0 and kj becomes 1.
+                                // Later calls skip this block.
+                                if (kj == 0)
+                                {
+                                    kp.ara = 0;
+                                    kp.aqz = ((__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7)e).__nf39aa3e85a3b7f8f08a00fcd();
+                                    kp.ara = kj++;
+                                }
+
+                                // When kp.ard is false, an Update request is issued and the method
+                                // returns at once. Nothing is loaded, ZmeCY is not called and the
+                                // progress line is not written for this result.
+                                if (!kp.ard)
+                                {                                    
+                                    kn.RequestManager.ZYKeJ(RequestType.Update);
+                                    return;
+                                }
+                                
+
+                                    try
+                                    {
+                                        view = drDtpZ.__nfa66ca5b2f4facc246ff30ee(e.Vr9RTZ(), e.__n8de5f258ea26856270be522a());
+                                        if (view.__ncaf97de34d89f8a7e0b0c006())
+                                        {
+                                            kp.id(view, view.__na125081a0ea7a5c88b26f709(), ((Double)1));
+                                        }
+                                        
+                                    }
+                                    catch (Exception ex)
+                                    {
+                                        // Any failure in loading the view or in kp.id marks the
+                                        // item as failed. The error code is -11 and the resource
+                                        // message plus the exception text are stored. The item is
+                                        // then skipped.
+                                        loaded = false;
+                                        kp.bWxRE = -11;
+                                        kp.dc = Resources.CannotModifyANewServerItem;
+                                        kp.xmw2z = ex.Message;
+                                        Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
+                                    }
+                                    finally
+                                    {
+                                        if (view != null)
+                                        {
+                                            view.Dispose();
+                                            view = null;
+                                        }
+
+                                        // The view is disposed before ZmeCY runs. ZmeCY runs only
+                                        // when loading or applying the item threw.
+                                        if (!loaded)
+                                        {
+                                            kp.ZmeCY();
+                                        }
+                                    }
+                           
+
+                                    // The counter is checked after every handled result, so a line
+                                    // is logged when VQ4KzZ is 0, 100, 200 and so on. A value of 0
+                                    // also logs.
+                                    if (kp.VQ4KzZ % 100 == 0)
+                                    {
+                                        Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + kp.VQ4KzZ.ToString());
+                                    }
+                      
+                                
+                            }
+                            catch(Exception ex)
+                            {
+                                    Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(this.GetType().FullName + "."+System.Reflection.MethodBase.GetCurrentMethod().Name, "Unexpected Exception - Update process continues", ex.Message);
+                            }
+
+                            return;
+                    }
+
+                    public int Progress
+                    {
+                        get { return K9P64Z; }
+                    }
+
+                }
+
+        private partial class k : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+        {
+            /// <summary>
+            /// The list URL, relative URL and list id are captured from the view once here. The
+            /// properties below return these cached values.
+            /// </summary>
+            internal k(j8osm enclosingInstance, r61hVZ.__na01460f4534938b7c36e111a view, double dataCount)
+            {
+
+                ky = enclosingInstance;
+                kv = view;
+                FHnhGZ = view.KsvQaZ().__n35486bd99d56c30be7b46863();
+                kr = view.__n67ac09b0dd1dbc46bcbe3dee();
+                PqdTaZ = view.xmaZdZ().__n75d6f53eed260574c386292f();
+                // ku and slfJ7 both start from the same dataCount.
+                ku = dataCount;
+                slfJ7 = dataCount;
+                kt = enclosingInstance.ara;
+                kw = enclosingInstance.ec.KsvQaZ();
+                drDtpZ = enclosingInstance.ec;
+                // The query is created once and returned by ViewQuery on every call.
+                kx = new r61hVZ.__n0d77f28bb91e25be3b67b950();
+                kx.iNo03Z("");
+
+            }
+
+        /// <summary>
+        /// The finalizer only drops references to the enclosing instance's objects. It disposes
+        /// nothing.
+        /// </summary>
+        ~k()
+        {
+            kw = null;
+            drDtpZ = null;
+            kx = null;
+        }
+
+
+        /// <summary>
+        /// This collector always requests items as well as folders.
+        /// </summary>
+        public Boolean CollectFolderOnly
+        {
+            get
+            {
+                return false;
+            }
+        }
+
+        /// <summary>
+        /// Resetting ks makes the next OnCollect run the first-result setup again.
+        /// </summary>
+        public void OnPrepareCollect()
+        {
+            ks = 0;
+        }
+
+        public string RelativeUrl
+        {
+            get { return kr; }
+        }
+
+        /// <summary>
+        /// Guid.Empty is always returned, so no view id is supplied and ViewQuery is what selects
+        /// the items.
+        /// </summary>
+        public Guid ViewGuid
+        {
+            get { return Guid.Empty; }
+        }
+
+        public r61hVZ.__n0d77f28bb91e25be3b67b950 ViewQuery
+        {
+            get { return kx; }
+        }
+
+        public Guid ListGuid
+        {
+            get { return PqdTaZ; }
+        }
+
+        public string Url
+        {
+            get { return FHnhGZ; }
+        }
+
+        public bool UpdateCompleted
+        {
+            get { return HdOfTZ; }
+        }
+
+        public void OnCollect(__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7 serverResult)
+        {
+            __n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b e = (__n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b)serverResult;
+
+            bool loaded = true;
+
+            r61hVZ.__n39ffb7a14bf91d51421f087a file = null;
+            r61hVZ.__n5b65c8d2f999be42dfda165b view = null;
+            Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType md = default(Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType);
+            try
+            {
+
+
+                loaded = true;
+
+                // This seeds ky on the first call after OnPrepareCollect. ky.ara = ks++ leaves ara
+                // at 0 and sets ks to 1.
+                if (ks == 0)
+                {
+                    ky.ara = 0;
+                    ky.aqz = ((__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7)e).__nf39aa3e85a3b7f8f08a00fcd();
+                    ky.ara = ks++;
+                }
+
+                
+                if (!ky.ard)
+                {                    
+                    kw.RequestManager.ZYKeJ(RequestType.Update);
+                    return;
+                }
+
+                try
+                {
+                    // md is filled by ref from the view before the branch below. It is read
+                    // nowhere else in this method.
+                    drDtpZ.__n86160922911807d518cf89cb(kv.__na125081a0ea7a5c88b26f709(), ref md);
+
+                    // When this value is 1 the result is loaded as a file, otherwise as an item
+                    // view. Both paths issue the same Update request.
+                    if (kv.xmaZdZ().__n44743630dc4ac83e8f128480() != 1)
+                    {
+                            view = drDtpZ.__nfa66ca5b2f4facc246ff30ee(e.Vr9RTZ(), e.__n8de5f258ea26856270be522a());
+                            
+                            if (view.__ncaf97de34d89f8a7e0b0c006())
+                            {
+                                drDtpZ.RequestManager.ZYKeJ(RequestType.Update);
+                                // HdOfTZ is only ever set to true here, never reset, so
+                                // UpdateCompleted stays true once any result was applied.
+                                HdOfTZ = true;
+                            }
+                    }
+                    else
+                    {
+                        file = drDtpZ.r0cFN(e.Vr9RTZ(), e.__n8de5f258ea26856270be522a());
+                        
+                        if (file.__ncaf97de34d89f8a7e0b0c006())
+                        {
+                            drDtpZ.RequestManager.ZYKeJ(RequestType.Update);
+                            HdOfTZ = true;
+                        }
+                        
+                    }
+                }
+                catch (Exception ex)
+                {
+                    // A failure in either branch is recorded on ky with code -11 and the exception
+                    // text. The item is then ignored.
+                    loaded = false;
+                    ky.bWxRE = -11;
+                    ky.dc = Resources.CannotModifyANewServerItem;
+                    ky.xmw2z = ex.Message;
+                    Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
+                }
+                finally
+                {
+
+                    // Both file and view are disposed whichever branch ran or threw. Only one of
+                    // them is non-null on a normal path.
+                    if (file != null)
+                    {
+                        file.Dispose();
+                        file = null;
+                    }
+
+                    if (view != null)
+                    {
+                        view.Dispose();
+                        view = null;
+                    }
+
+                    if (!loaded)
+                    {
+                        ky.ZmeCY();
+                    }
+                }
+
+                    // Progress is logged at every multiple of 100 of ky.VQ4KzZ, including 0.
+                    if (ky.VQ4KzZ % 100 == 0)
+                    {
+                        Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + ky.VQ4KzZ.ToString());
+                    }
+                
+            }
+            catch(Exception ex)
+            {
+                    Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Unexpected Exception - Update process continues", ex.Message);
+            }
+
+            return;
+        }
+
+        public int Progress
+        {
+            get { return K9P64Z; }
+        }
+
+        }
+    }
+}

@@ -1,0 +1,749 @@
+using Pelvera.SPListM.Updating.BdcResolveManagement;
+
+namespace a
+{
+	public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
+	{
+        internal void gr(r61hVZ.__na01460f4534938b7c36e111a item, double progress)
+        {
+            // In folder-structure-only mode, folders are created only when nZeH5 is set.
+            if (dz.FolderOptions.UpdateFolderStructureOnly && !nZeH5)
+            {
+                return;
+            }
+            if (!ard)
+            {
+                return;
+            }
+            j8osm.j request = null;
+            // da and db are set before eaBt runs, so they already describe this folder when it is
+            // called.
+            da = c.s.agw();
+            db = item.__na125081a0ea7a5c88b26f709();
+            eaBt();
+            try
+            {
+                request = new j8osm.j(this, item, progress);
+                dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.Folder, request, false);
+            }
+            catch (System.Web.Services.Protocols.SoapException soapException)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+            }
+            catch (System.Exception exception)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+            }
+            finally
+            {
+                request = null;
+            }
+        }
+        /// <summary>
+        /// Returns true whenever ard is false or the request fails. The result comes from the
+        /// request only when it completes.
+        /// </summary>
+        internal bool gs(r61hVZ.__na01460f4534938b7c36e111a item, double progress)
+        {
+            bool result = true;
+            if (!ard)
+            {
+                return result;
+            }
+            j8osm.k request = null;
+            da = c.s.agw();
+            db = item.__na125081a0ea7a5c88b26f709();
+            eaBt();
+            try
+            {
+                request = new j8osm.k(this, item, progress);
+                dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.Folder, request, false);
+                result = request.arj;
+            }
+            catch (System.Web.Services.Protocols.SoapException soapException)
+            {
+                // Failures count as true, the same value returned when the check is skipped.
+                result = true;
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+            }
+            catch (System.Exception exception)
+            {
+                result = true;
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+            }
+            finally
+            {
+                request = null;
+            }
+            return result;
+        }
+        internal void gt(r61hVZ.__na01460f4534938b7c36e111a item, double progress, bool flag)
+        {
+            if (!ard)
+            {
+                return;
+            }
+            j8osm.g request = null;
+            da = c.s.agu();
+            db = item.__na125081a0ea7a5c88b26f709();
+            eaBt();
+            try
+            {
+                request = new j8osm.g(this, item, progress, flag);
+                dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.ListItem, request, false);
+            }
+            catch (System.Web.Services.Protocols.SoapException soapException)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+            }
+            catch (System.Exception exception)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+            }
+            finally
+            {
+                request = null;
+            }
+        }
+        public System.Collections.Generic.Dictionary<string, Pelvera.SPListM.Updating.SPListMListManagement.SPGlobalAudience> yUDCxZ
+        {
+            get
+            {
+                return dv;
+            }
+        }
+        internal void gu()
+        {
+            // The audience map is built only when ee is present and aqv is set. Otherwise dv keeps
+            // its earlier value, which may be null, and gv then skips the audience stage.
+            if (ee == null || !ee.aqv)
+            {
+                return;
+            }
+            dv = new System.Collections.Generic.Dictionary<string, Pelvera.SPListM.Updating.SPListMListManagement.SPGlobalAudience>();
+            Pelvera.SPListM.Updating.SPListMListManagement.SPGlobalAudience[] audiences;
+            try
+            {
+                audiences = null;
+                audiences = ee.bw();
+                if (audiences != null)
+                {
+                    foreach (Pelvera.SPListM.Updating.SPListMListManagement.SPGlobalAudience audience in audiences)
+                    {
+                        // Keys are lower-cased. Two audiences whose names differ only by case make
+                        // Add throw; the catch below then logs it and leaves dv partly filled.
+                        dv.Add(audience.AudienceName.ToLowerInvariant(), audience);
+                    }
+                }
+            }
+            catch (System.Exception exception)
+            {
+                string message = c.s.ags() + ec.KsvQaZ().__n35486bd99d56c30be7b46863() + c.s.ul();
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agt(), new System.Object[2] { message, exception.Message });
+            }
+        }
+        internal string gv(string values, out string resolvedValues)
+        {
+            string result = string.Empty;
+            string sharePointGroups = string.Empty;
+            string distributionLists = string.Empty;
+            string audienceIds = string.Empty;
+            System.Collections.Generic.List<string> pending = new System.Collections.Generic.List<string>();
+            System.Collections.Generic.List<string> unresolved = new System.Collections.Generic.List<string>();
+            try
+            {
+                // Wrapped input goes to disuv, anything else is split on ';'. If either throws,
+                // pending stays empty and the method returns an empty unresolved list with empty
+                // sections.
+                if (values.StartsWith(c.s.xe()) && values.EndsWith(c.s.xe()))
+                {
+                    pending.AddRange(__n5115890d8f19ba919e69eddd.__n66bd94bb5555c071efd6c080.disuv(values));
+                }
+                else
+                {
+                    pending.AddRange(values.Split(new char[] { ';' }));
+                }
+            }
+            catch (System.Exception exception)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agk(), exception.Message });
+            }
+            string[] entries = null;
+            try
+            {
+                // The loop runs over a snapshot array because matched entries are removed from
+                // pending inside it, and changing a List during its own foreach would throw.
+                entries = pending.ToArray();
+                // Resolution order is SharePoint groups, then audiences, then distribution lists.
+                // An entry matched at one stage is removed from pending, so later stages never see
+                // it.
+                foreach (string entry in entries)
+                {
+                    string groupValue = c.s.vf();
+                    if (entry.Trim() != string.Empty)
+                    {
+                        groupValue = ec.KsvQaZ().__nab0829e35669fd19f4ec588d(entry.Trim());
+                        if (groupValue != c.s.vf())
+                        {
+                            // Remove drops only the first equal string, so a duplicate entry stays
+                            // pending and goes through the later stages again.
+                            pending.Remove(entry);
+                            sharePointGroups = sharePointGroups + entry.Trim() + c.s.agl();
+                        }
+                        else
+                        {
+                            unresolved.Add(entry);
+                        }
+                    }
+                }
+            }
+            catch (System.Exception exception1)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agm(), exception1.Message });
+            }
+            entries = null;
+            try
+            {
+                if (dv != null)
+                {
+                    // This pass runs only after gu has built dv; with no audience map, every
+                    // pending entry skips straight to the distribution-list stage.
+                    entries = pending.ToArray();
+                    foreach (string entry in entries)
+                    {
+                        string audienceId = c.s.vf();
+                        if (entry.Trim() != string.Empty)
+                        {
+                            // Keys in dv were stored lower-cased by gu, so the lookup lower-cases
+                            // and trims to match "Sales " and "sales" alike.
+                            string lower = entry.ToLowerInvariant().Trim();
+                            if (dv.ContainsKey(lower))
+                            {
+                                audienceId = dv[lower].AudienceID;
+                            }
+                            if (audienceId != c.s.vf())
+                            {
+                                // An entry that failed the group stage but matches here must leave
+                                // unresolved, or it would be reported as failing while also being
+                                // stored.
+                                if (unresolved.Contains(entry))
+                                {
+                                    unresolved.Remove(entry);
+                                }
+                                pending.Remove(entry);
+                                if (string.IsNullOrEmpty(audienceIds))
+                                {
+                                    audienceIds = audienceId.Trim();
+                                }
+                                else
+                                {
+                                    audienceIds = audienceIds + c.s.agl() + audienceId.Trim();
+                                }
+                            }
+                            else if (!unresolved.Contains(entry))
+                            {
+                                unresolved.Add(entry);
+                            }
+                        }
+                    }
+                }
+            }
+            catch (System.Exception exception2)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agn(), exception2.Message });
+            }
+            entries = null;
+            try
+            {
+                // Distribution lists are looked up only when ee is present and aqv is set;
+                // otherwise the remaining entries stay as they were.
+                if (ee != null && ee.aqv)
+                {
+                    entries = pending.ToArray();
+                    foreach (string entry in entries)
+                    {
+                        string distributionList = c.s.vf();
+                        if (entry.Trim() != string.Empty)
+                        {
+                            distributionList = ee.pgQ0jZ(entry.Trim());
+                            if (!string.IsNullOrEmpty(distributionList))
+                            {
+                                if (distributionList.StartsWith(c.s.ago(), System.StringComparison.InvariantCultureIgnoreCase))
+                                {
+                                    // When the result starts with the ago() prefix, the first 7
+                                    // characters are cut off before it is stored.
+                                    distributionList = distributionList.Substring(7);
+                                }
+                                if (unresolved.Contains(entry))
+                                {
+                                    unresolved.Remove(entry);
+                                }
+                                pending.Remove(entry);
+                                if (string.IsNullOrEmpty(distributionLists))
+                                {
+                                    distributionLists = distributionList.Trim();
+                                }
+                                else
+                                {
+                                    // Distribution lists are joined with wr(), while audiences and
+                                    // groups use agl().
+                                    distributionLists = distributionLists + c.s.wr() + distributionList.Trim();
+                                }
+                            }
+                            else if (!unresolved.Contains(entry))
+                            {
+                                unresolved.Add(entry);
+                            }
+                        }
+                    }
+                }
+            }
+            catch (System.Exception exception3)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agp(), exception3.Message });
+            }
+            entries = null;
+            // The stored value always has three sections in fixed order: audience IDs,
+            // distribution lists, then groups, split by agq(). Empty sections still keep their
+            // separators, so the positions stay stable.
+            if (!string.IsNullOrEmpty(audienceIds))
+            {
+                result = result + audienceIds;
+            }
+            result = result + c.s.agq();
+            if (!string.IsNullOrEmpty(distributionLists))
+            {
+                result = result + distributionLists;
+            }
+            result = result + c.s.agq();
+            if (!string.IsNullOrEmpty(sharePointGroups))
+            {
+                result = result + sharePointGroups;
+            }
+            resolvedValues = result;
+            // The return value lists the entries no stage could resolve, joined with agr(). The
+            // resolved form comes back through resolvedValues.
+            return string.Join(c.s.agr(), unresolved.ToArray());
+        }
+        internal string uBzz8Z(__n83f100b874dda354e66bd637.__n9d3725be7786878e408922eb listItem, r61hVZ.__nd840af5e531319a76129f339 field, string fieldValue, out string bdcIdentifier)
+        {
+            string errorMessage = null;
+            string fieldName = null;
+            Pelvera.SPListM.Updating.SPListMListManagement.LobSystemDetails lobSystem = null;
+            // gx fills bdcIdentifier and lobSystem. The incoming fieldValue is no longer used
+            // after this and the variable is reused for the value written back.
+            errorMessage = gx(field, fieldValue, out bdcIdentifier, out lobSystem);
+            fieldValue = string.Empty;
+            if (lobSystem != null)
+            {
+                try
+                {
+                    // Items of type __n5b65c8d2f999be42dfda165b take the bare identifier. Every
+                    // other item type gets the xw() prefix in front of it.
+                    if (typeof(r61hVZ.__n5b65c8d2f999be42dfda165b).Equals(listItem.GetType()))
+                    {
+                        fieldValue = bdcIdentifier;
+                    }
+                    else
+                    {
+                        fieldValue = c.s.xw() + bdcIdentifier;
+                    }
+                    fieldName = field.__nc1a920e2c1f180b1350e976a();
+                    // When ec reports mode 1, the internal field name is converted by
+                    // __nf642d4821b67aa20eb580cb8 before it is written.
+                    if (ec != null && ec.__n44743630dc4ac83e8f128480() == 1)
+                    {
+                        fieldName = __n5115890d8f19ba919e69eddd.__n66bd94bb5555c071efd6c080.__nf642d4821b67aa20eb580cb8(field.__nc1a920e2c1f180b1350e976a());
+                    }
+                    uqd8VZ(listItem, fieldName, fieldValue);
+                    fieldValue = null;
+                    foreach (Pelvera.SPListM.Updating.SPListMListManagement.SecondaryBdcDetails secondary in lobSystem.SecondaryBdcValues)
+                    {
+                        // A secondary value whose name matches this field's own secondary name is
+                        // written into the field's d6vDpZ column.
+                        if (string.Equals(secondary.SecondaryBdcFieldName, field.__nfe992a2d57fd59caf07fdf47(), System.StringComparison.InvariantCultureIgnoreCase))
+                        {
+                            bdcIdentifier = secondary.SecondaryBdcFieldValue;
+                            if (typeof(r61hVZ.__n5b65c8d2f999be42dfda165b).Equals(listItem.GetType()))
+                            {
+                                fieldValue = bdcIdentifier;
+                            }
+                            else
+                            {
+                                fieldValue = c.s.xw() + bdcIdentifier;
+                            }
+                            uqd8VZ(listItem, field.d6vDpZ(), fieldValue);
+                        }
+                        // Related fields are keyed by the URL-encoded secondary name, so names
+                        // with spaces or symbols must be encoded the same way when the map is
+                        // filled.
+                        string encodedName = System.Web.HttpUtility.UrlEncode(secondary.SecondaryBdcFieldName);
+                        if (field.__nc312caf21eec4c970d231878().ContainsKey(encodedName))
+                        {
+                            string relatedError = string.Empty;
+                            string relatedFieldName = string.Empty;
+                            relatedFieldName = field.__nc312caf21eec4c970d231878()[encodedName];
+                            if (ec != null)
+                            {
+                                foreach (r61hVZ.__nd840af5e531319a76129f339 otherField in ec.__nec6e1c77fb34b500939e1aa0())
+                                {
+                                    try
+                                    {
+                                        // The field being resolved is skipped so it does not
+                                        // resolve itself. The loop stops at the first field whose
+                                        // name matches, ignoring case.
+                                        if (!otherField.Equals(field) && string.Equals(relatedFieldName, otherField.d6vDpZ(), System.StringComparison.InvariantCultureIgnoreCase))
+                                        {
+                                            // The error from the related resolution is discarded.
+                                            // Only failures thrown as exceptions are logged.
+                                            PfXV6Z(listItem, otherField, secondary.SecondaryBdcFieldValue, out relatedError);
+                                            break;
+                                        }
+                                    }
+                                    catch (System.Exception exception)
+                                    {
+                                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.agh(), new System.Object[2] { c.s.agi(), exception.Message });
+                                    }
+                                }
+                            }
+                        }
+                    }
+                }
+                catch (System.Exception exception1)
+                {
+                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.agh(), exception1.Message);
+                }
+            }
+            return errorMessage;
+        }
+        internal void uqd8VZ(__n83f100b874dda354e66bd637.__n9d3725be7786878e408922eb listItem, string fieldName, string fieldValue)
+        {
+            // Matching uses the exact runtime type, so subclasses of these types do not match. Any
+            // other item type is ignored without a write.
+            if (typeof(r61hVZ.__n39ffb7a14bf91d51421f087a).Equals(listItem.GetType()))
+            {
+                r61hVZ.__n39ffb7a14bf91d51421f087a item1 = null;
+                item1 = listItem as r61hVZ.__n39ffb7a14bf91d51421f087a;
+                item1.__n0dbb4f2970696647f5a04bd4(fieldName, fieldValue);
+                item1 = null;
+            }
+            else if (typeof(r61hVZ.__na01460f4534938b7c36e111a).Equals(listItem.GetType()))
+            {
+                r61hVZ.__na01460f4534938b7c36e111a item2 = null;
+                item2 = listItem as r61hVZ.__na01460f4534938b7c36e111a;
+                item2.__n0dbb4f2970696647f5a04bd4(fieldName, fieldValue);
+                item2 = null;
+            }
+            else if (typeof(r61hVZ.__n5b65c8d2f999be42dfda165b).Equals(listItem.GetType()))
+            {
+                r61hVZ.__n5b65c8d2f999be42dfda165b item3 = null;
+                item3 = listItem as r61hVZ.__n5b65c8d2f999be42dfda165b;
+                item3.__n0dbb4f2970696647f5a04bd4(fieldName, fieldValue);
+                item3 = null;
+            }
+        }
+        internal static bool gw(string bdcValue, out string entityName, out string primaryKey)
+        {
+            bool parsed = false;
+            entityName = string.Empty;
+            primaryKey = string.Empty;
+            // This branch uses LastIndexOf, so the separator found is the last one. The key is
+            // taken after that separator plus 7 characters, and the entity name is characters 7 up
+            // to the separator.
+            if (bdcValue.StartsWith(c.s.agc(), System.StringComparison.InvariantCultureIgnoreCase) && bdcValue.LastIndexOf(c.s.agd(), System.StringComparison.InvariantCultureIgnoreCase) >= 0)
+            {
+                try
+                {
+                    int separatorIndex = bdcValue.LastIndexOf(c.s.agd(), System.StringComparison.InvariantCultureIgnoreCase);
+                    primaryKey = bdcValue.Substring(separatorIndex + 7);
+                    // If the separator starts before index 7, the length is negative and Substring
+                    // throws. The catch logs it and the method returns false.
+                    entityName = bdcValue.Substring(7, separatorIndex - 7);
+                    parsed = true;
+                }
+                catch (System.Exception exception)
+                {
+                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afu(), c.s.age(), new System.Object[2] { c.s.agf(), exception.Message });
+                }
+            }
+            else
+            {
+                try
+                {
+                    // Fallback form "entity:key" splits at the first colon, so "A:B:C" gives
+                    // entity "A" and key "B:C".
+                    int colonIndex = bdcValue.IndexOf(':');
+                    if (colonIndex > -1)
+                    {
+                        entityName = bdcValue.Substring(0, colonIndex);
+                        primaryKey = bdcValue.Substring(colonIndex + 1);
+                        parsed = true;
+                    }
+                }
+                catch (System.Exception exception1)
+                {
+                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afu(), c.s.age(), new System.Object[2] { c.s.agg(), exception1.Message });
+                }
+            }
+            return parsed;
+        }
+        internal string gx(r61hVZ.__nd840af5e531319a76129f339 field, string bdcValue, out string identifier, out Pelvera.SPListM.Updating.SPListMListManagement.LobSystemDetails lobSystem)
+        {
+            string errorMessage = string.Empty;
+            identifier = string.Empty;
+            lobSystem = null;
+            try
+            {
+                // Null or blank values return an empty error and no lobSystem, so the caller
+                // writes nothing.
+                if (bdcValue != null && bdcValue.Trim() != string.Empty)
+                {
+                    if (ee == null || !ee.aqv)
+                    {
+                        errorMessage = c.s.aga() + field.ytPx1Z() + c.s.aan();
+                    }
+                    else if (dw != null && dw.ContainsKey(bdcValue))
+                    {
+                        j8osm.i cachedEntry = dw[bdcValue];
+                        identifier = cachedEntry.kh;
+                        lobSystem = cachedEntry.nwvvwZ;
+                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afu(), c.s.afv(), new System.Object[2] { c.s.afw(), bdcValue });
+                    }
+                    else
+                    {
+                        // A value with no colon is sent whole, as a single lookup value, to the
+                        // other qLDL2Z overload.
+                        if (bdcValue.IndexOf(':') >= 0)
+                        {
+                            string strName;
+                            string primaryKey;
+                            if (gw(bdcValue, out strName, out primaryKey))
+                            {
+                                lobSystem = ee.qLDL2Z(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), strName, primaryKey, out errorMessage);
+                            }
+                            else
+                            {
+                                errorMessage = c.s.afx() + field.ytPx1Z() + c.s.aan();
+                            }
+                        }
+                        else
+                        {
+                            lobSystem = ee.qLDL2Z(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), bdcValue, out errorMessage);
+                        }
+                        // Only successful lookups are cached. Failed values are looked up again
+                        // each time they come up.
+                        if (lobSystem != null)
+                        {
+                            identifier = oBEHl(field, lobSystem.PropertyFieldName, lobSystem.PropertyFieldKey);
+                            if (dw == null)
+                            {
+                                dw = new System.Collections.Generic.Dictionary<string, j8osm.i>();
+                            }
+                            if (dw != null && !dw.ContainsKey(bdcValue))
+                            {
+                                dw.Add(bdcValue, new j8osm.i(identifier, lobSystem));
+                            }
+                        }
+                        else
+                        {
+                            errorMessage = c.s.afy() + field.ytPx1Z() + c.s.afz() + errorMessage + c.s.yo();
+                        }
+                    }
+                }
+            }
+            catch (System.Exception exception)
+            {
+                // Any exception clears the identifier and returns the exception message as the
+                // error. lobSystem may already be set at that point.
+                identifier = string.Empty;
+                errorMessage = exception.Message;
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.afv(), new System.Object[2] { c.s.agb(), exception.Message });
+            }
+            return errorMessage;
+        }
+        internal string gy(string value)
+        {
+            string str = string.Empty;
+            try
+            {
+                if (ee != null && ee.aqv)
+                {
+                    str = ee.bx(value);
+                }
+            }
+            catch (System.Exception exception)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.afs(), new System.Object[2] { c.s.aft(), exception.Message });
+            }
+            return str;
+        }
+        internal string oBEHl(r61hVZ.__nd840af5e531319a76129f339 field, string propertyFieldName, string propertyFieldKey)
+        {
+            BDCFieldsResolver resolver = null;
+            ResolveResult resolveResult = null;
+            string identifier = string.Empty;
+            try
+            {
+                resolver = new BDCFieldsResolver();
+                resolver.Url = ec.KsvQaZ().__n35486bd99d56c30be7b46863() + c.s.afp();
+                resolver.Credentials = ec.RequestManager.eCA40Z();
+                resolveResult = resolver.Resolve(field.__na926ff220eac670eb1b30521(), field.__n13c71e0221d1c68306f4e8bc(), propertyFieldKey, propertyFieldName);
+                // Both a unique match and a multiple match yield the returned identifier. Any
+                // other status leaves it empty.
+                if (resolveResult.Status == Pelvera.SPListM.Updating.BdcResolveManagement.ResolveStatus.UniqueMatch || resolveResult.Status == Pelvera.SPListM.Updating.BdcResolveManagement.ResolveStatus.MultipleMatch)
+                {
+                    identifier = resolveResult.Identifier.Value;
+                }
+            }
+            catch (System.Exception exception)
+            {
+                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.afr(), exception.Message);
+            }
+            finally
+            {
+                // The proxy is disposed in finally, so it is released even when Resolve throws.
+                if (resolver != null)
+                {
+                    resolver.Dispose();
+                    resolver = null;
+                }
+            }
+            return identifier;
+        }
+        public j8osm(string siteUrl, string listName, System.Net.ICredentials credentials) : base(siteUrl, listName, credentials)
+        {
+            C2TRfZ = new __n0b908ba614f01a12a4faf90b.mjAlQ();
+            TBRI1Z = string.Empty;
+            cy = string.Empty;
+            dg = "";
+            dh = "";
+            du = true;
+            dx = string.Empty;
+            eg = "";
+            aYoSiZ = "";
+            eh = "";
+            DHnxq = "";
+            Z4Pz7Z = "";
+            ek = "";
+            el = "";
+            em = "";
+            en = "";
+            aAgrYZ = "";
+            VVec4Z = "";
+            u0tZSZ = "";
+            G9UG9 = "";
+            eo = j8osm.ItemActionOptions.UpdateOrCreate;
+            ep = true;
+            B7msN = string.Empty;
+            rRgYy = string.Empty;
+            umLokZ = true;
+            YU5yFZ = System.DateTime.Now;
+            l1yHZ = System.DateTime.MinValue;
+            ez = System.DateTime.Now;
+            fa = System.DateTime.MinValue;
+            qPBhn = System.DateTime.Now;
+            fb = System.DateTime.MinValue;
+            fc = System.DateTime.Now;
+            fd = System.DateTime.MinValue;
+            KUZEz = System.DateTime.Now;
+            fe = System.DateTime.MinValue;
+            ff = string.Empty;
+            WEw05 = string.Empty;
+            fg = string.Empty;
+            Rvpqe = string.Empty;
+            fh = string.Empty;
+            fi = c.s.vf();
+            fj = c.s.vf();
+            eKgRG = string.Empty;
+            fk = string.Empty;
+            y0wycZ = string.Empty;
+            BVbw8 = string.Empty;
+            fl = string.Empty;
+            t8jNQZ = string.Empty;
+            fm = string.Empty;
+            fn = string.Empty;
+            fo = string.Empty;
+            BP2AZ = string.Empty;
+            PjDBl = string.Empty;
+            qnBPAZ = string.Empty;
+            AXP7rZ = string.Empty;
+            fp = c.s.vf();
+            fq = c.s.vf();
+            fr = string.Empty;
+            Lg3ShZ = string.Empty;
+            fs = string.Empty;
+            ft = string.Empty;
+            LzuhVZ = "";
+            fu = "";
+            fw = Pelvera.SPListM.Updating.SPListMListManagement.SPContentApprovalStatusType.Pending;
+            fx = "";
+            itg8QZ = "";
+            ga = string.Empty;
+            NcQwL = string.Empty;
+            // gk and gm run last, after every field above has its default.
+            gk();
+            gm();
+        }
+        internal override void __nbb30a77463b4d9f9b2dba59f()
+        {
+        }
+        internal override bool __n5c1e09783da1c7be7dfb7583()
+        {
+            // The counter is reset before the preparation steps run again.
+            MUwWw = 0;
+            gi();
+            gn();
+            go();
+            return true;
+        }
+        internal override bool FTcjlZ()
+        {
+            // With a metadata file, the lookup comes from the batch file, which also sets dt, or
+            // from hi. Without one, both names get sm() and n7MJd runs.
+            if (dz.Lookup.MetadataFile != "")
+            {
+                aYoSiZ = "";
+                if (dz.IsBatchFileUsedAsLookupFile)
+                {
+                    hj(out dt);
+                }
+                else
+                {
+                    hi();
+                }
+            }
+            else
+            {
+                aYoSiZ = c.s.sm();
+                eg = c.s.sm();
+                n7MJd();
+            }
+            if (ZLQ3L == c.s.sb() || ZLQ3L == c.s.ack())
+            {
+                string errorMessage = string.Empty;
+                // A count of -1 with an error message stops the run. A count of -1 with no message
+                // is kept.
+                dt = dz.UpdateItems.GetTotalRowCount(out errorMessage);
+                if (dt == -1 && !string.IsNullOrEmpty(errorMessage))
+                {
+                    throw new System.Exception(errorMessage);
+                }
+            }
+            gn();
+            go();
+            W1Lgh();
+            ds = -1;
+            // Percent per item: for dt = 200 this is 0.5. Because the division is double, dt = 0
+            // gives infinity rather than an exception.
+            NEChGZ = 1d / dt * 100d;
+            aqz = 1;
+            ara = 0;
+            // Returns false only for UpdateOrCreate and true for every other option.
+            if (dz.Lookup.MetadataOption == j8osm.ItemActionOptions.UpdateOrCreate)
+            {
+                return false;
+            }
+            return true;
+        }
+    }
+}
