@@ -72,7 +72,7 @@ namespace App.Core
                 }
                 catch (Exception exc)
                 {
-                    LogHelper.LogFactory.GetInstance().WriteToLog("EvalRestrictor", "GetAllowedFilesCount", exc.Message);
+                    Logging.LogManager.GetInstance().WriteToLog("EvalRestrictor", "GetAllowedFilesCount", exc.Message);
                 }
                 finally
                 {
@@ -136,7 +136,7 @@ namespace App.Core
                 }
                 catch (Exception exc)
                 {
-                    LogHelper.LogFactory.GetInstance().WriteToLog("EvalRestrictor", "IncrementImportFilesCount", exc.Message);
+                    Logging.LogManager.GetInstance().WriteToLog("EvalRestrictor", "IncrementImportFilesCount", exc.Message);
                 }
                 finally
                 {

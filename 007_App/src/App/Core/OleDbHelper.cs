@@ -83,7 +83,7 @@ namespace App.Core
             }
             catch (Exception exc)
             {
-                LogHelper.LogFactory.GetInstance().WriteToLog("FileInfoFetcher", "DetectEncoding", exc.Message);
+                Logging.LogManager.GetInstance().WriteToLog("FileInfoFetcher", "DetectEncoding", exc.Message);
             }
             return encoding;
         }

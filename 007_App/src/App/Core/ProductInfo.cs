@@ -104,7 +104,7 @@ namespace App.Core
                 catch (Exception exception)
                 {
                     result = ",";
-                    LogHelper.LogFactory.GetLogger().WriteToLog("Product", "JetTextDelimiter", exception.Message);
+                    Logging.LogManager.GetInstance().WriteToLog("Product", "JetTextDelimiter", exception.Message);
                 }
                 finally
                 {

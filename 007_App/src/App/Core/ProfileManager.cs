@@ -57,7 +57,7 @@ namespace App.Core
                 }
                 catch (Exception exception)
                 {
-                    LogHelper.LogFactory.GetLogger().WriteToLog("ProfileManagerBase", "GetNetworkCredential", profileName, exception.Message);
+                    Logging.LogManager.GetInstance().WriteToLog("ProfileManagerBase", "GetNetworkCredential", profileName, exception.Message);
                 }
                 finally
                 {
@@ -91,7 +91,7 @@ namespace App.Core
                 }
                 catch (Exception exception)
                 {
-                    LogHelper.LogFactory.GetLogger().WriteToLog("ProfileManagerBase", "IsProfileExists", profileName, exception.Message);
+                    Logging.LogManager.GetInstance().WriteToLog("ProfileManagerBase", "IsProfileExists", profileName, exception.Message);
                 }
                 finally
                 {
@@ -128,7 +128,7 @@ namespace App.Core
             }
             catch (Exception exception)
             {
-                LogHelper.LogFactory.GetLogger().WriteToLog("ProfileManagerBase", "GetProfiles", exception.Message);
+                Logging.LogManager.GetInstance().WriteToLog("ProfileManagerBase", "GetProfiles", exception.Message);
             }
             profileNameList.TrimExcess();
             return profileNameList.ToArray();
@@ -163,7 +163,7 @@ namespace App.Core
             catch (Exception exception)
             {
                 result = false;
-                LogHelper.LogFactory.GetLogger().WriteToLog("ProfileManagerBase", "AddProfile", profileName, exception.Message);
+                Logging.LogManager.GetInstance().WriteToLog("ProfileManagerBase", "AddProfile", profileName, exception.Message);
             }
             finally
             {
@@ -212,7 +212,7 @@ namespace App.Core
                 catch (Exception exception)
                 {
                     result = false;
-                    LogHelper.LogFactory.GetLogger().WriteToLog("ProfileManagerBase", "UpdateProfile", profileName, exception.Message);
+                    Logging.LogManager.GetInstance().WriteToLog("ProfileManagerBase", "UpdateProfile", profileName, exception.Message);
                 }
                 finally
                 {

@@ -39,7 +39,7 @@ namespace App.Core
             }
             catch ( Exception exception )
             {
-                LogHelper.Logger logger = LogHelper.LogFactory.GetLogger();
+                Logging.Logger logger = Logging.LogManager.GetInstance();
                 logger.WriteToLog( "XmlSerializationManager", "Serialize",
                     new object[] { given_file_path, exception.Message } );
             }
@@ -89,7 +89,7 @@ namespace App.Core
                 }
                 catch ( Exception exception )
                 {
-                    LogHelper.Logger logger = LogHelper.LogFactory.GetLogger();
+                    Logging.Logger logger = Logging.LogManager.GetInstance();
                     logger.WriteToLog( "XmlSerializationManager", "Deserialize",
                         new object[] { given_file_path, exception.Message } );
                 }

@@ -144,14 +144,14 @@ namespace Pelvera.SPListM
                     }
                     catch (Exception Ex)
                     {
-                        LogFactory.getInstance().WriteToLog("TaskBase", "Save", "Deleting schedule details", Ex.Message);
+                        Logging.LogManager.GetInstance().WriteToLog("TaskBase", "Save", "Deleting schedule details", Ex.Message);
                     }
                 }
                 saved = true;
             }
             catch (Exception ex)
             {
-                LogFactory.getInstance().WriteToLog("TaskBase", "Save", ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog("TaskBase", "Save", ex.Message);
             }
             return saved;
         }
