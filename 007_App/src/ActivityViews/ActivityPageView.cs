@@ -65,6 +65,16 @@ namespace ActivityViews
             get { return this; }
         }
 
+        object IPageView.View
+        {
+            get { return ViewObject; }
+        }
+
+        object IPageView.ContentView
+        {
+            get { return ContentGridHandle; }
+        }
+
         #endregion
 
     }

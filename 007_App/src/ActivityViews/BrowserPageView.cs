@@ -123,6 +123,28 @@ namespace ActivityViews
             }
         }
 
+        /// <summary>
+        /// IPageView.View, the page control itself.
+        /// </summary>
+        object IPageView.View
+        {
+            get
+            {
+                return ( View3 );
+            }
+        }
+
+        /// <summary>
+        /// IPageView.ContentView, the control that shows the content.
+        /// </summary>
+        object IPageView.ContentView
+        {
+            get
+            {
+                return ( Content );
+            }
+        }
+
         public BrowserPageView()
         {
             InitializeComponent();

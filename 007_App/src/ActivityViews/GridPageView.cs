@@ -252,6 +252,28 @@ namespace ActivityViews
         }
 
         /// <summary>
+        /// IPageView.View, the page control itself.
+        /// </summary>
+        object IPageView.View
+        {
+            get
+            {
+                return ( View2 );
+            }
+        }
+
+        /// <summary>
+        /// IPageView.ContentView, the control that shows the content.
+        /// </summary>
+        object IPageView.ContentView
+        {
+            get
+            {
+                return ( Content );
+            }
+        }
+
+        /// <summary>
         /// Public property FooterText sets and gets the footer text
         /// </summary>
         string IBannerPage.FooterText

@@ -89,7 +89,7 @@ namespace App.Core
 
         #region Private Methods
 
-        public void SetLogger(TraceLogger logger)
+        public void SetLogger(Logging.Logger logger)
         {
             traceLogger = logger;
         }

@@ -155,6 +155,28 @@ namespace Pelvera.SPListM
             }
             return saved;
         }
+        /// <summary>
+        /// Keeps the task's files in the given folder (a network location) instead of the
+        /// per-user application path.
+        /// </summary>
+        protected void SetNetworkLocation(string networkLocation)
+        {
+            TaskSettingsPath = networkLocation;
+        }
+        /// <summary>
+        /// Opens a saved task file for reading.
+        /// </summary>
+        public static Stream GetStreamByPath(string path)
+        {
+            return new FileStream(path, FileMode.Open, FileAccess.Read);
+        }
+        /// <summary>
+        /// Opens a saved task file; a relative path is read from the network location.
+        /// </summary>
+        public static Stream GetStreamByPath(string path, string networkLocation)
+        {
+            return GetStreamByPath(Path.Combine(networkLocation, path));
+        }
         public static string DetailsFilePathForTask(string _taskName)
         {
             return Path.Combine(CredentialNameSplitter.UserApplicationPath, _taskName) + "\\Details.XML";
