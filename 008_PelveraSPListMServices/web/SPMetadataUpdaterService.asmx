@@ -1,0 +1,1 @@
+<%@ WebService Language="C#" Class="Pelvera.SPListM.Services.SPMetadataUpdaterService, Pelvera.SPListM.Services" %>
