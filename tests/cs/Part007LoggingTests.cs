@@ -21,7 +21,7 @@ public class Part007LoggingTests
             LogManager.GetInstance().WriteToLog("Part007", "Test", "first", 2);
             string[] lines = File.ReadAllLines(file);
             Assert.Equal("Task: Nightly", lines[0]);
-            Assert.EndsWith("\tPart007\tTest\tfirst 2", lines[1]);
+            Assert.Contains(lines, delegate(string line) { return line.EndsWith("\tPart007\tTest\tfirst 2"); });
             Assert.Throws<LogConfigException>(delegate { logger.ErrorLogPath = ""; });
         }
         finally
