@@ -27,8 +27,8 @@ namespace TaskScheduler
         {
             get
             {
-                string program = Path.GetFileName(ApplicationName);
-                string arguments = Parameters.Replace("\"", "");
+                string program = Path.GetFileName(ApplicationName ?? "");
+                string arguments = (Parameters ?? "").Replace("\"", "");
                 foreach (string process in Directory.GetDirectories("/proc"))
                 {
                     string commandLine;
