@@ -328,7 +328,7 @@ Namespace PermissionManagement
             ' the host compared without regard to case. For example, port 8080 on that host gives
             ' True. Port 80, whether written or implied by an http URL, gives False.
             If ((wsUri.Port >= 1024)  _
-                        AndAlso (String.Compare(wsUri.Host, Global.My.MySettings.Default.Pelvera_Office_SharePoint_Remoting_PermissionManagement_localhost, System.StringComparison.OrdinalIgnoreCase) = 0)) Then
+                        AndAlso (String.Compare(wsUri.Host, Global.My.MySettings.Default.Pelvera_Office_SharePoint_Remoting_PermissionManagement_Permissions, System.StringComparison.OrdinalIgnoreCase) = 0)) Then
                 Return true
             End If
             Return false

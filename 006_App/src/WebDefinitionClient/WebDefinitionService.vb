@@ -46,7 +46,7 @@ Namespace WebDefinitionClient
 
         Friend Sub New(ByVal w As SharePointWeb)
             Me.m_webobject = w
-            Me.m_requestClient = w.oaEI1
+            Me.m_requestClient = w.RequestManager
             Me.m_webApplicationcredential = Me.m_requestClient.Credentials
             Me.m_Web = Me.m_webobject.Url
             Me.m_HeaderROMDefManagementName = Me.m_requestClient.UrlResolver.Invoke(SharePointRequestClient.RomServiceManagementType.Definition)
@@ -54,8 +54,8 @@ Namespace WebDefinitionClient
             ' Both parity values are encoded before Establish, because Establish sends the source
             ' value in the service header. The destination value goes into every later request
             ' header.
-            Me.m_SourceEncParity = __n5115890d8f19ba919e69eddd.ParityEncoder.__n019e386fce74561b5a615ec8(Me.m_SourceEncParity, m_defaultencoding, m_encodingparity, m_indexofencinginByteArray, m_encodingchildparity, m_securitytokendefaultlength)
-            Me.m_DestinationEncParity = __n5115890d8f19ba919e69eddd.ParityEncoder.__n019e386fce74561b5a615ec8(Me.m_DestinationEncParity, m_defaultencoding, m_encodingparity, m_indexofencinginByteArray, m_encodingchildparity, m_securitytokendefaultlength)
+            Me.m_SourceEncParity = App.Text.ParityEncoder.Encode(Me.m_SourceEncParity, m_defaultencoding, m_encodingparity, m_indexofencinginByteArray, m_encodingchildparity, m_securitytokendefaultlength)
+            Me.m_DestinationEncParity = App.Text.ParityEncoder.Encode(Me.m_DestinationEncParity, m_defaultencoding, m_encodingparity, m_indexofencinginByteArray, m_encodingchildparity, m_securitytokendefaultlength)
             ' Establish can throw AreaException, so a rejected header makes construction fail.
             Me.Establish()
         End Sub
@@ -82,7 +82,7 @@ Namespace WebDefinitionClient
                 Throw New AreaException(se_ex.Message)
             Catch ex As Exception
                 Me.m_ROMDefManagementverified = False
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.awb(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.awb(), ex.Message)
             End Try
         End Sub
 
@@ -120,7 +120,7 @@ Namespace WebDefinitionClient
                 ' travel in a SOAP header.
                 GetRequestToken = XmlConvert.EncodeName(System.Text.Encoding.ASCII.GetString(ObjByteArray))
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.TextAt9956Len40(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.TextAt9956Len40(), ex.Message)
             End Try
         End Function
 
@@ -153,7 +153,7 @@ Namespace WebDefinitionClient
             Catch soapEx As SoapHeaderException
                 Throw New AreaException(soapEx.Message)
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.avy(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.avy(), ex.Message)
             End Try
 
             Return verified
@@ -180,7 +180,7 @@ Namespace WebDefinitionClient
                 Throw New AreaException(soapEx.Message)
             Catch ex As Exception
                 ROMWeb = Nothing
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.TextAt8726Len26(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.TextAt8726Len26(), ex.Message)
             End Try
 
             Return ROMWeb
@@ -217,7 +217,7 @@ Namespace WebDefinitionClient
             Catch soapEx As SoapHeaderException
                 Throw New AreaException(soapEx.Message)
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.avw(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.avw(), ex.Message)
             End Try
 
             Return verified
@@ -254,7 +254,7 @@ Namespace WebDefinitionClient
             Catch soapEx As SoapHeaderException
                 Throw New AreaException(soapEx.Message)
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.awb(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.awb(), ex.Message)
             End Try
 
             Return verified
@@ -284,7 +284,7 @@ Namespace WebDefinitionClient
             Catch soapEx As SoapHeaderException
                 Throw New AreaException(soapEx.Message)
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.awb(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt10788Len38(), Decompressor.awb(), ex.Message)
             End Try
 
             Return verified

@@ -57,8 +57,8 @@ Public Class Area2
     Friend Sub New(ByVal content As SharePointRequestClient, ByVal web As SharePointWeb, ByVal result As AreaInfo)
         Me._client = content
         Me._web = web
-        _areaGuid = result.AreaGuid
-        _name = result.Name
+        _areaGuid = result.Id
+        _name = result.Title
         _url = result.Url
     End Sub
 
@@ -173,7 +173,7 @@ Public Class AreaCollection : Inherits CollectionBase : Implements ICollectTarge
         ' The result must be an AreaInfo; this assignment casts it.
         Dim area_result As AreaInfo = result
         ' Each collected sub-area opens its own web at its URL, so N results mean N OpenWeb calls.
-        Dim web As SharePointWeb = _owner.Client.Collector.OpenWeb(area_result.Url, Nothing)
+        Dim web As SharePointWeb = _owner.Client.Collector.GetWebInfo(area_result.Url, Nothing)
         ' Children share the owner's client rather than getting their own.
         Me.AddArea(New Area2(_owner.Client, web, area_result))
     End Sub

@@ -112,12 +112,12 @@ Namespace App.VersionHistory
 				' Only rows whose unique id attribute exists and does not start with the prefix
 				' become versions. Other rows are ignored.
 				If (urlResult.Node.HasAttribute(Decompressor.UniqueIdAttribute())) AndAlso Not urlResult.Node.Attributes(Decompressor.UniqueIdAttribute()).Value.StartsWith(Decompressor.UniqueIdPrefix()) Then
-					InnerList.Add(New UserProfile(urlResult.Node, urlResult.RowNode, _parent))
+					InnerList.Add(New UserProfile(urlResult.Node, urlResult.Properties, _parent))
 				End If
 			Catch ex As Exception
 				' Errors are logged and swallowed, so one bad row does not stop the rest of the
 				' collection.
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.OnCollectErrorKey(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.OnCollectErrorKey(), ex.Message)
 			End Try
 		End Sub
 
@@ -146,7 +146,7 @@ Namespace App.VersionHistory
 			Catch ex As Exception
 				' Failures are logged, not thrown. The caller then sees MinValue, exactly as when
 				' no row matches.
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionDateErrorKey(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionDateErrorKey(), ex.Message)
 			End Try
 			Return factualModifiedDate
 		End Function
@@ -168,12 +168,12 @@ Namespace App.VersionHistory
 				currentWeb = Me._parent.Context
 				' The item id is read from the item's own id field and converted with CInt. A
 				' value that is not numeric throws, and that exception is logged below.
-				nameNode = currentWeb.Connection.Searcher.GetVersionCollection(currentWeb.Url, _parent.ParentList.Id, CInt(_parent(Decompressor.IdField()).ToString()), fieldName)
+				nameNode = currentWeb.RequestManager.Collector.GetVersionCollection(currentWeb.Url, _parent.ParentList.Id, CInt(_parent(Decompressor.IdField()).ToString()), fieldName)
 
 			Catch ex As AreaException
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryRemoteErrorKey(), ex.InnerException.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryRemoteErrorKey(), ex.InnerException.Message)
 			Catch ex As Exception
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), ex.Message)
 			End Try
 
 			' If the remote call failed, the node stays Nothing and no dates are written.
@@ -198,7 +198,7 @@ Namespace App.VersionHistory
 							psField(Decompressor.ModifiedDateTimeKey()) = factualDate
 						End If
 					Else
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), Decompressor.NullModifiedDateMessage())
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), Decompressor.NullModifiedDateMessage())
 					End If
 
 					Try
@@ -213,10 +213,10 @@ Namespace App.VersionHistory
 										psField(Decompressor.ModifiedDateTimeKey()) = factualDate
 									End If
 								Else
-									LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), objItem.Version, Decompressor.NullVersionDateMessage())
+									Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), objItem.Version, Decompressor.NullVersionDateMessage())
 								End If
 							Catch ex As Exception
-								LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), Decompressor.ItemHistoryErrorPrefix(), ex.Message, fieldName)
+								Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), Decompressor.ItemHistoryErrorPrefix(), ex.Message, fieldName)
 							End Try
 						End While
 					Finally
@@ -225,7 +225,7 @@ Namespace App.VersionHistory
 						End If
 					End Try
 				Catch ex As Exception
-					LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), ex.Message, fieldName)
+					Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.ItemHistoryErrorKey(), ex.Message, fieldName)
 				Finally
 					If Not fieldVer Is Nothing Then
 						fieldVer.Dispose()
@@ -245,7 +245,7 @@ Namespace App.VersionHistory
 			Dim currentWeb As SharePointWeb = Nothing
 			Try
 				currentWeb = Me._parent.Context
-				versionNode = currentWeb.Connection.Searcher.GetVersionCollection(currentWeb.Url, _parent.ParentList.Id, CInt(_parent(Decompressor.IdField()).ToString()), fieldName)
+				versionNode = currentWeb.RequestManager.Collector.GetVersionCollection(currentWeb.Url, _parent.ParentList.Id, CInt(_parent(Decompressor.IdField()).ToString()), fieldName)
 				If Not versionNode Is Nothing Then
 					' Only the first child node is read. The loop exits after one pass.
 					For Each versionEntry As XmlElement In versionNode.ChildNodes
@@ -256,9 +256,9 @@ Namespace App.VersionHistory
 					Next
 				End If
 			Catch ex As AreaException
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.CurrentVersionRemoteErrorKey(), ex.InnerException.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.CurrentVersionRemoteErrorKey(), ex.InnerException.Message)
 			Catch ex As Exception
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.CurrentVersionErrorKey(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.CurrentVersionErrorKey(), ex.Message)
 			End Try
 		End Sub
 
@@ -286,7 +286,7 @@ Namespace App.VersionHistory
 			Try
 				currentWeb = Me._parent.Context
 				siteUrl = currentWeb.Url
-				listInstance = Me._parent.Context.Connection.Searcher
+				listInstance = Me._parent.Context.RequestManager.Collector
 
 				oMeta = _parent.ParentList
 				listGuid = oMeta.Id
@@ -298,7 +298,7 @@ Namespace App.VersionHistory
 
 				For Each doc As SharePointField In oMeta.Fields
 					nodeExt = Nothing
-					name = EncodingHelpers.EncodeName(doc.InternalName)
+					name = EncodingHelpers.EncodeFieldName(doc.InternalName)
 
 					Try
 						' These three fields are skipped because LoadItemHistory,
@@ -309,9 +309,9 @@ Namespace App.VersionHistory
 						End If
 						nodeExt = listInstance.GetVersionCollection(siteUrl, listGuid, CInt(itemid), doc.InternalName)
 					Catch ex As AreaException
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldHistoryRemoteErrorKey(), ex.InnerException.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldHistoryRemoteErrorKey(), ex.InnerException.Message)
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldHistoryErrorKey(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldHistoryErrorKey(), ex.Message)
 					End Try
 
 					If Not nodeExt Is Nothing Then
@@ -351,11 +351,11 @@ Namespace App.VersionHistory
 										End If
 									End If
 								Catch ex As Exception
-									LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsErrorKey(), Decompressor.VersionItemErrorPrefix(), ex.Message, name)
+									Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsErrorKey(), Decompressor.VersionItemErrorPrefix(), ex.Message, name)
 								End Try
 							Next
 						Catch ex As Exception
-							LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsErrorKey(), ex.Message, doc.InternalName, name)
+							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsErrorKey(), ex.Message, doc.InternalName, name)
 						Finally
 							If Not fieldVer Is Nothing Then
 								fieldVer.Dispose()
@@ -366,9 +366,9 @@ Namespace App.VersionHistory
 				Next
 
 			Catch ex As AreaException
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsRemoteErrorKey(), ex.InnerException.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsRemoteErrorKey(), ex.InnerException.Message)
 			Catch ex As Exception
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsErrorKey(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.FieldVersionsErrorKey(), ex.Message)
 			End Try
 
 		End Sub
@@ -383,11 +383,11 @@ Namespace App.VersionHistory
 			Dim currentWeb As SharePointWeb = Nothing
 			Try
 				currentWeb = Me._parent.Context
-				versionNode = currentWeb.Connection.Searcher.GetVersionCollection(currentWeb.Url, _parent.ParentList.Id, CInt(_parent(Decompressor.IdField()).ToString()), fieldName)
+				versionNode = currentWeb.RequestManager.Collector.GetVersionCollection(currentWeb.Url, _parent.ParentList.Id, CInt(_parent(Decompressor.IdField()).ToString()), fieldName)
 			Catch ex As AreaException
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersRemoteErrorKey(), ex.InnerException.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersRemoteErrorKey(), ex.InnerException.Message)
 			Catch ex As Exception
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), ex.Message)
 			End Try
 
 			Dim fieldVer As ItemHistory.FieldVersionDataTable = Nothing
@@ -413,7 +413,7 @@ Namespace App.VersionHistory
 								properties(fieldName) = _parent.ParentList.GetTemplateName(CInt(versionLabel))
 							End If
 						Catch ex As Exception
-							LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), Decompressor.VersionNumbersErrorPrefix(), ex.Message, fieldName)
+							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), Decompressor.VersionNumbersErrorPrefix(), ex.Message, fieldName)
 						End Try
 					End If
 					' Stored versions are matched to rows 1, 2, 3 in list order, which is the
@@ -434,11 +434,11 @@ Namespace App.VersionHistory
 								position = position + 1
 							End If
 						Catch ex As Exception
-							LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), Decompressor.VersionItemErrorPrefix(), ex.Message, fieldName)
+							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), Decompressor.VersionItemErrorPrefix(), ex.Message, fieldName)
 						End Try
 					Next
 				Catch ex As Exception
-					LoggerProvider.GetLogger().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), ex.Message, fieldName)
+					Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.RemotingLogSource(), Decompressor.VersionNumbersErrorKey(), ex.Message, fieldName)
 				Finally
 					If Not fieldVer Is Nothing Then
 						fieldVer.Dispose()
@@ -457,7 +457,7 @@ Namespace App.VersionHistory
 		''' <remarks></remarks>
 		Private Sub SetFieldValue(ByVal fieldValue As SharePointField, ByVal keyValues As Hashtable, ByVal versionNumber As String)
 			Dim fieldVersion As String = RemoteObject2.StripTypePrefix(versionNumber)
-			Dim tmpName As String = EncodingHelpers.EncodeName(fieldValue.InternalName)
+			Dim tmpName As String = EncodingHelpers.EncodeFieldName(fieldValue.InternalName)
 			Select Case fieldValue.InternalName
 				Case Decompressor.VersionLabelField()
 					keyValues(Decompressor.VersionLabelField()) = _parent.ParentList.GetTemplateName(CInt(fieldVersion))
@@ -492,7 +492,7 @@ Namespace App.VersionHistory
 							' stripped, keeping only the text before the separator. That text is
 							' then resolved to a user through the site context.
 							fieldVersion = RemoteObject2.TakeBeforeSeparator(versionNumber)
-							keyValues(tmpName) = _parent.Context.ResolveUser(fieldVersion)
+							keyValues(tmpName) = _parent.Context.GetUserName(fieldVersion)
 						Case Decompressor.LookupMultiType()
 							keyValues(tmpName) = StripNumericTokens(fieldVersion)
 						Case Else
@@ -552,7 +552,7 @@ Namespace App.VersionHistory
 							inputDate = ServiceClient.ParseDateTime(subfield.Attributes(Decompressor.ModifiedField()).Value)
 							Modified_x0020_Val = CStr(IIf(Not (subfield.Attributes(fieldName).Value Is DBNull.Value), subfield.Attributes(fieldName).Value, ""))
 						Catch ex As Exception
-							LoggerProvider.GetLogger().WriteToLog(Decompressor.GeneralLogSource(), Decompressor.FieldVersionTableErrorKey(), ex.Message)
+							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.GeneralLogSource(), Decompressor.FieldVersionTableErrorKey(), ex.Message)
 							inputDate = DateTime.UtcNow
 						Finally
 							' A row is added for every child node, even when parsing that node
@@ -623,7 +623,7 @@ Namespace App.VersionHistory
 				Dim fieldVersionRows As DataRow()
 				' Only the first matching row is used. No match, or a null value, gives an empty
 				' string, which callers treat as "leave unchanged".
-				Dim expression As String = Decompressor.VersionCountFilter() & TextEncoder.ToText(count)
+				Dim expression As String = Decompressor.VersionCountFilter() & TextEncoder.FormatValue(count)
 				fieldVersionRows = fieldVer.[Select](expression)
 				Dim fieldVersionRow As System.Data.DataRow
 				For Each fieldVersionRow In fieldVersionRows
@@ -833,6 +833,18 @@ Namespace App.VersionHistory
 		End Property
 
 		#End Region
+
+		''' <summary>
+		''' Options whose query selects the one item at the given server path, by its FileRef
+		''' field. The item handlers load their object's own row with it.
+		''' </summary>
+		Friend Shared Function ForItem(ByVal serverPath As String) As HistoryOptions
+			Dim options As New HistoryOptions
+			Dim fieldName As String = Decompressor.FileRefAttribute().Substring(Decompressor.FieldAttributePrefix().Length)
+			options.Label = Decompressor.TextAt18924Len54() & fieldName & Decompressor.TextAt1504Len46() & _
+							System.Web.HttpUtility.HtmlEncode(serverPath) & Decompressor.CamlValueClose()
+			Return options
+		End Function
 
 	End Class
 End Namespace

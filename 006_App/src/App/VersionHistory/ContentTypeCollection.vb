@@ -121,7 +121,7 @@ Namespace App.VersionHistory
                         End If
                     Next
                 Catch exp As Exception
-                    Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                    Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                     objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.TextAt1404Len8(), strContentTypeName, exp.Message)
                 End Try
                 Return mobjcoll
@@ -146,7 +146,7 @@ Namespace App.VersionHistory
                     End If
                 Next
             Catch exp As Exception
-                Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                 objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.TextAt38272Len36(), strContentTypeId, exp.Message)
             End Try
 
@@ -180,12 +180,12 @@ Namespace App.VersionHistory
                             objDiffContentTypes.Add(objContType)
                         End If
                     Catch exp As Exception
-                        Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                        Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                         objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.TextAt37756Len52(), Decompressor.CompareMessageText(), exp.Message)
                     End Try
                 Next
             Catch objError
-                Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                 objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.TextAt37756Len52(), objError.Message)
             End Try
             Return objDiffContentTypes
@@ -240,11 +240,11 @@ Namespace App.VersionHistory
 
                             objContentTypeDescriptor.ContentTypes.Description = objContType.SecondAttribute
                             objContentTypeDescriptor.ContentTypes.Group = objContType.FirstAttribute
-                            Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                            Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                             objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.SchemaMessageText(), objContType.FirstAttribute)
                         Catch objError
                             iFlag = False
-                            Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                            Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                             objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.SchemaMessageText(), objError.Message)
                         Finally
                             ' The fetch runs in Finally but only when iFlag is still True, so a
@@ -257,9 +257,9 @@ Namespace App.VersionHistory
                                 ' A web parent has no list id, so it uses the overload without
                                 ' one. A list parent passes its list id.
                                 If (Me.m_Handle_Server_Calls = True) Then
-                                    strXSLT = Me.Site.RequestClient.Collector.FetchContentTypeXML(Site.Url, objContType.Name, objContentTypeDescriptor)
+                                    strXSLT = Me.Site.RequestManager.Collector.AddContentType(Site.Url, objContType.Name, objContentTypeDescriptor)
                                 Else
-                                    strXSLT = Site.RequestClient.Collector.FetchContentTypeXML(Site.Url, m_objParent.Id.ToString(), objContType.Name, True, objContentTypeDescriptor)
+                                    strXSLT = Site.RequestManager.Collector.CreateContentType(Site.Url, m_objParent.Id.ToString(), objContType.Name, True, objContentTypeDescriptor)
                                 End If
                                 ' Empty results add nothing, so the returned string holds one line
                                 ' per type that produced XML.
@@ -271,7 +271,7 @@ Namespace App.VersionHistory
                     Next
                 Catch objOuterError
                     iFlag = False
-                    Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                    Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                     objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.SchemaMessageText(), objOuterError.Message)
                 End Try
             End If
@@ -308,13 +308,13 @@ Namespace App.VersionHistory
             Try
                 ' Only the SharePoint2007 family is read. For any other family the collection is
                 ' left as it was, with no error and no log entry.
-                If Me.Site.SiteContext.VersionFamily = SPVersionFamily.SharePoint2007 Then
+                If Me.Site.SiteContext.Family = SPVersionFamily.SharePoint2007 Then
                     objList = New ListManagement.Lists()
                     objList.Url = SharePointRequestClient.BuildManagementUrl(Me.Site.Url, SharePointRequestClient.ManagementType.List)
                     ' Credentials and cookies are attached before the first call, so the proxy
                     ' authenticates the same way as the request client.
-                    objList.Credentials = Me.Site.RequestClient.Credentials
-                    Me.Site.RequestClient.AttachCookie(objList)
+                    objList.Credentials = Me.Site.RequestManager.Credentials
+                    Me.Site.RequestManager.AttachCookie(objList)
                     objCTypeList = objList.GetListContentTypes(Me.m_objParent.Id.ToString, Decompressor.TextAt36392Len6())
 
                     ' The Id and Name attributes are read outside the inner Try. A summary entry
@@ -329,13 +329,13 @@ Namespace App.VersionHistory
                             objSpContentType = objList.GetListContentType(Me.m_objParent.Id.ToString, strCTypeId)
                             MyBase.InnerList.Add(New ListItemData(strCTypeName, strCTypeId, objSpContentType))
                         Catch objErr
-                            Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                            Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                             objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.TextAt36252Len58(), objErr.Message)
                         End Try
                     Next
                 End If
             Catch objErr
-                Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                 objlogmanager.WriteToLog(Decompressor.TextAt38986Len46(), Decompressor.TextAt29930Len38(), objErr.Message)
             Finally
                 If objList IsNot Nothing Then
@@ -360,11 +360,11 @@ Namespace App.VersionHistory
             Try
                 ' And, unlike AndAlso, evaluates both sides, so Site.SiteContext is dereferenced
                 ' even when the flag is False.
-                If Me.m_Handle_Server_Calls = True And Me.Site.SiteContext.VersionFamily = SPVersionFamily.SharePoint2007 Then
+                If Me.m_Handle_Server_Calls = True And Me.Site.SiteContext.Family = SPVersionFamily.SharePoint2007 Then
                     objList = New WebManagement.Webs()
                     objList.Url = SharePointRequestClient.BuildManagementUrl(Me.Site.Url, SharePointRequestClient.ManagementType.Web)
-                    objList.Credentials = Me.Site.RequestClient.Credentials
-                    Me.Site.RequestClient.AttachCookie(objList)
+                    objList.Credentials = Me.Site.RequestManager.Credentials
+                    Me.Site.RequestManager.AttachCookie(objList)
                     objCTypeList = objList.GetContentTypes()
 
                     For Each objContentTypeXML In objCTypeList
@@ -374,13 +374,13 @@ Namespace App.VersionHistory
                             objSpContentType = objList.GetContentType(strCTypeId)
                             MyBase.InnerList.Add(New ListItemData(strCTypeName, strCTypeId, objSpContentType))
                         Catch objErr
-                            Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                            Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                             objlogmanager.WriteToLog(Decompressor.WebLogSourceText(), Decompressor.TextAt34706Len56(), objErr.Message)
                         End Try
                     Next
                 End If
             Catch objErr
-                Dim objlogmanager As Logger = LoggerProvider.GetLogger()
+                Dim objlogmanager As Logger = Global.Logging.LogManager.GetInstance()
                 objlogmanager.WriteToLog(Decompressor.WebLogSourceText(), Decompressor.TextAt33888Len36(), objErr.Message)
             Finally
                 If objList IsNot Nothing Then

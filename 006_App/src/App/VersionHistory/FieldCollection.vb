@@ -29,19 +29,19 @@ Namespace App.VersionHistory
         ''' </summary>
         Public Sub OnCollect(ByVal result As App.SharePoint.Sync.CollectResult) Implements App.SharePoint.Sync.IFieldCollector.OnCollect
             Dim item As App.SharePoint.Sync.CollectedItem2 = CType(result, App.SharePoint.Sync.CollectedItem2)
-            Me.InnerList.Add(New SharePointField(owner, item.Data))
+            Me.InnerList.Add(New SharePointField(owner, item.Node))
         End Sub
 
         ''' <summary>
         ''' At web level owner is Nothing, so reading this property throws.
         ''' </summary>
-        Public ReadOnly Property ListGuid() As System.Guid
+        Public ReadOnly Property ListGuid() As System.Guid Implements App.SharePoint.Sync.IFieldCollector.ListGuid
             Get
                 Return Me.owner.Id
             End Get
         End Property
 
-        Public ReadOnly Property Url() As String
+        Public ReadOnly Property Url() As String Implements App.SharePoint.Sync.IFieldCollector.Url
             Get
                 Return s_url
             End Get
@@ -128,7 +128,7 @@ Namespace App.VersionHistory
                         Dim createMethod As New FieldCreateMethodSchema(index, createSchema)
                         descriptor.Methods.Add(createMethod)
                     Catch ex As Exception
-                        Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextCreateFields(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextCreateFields(), ex.Message)
                     End Try
                     ' The index moves on even after a failure. With three fields where the second
                     ' fails, the methods are 1 and 3, and fieldsById holds keys 1 and 3.
@@ -139,10 +139,10 @@ Namespace App.VersionHistory
                     ' Nothing.
                     Me.List.Refresh()
                     If isWebLevel = False Then
-                        resultSchema = Me.Connection.Client.ListService.AddFields(Me.Connection.Url, Me.ListGuid.ToString(), Me.List.Version, descriptor)
+                        resultSchema = Me.Connection.RequestManager.Collector.UpdateList(Me.Connection.Url, Me.ListGuid.ToString(), Me.List.Version, descriptor)
                     End If
                 Catch ex As Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextCreateFields(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextCreateFields(), ex.Message)
                 Finally
                     ' The descriptor is cleared whether or not the call succeeded.
                     descriptor.Methods.Clear()
@@ -174,14 +174,14 @@ Namespace App.VersionHistory
                             ' The other columns are still updated.
                             updateDescriptor.Methods.Add(updateMethod)
                         Catch ex As Exception
-                            Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextCreateFields(), App.Resources.Decompressor.TextAt10350Len34(), ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextCreateFields(), App.Resources.Decompressor.TextAt10350Len34(), ex.Message)
                         Finally
                             sourceField = Nothing
                             targetField = Nothing
                         End Try
                     Next
                     If isWebLevel = False Then
-                        updateResult = Me.Connection.Client.ListService.UpdateFields(Me.Connection.Url, Me.List.Id.ToString(), Me.List.Version, updateDescriptor)
+                        updateResult = Me.Connection.RequestManager.Collector.UpdateListFields(Me.Connection.Url, Me.List.Id.ToString(), Me.List.Version, updateDescriptor)
                     End If
                     If updateResult IsNot Nothing Then
                         ' Update results are merged into the create result, so callers receive one
@@ -201,7 +201,7 @@ Namespace App.VersionHistory
             If Not descriptor Is Nothing Then
                 Dim listFields As FieldCollection = Nothing
                 If isWebLevel = False Then
-                    resultSchema = Me.Connection.Client.ListService.UpdateFields(Me.Connection.Url, Me.List.Id.ToString(), Me.List.Version, descriptor)
+                    resultSchema = Me.Connection.RequestManager.Collector.UpdateListFields(Me.Connection.Url, Me.List.Id.ToString(), Me.List.Version, descriptor)
                 End If
             End If
             Return resultSchema
@@ -226,11 +226,11 @@ Namespace App.VersionHistory
                             End If
                         End If
                     Catch ex As Exception
-                        Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt9800Len40(), App.Resources.Decompressor.TextFieldError(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt9800Len40(), App.Resources.Decompressor.TextFieldError(), ex.Message)
                     End Try
                 Next
             Catch ex As Exception
-                Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt9800Len40(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt9800Len40(), ex.Message)
             End Try
             Return missingFields
         End Function
@@ -264,12 +264,12 @@ Namespace App.VersionHistory
                                 End If
                             End If
                         Catch ex As Exception
-                            Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt8914Len36(), App.Resources.Decompressor.TextFieldError(), internalName, fieldId, ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt8914Len36(), App.Resources.Decompressor.TextFieldError(), internalName, fieldId, ex.Message)
                         End Try
                     Next
                 End If
             Catch ex As Exception
-                Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt8914Len36(), internalName, fieldId, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.TextAt28076Len34(), App.Resources.Decompressor.TextAt8914Len36(), internalName, fieldId, ex.Message)
             End Try
             Return match
         End Function

@@ -12,7 +12,7 @@ Namespace App.VersionHistory
             MyBase.New(web)
             ' The collector is taken from the web's request client once and reused for every
             ' CreateGroup call.
-            _searcher = _context.RequestClient.Collector
+            _searcher = _context.RequestManager.Collector
         End Sub
         Public ReadOnly Property Context() As SharePointWeb
             Get

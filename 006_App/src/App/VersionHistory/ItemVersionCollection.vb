@@ -6,6 +6,7 @@ Imports App.SharePoint.Sync
 Imports Logging
 
 Imports Pelvera.Office.SharePoint.Remoting.Schema.ItemHistory
+Imports App.Text
 
 Namespace App.VersionHistory
     ''' <summary>
@@ -26,7 +27,7 @@ Namespace App.VersionHistory
         ''' <summary>
         ''' Property to get the Guid of the list
         ''' </summary>
-        Public ReadOnly Property ListGuid() As Guid
+        Public ReadOnly Property ListGuid() As Guid Implements IItemCollection.ListGuid
             Get
                 Return _parent.List.Id
             End Get
@@ -35,7 +36,7 @@ Namespace App.VersionHistory
         ''' <summary>
         ''' Property to get the server url of the list
         ''' </summary>
-        Public ReadOnly Property ServerRelativeUrl() As String
+        Public ReadOnly Property ServerRelativeUrl() As String Implements IItemCollection.ServerRelativeUrl
             Get
                 Return _parent.List.LocalizedName
             End Get
@@ -44,7 +45,7 @@ Namespace App.VersionHistory
         ''' <summary>
         ''' Property to get the relative url of the item
         ''' </summary>
-        Public ReadOnly Property RelativeUrl() As String
+        Public ReadOnly Property RelativeUrl() As String Implements IItemCollection.RelativeUrl
             Get
                 Return _parent.Path
             End Get
@@ -53,7 +54,7 @@ Namespace App.VersionHistory
         ''' <summary>
         ''' Property to get the ItemID of the item
         ''' </summary>
-        Public ReadOnly Property ItemID() As Integer
+        Public ReadOnly Property ItemID() As Integer Implements IItemCollection.ItemID
             Get
                 Return _parent.ListType
             End Get
@@ -62,7 +63,7 @@ Namespace App.VersionHistory
         ''' <summary>
         ''' Property to get the server url of the item
         ''' </summary>
-        Public ReadOnly Property Url() As String
+        Public ReadOnly Property Url() As String Implements IItemCollection.Url
             Get
                 Return _parent.Web.Url
             End Get
@@ -98,13 +99,13 @@ Namespace App.VersionHistory
             Try
                 ' Entities without the type attribute, or whose type starts with the excluded
                 ' prefix, are dropped without logging.
-                If l_ArticleObject.EntityNode.HasAttribute(Decompressor.ItemTypeAttribute()) Then
-                    If Not l_ArticleObject.EntityNode.Attributes(Decompressor.ItemTypeAttribute()).Value.StartsWith(Decompressor.ExcludedTypePrefix()) Then
-                        Me.InnerList.Add(New UpdateInfo(l_ArticleObject.EntityNode, l_ArticleObject.Namespace, Me._parent))
+                If l_ArticleObject.Node.HasAttribute(Decompressor.ItemTypeAttribute()) Then
+                    If Not l_ArticleObject.Node.Attributes(Decompressor.ItemTypeAttribute()).Value.StartsWith(Decompressor.ExcludedTypePrefix()) Then
+                        Me.InnerList.Add(New UpdateInfo(l_ArticleObject.Node, l_ArticleObject.Properties, Me._parent))
                     End If
                 End If
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.CollectError(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.CollectError(), ex.Message)
             End Try
         End Sub
 
@@ -124,7 +125,7 @@ Namespace App.VersionHistory
                 _SPSite = Me._parent.Web
                 ' The item id must be numeric text. Otherwise CType throws, the catch logs it, and
                 ' with no history the method changes nothing.
-                _ViewFieldCollection = _SPSite.Connection.Searcher.GetVersionCollection( _
+                _ViewFieldCollection = _SPSite.RequestManager.Collector.GetVersionCollection( _
                                                                           _SPSite.Url, _
                                                                           Me._parent.List.Id, _
                                                                           CType(Me._parent(Decompressor.ListItemIdKey()).ToString(), Integer), _
@@ -132,9 +133,9 @@ Namespace App.VersionHistory
 
             Catch sce As AreaException
                 'log error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchAreaError(), sce.InnerException.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchAreaError(), sce.InnerException.Message)
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), ex.Message)
             End Try
 
             If Not (_ViewFieldCollection Is Nothing) Then
@@ -162,7 +163,7 @@ Namespace App.VersionHistory
                                 _FieldHashTable(_CamlClause) = Me._parent.List.GetTemplateName(CInt(strModItemTime))
                             End If
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), Decompressor.ListItemLabel(), ex.Message, _CamlClause)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), Decompressor.ListItemLabel(), ex.Message, _CamlClause)
                         End Try
                     End If
                     ' Version items are paired with counters 1, 2, 3 in collection order, so the
@@ -185,11 +186,11 @@ Namespace App.VersionHistory
                                 _VersionItemCounter = _VersionItemCounter + 1
                             End If
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause)
                         End Try
                     Next
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), ex.Message, _CamlClause)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.VersionFetchError(), ex.Message, _CamlClause)
                 Finally
                     'Dispose the datatable
                     If Not (_FieldVersionDataTable Is Nothing) Then
@@ -269,16 +270,16 @@ Namespace App.VersionHistory
                                         End If
                                     End If
                                 Catch ex As Exception
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause1)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause1)
                                 End Try
                             Next
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt22544Len42(), Decompressor.TextAt21640Len34(), ex.Message, sddc.Label)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt22544Len42(), Decompressor.TextAt21640Len34(), ex.Message, sddc.Label)
                     End Try
                 Next
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt22544Len42(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt22544Len42(), ex.Message)
             End Try
         End Sub
 
@@ -317,7 +318,7 @@ Namespace App.VersionHistory
                                         ' joined with the replacement separator.
                                         _FieldHashTable1(_CamlClause1) = RemoveNumericTokens(_FieldValueString1)
                                     Else
-                                        _FieldHashTable1(_CamlClause1) = _SPSite.FormatFieldValue(_FieldValueString1)
+                                        _FieldHashTable1(_CamlClause1) = Me._parent.ResolveUser(_FieldValueString1)
                                     End If
                                 End If
                             End If
@@ -331,25 +332,25 @@ Namespace App.VersionHistory
                                             If _sddc_Column.Type = Decompressor.MultiUserFieldType() Then
                                                 _FieldHashTable1(_CamlClause1) = RemoveNumericTokens(_FieldValueString1)
                                             Else
-                                                _FieldHashTable1(_CamlClause1) = _SPSite.FormatFieldValue(_FieldValueString1)
+                                                _FieldHashTable1(_CamlClause1) = Me._parent.ResolveUser(_FieldValueString1)
                                             End If
                                         End If
                                     End If
                                 Catch ex As Exception
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause1)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause1)
                                 End Try
                             Next
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), Decompressor.TextAt20660Len54(), ex.Message, _sddc_Column.Label)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), Decompressor.TextAt20660Len54(), ex.Message, _sddc_Column.Label)
                     End Try
                 Next
             Catch sce As AreaException
                 'log error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len70(), sce.InnerException.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len70(), sce.InnerException.Message)
             Catch ex As Exception
                 'log error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt19690Len48(), ex.Message)
             End Try
         End Sub
 
@@ -373,7 +374,7 @@ Namespace App.VersionHistory
             Try
                 _SPSite = Me._parent.Web
                 _Url = _SPSite.Url
-                InformationBase = Me._parent.Web.Connection.Searcher
+                InformationBase = Me._parent.Web.RequestManager.Collector
                 _SPList = Me._parent.List
                 listId = _SPList.Id
                 ItemId = Me._parent(Decompressor.ListItemIdKey()).ToString()
@@ -393,9 +394,9 @@ Namespace App.VersionHistory
                                 _ViewFieldCollection = InformationBase.GetVersionCollection(_Url, listId, CInt(ItemId), sddc.InternalName)
                         End Select
                     Catch sce As AreaException
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt17692Len134(), sce.InnerException.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt17692Len134(), sce.InnerException.Message)
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt14842Len112(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt14842Len112(), ex.Message)
                     End Try
                     ' Each field gets a fresh table that is disposed in Finally, so rows of one
                     ' field never mix with those of another.
@@ -459,12 +460,12 @@ Namespace App.VersionHistory
                                         End If
                                     End If
                                 Catch ex As Exception
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len50(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len50(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause)
                                 End Try
                             Next
 
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len50(), ex.Message, sddc.InternalName, _CamlClause)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len50(), ex.Message, sddc.InternalName, _CamlClause)
                         Finally
                             If Not (_FieldVersionDataTable Is Nothing) Then
                                 _FieldVersionDataTable.Dispose()
@@ -477,9 +478,9 @@ Namespace App.VersionHistory
                 Next
             Catch sce As AreaException
                 'log error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len72(), sce.InnerException.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len72(), sce.InnerException.Message)
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len50(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt12162Len50(), ex.Message)
             End Try
         End Sub
 
@@ -503,7 +504,7 @@ Namespace App.VersionHistory
             Try
                 _SPSite = Me._parent.Web
                 _Url = _SPSite.Url
-                InformationBase = Me._parent.Web.Connection.Searcher
+                InformationBase = Me._parent.Web.RequestManager.Collector
                 _SPList = Me._parent.List
                 listId = _SPList.Id
                 ItemId = Me._parent(Decompressor.ListItemIdKey()).ToString()
@@ -531,15 +532,15 @@ Namespace App.VersionHistory
                                             End If
                                         End If
                                     Catch ex As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), Decompressor.TextAt9996Len64(), ex.Message, _CamlClause)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), Decompressor.TextAt9996Len64(), ex.Message, _CamlClause)
                                     End Try
                                 Next
                         End Select
 InternalExit:
                     Catch sce As AreaException
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt8522Len130(), sce.InnerException.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt8522Len130(), sce.InnerException.Message)
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt5648Len108(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt5648Len108(), ex.Message)
                     End Try
                     If Not (_ViewFieldCollection Is Nothing) Then
                         Dim _FieldHashTable1 As Hashtable = Nothing
@@ -576,12 +577,12 @@ InternalExit:
                                         End If
                                     End If
                                 Catch ex As Exception
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), Decompressor.VersionItemLabel(), ex.Message, _CamlClause)
                                 End Try
                             Next
 
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), ex.Message, sddc_column.InternalName, _CamlClause)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), ex.Message, sddc_column.InternalName, _CamlClause)
                         Finally
                             If Not (_FieldVersionDataTable Is Nothing) Then
                                 _FieldVersionDataTable.Dispose()
@@ -594,9 +595,9 @@ InternalExit:
                 Next
             Catch sce As AreaException
                 'log error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len68(), sce.InnerException.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len68(), sce.InnerException.Message)
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt3656Len46(), ex.Message)
             End Try
         End Sub
 
@@ -669,17 +670,17 @@ InternalExit:
                                         End If
                                     End If
                                 Catch ex As Exception
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt2676Len40(), Decompressor.VersionItemLabel(), ex.Message, _Key)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt2676Len40(), Decompressor.VersionItemLabel(), ex.Message, _Key)
                                 End Try
                             Next
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt2676Len40(), Decompressor.TextAt21640Len34(), ex.Message, _sddc_Column.Label)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt2676Len40(), Decompressor.TextAt21640Len34(), ex.Message, _sddc_Column.Label)
                     End Try
                 Next
             Catch ex As Exception
                 'log error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt2676Len40(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.TextAt2676Len40(), ex.Message)
             End Try
         End Sub
 
@@ -738,7 +739,7 @@ InternalExit:
                     ' still added in Finally.
                     _Version = IIf(Not (_xcdrXmlChildNode.Attributes(pCamlClause).Value Is DBNull.Value), _xcdrXmlChildNode.Attributes(pCamlClause).Value, "")
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.LogSource(), Decompressor.ParseError(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogSource(), Decompressor.ParseError(), ex.Message)
                     _modTime = DateTime.UtcNow
                 Finally
                     ' A row is added for every node, even when reading it failed, so each counter

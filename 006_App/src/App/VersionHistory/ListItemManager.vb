@@ -60,11 +60,11 @@ Namespace App.VersionHistory
             Try
                 ' Any failure, including an unresolved document, is logged and its message
                 ' returned. Callers test for an empty string rather than catching.
-                result = Me.QmDoL(filename)
+                result = Me.GetAttachment(filename)
                 result.Upload(filestream, Decompressor.TextAt4644Len20(), False)
             Catch ex As Exception
                 filteredfilename = ex.Message
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt6970Len44(), Decompressor.TextAt0Len6(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt6970Len44(), Decompressor.TextAt0Len6(), ex.Message)
             End Try
 
             Return filteredfilename
@@ -78,17 +78,17 @@ Namespace App.VersionHistory
             Dim fileDeleteStatus As String = String.Empty
 
             Try
-                result = Me.QmDoL(filename)
+                result = Me.GetAttachment(filename)
                 ' Deletion happens only for a verified document. Otherwise a fixed message is
                 ' returned and nothing is removed.
                 If result.IsVerified Then
-                    result.JDuol()
+                    result.Delete()
                 Else
                     fileDeleteStatus = Decompressor.TextAt4136Len98()
                 End If
             Catch ex As Exception
                 fileDeleteStatus = ex.Message
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt6970Len44(), Decompressor.TextAt2716Len12(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt6970Len44(), Decompressor.TextAt2716Len12(), ex.Message)
             End Try
 
             Return fileDeleteStatus
@@ -114,7 +114,7 @@ Namespace App.VersionHistory
 
         Public Sub OnCollect(ByVal result As CollectResult) Implements ListItemBase.OnCollect
             Dim iar As AttachmentInfo = CType(result, AttachmentInfo)
-            ListOfAttachments.Add(iar.cpt)
+            ListOfAttachments.Add(iar.Url)
         End Sub
 
 #End Region
@@ -178,7 +178,7 @@ Namespace App.VersionHistory
                                 RoleName = CurrentChild.Attributes(Decompressor.axl()).Value
                             End If
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt1594Len26(), Decompressor.bkr(), Decompressor.TextAt1068Len46(), ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt1594Len26(), Decompressor.bkr(), Decompressor.TextAt1068Len46(), ex.Message)
                             Inheritance = False
                         End Try
                         ' Only children with a name are kept. FlaggedNames receives the Role
@@ -193,9 +193,9 @@ Namespace App.VersionHistory
                 End If
 
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt1594Len26(), Decompressor.bkr(), userLogin, listItemGuid, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt1594Len26(), Decompressor.bkr(), userLogin, listItemGuid, ex.Message)
                 If (Not RoleElement Is Nothing) AndAlso RoleElement.OuterXml IsNot Nothing Then
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt1594Len26(), Decompressor.bkr(), RoleElement.OuterXml)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt1594Len26(), Decompressor.bkr(), RoleElement.OuterXml)
                 End If
             End Try
         End Sub

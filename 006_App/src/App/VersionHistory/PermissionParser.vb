@@ -43,7 +43,7 @@ Namespace App.VersionHistory
             Catch ex As Exception
                 ' After logging, the 0.0 created before the Try is returned. A caller cannot tell
                 ' an unreadable value from the text "0.0".
-                Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bem(), App.Resources.Decompressor.bhc(), _
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bem(), App.Resources.Decompressor.bhc(), _
               ex.Message, strVersion)
             End Try
 
@@ -71,7 +71,7 @@ Namespace App.VersionHistory
                     _stringToBoolean = defaultValue
                 End If
             Catch exception As Exception
-                Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bem(), App.Resources.Decompressor.bhb(), _
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bem(), App.Resources.Decompressor.bhb(), _
               exception.Message)
 
             End Try
@@ -941,7 +941,7 @@ Namespace App.VersionHistory
                 ' partial mask, and the message is logged.
                 permission = SPBasePermissionsComplete.EmptyMask
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bem(), App.Resources.Decompressor.ben(),
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bem(), App.Resources.Decompressor.ben(),
                                                           ex.Message)
             End Try
 

@@ -1,4 +1,5 @@
 Imports App.SharePoint.Sync
+Imports Pelvera.Office.SharePoint.Remoting.PeopleManagement
 
 Namespace App.VersionHistory
     ''' <summary>
@@ -14,7 +15,7 @@ Namespace App.VersionHistory
         End Sub
         Friend Sub New(ByVal source As PrincipalInfo)
             ' Only the Id is taken from the PrincipalInfo.
-            Id = source.Id
+            Id = source.UserInfoID
         End Sub
     End Class
 End Namespace

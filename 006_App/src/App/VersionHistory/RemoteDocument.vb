@@ -7,7 +7,7 @@ Imports App.SharePoint.Sync
 Imports Logging
 Imports Pelvera.Office.SharePoint.Remoting
 Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
-Imports __n5115890d8f19ba919e69eddd
+Imports App.Text
 
 Namespace App.VersionHistory
     ''' <summary>
@@ -135,9 +135,9 @@ Namespace App.VersionHistory
             End Get
         End Property
 
-        Public ReadOnly Property RequestManager() As SharePointRequestClient
+        Public ReadOnly Property RequestManager() As SharePointRequestClient Implements IRemoteObject.RequestManager
             Get
-                Return Web.oaEI1
+                Return Web.RequestManager
             End Get
         End Property
 
@@ -206,14 +206,14 @@ Namespace App.VersionHistory
                 Try
                     If mobjVersions Is Nothing Then
                         mobjVersions = New ItemVersionCollection(Me)
-                        Web.oaEI1.ExecuteRequest(RequestType.CollectFileVersions, mobjVersions, False)
+                        Web.RequestManager.ExecuteRequest(RequestType.CollectFileVersions, mobjVersions, False)
                         ' Post-processing runs only when at least one version was collected. The
                         ' history steps run only for the SharePoint2007 family.
                         If mobjVersions.Count > 0 Then
                             mobjVersions.ApplyTextReplacements()
                             mobjVersions.TransformFieldValues()
                             mobjVersions.ApplyValueFormatting()
-                            If Web.SiteContext.cwz = SPVersionFamily.SharePoint2007 Then
+                            If Web.SiteContext.Family = SPVersionFamily.SharePoint2007 Then
                                 mobjVersions.FetchHistory()
                                 mobjVersions.ApplyDateHistory()
                                 mobjVersions.ApplyConditionalHistory()
@@ -223,7 +223,7 @@ Namespace App.VersionHistory
 
                     End If
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt7636Len24(), Me.ServerUrl, ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt7636Len24(), Me.ServerUrl, ex.Message)
 
                 End Try
 
@@ -305,7 +305,7 @@ Namespace App.VersionHistory
                             ' On the SharePoint2003 family the value is parsed with the invariant
                             ' culture and treated as UTC. Otherwise it is parsed with the list's
                             ' culture.
-                            If Web.SiteContext.cwz = SPVersionFamily.SharePoint2003 AndAlso hash.ContainsKey(Decompressor.TextAt23986Len36()) Then
+                            If Web.SiteContext.Family = SPVersionFamily.SharePoint2003 AndAlso hash.ContainsKey(Decompressor.TextAt23986Len36()) Then
                                 DateTime.TryParse(CType(hash(Decompressor.TextAt23986Len36()), String), CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal Or DateTimeStyles.AssumeUniversal, mdtModified)
                             ElseIf hash.ContainsKey(Decompressor.TextAt5948Len14()) Then
                                 Dim culture As CultureInfo = New CultureInfo(List.LanguageCode, False)
@@ -314,7 +314,7 @@ Namespace App.VersionHistory
                         End If
 
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt5940Len22(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt5940Len22(), ex.Message)
                         mdtModified = DateTime.UtcNow
                     Finally
                         hash = Nothing
@@ -335,7 +335,7 @@ Namespace App.VersionHistory
                     Try
                         hash = Fields
                         If hash IsNot Nothing Then
-                            If Web.SiteContext.cwz = SPVersionFamily.SharePoint2003 AndAlso hash.ContainsKey(Decompressor.bkg()) Then
+                            If Web.SiteContext.Family = SPVersionFamily.SharePoint2003 AndAlso hash.ContainsKey(Decompressor.bkg()) Then
                                 DateTime.TryParse(CType(hash(Decompressor.bkg()), String), CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal Or DateTimeStyles.AssumeUniversal, mdtCreated)
                             ElseIf hash.ContainsKey(Decompressor.bhn()) Then
                                 Dim culture As CultureInfo = New CultureInfo(List.LanguageCode, False)
@@ -343,7 +343,7 @@ Namespace App.VersionHistory
                             End If
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt37126Len24(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt37126Len24(), ex.Message)
                         mdtCreated = DateTime.UtcNow
 
                     Finally
@@ -370,12 +370,12 @@ Namespace App.VersionHistory
                         If hash IsNot Nothing AndAlso hash.ContainsKey(Decompressor.bke()) Then
                             mstrAuthor = hash(Decompressor.bke()).ToString
                             If Not mstrAuthor.Contains(Decompressor.bjb()) Then
-                                Me.mstrAuthor = Me.Web.ZGeodZ(Me.mstrAuthor, UserNameQueryType.DisplayName)
+                                Me.mstrAuthor = Me.Web.GetUserName(Me.mstrAuthor, UserNameQueryType.DisplayName)
                             End If
                         End If
 
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bke(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bke(), ex.Message)
                         mstrAuthor = ""
 
                     Finally
@@ -400,12 +400,12 @@ Namespace App.VersionHistory
                         If hash IsNot Nothing AndAlso hash.ContainsKey(Decompressor.bkc()) Then
                             mstrModifiedBy = hash(Decompressor.bkc()).ToString
                             If Not mstrModifiedBy.Contains(Decompressor.bjb()) Then
-                                mstrModifiedBy = Me.Web.ZGeodZ(Me.mstrModifiedBy, UserNameQueryType.DisplayName)
+                                mstrModifiedBy = Me.Web.GetUserName(Me.mstrModifiedBy, UserNameQueryType.DisplayName)
                             End If
                         End If
 
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bla(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bla(), ex.Message)
                         mstrModifiedBy = ""
 
                     Finally
@@ -430,7 +430,7 @@ Namespace App.VersionHistory
                             mstrContentTypeId = hash(Decompressor.bjg()).ToString()
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjh(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjh(), ex.Message)
                         mstrContentTypeId = ""
                     Finally
                         hash = Nothing
@@ -461,7 +461,7 @@ Namespace App.VersionHistory
                         End If
 
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjf(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjf(), ex.Message)
                         mstrCheckedOutTo = ""
 
                     Finally
@@ -485,7 +485,7 @@ Namespace App.VersionHistory
                         End If
 
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjf(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjf(), ex.Message)
                         mstrCheckedOutBy = ""
 
                     Finally
@@ -552,7 +552,7 @@ Namespace App.VersionHistory
 #Region " Public Methods Declarations "
 
         Public Function Exists() As Boolean
-            Return Web.oaEI1.Authenticator.SubmitTokenRequest(Web.Url, ToRelativePath(Path))
+            Return Web.RequestManager.Authenticator.SubmitTokenRequest(Web.Url, ToRelativePath(Path))
         End Function
 
 #Region " CheckIn Overloads Methods "
@@ -560,25 +560,25 @@ Namespace App.VersionHistory
         Public Function CheckIn(ByVal comment As String, Optional ByVal ignoreVersioningSettings As Boolean = True) As Boolean
             ' True sends SubmitIdPairRequest. False goes through Collector.jr as a minor check-in.
             If ignoreVersioningSettings Then
-                Return Web.oaEI1.Authenticator.SubmitIdPairRequest(Web.Url, ToRelativePath(Path), comment)
+                Return Web.RequestManager.Authenticator.SubmitIdPairRequest(Web.Url, ToRelativePath(Path), comment)
             Else
-                Return Web.oaEI1.Collector.jr(Web.Url, ToRelativePath(Path), comment, CheckInType.MinorCheckin)
+                Return Web.RequestManager.Collector.CheckInFile(Web.Url, ToRelativePath(Path), comment, CheckInType.MinorCheckin)
 
             End If
 
         End Function
 
         Public Function CheckIn(ByVal comment As String, ByVal mode As CheckInType) As Object
-            Return Web.oaEI1.Collector.jr(Web.Url, ToRelativePath(Path), comment, mode)
+            Return Web.RequestManager.Collector.CheckInFile(Web.Url, ToRelativePath(Path), comment, mode)
 
         End Function
 
         Public Function CancelCheckOut() As Boolean
-            Return Web.oaEI1.Authenticator.SubmitIdRequest(Web.Url, ToRelativePath(Path))
+            Return Web.RequestManager.Authenticator.SubmitIdRequest(Web.Url, ToRelativePath(Path))
         End Function
 
         Public Function ForceCheckIn(ByVal comment As String) As Boolean
-            Return Web.oaEI1.Collector.jr(Web.Url, ToRelativePath(Path), comment, CheckInType.OverwriteCheckin)
+            Return Web.RequestManager.Collector.CheckInFile(Web.Url, ToRelativePath(Path), comment, CheckInType.OverwriteCheckin)
         End Function
 
 #End Region
@@ -592,7 +592,7 @@ Namespace App.VersionHistory
             versionLabel = Decompressor.bac()
             ' The returned stream is in memory and rewound to position 0, so callers read the file
             ' from the start. The caller owns the stream.
-            Web.oaEI1.Authenticator.SendRequestWithStream(Web.Url, ToRelativePath(Path), parameters, fileStream, versionLabel)
+            Web.RequestManager.Authenticator.SendRequestWithStream(Web.Url, ToRelativePath(Path), parameters, fileStream, versionLabel)
             fileStream.Position = 0
 
             Return fileStream
@@ -602,7 +602,7 @@ Namespace App.VersionHistory
         Friend Function Download(ByVal versionLabel As String) As System.IO.Stream
             Dim fileStream As New System.IO.MemoryStream
             Dim parameters As New NameValueCollection
-            Web.oaEI1.Authenticator.SendRequestWithStream(Web.Url, ToRelativePath(Path), parameters, fileStream, versionLabel)
+            Web.RequestManager.Authenticator.SendRequestWithStream(Web.Url, ToRelativePath(Path), parameters, fileStream, versionLabel)
             fileStream.Position = 0
 
             Return fileStream
@@ -614,9 +614,9 @@ Namespace App.VersionHistory
             ' Values collected through SetProperty are sent with the file.
             Me.mstrCheckInComment = comment
             If ignoreVersioningSettings Then
-                Return Web.oaEI1.Authenticator.UploadFileWithValueRef(Web.Url, ToRelativePath(Path), fileStream, comment, Me.mobjParameters, Me.mstrVersion)
+                Return Web.RequestManager.Authenticator.UploadFileWithValueRef(Web.Url, ToRelativePath(Path), fileStream, comment, Me.mobjParameters, Me.mstrVersion)
             Else
-                Return Web.oaEI1.Authenticator.UploadFileWithValue(Web.Url, ToRelativePath(Path), fileStream, comment, Me.mobjParameters, Me.mstrVersion)
+                Return Web.RequestManager.Authenticator.UploadFileWithValue(Web.Url, ToRelativePath(Path), fileStream, comment, Me.mobjParameters, Me.mstrVersion)
 
             End If
 
@@ -625,7 +625,7 @@ Namespace App.VersionHistory
 #End Region
 
         Public Function DeleteFile(ByVal filePath As String) As Boolean
-            Return Web.oaEI1.Authenticator.PostEncodedPair(Web.Url, ToRelativePath(Path), ToRelativePath(filePath))
+            Return Web.RequestManager.Authenticator.PostEncodedPair(Web.Url, ToRelativePath(Path), ToRelativePath(filePath))
 
         End Function
 
@@ -643,7 +643,7 @@ Namespace App.VersionHistory
         Public Function Delete() As Boolean
             ' Only a successful delete resets the status. Cached fields and metadata stay in place
             ' until Metadata is next read, which reloads because the status is now NotVerified.
-            If Web.oaEI1.Authenticator.JDuol(Web.Url, ToRelativePath(Path)) Then
+            If Web.RequestManager.Authenticator.SubmitListRequest(Web.Url, ToRelativePath(Path)) Then
                 menmStatus = RemoteObjectStatus.NotVerified
                 mblnIsVerified = False
                 Return True
@@ -687,7 +687,7 @@ Namespace App.VersionHistory
 
                 End If
             Else
-                name = EncodingHelpers.__nf642d4821b67aa20eb580cb8(name)
+                name = EncodingHelpers.EncodeFieldName(name)
 
             End If
 
@@ -719,7 +719,7 @@ Namespace App.VersionHistory
                 Me.mstrExpires = value
 
             Else
-                name = EncodingHelpers.__nf642d4821b67aa20eb580cb8(name)
+                name = EncodingHelpers.EncodeFieldName(name)
 
             End If
 
@@ -735,7 +735,7 @@ Namespace App.VersionHistory
         End Function
 
         Public Function SaveProperties() As Boolean
-            Return Web.oaEI1.Authenticator.QueryTwoValues(Web.Url, ToRelativePath(Path), Me.mobjParameters, Me.mstrVersion, Me.mstrSize)
+            Return Web.RequestManager.Authenticator.QueryTwoValues(Web.Url, ToRelativePath(Path), Me.mobjParameters, Me.mstrVersion, Me.mstrSize)
 
         End Function
 
@@ -746,7 +746,7 @@ Namespace App.VersionHistory
                 mdtTimeVerified = DateTime.Now
                 Dim relativePath As String = ToRelativePath(Path)
 
-                If Web.oaEI1.Authenticator.GetPairs(Web.Url, relativePath, mobjMetadata) Then
+                If Web.RequestManager.Authenticator.GetPairs(Web.Url, relativePath, mobjMetadata) Then
                     menmStatus = RemoteObjectStatus.Verified
 
                 Else
@@ -756,7 +756,7 @@ Namespace App.VersionHistory
 
             Catch ex As Exception
                 menmStatus = RemoteObjectStatus.Error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bkm(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bkm(), ex.Message)
             End Try
 
         End Sub
@@ -765,7 +765,7 @@ Namespace App.VersionHistory
             Try
                 mdtTimeVerified = DateTime.Now
                 Dim relativePath As String = ToRelativePath(Path)
-                If Web.oaEI1.Authenticator.QueryPairsAlt(Web.Url, relativePath, Me.mobjParameters) Then
+                If Web.RequestManager.Authenticator.QueryPairsAlt(Web.Url, relativePath, Me.mobjParameters) Then
                     menmStatus = RemoteObjectStatus.Verified
 
                 Else
@@ -778,7 +778,7 @@ Namespace App.VersionHistory
 
             Catch ex As Exception
                 menmStatus = RemoteObjectStatus.Error
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt486Len24(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.TextAt486Len24(), ex.Message)
             End Try
         End Sub
 
@@ -793,7 +793,7 @@ Namespace App.VersionHistory
 
             Catch ex As Exception
 
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjj(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.bjj(), ex.Message)
 
             Finally
                 handler = Nothing
@@ -896,7 +896,7 @@ Namespace App.VersionHistory
                                     ' it, and the result is written back to both tables so they
                                     ' stay in step.
                                     If Metadata IsNot Nothing Then
-                                        Dim metadataKey As String = EncodingHelpers.__nf642d4821b67aa20eb580cb8(field.InternalName)
+                                        Dim metadataKey As String = EncodingHelpers.EncodeFieldName(field.InternalName)
                                         If Metadata.ContainsKey(metadataKey) Then
                                             Dim metadataValue As String = CStr(Metadata.Item(metadataKey))
                                             If metadataValue IsNot Nothing AndAlso metadataValue <> String.Empty Then
@@ -917,7 +917,7 @@ Namespace App.VersionHistory
                                     Me.mobjFields(field.InternalName) = dateValue.ToString(culture.DateTimeFormat)
 
                                     If Metadata IsNot Nothing Then
-                                        Metadata.Item(EncodingHelpers.__nf642d4821b67aa20eb580cb8(field.InternalName)) = dateValue.ToString(culture.DateTimeFormat)
+                                        Metadata.Item(EncodingHelpers.EncodeFieldName(field.InternalName)) = dateValue.ToString(culture.DateTimeFormat)
 
                                         ' Date fields are written in the list's culture format.
                                         ' Created and Modified parse these strings back with a
@@ -925,7 +925,7 @@ Namespace App.VersionHistory
                                         ' sides must keep using it. On the SharePoint2007 family
                                         ' the value for the Decompressor.bhn() field is also
                                         ' copied under the Decompressor.big() key.
-                                        If Me.mobjList.Context.SiteContext.cwz = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.bhn(), StringComparison.InvariantCultureIgnoreCase) Then
+                                        If Me.mobjList.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.bhn(), StringComparison.InvariantCultureIgnoreCase) Then
                                             Metadata.Item(Decompressor.big()) = dateValue.ToString(culture.DateTimeFormat)
 
                                         End If
@@ -943,7 +943,7 @@ Namespace App.VersionHistory
                                         Me.mobjFields(field.InternalName) = scopedDate.ToString(scopedCulture.DateTimeFormat)
 
                                         If Metadata IsNot Nothing Then
-                                            Metadata.Item(EncodingHelpers.__nf642d4821b67aa20eb580cb8(field.InternalName)) = scopedDate.ToString(scopedCulture.DateTimeFormat)
+                                            Metadata.Item(EncodingHelpers.EncodeFieldName(field.InternalName)) = scopedDate.ToString(scopedCulture.DateTimeFormat)
 
                                         End If
                                     End If
@@ -953,14 +953,14 @@ Namespace App.VersionHistory
                                     Me.mobjFields(field.InternalName) = fieldValue
 
                                     If Metadata IsNot Nothing Then
-                                        Metadata.Item(EncodingHelpers.__nf642d4821b67aa20eb580cb8(field.InternalName)) = fieldValue
+                                        Metadata.Item(EncodingHelpers.EncodeFieldName(field.InternalName)) = fieldValue
 
-                                        If Me.mobjList.Context.SiteContext.cwz = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.bkc(), StringComparison.InvariantCultureIgnoreCase) Then
+                                        If Me.mobjList.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.bkc(), StringComparison.InvariantCultureIgnoreCase) Then
                                             Metadata.Item(Decompressor.bkd()) = fieldValue
 
                                         End If
 
-                                        If Me.mobjList.Context.SiteContext.cwz = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.bke(), StringComparison.InvariantCultureIgnoreCase) Then
+                                        If Me.mobjList.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.bke(), StringComparison.InvariantCultureIgnoreCase) Then
                                             Metadata.Item(Decompressor.bkf()) = fieldValue
 
                                         End If
@@ -971,7 +971,7 @@ Namespace App.VersionHistory
                                     Me.mobjFields(field.InternalName) = fieldValue
 
                                     If Metadata IsNot Nothing Then
-                                        Metadata.Item(EncodingHelpers.__nf642d4821b67aa20eb580cb8(field.InternalName)) = fieldValue
+                                        Metadata.Item(EncodingHelpers.EncodeFieldName(field.InternalName)) = fieldValue
 
                                     End If
                                 Case Decompressor.bhu()
@@ -979,9 +979,9 @@ Namespace App.VersionHistory
                                     Me.mobjFields(field.InternalName) = fieldValue
 
                                     If Metadata IsNot Nothing Then
-                                        Metadata.Item(EncodingHelpers.__nf642d4821b67aa20eb580cb8(field.InternalName)) = fieldValue
+                                        Metadata.Item(EncodingHelpers.EncodeFieldName(field.InternalName)) = fieldValue
 
-                                        If Me.mobjList.Context.SiteContext.cwz = SPVersionFamily.SharePoint2003 And field.InternalName.Equals(Decompressor.bkg(), StringComparison.InvariantCultureIgnoreCase) Then
+                                        If Me.mobjList.Context.SiteContext.Family = SPVersionFamily.SharePoint2003 And field.InternalName.Equals(Decompressor.bkg(), StringComparison.InvariantCultureIgnoreCase) Then
                                             Metadata.Item(Decompressor.big()) = fieldValue
 
                                         End If
@@ -992,7 +992,7 @@ Namespace App.VersionHistory
                                     Me.mobjFields(field.InternalName) = fieldValue
 
                                     If Metadata IsNot Nothing Then
-                                        Metadata.Item(EncodingHelpers.__nf642d4821b67aa20eb580cb8(field.InternalName)) = fieldValue
+                                        Metadata.Item(EncodingHelpers.EncodeFieldName(field.InternalName)) = fieldValue
 
                                     End If
                                 Case Else
@@ -1005,7 +1005,7 @@ Namespace App.VersionHistory
 
                     End If
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.azr(), field.InternalName, ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt7992Len12(), Decompressor.azr(), field.InternalName, ex.Message)
                 End Try
             Next
 
@@ -1058,7 +1058,7 @@ Namespace App.VersionHistory
         ''' whitespace gives String.Empty.
         ''' </summary>
         Public Shared Function EncodeMultiValue(ByVal value As String) As String
-            Dim values As String() = EncodingHelpers.disuv(value)
+            Dim values As String() = EncodingHelpers.ParseArray(value)
             Dim result As String = String.Empty
             For Each entry As String In values
                 Dim number As Integer
@@ -1086,7 +1086,7 @@ Namespace App.VersionHistory
             userId = StripTrailingSegment(value)
             userName = StripLeadingSegment(value)
             If userId.Trim() <> String.Empty Then
-                Dim resolvedName As String = Me.List.Context.ZGeodZ(userId)
+                Dim resolvedName As String = Me.List.Context.GetUserName(userId)
                 If resolvedName IsNot Nothing AndAlso resolvedName <> String.Empty Then
                     userName = resolvedName
                 End If
@@ -1108,7 +1108,7 @@ Namespace App.VersionHistory
             Dim result As String = String.Empty
             For Each part As String In parts
                 If Int32.TryParse(part, number) Then
-                    Dim userName As String = Me.List.Context.ZGeodZ(CStr(number))
+                    Dim userName As String = Me.List.Context.GetUserName(CStr(number))
                     If userName IsNot Nothing AndAlso userName <> String.Empty Then
                         result = result + userName + Decompressor.bhq()
 
@@ -1285,7 +1285,7 @@ Namespace App.VersionHistory
 #Region " Ctors Declarations "
             Friend Sub New(ByVal document As RemoteDocument)
                 mobjDocument = document
-                xr()
+                BeginCollect()
 
             End Sub
 
@@ -1297,20 +1297,20 @@ Namespace App.VersionHistory
             Public Sub OnCollect(ByVal result As CollectResult) Implements ICollectBase.OnCollect
                 Dim element As XmlElement
                 Dim itemResult As CollectItem = DirectCast(result, CollectItem)
-                element = itemResult.cpn
+                element = itemResult.Node
 
                 ' Elements without the Decompressor.ayq() attribute are logged and ignored, and
                 ' the document keeps its current values.
                 If element.HasAttribute(Decompressor.ayq()) Then
                     Me.mobjDocument.ParseElement(element)
                 Else
-                    LoggerProvider.GetLogger().WriteToLog("", "", Decompressor.TextAt34866Len64())
+                    Global.Logging.LogManager.GetInstance().WriteToLog("", "", Decompressor.TextAt34866Len64())
 
                 End If
 
             End Sub
 
-            Public ReadOnly Property RelativeUrl() As String Implements ICollectBase.RelativeUrl
+            Public ReadOnly Property RelativeUrl() As String Implements IPrepareCollectable.RelativeUrl
                 Get
                     ' Path must contain Decompressor.ayd(). Otherwise LastIndexOf returns -1 and
                     ' Substring throws. The folder part excludes that last separator.
@@ -1322,7 +1322,7 @@ Namespace App.VersionHistory
 
             End Property
 
-            Public ReadOnly Property ViewGuid() As Guid Implements ICollectBase.ViewGuid
+            Public ReadOnly Property ViewGuid() As Guid Implements IPrepareCollectable.ViewGuid
                 Get
                     ' Returns Guid.Empty.
                     Return Nothing
@@ -1331,7 +1331,7 @@ Namespace App.VersionHistory
 
             End Property
 
-            Public ReadOnly Property ViewQuery() As HistoryOptions Implements ICollectBase.ViewQuery
+            Public ReadOnly Property ViewQuery() As HistoryOptions Implements IPrepareCollectable.ViewQuery
                 Get
                     Return mobjViewQuery
 
@@ -1352,7 +1352,7 @@ Namespace App.VersionHistory
 
             End Property
 
-            Public ReadOnly Property CollectFolderOnly() As Boolean Implements ICollectBase.CollectFolderOnly
+            Public ReadOnly Property CollectFolderOnly() As Boolean Implements IPrepareCollectable.CollectFolderOnly
                 Get
                     Return False
                 End Get

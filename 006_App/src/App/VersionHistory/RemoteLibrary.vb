@@ -122,7 +122,7 @@ Partial Public Class SharePointList
     Public ReadOnly Property RequestManager As SharePointRequestClient Implements IRemoteObject.RequestManager
         Get
 
-            Return _web.RequestClient
+            Return _web.RequestManager
         End Get
     End Property
 
@@ -134,12 +134,12 @@ Partial Public Class SharePointList
                 ' returned, and the next access tries again.
                 If _fields Is Nothing Then
                     'try and get it
-                    Dim listElement As System.Xml.XmlElement = Context.RequestClient.Collector.GetListSchema(Context.Url, Id)
+                    Dim listElement As System.Xml.XmlElement = Context.RequestManager.Collector.GetListElement(Context.Url, Id)
 
                     ParseElement(listElement)
                 End If
             Catch ex As System.Exception
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt4996Len10, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt4996Len10, ex.Message)
             End Try
 
 
@@ -154,11 +154,11 @@ Partial Public Class SharePointList
                 If _views Is Nothing Then
                     'try and get it
                     _views = New ListViewCollection(Context.Url, Me)
-                    Context.RequestClient.ExecuteRequest(RequestManagement.RequestType.CollectViewWithXmlResult, _views, False)
+                    Context.RequestManager.ExecuteRequest(RequestManagement.RequestType.CollectViewWithXmlResult, _views, False)
 
                 End If
             Catch ex As System.Exception
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt4996Len10, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt4996Len10, ex.Message)
             End Try
 
 
@@ -726,7 +726,7 @@ Partial Public Class SharePointList
             ' the name stays empty, every call asks the server again.
             If _rootFolder Is Nothing OrElse _rootFolderName = String.Empty Then
                 'try and get it
-                Dim listElement As System.Xml.XmlElement = Context.RequestClient.Collector.GetListSchema(Context.Url, Id)
+                Dim listElement As System.Xml.XmlElement = Context.RequestManager.Collector.GetListElement(Context.Url, Id)
 
                 ' ParseElement must fill _rootFolderName before the folder object is built from
                 ' it.
@@ -742,7 +742,7 @@ Partial Public Class SharePointList
         Catch ex As System.Exception
             ' A failure is only logged. _rootFolder can stay Nothing, so RootFolder, LocalizedName
             ' and DisplayName may return Nothing or their reset defaults.
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt14412Len34, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt14412Len34, ex.Message)
         End Try
 
 
@@ -775,15 +775,15 @@ Partial Public Class SharePointList
                 ' not add them a second time.
                 _fields.Clear()
 
-                Dim listElement As System.Xml.XmlElement = Context.RequestClient.Collector.GetListSchema(Context.Url, Id)
+                Dim listElement As System.Xml.XmlElement = Context.RequestManager.Collector.GetListElement(Context.Url, Id)
 
                 ParseElement(listElement)
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt13940Len12, Decompressor.TextAt13832Len78)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt13940Len12, Decompressor.TextAt13832Len78)
 
             End If
 
         Catch ex As System.Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt13940Len12, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt13940Len12, ex.Message)
         End Try
     End Sub
 
@@ -879,7 +879,7 @@ Partial Public Class SharePointList
             Return CreateItemEntry(itemName, reference.Path)
         Else
             ' An unresolved reference is logged and gives Nothing, never an exception.
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt12636Len36, errorMessage)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt12636Len36, errorMessage)
             Return Nothing
         End If
 
@@ -911,7 +911,7 @@ Partial Public Class SharePointList
 
             End Select
         Catch ex As System.Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.OperationModuleName, Decompressor.ResolveObjectErrorText, url, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.OperationModuleName, Decompressor.ResolveObjectErrorText, url, ex.Message)
         End Try
         ' Reached on Unknown, on any type not listed above, and after a logged exception.
         Return Nothing
@@ -969,7 +969,7 @@ Partial Public Class SharePointList
 
             ' The server update runs first. result stays Nothing only when this call fails. If a
             ' later step throws, the server's result is still returned.
-            result = RequestClient.Collector.UpdateList(Context.Url, Id.ToString, Version, descriptor)
+            result = RequestManager.Collector.UpdateList(Context.Url, Id.ToString, Version, descriptor)
 
 
             'Updating Current List Properties class
@@ -981,10 +981,10 @@ Partial Public Class SharePointList
 
 
         Catch ex As AreaException
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.OperationModuleName, Decompressor.UpdateListErrorText, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.OperationModuleName, Decompressor.UpdateListErrorText, ex.Message)
 
         Catch ex As System.Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.OperationModuleName, Decompressor.UpdateListErrorText, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.OperationModuleName, Decompressor.UpdateListErrorText, ex.Message)
         End Try
 
         Return result
@@ -998,12 +998,12 @@ Partial Public Class SharePointList
 
 
         Try
-            serviceName = RequestClient.NameResolver.Invoke(SharePointRequestClient.RomServiceManagementType.Definition)
-            serviceUrl = RequestClient.UrlResolver.Invoke(SharePointRequestClient.RomServiceManagementType.Definition)
+            serviceName = RequestManager.NameResolver.Invoke(SharePointRequestClient.RomServiceManagementType.Definition)
+            serviceUrl = RequestManager.UrlResolver.Invoke(SharePointRequestClient.RomServiceManagementType.Definition)
             service = New WebDefinitionService(Context)
             Return service.UpdateList(Id, schema)
         Catch ex As System.Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt11684Len34, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListModuleName, Decompressor.TextAt11684Len34, ex.Message)
         End Try
 
         Return False
@@ -1100,7 +1100,7 @@ Public Class ListCollection
         ' The result is converted to ListNode. A result that cannot be converted throws, and no
         ' list is added.
         Dim node As ListNode = result
-        AddList(New SharePointList(node.Element, _web))
+        AddList(New SharePointList(node.Node, _web))
     End Sub
 
     Public ReadOnly Property Url As String Implements ICollectHandler.Url

@@ -8,7 +8,7 @@ Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
 Imports App.Resources
 Imports App.SharePoint.Sync
 Imports Logging
-Imports __n5115890d8f19ba919e69eddd
+Imports App.Text
 
 Namespace App.VersionHistory
 
@@ -95,7 +95,7 @@ Partial Public Class RemoteObject
 
     Public ReadOnly Property RequestManager() As SharePointRequestClient Implements IRemoteObject.RequestManager
         Get
-            Return Site.oaEI1
+            Return Site.RequestManager
         End Get
     End Property
 
@@ -163,10 +163,10 @@ Partial Public Class RemoteObject
                 If m_folderMgr Is Nothing Then
                     m_folderMgr = New FolderCollection(Me)
                     m_itemmgr = New PackageList(Me)
-                    Site.oaEI1.ExecuteRequest(RequestType.CollectListItemWithXmlResult, Me, False)
+                    Site.RequestManager.ExecuteRequest(RequestType.CollectListItemWithXmlResult, Me, False)
                 End If
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt40546Len20(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt40546Len20(), ex.Message)
             End Try
             Return m_folderMgr
         End Get
@@ -179,7 +179,7 @@ Partial Public Class RemoteObject
             If m_itemmgr Is Nothing Then
                 m_folderMgr = New FolderCollection(Me)
                 m_itemmgr = New PackageList(Me)
-                Site.oaEI1.ExecuteRequest(RequestType.CollectListItemWithXmlResult, Me, False)
+                Site.RequestManager.ExecuteRequest(RequestType.CollectListItemWithXmlResult, Me, False)
             End If
             Return m_itemmgr
         End Get
@@ -239,7 +239,7 @@ Partial Public Class RemoteObject
                         ' On SharePoint 2003 the value is parsed with the invariant culture and
                         ' treated as UTC. On other versions it is parsed with the list's language
                         ' culture and no style flags.
-                        If Site.SiteContext.cwz = SPVersionFamily.SharePoint2003 AndAlso
+                        If Site.SiteContext.Family = SPVersionFamily.SharePoint2003 AndAlso
                            spAttr.ContainsKey(Decompressor.TextAt23986Len36()) Then
                             DateTime.TryParse(CStr(spAttr(Decompressor.TextAt23986Len36())),
                                               CultureInfo.InvariantCulture,
@@ -256,7 +256,7 @@ Partial Public Class RemoteObject
                     End If
                 Catch ex As Exception
                     'Raised By Access Denied Cases
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt5940Len22(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt5940Len22(), ex.Message)
                     ' On failure the current UTC time is cached, so a denied request is not
                     ' repeated on every read.
                     m_CreationTime = DateTime.UtcNow
@@ -276,7 +276,7 @@ Partial Public Class RemoteObject
                 Try
                     spAttr = RawProperties
                     If Not spAttr Is Nothing Then
-                        If Site.SiteContext.cwz = SPVersionFamily.SharePoint2003 AndAlso
+                        If Site.SiteContext.Family = SPVersionFamily.SharePoint2003 AndAlso
                            spAttr.ContainsKey(Decompressor.bkg()) Then
                             DateTime.TryParse(CStr(spAttr(Decompressor.bkg())), CultureInfo.InvariantCulture,
                                                  DateTimeStyles.AssumeUniversal Or
@@ -290,7 +290,7 @@ Partial Public Class RemoteObject
                     End If
                 Catch ex As Exception
                     'Raised By Access Denied Cases
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt37126Len24(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt37126Len24(), ex.Message)
                     m_ModifiedTime = DateTime.UtcNow
                 Finally
                     spAttr = Nothing
@@ -314,13 +314,13 @@ Partial Public Class RemoteObject
                             ' Values that do not contain this marker are resolved to a display
                             ' name by ZGeodZ. Values that contain it are kept as they are.
                             If Not m_user.Contains(Decompressor.bjb()) Then
-                                m_user = Site.ZGeodZ(m_user, UserNameQueryType.DisplayName)
+                                m_user = Site.GetUserName(m_user, UserNameQueryType.DisplayName)
                             End If
                         End If
                     End If
                 Catch ex As Exception
                     'Raised By Access Denied Cases
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bke(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bke(), ex.Message)
                     m_user = ""
                 Finally
                     spAttr = Nothing
@@ -341,14 +341,14 @@ Partial Public Class RemoteObject
                         If spAttr.ContainsKey(Decompressor.bkc()) Then
                             m_ID = spAttr(Decompressor.bkc()).ToString
                             If Not m_ID.Contains(Decompressor.bjb()) Then
-                                m_ID = Site.ZGeodZ(m_ID,
+                                m_ID = Site.GetUserName(m_ID,
                                                    UserNameQueryType.DisplayName)
                             End If
                         End If
                     End If
                 Catch ex As Exception
                     'Raised By Access Denied Cases
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bla(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bla(), ex.Message)
                     m_ID = ""
                 Finally
                     spAttr = Nothing
@@ -373,7 +373,7 @@ Partial Public Class RemoteObject
                     End If
                 Catch ex As Exception
                     'Raised By Access Denied Cases
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjh(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjh(), ex.Message)
                     m_contentType = ""
                 Finally
                     spAttr = Nothing
@@ -396,7 +396,7 @@ Partial Public Class RemoteObject
                     End If
                 Catch ex As Exception
                     'Raised By Access Denied Cases
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjf(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjf(), ex.Message)
                     m_versionLabel = ""
                 Finally
                     spAttr = Nothing
@@ -419,7 +419,7 @@ Partial Public Class RemoteObject
                     End If
                 Catch ex As Exception
                     'Raised By Access Denied Cases
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjf(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjf(), ex.Message)
                     m_contentTypeId = ""
                 Finally
                     spAttr = Nothing
@@ -444,14 +444,14 @@ Partial Public Class RemoteObject
 
             ' Values creates a fresh table just before this call, and that table is handed to
             ' GetPairs. A False result or any exception marks the status as Error.
-            If (Site.oaEI1.Authenticator.GetPairs(Site.Url, fileUrl, m_attributes)) Then
+            If (Site.RequestManager.Authenticator.GetPairs(Site.Url, fileUrl, m_attributes)) Then
                 m_Status = RemoteObjectStatus.Verified
             Else
                 m_Status = RemoteObjectStatus.Error
             End If
         Catch ex As Exception
             m_Status = RemoteObjectStatus.Error
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bkm(),
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bkm(),
                                         ex.Message)
         End Try
     End Sub
@@ -465,7 +465,7 @@ Partial Public Class RemoteObject
             End If
             If fileUrl.StartsWith(Decompressor.ayd()) Then fileUrl = fileUrl.Substring(1)
 
-            If (Site.oaEI1.Authenticator.QueryPairsAlt(Site.Url, fileUrl,
+            If (Site.RequestManager.Authenticator.QueryPairsAlt(Site.Url, fileUrl,
                                                       m_Overrides)) Then
                 m_Status = RemoteObjectStatus.Verified
             Else
@@ -475,7 +475,7 @@ Partial Public Class RemoteObject
             m_Overrides.Remove(Decompressor.bii())
         Catch ex As Exception
             m_Status = RemoteObjectStatus.Error
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt486Len24(),
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt486Len24(),
                                         ex.Message)
         End Try
     End Sub
@@ -490,7 +490,7 @@ Partial Public Class RemoteObject
             ctprop = New PropertyLoader(Me)
             Return
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjj(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.bjj(), ex.Message)
             Return
         Finally
             ctprop = Nothing
@@ -519,15 +519,15 @@ Partial Public Class RemoteObject
         ' ItemCollector before the request. Result types other than these two are ignored.
         If TypeOf (result) Is FolderResult Then
             Dim spEnumItem As FolderResult = CType(result, FolderResult)
-            If spEnumItem.cpl Then
-                m_folderMgr.AddFolder(New RemoteObject(spEnumItem.ovUPTZ, Me, m_list))
+            If spEnumItem.IsRoot Then
+                m_folderMgr.AddFolder(New RemoteObject(spEnumItem.ParentUrl, Me, m_list))
             Else
-                m_itemmgr.AddItem(New RemoteDocument(spEnumItem.cpm, spEnumItem.ovUPTZ, Me, m_list))
+                m_itemmgr.AddItem(New RemoteDocument(spEnumItem.FolderUrl, spEnumItem.ParentUrl, Me, m_list))
             End If
         ElseIf TypeOf (result) Is CollectItem Then
             Dim attributes As XmlElement
             Dim spEnumItem As CollectItem = CType(result, CollectItem)
-            attributes = spEnumItem.cpn
+            attributes = spEnumItem.Node
             If attributes.HasAttribute(Decompressor.ayq()) Then
                 m_itemmgr.AddItem(New RemoteDocument(attributes, Me, m_list))
             Else
@@ -538,7 +538,7 @@ Partial Public Class RemoteObject
 
     End Sub
 
-    Public ReadOnly Property RelativeUrl() As String Implements ICollectBase.RelativeUrl
+    Public ReadOnly Property RelativeUrl() As String Implements IPrepareCollectable.RelativeUrl
         Get
             Return m_RelativeUrl
         End Get
@@ -556,27 +556,27 @@ Partial Public Class RemoteObject
         End Get
     End Property
 
-    Public ReadOnly Property ViewGuid() As System.Guid Implements ICollectBase.ViewGuid
+    Public ReadOnly Property ViewGuid() As System.Guid Implements IPrepareCollectable.ViewGuid
         Get
             Return System.Guid.Empty
         End Get
     End Property
 
-    Public ReadOnly Property ViewQuery() As HistoryOptions Implements ICollectBase.ViewQuery
+    Public ReadOnly Property ViewQuery() As HistoryOptions Implements IPrepareCollectable.ViewQuery
         Get
             Dim query As New HistoryOptions
             Dim fieldRefs As New StringBuilder
             For Each field As SharePointField In m_list.Fields
                 ' One field reference is added for every list field, with the encoded internal
                 ' name between the two fixed strings.
-                fieldRefs.Append(String.Concat(Decompressor.aye(), TextEncoder.__n96f397fa6b31703baea07a75(field.InternalName), Decompressor.ayf()))
+                fieldRefs.Append(String.Concat(Decompressor.aye(), TextEncoder.FormatValue(field.InternalName), Decompressor.ayf()))
             Next
             query.SortField = fieldRefs.ToString()
             Return query
         End Get
     End Property
 
-    Public ReadOnly Property CollectFolderOnly() As Boolean Implements ICollectBase.CollectFolderOnly
+    Public ReadOnly Property CollectFolderOnly() As Boolean Implements IPrepareCollectable.CollectFolderOnly
         Get
             Return False
         End Get
@@ -629,7 +629,7 @@ Partial Public Class RemoteObject
         ' empty string rather than a missing key.
         For Each prop As SharePointField In Context.Fields
             Dim attrname As String = HttpUtility.HtmlDecode(String.Concat(Decompressor.bju(), prop.InternalName))
-            Dim compname As String = EncodingHelpers.__nf642d4821b67aa20eb580cb8(prop.InternalName)
+            Dim compname As String = EncodingHelpers.EncodeFieldName(prop.InternalName)
             If Not m_ColAttributes.ContainsKey(prop.InternalName) Then
                 m_ColAttributes.Add(prop.InternalName, Nothing)
             End If
@@ -656,7 +656,7 @@ Partial Public Class RemoteObject
                         Case Decompressor.bjw()
                             m_ColAttributes(prop.InternalName) = itemval
                             If Values IsNot Nothing Then
-                                Dim hashedName As String = EncodingHelpers.__nf642d4821b67aa20eb580cb8(prop.InternalName)
+                                Dim hashedName As String = EncodingHelpers.EncodeFieldName(prop.InternalName)
                                 If Values.ContainsKey(hashedName) Then
                                     Dim lookupVal As String = CStr(Values(hashedName))
                                     If Not lookupVal Is Nothing AndAlso Not lookupVal = String.Empty Then
@@ -674,7 +674,7 @@ Partial Public Class RemoteObject
                             Dim usCultureInfo As New CultureInfo(Context.LanguageCode, False)
                             m_ColAttributes(prop.InternalName) = itemDtObject.ToString(usCultureInfo.DateTimeFormat)
                             m_attributes(compname) = itemDtObject.ToString(usCultureInfo.DateTimeFormat)
-                            If m_list.Context.SiteContext.cwz = SPVersionFamily.SharePoint2007 And
+                            If m_list.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And
                                prop.InternalName.Equals(Decompressor.bhn(), StringComparison.InvariantCultureIgnoreCase) Then
                                 Values(Decompressor.big()) = itemDtObject.ToString(usCultureInfo.DateTimeFormat)
                             End If
@@ -693,7 +693,7 @@ Partial Public Class RemoteObject
                                 Dim scopeCulture As New CultureInfo(Context.LanguageCode, False)
                                 m_ColAttributes(prop.InternalName) = scopeDate.ToString(scopeCulture.DateTimeFormat)
                                 If Values IsNot Nothing Then
-                                    Values(EncodingHelpers.__nf642d4821b67aa20eb580cb8(prop.InternalName)) = scopeDate.ToString(scopeCulture.DateTimeFormat)
+                                    Values(EncodingHelpers.EncodeFieldName(prop.InternalName)) = scopeDate.ToString(scopeCulture.DateTimeFormat)
                                 End If
                             End If
 
@@ -701,14 +701,14 @@ Partial Public Class RemoteObject
                             itemval = ResolveUserName(itemval)
                             m_ColAttributes(prop.InternalName) = itemval
                             If Values IsNot Nothing Then
-                                Values(EncodingHelpers.__nf642d4821b67aa20eb580cb8(prop.InternalName)) = itemval
+                                Values(EncodingHelpers.EncodeFieldName(prop.InternalName)) = itemval
                                 ' On 2007 the editor and author user fields are also mirrored
                                 ' under separate keys in Values.
-                                If m_list.Context.SiteContext.cwz = SPVersionFamily.SharePoint2007 And
+                                If m_list.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And
                                    prop.InternalName.Equals(Decompressor.bkc(), StringComparison.InvariantCultureIgnoreCase) Then
                                     Values(Decompressor.bkd()) = itemval
                                 End If
-                                If m_list.Context.SiteContext.cwz = SPVersionFamily.SharePoint2007 And
+                                If m_list.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And
                                    prop.InternalName.Equals(Decompressor.bke(), StringComparison.InvariantCultureIgnoreCase) Then
                                     Values(Decompressor.bkf()) = itemval
                                 End If
@@ -718,15 +718,15 @@ Partial Public Class RemoteObject
                             itemval = ResolveUserNameList(itemval)
                             m_ColAttributes(prop.InternalName) = itemval
                             If Values IsNot Nothing Then
-                                Values(EncodingHelpers.__nf642d4821b67aa20eb580cb8(prop.InternalName)) = itemval
+                                Values(EncodingHelpers.EncodeFieldName(prop.InternalName)) = itemval
                             End If
 
                         Case Decompressor.bhu()
                             itemval = RemoteDocument.EncodeLookupValue(itemval)
                             m_ColAttributes(prop.InternalName) = itemval
                             If Values IsNot Nothing Then
-                                Values(EncodingHelpers.__nf642d4821b67aa20eb580cb8(prop.InternalName)) = itemval
-                                If m_list.Context.SiteContext.cwz = SPVersionFamily.SharePoint2003 And
+                                Values(EncodingHelpers.EncodeFieldName(prop.InternalName)) = itemval
+                                If m_list.Context.SiteContext.Family = SPVersionFamily.SharePoint2003 And
                                    prop.InternalName.Equals(Decompressor.bkg(), StringComparison.InvariantCultureIgnoreCase) Then
                                     Values(Decompressor.big()) = itemval
                                 End If
@@ -736,7 +736,7 @@ Partial Public Class RemoteObject
                             itemval = RemoteDocument.EncodeMultiValue(itemval)
                             m_ColAttributes(prop.InternalName) = itemval
                             If Values IsNot Nothing Then
-                                Values(EncodingHelpers.__nf642d4821b67aa20eb580cb8(prop.InternalName)) = itemval
+                                Values(EncodingHelpers.EncodeFieldName(prop.InternalName)) = itemval
                             End If
 
                         Case Else
@@ -774,7 +774,7 @@ Partial Public Class RemoteObject
             Name = Decompressor.TextAt30890Len22()
         End If
 
-        Name = EncodingHelpers.__nf642d4821b67aa20eb580cb8(Name)
+        Name = EncodingHelpers.EncodeFieldName(Name)
 
         m_Overrides.Set(Name, Value)
 
@@ -796,7 +796,7 @@ Partial Public Class RemoteObject
             Name = Decompressor.TextAt30890Len22()
         End If
 
-        Name = EncodingHelpers.__nf642d4821b67aa20eb580cb8(Name)
+        Name = EncodingHelpers.EncodeFieldName(Name)
 
         ' The value is only written when no key equal to the encoded name exists yet.
         If Array.IndexOf(m_Overrides.AllKeys, Name) = -1 Then
@@ -811,7 +811,7 @@ Partial Public Class RemoteObject
         msg = ""
 
         ' The failure text and message are not used; only the Boolean result is returned.
-        Return Site.oaEI1.Authenticator.QueryTwoValues(
+        Return Site.RequestManager.Authenticator.QueryTwoValues(
             Site.Url, ConvertToRelativeUrl(FullPath), m_Overrides, strFailture, msg)
     End Function
 
@@ -819,7 +819,7 @@ Partial Public Class RemoteObject
         ' Lists with template 1 are deleted with a direct request. Any other list is deleted
         ' through an update carrying three parameters.
         If Context.ListTemplate = 1 Then
-            Return Site.oaEI1.Authenticator.SubmitNameRequest(Site.Url, ConvertToRelativeUrl(FullPath))
+            Return Site.RequestManager.Authenticator.SubmitNameRequest(Site.Url, ConvertToRelativeUrl(FullPath))
         End If
         Dim obj As New RemoteObject2(DisplayName, FullPath, Parent, Context)
         obj.SetQueryParam(Decompressor.TextAt40322Len16(), DisplayName)
@@ -838,7 +838,7 @@ Partial Public Class RemoteObject
     ''' Both paths are converted to list-relative form first. m_RelativeUrl is not updated here.
     ''' </summary>
     Public Function MoveTo(ByVal destUrl As String) As Boolean
-        Return Site.oaEI1.Authenticator.PostEncodedPair(Site.Url, ConvertToRelativeUrl(FullPath), ConvertToRelativeUrl(destUrl))
+        Return Site.RequestManager.Authenticator.PostEncodedPair(Site.Url, ConvertToRelativeUrl(FullPath), ConvertToRelativeUrl(destUrl))
     End Function
 
     ''' <summary>
@@ -865,7 +865,7 @@ Partial Public Class RemoteObject
     ''' the server again.
     ''' </summary>
     Public Function Revert() As Boolean
-        If Site.oaEI1.Authenticator.JDuol(Site.Url, ConvertToRelativeUrl(FullPath)) Then
+        If Site.RequestManager.Authenticator.SubmitListRequest(Site.Url, ConvertToRelativeUrl(FullPath)) Then
             m_Status = RemoteObjectStatus.NotVerified
             m_Verified = False
             Return True
@@ -891,12 +891,12 @@ Partial Public Class RemoteObject
                 Case RemoteObjectType.ListItem
                     Return Context.CreateItemEntry(leaf, reference.Path)
                 Case Else
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt39318Len52(),
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt39318Len52(),
                                                           Decompressor.TextAt38572Len58(), reference.ObjectKind, m_RelativeUrl)
                     Return Nothing
             End Select
         End If
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt39318Len52(),
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt40722Len16(), Decompressor.TextAt39318Len52(),
                                               errorMessage, m_RelativeUrl)
         Return Nothing
     End Function
@@ -938,7 +938,7 @@ Partial Public Class RemoteObject
     ''' <summary>
     ''' While the status is NotVerified this returns DateTime.MinValue.
     ''' </summary>
-    Public ReadOnly Property TimeVerified() As DateTime Implements IRemoteObject.TimeVerified
+    Public ReadOnly Property TimeVerified() As DateTime
         Get
             If (Me.m_Status <> RemoteObjectStatus.NotVerified) Then
                 Return m_timeVerified
@@ -991,7 +991,7 @@ Partial Public Class RemoteObject
         SecondElement = RemoteDocument.StripLeadingSegment(val)
         'For Lookup Value
         If Not leftElement.Trim = String.Empty Then
-            Dim appUnapString As String = Context.Context.ZGeodZ(leftElement)
+            Dim appUnapString As String = Context.Context.GetUserName(leftElement)
 
             If (Not appUnapString Is Nothing AndAlso Not appUnapString = String.Empty) Then
                 SecondElement = appUnapString
@@ -1015,7 +1015,7 @@ Partial Public Class RemoteObject
         For Each currentVal In strr
             If (Integer.TryParse(currentVal, currentInt)) Then
                 ' CStr normalizes the number before lookup, so "007" is looked up as "7".
-                appUnapString = Context.Context.ZGeodZ(CStr(currentInt))
+                appUnapString = Context.Context.GetUserName(CStr(currentInt))
                 If Not appUnapString Is Nothing AndAlso Not appUnapString = String.Empty Then
                     tbVal += appUnapString + Decompressor.bhq()
                 End If
@@ -1042,17 +1042,17 @@ Partial Public Class RemoteObject
         Public Sub OnCollect(ByVal result As CollectResult) Implements ICollectBase.OnCollect
             Dim element As XmlElement
             Dim item As CollectItem = CType(result, CollectItem)
-            element = item.cpn
+            element = item.Node
             ' Rows carrying this attribute are logged and skipped. Any other row is loaded into
             ' the owning object. CType throws if the result is not a CollectItem.
             If Not element.HasAttribute(Decompressor.ayq()) Then
                 m_opListMgr.AcceptCollectedData(element)
             Else
-                LoggerProvider.GetLogger().WriteToLog("", "", Decompressor.TextAt8274Len110())
+                Global.Logging.LogManager.GetInstance().WriteToLog("", "", Decompressor.TextAt8274Len110())
             End If
         End Sub
 
-        Public ReadOnly Property RelativeUrl() As System.String Implements ICollectBase.RelativeUrl
+        Public ReadOnly Property RelativeUrl() As System.String Implements IPrepareCollectable.RelativeUrl
             Get
                 ' The row is collected from the parent folder, so the path is cut before the last
                 ' separator. FullPath must contain the separator, otherwise Substring is given -1
@@ -1064,12 +1064,12 @@ Partial Public Class RemoteObject
             End Get
         End Property
 
-        Public ReadOnly Property ViewGuid() As System.Guid Implements ICollectBase.ViewGuid
+        Public ReadOnly Property ViewGuid() As System.Guid Implements IPrepareCollectable.ViewGuid
             Get
             End Get
         End Property
 
-        Public ReadOnly Property ViewQuery() As HistoryOptions Implements ICollectBase.ViewQuery
+        Public ReadOnly Property ViewQuery() As HistoryOptions Implements IPrepareCollectable.ViewQuery
             Get
                 Return m_viewQuery
             End Get
@@ -1087,7 +1087,7 @@ Partial Public Class RemoteObject
             End Get
         End Property
 
-        Public ReadOnly Property CollectFolderOnly() As System.Boolean Implements ICollectBase.CollectFolderOnly
+        Public ReadOnly Property CollectFolderOnly() As System.Boolean Implements IPrepareCollectable.CollectFolderOnly
             Get
                 Return False
             End Get

@@ -9,6 +9,7 @@ Imports SchemaSerialization
 Imports Pelvera.Office.SharePoint.Remoting
 Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
 Imports Pelvera.Office.SharePoint.Remoting.Schema
+Imports App.Text
 
 Namespace App.VersionHistory
 
@@ -81,7 +82,7 @@ Namespace App.VersionHistory
 			End Get
 		End Property
 
-		Public ReadOnly Property RequestManager() As SharePointRequestClient
+		Public ReadOnly Property RequestManager() As SharePointRequestClient Implements IRemoteObject.RequestManager
 			Get
 				Return Context.RequestManager
 			End Get
@@ -172,7 +173,7 @@ Namespace App.VersionHistory
 						RequestManager.ExecuteRequest(RequestType.CollectAttachments, mItemManager, False)
 					End If
 				Catch ex As Exception
-					LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt10518Len22(), ex.Message)
+					Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt10518Len22(), ex.Message)
 				End Try
 				Return mItemManager
 			End Get
@@ -199,7 +200,7 @@ Namespace App.VersionHistory
 					' families this returns Nothing. The collection is stored before the request
 					' runs, so a failed request leaves a partial collection that is not fetched
 					' again.
-					If mVersions Is Nothing And Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2007 Then
+					If mVersions Is Nothing And Context.SiteContext.Family = SPVersionFamily.SharePoint2007 Then
 						mVersions = New ItemVersionCollection2(Me)
 						Context.RequestManager.ExecuteRequest(RequestType.CollectFolderVersions, mVersions, False)
 						' The follow-up loads run only when the request returned at least one
@@ -211,7 +212,7 @@ Namespace App.VersionHistory
 						End If
 					End If
 				Catch ex As Exception
-					LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt2728Len16(), ex.Message)
+					Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt2728Len16(), ex.Message)
 				End Try
 				Return mVersions
 			End Get
@@ -228,7 +229,7 @@ Namespace App.VersionHistory
 					typeValue = Decompressor.PrimaryTypeValue()
 				Else
 					typeValue = Decompressor.SecondaryTypeValue()
-					If Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2003 Then
+					If Context.SiteContext.Family = SPVersionFamily.SharePoint2003 Then
 						typeValue = Decompressor.PrimaryTypeValue()
 					End If
 				End If
@@ -259,7 +260,7 @@ Namespace App.VersionHistory
 					Try
 						values = Fields
 						If values IsNot Nothing Then
-							If Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2003 AndAlso values.ContainsKey(Decompressor.TextAt23986Len36()) Then
+							If Context.SiteContext.Family = SPVersionFamily.SharePoint2003 AndAlso values.ContainsKey(Decompressor.TextAt23986Len36()) Then
 								' For the SharePoint2003 family the value is read as
 								' invariant-culture UTC. In all other cases it is parsed with the
 								' list's language, the same culture ParseElement used to format
@@ -271,7 +272,7 @@ Namespace App.VersionHistory
 							End If
 						End If
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt5940Len22(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt5940Len22(), ex.Message)
 						mCreated = DateTime.UtcNow
 					Finally
 						values = Nothing
@@ -288,7 +289,7 @@ Namespace App.VersionHistory
 					Try
 						values = Fields
 						If values IsNot Nothing Then
-							If Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2003 AndAlso values.ContainsKey(Decompressor.ModifiedKeyLegacy()) Then
+							If Context.SiteContext.Family = SPVersionFamily.SharePoint2003 AndAlso values.ContainsKey(Decompressor.ModifiedKeyLegacy()) Then
 								DateTime.TryParse(CStr(values(Decompressor.ModifiedKeyLegacy())), CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal Or DateTimeStyles.AssumeUniversal, mModified)
 							ElseIf values.ContainsKey(Decompressor.ModifiedKey()) Then
 								Dim culture As New CultureInfo(ParentList.LanguageCode, False)
@@ -296,7 +297,7 @@ Namespace App.VersionHistory
 							End If
 						End If
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt37126Len24(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.TextAt37126Len24(), ex.Message)
 						mModified = DateTime.UtcNow
 					Finally
 						values = Nothing
@@ -323,7 +324,7 @@ Namespace App.VersionHistory
 							End If
 						End If
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.AuthorKey(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.AuthorKey(), ex.Message)
 						mCreatedBy = ""
 					Finally
 						values = Nothing
@@ -346,7 +347,7 @@ Namespace App.VersionHistory
 							End If
 						End If
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.EditorLogMessage(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.EditorLogMessage(), ex.Message)
 						mModifiedBy = ""
 					Finally
 						values = Nothing
@@ -368,7 +369,7 @@ Namespace App.VersionHistory
 							mTitle = values(Decompressor.TitleKey()).ToString()
 						End If
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.TitleLogMessage(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.TitleLogMessage(), ex.Message)
 						mTitle = ""
 					Finally
 						values = Nothing
@@ -388,7 +389,7 @@ Namespace App.VersionHistory
 							mDescription = values(Decompressor.DescriptionKey()).ToString()
 						End If
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.DescriptionLogMessage(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.DescriptionLogMessage(), ex.Message)
 						mDescription = ""
 					Finally
 						values = Nothing
@@ -408,7 +409,7 @@ Namespace App.VersionHistory
 							mComment = values(Decompressor.CommentKey()).ToString()
 						End If
 					Catch ex As Exception
-						LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.DescriptionLogMessage(), ex.Message)
+						Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.DescriptionLogMessage(), ex.Message)
 						mComment = ""
 					Finally
 						values = Nothing
@@ -470,7 +471,7 @@ Namespace App.VersionHistory
 		Public Function Delete() As Boolean
 			' Only a successful delete changes the cached state. The next Exists read then checks
 			' the properties again.
-			If Context.RequestManager.Authenticator.Delete(Context.Url, ToRelativePath(Path)) Then
+			If Context.RequestManager.Authenticator.SubmitListRequest(Context.Url, ToRelativePath(Path)) Then
 				mStatus = RemoteObjectStatus.NotVerified
 				mExists = False
 				Return True
@@ -509,12 +510,12 @@ Namespace App.VersionHistory
 						Try
 							method.Field.Add(New XFieldListItem(key, _queryParams(key)))
 						Catch ex As Exception
-							LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.FieldErrorFormat(), key, ex.Message)
+							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.FieldErrorFormat(), key, ex.Message)
 						End Try
 					Next
 				End If
 			Catch ex As Exception
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), ex.Message)
 			End Try
 
 			' With no query parameters, only the ID field or nothing is present. The call then
@@ -549,8 +550,8 @@ Namespace App.VersionHistory
 									If messageNode IsNot Nothing AndAlso messageNode Is lastNode Then
 										Dim errorCode As String = codeNode.InnerText
 										Dim errorText As String = messageNode.InnerText
-										LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.ResponseErrorText(), codeNode.OuterXml)
-										LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.ResponseErrorText(), messageNode.OuterXml)
+										Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.ResponseErrorText(), codeNode.OuterXml)
+										Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.ResponseErrorText(), messageNode.OuterXml)
 										' This exception is caught by the handler just below,
 										' which keeps its message. It reaches the caller as a new
 										' AreaException thrown at the end of the method.
@@ -560,13 +561,13 @@ Namespace App.VersionHistory
 							Else
 								success = False
 								errorMessage = Decompressor.NoResponseMessage()
-								LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.ResponseErrorText(), response.OuterXml)
+								Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.ResponseErrorText(), response.OuterXml)
 							End If
 ParseDone:
 						Catch ex As Exception
 							success = False
 							errorMessage = ex.Message
-							LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.UpdateFailedText(), response.OuterXml, ex.Message)
+							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.UpdateFailedText(), response.OuterXml, ex.Message)
 						End Try
 					End If
 				Catch ex As AreaException
@@ -574,12 +575,12 @@ ParseDone:
 				Catch ex As Exception
 					success = False
 					errorMessage = Decompressor.UpdateFailedMessage()
-					LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.UpdateFailedText(), ex.Message)
+					Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.UpdateFailedText(), ex.Message)
 				End Try
 			Else
 				success = True
 				errorMessage = Decompressor.NothingToUpdateMessage()
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.UpdateFailedText(), errorMessage)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.UpdateFailedText(), errorMessage)
 			End If
 
 			' Every failure path ends here, so callers see an AreaException rather than a False
@@ -605,16 +606,16 @@ ParseDone:
 						Try
 							method.Field.Add(New XFieldListItem(key, _queryParams(key)))
 						Catch ex As Exception
-							LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.FieldErrorFormat(), key, ex.Message)
+							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), Decompressor.FieldErrorFormat(), key, ex.Message)
 						End Try
 					Next
 					batch = New XBatchListItem()
 					batch.ListVersion = ParentList.Version
 					batch.Method = method
-					result = CType(ObjectSerializer(Of XBatchListItem).Serialize(batch, elementName), XmlElement)
+					result = CType(ObjectSerializer(Of XBatchListItem).ToXmlElement(batch, elementName), XmlElement)
 				End If
 			Catch ex As Exception
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.UpdateLogMessage(), ex.Message)
 			End Try
 			Return result
 		End Function
@@ -633,7 +634,7 @@ ParseDone:
 				End If
 			Catch ex As Exception
 				mStatus = RemoteObjectStatus.Error
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.LoadPropertiesLogMessage(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.LoadPropertiesLogMessage(), ex.Message)
 			End Try
 		End Sub
 
@@ -645,7 +646,7 @@ ParseDone:
 				' before.
 				handler = New CollectHandler(Me)
 			Catch ex As Exception
-				LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.LoadFieldsLogMessage(), ex.Message)
+				Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.LoadFieldsLogMessage(), ex.Message)
 			Finally
 				handler = Nothing
 			End Try
@@ -722,7 +723,7 @@ ParseDone:
 			IIf(RawFields Is Nothing, True, False)
 			' For the SharePoint2003 family the path is rebuilt from the root folder and the item
 			' ID, which replaces any path attribute read above.
-			If Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2003 Then
+			If Context.SiteContext.Family = SPVersionFamily.SharePoint2003 Then
 				mPath = ParentList.RootFolder.FullPath & Decompressor.PathSeparator() & mId & Decompressor.ItemPathSuffix()
 			End If
 
@@ -774,7 +775,7 @@ ParseDone:
 										RawFields(EncodingHelpers.EncodeFieldName(field.InternalName)) = dateValue.ToString(culture.DateTimeFormat)
 										' For the SharePoint2007 family the Modified date is also
 										' copied under a second raw key.
-										If mList.Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.ModifiedKey(), StringComparison.InvariantCultureIgnoreCase) Then
+										If mList.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.ModifiedKey(), StringComparison.InvariantCultureIgnoreCase) Then
 											RawFields(Decompressor.ModifiedDateKey()) = dateValue.ToString(culture.DateTimeFormat)
 										End If
 									End If
@@ -799,10 +800,10 @@ ParseDone:
 										RawFields(EncodingHelpers.EncodeFieldName(field.InternalName)) = value
 										' For the SharePoint2007 family the editor and author
 										' names are mirrored under their own raw keys.
-										If mList.Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.EditorKey(), StringComparison.InvariantCultureIgnoreCase) Then
+										If mList.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.EditorKey(), StringComparison.InvariantCultureIgnoreCase) Then
 											RawFields(Decompressor.EditorNameKey()) = value
 										End If
-										If mList.Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.AuthorKey(), StringComparison.InvariantCultureIgnoreCase) Then
+										If mList.Context.SiteContext.Family = SPVersionFamily.SharePoint2007 And field.InternalName.Equals(Decompressor.AuthorKey(), StringComparison.InvariantCultureIgnoreCase) Then
 											RawFields(Decompressor.AuthorNameKey()) = value
 										End If
 									End If
@@ -819,7 +820,7 @@ ParseDone:
 										RawFields(EncodingHelpers.EncodeFieldName(field.InternalName)) = value
 										' For the SharePoint2003 family the legacy Modified lookup
 										' value goes into the raw date key.
-										If mList.Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2003 And field.InternalName.Equals(Decompressor.ModifiedKeyLegacy(), StringComparison.InvariantCultureIgnoreCase) Then
+										If mList.Context.SiteContext.Family = SPVersionFamily.SharePoint2003 And field.InternalName.Equals(Decompressor.ModifiedKeyLegacy(), StringComparison.InvariantCultureIgnoreCase) Then
 											RawFields(Decompressor.ModifiedDateKey()) = value
 										End If
 									End If
@@ -842,7 +843,7 @@ ParseDone:
 						mRawFields(encodedName) = String.Empty
 					End If
 				Catch ex As Exception
-					LoggerProvider.GetLogger().WriteToLog(Decompressor.LogCategory(), Decompressor.FieldLogMessage(), field.InternalName, ex.Message)
+					Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.LogCategory(), Decompressor.FieldLogMessage(), field.InternalName, ex.Message)
 				End Try
 			Next
 		End Sub
@@ -959,7 +960,7 @@ ParseDone:
 		Public Sub VerifyStatus() Implements IStatusVerifiable.VerifyStatus
 			' For the SharePoint2003 family, existence means loaded fields and a non-zero ID. This
 			' branch never sets mExists back to False.
-			If Context.SiteContext.VersionFamily = SPVersionFamily.SharePoint2003 Then
+			If Context.SiteContext.Family = SPVersionFamily.SharePoint2003 Then
 				If Fields IsNot Nothing AndAlso Id <> 0 Then
 					mExists = True
 				End If
@@ -1020,11 +1021,11 @@ ParseDone:
 			Public Sub OnCollect(ByVal result As CollectResult) Implements ICollectBase.OnCollect
 				Dim element As XmlElement
 				Dim item As CollectItem = CType(result, CollectItem)
-				element = item.Element
+				element = item.Node
 				mOwner.ParseElement(element)
 			End Sub
 
-			Public ReadOnly Property RelativeUrl() As String Implements ICollectBase.RelativeUrl
+			Public ReadOnly Property RelativeUrl() As String Implements IPrepareCollectable.RelativeUrl
 				Get
 					' Gives the owner's parent path relative to the list, or an empty string when
 					' the path has no separator.
@@ -1037,7 +1038,7 @@ ParseDone:
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewGuid() As Guid Implements ICollectBase.ViewGuid
+			Public ReadOnly Property ViewGuid() As Guid Implements IPrepareCollectable.ViewGuid
 				Get
 					' Always returns Guid.Empty.
 					Dim viewId As Guid
@@ -1045,7 +1046,7 @@ ParseDone:
 				End Get
 			End Property
 
-			Public ReadOnly Property ViewQuery() As HistoryOptions Implements ICollectBase.ViewQuery
+			Public ReadOnly Property ViewQuery() As HistoryOptions Implements IPrepareCollectable.ViewQuery
 				Get
 					Return mQuery
 				End Get
@@ -1066,7 +1067,7 @@ ParseDone:
 			''' <summary>
 			''' Returns False, so collection is not restricted to folders.
 			''' </summary>
-			Public ReadOnly Property CollectFolderOnly() As Boolean Implements ICollectBase.CollectFolderOnly
+			Public ReadOnly Property CollectFolderOnly() As Boolean Implements IPrepareCollectable.CollectFolderOnly
 				Get
 					Return False
 				End Get

@@ -71,7 +71,7 @@ Namespace App.VersionHistory
             End If
 
             Try
-                w = Me.Context.oaEI1.Collector
+                w = Me.Context.RequestManager.Collector
                 webUrl = Me.Context.Url
 
                 ' Only the remote definition is deleted. The role stays in this collection's inner
@@ -82,7 +82,7 @@ Namespace App.VersionHistory
                 ' Any service failure is logged and reported as False, never thrown.
                 result = False
 
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt2716Len12(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt2716Len12(), ex.Message)
             End Try
 
             Return result
@@ -100,7 +100,7 @@ Namespace App.VersionHistory
 
         Public ReadOnly Property [Family]() As SPVersionFamily Implements IObjectCollectionHost.Family
             Get
-                Return Me.m_web.SiteContext.cwz
+                Return Me.m_web.SiteContext.Family
             End Get
         End Property
 
@@ -135,7 +135,7 @@ Namespace App.VersionHistory
 
                 ' The collector and URL are read once per batch, so every role in the list goes to
                 ' the same site.
-                Dim mainOMObject As PageSearcher = Me.Context.oaEI1.Collector
+                Dim mainOMObject As PageSearcher = Me.Context.RequestManager.Collector
                 Dim WebURL As String = Me.Context.Url
 
                 Dim RoleChildWPp As RoleDefinition
@@ -148,7 +148,7 @@ Namespace App.VersionHistory
                         WebRoleDef = RoleChildWPp.GetCreateSchema()
                         mainOMObject.AddRoleDefinition(WebURL, WebRoleDef)
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt3538Len12(), Decompressor.TextAt3876Len48(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt3538Len12(), Decompressor.TextAt3876Len48(), ex.Message)
                     End Try
                 Next
             End If
@@ -165,7 +165,7 @@ Namespace App.VersionHistory
         Public Function Update(ByVal remoteObjectList As List(Of RoleDefinition)) As XmlElement Implements ICopyableCollection(Of RoleDefinition, XmlElement, XmlElement).Update
             If Not remoteObjectList Is Nothing Then
 
-                Dim mainOMObject As PageSearcher = Me.Context.oaEI1.Collector
+                Dim mainOMObject As PageSearcher = Me.Context.RequestManager.Collector
                 Dim WebURL As String = Me.Context.Url
 
                 Dim RoleChildWPp As RoleDefinition
@@ -178,7 +178,7 @@ Namespace App.VersionHistory
                         ' only reaches roles whose names match on both sides.
                         mainOMObject.UpdateRoleDefinition(WebURL, RoleChildWPp.Name, WebRoleDef)
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.bko(), Decompressor.TextAt3876Len48(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.bko(), Decompressor.TextAt3876Len48(), ex.Message)
                     End Try
                 Next
             End If
@@ -215,7 +215,7 @@ Namespace App.VersionHistory
                                 Exit For
                             End If
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt4300Len26(), _
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt4300Len26(), _
                             Decompressor.TextAt26360Len78(), ex.Message)
                         End Try
                     Next
@@ -232,7 +232,7 @@ Namespace App.VersionHistory
                                 Exit For
                             End If
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt4300Len26(), _
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt4300Len26(), _
                             Decompressor.TextAt24684Len64(), ex.Message)
                         End Try
                     Next
@@ -240,7 +240,7 @@ Namespace App.VersionHistory
             Catch ex As Exception
                 ' A Nothing source throws when its name is read and ends here, and the method
                 ' returns Nothing.
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt4300Len26(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt4300Len26(), ex.Message)
             End Try
 
             Return destinationroledefinition
@@ -270,12 +270,12 @@ Namespace App.VersionHistory
                             notavailableroledefinition.Add(sourceroledef)
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt3470Len28(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt3470Len28(), ex.Message)
                     End Try
                 Next
 
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt3470Len28(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt29154Len52(), Decompressor.TextAt3470Len28(), ex.Message)
             End Try
 
             Return notavailableroledefinition

@@ -31,7 +31,7 @@ Public Class ResultCollection
     Public Sub OnCollect(ByVal result As CollectResult) Implements ICollector.OnCollect
         ' Any result that is not a ScrapeResult throws InvalidCastException here.
         Dim info As ScrapeResult = CType(CObj(result), ScrapeResult)
-        Add(New SharePointWeb(info.Name, info.Entry, m_VirtualDirectory))
+        Add(New SharePointWeb(info.Name, info.Value, m_VirtualDirectory))
     End Sub
     Public ReadOnly Property Url() As String Implements ICollector.Url
         Get

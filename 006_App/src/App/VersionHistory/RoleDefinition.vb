@@ -23,7 +23,7 @@ Namespace App.VersionHistory
             _name = info.Name
             _roleType = info.RoleType
             _rights = info.Rights
-            _basePermissions = info.BasePermissions
+            _basePermissions = info.Permissions
             _description = info.Description
         End Sub
         Public ReadOnly Property Id() As String

@@ -10,6 +10,7 @@ Imports Pelvera.Office.SharePoint.Remoting.ListManagement
 Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
 Imports Pelvera.Office.SharePoint.Remoting.Schema
 Imports Pelvera.Office.SharePoint.Remoting.UserGroupManagement
+Imports App.Text
 
 Namespace App.VersionHistory
 
@@ -421,23 +422,23 @@ Namespace App.VersionHistory
             strFormatted = String.Empty
 
             If String.Compare(Decompressor.BooleanAliasTypeName(), sharepointFieldtype, True, _
-                              Globalization.CultureInfo.InvariantCulture) = 0 Then
+                              System.Globalization.CultureInfo.InvariantCulture) = 0 Then
 
                 sharepointFieldtype = Decompressor.BooleanTypeName()
 
             ElseIf String.Compare(Decompressor.PercentTypeName(), sharepointFieldtype, True, _
-                              Globalization.CultureInfo.InvariantCulture) = 0 Then
+                              System.Globalization.CultureInfo.InvariantCulture) = 0 Then
 
                 sharepointFieldtype = Decompressor.TextAt28168Len30()
 
             ElseIf String.Compare(Decompressor.TextAt31810Len30(), sharepointFieldtype, True, _
-                              Globalization.CultureInfo.InvariantCulture) = 0 Then
+                              System.Globalization.CultureInfo.InvariantCulture) = 0 Then
 
                 sharepointFieldtype = Decompressor.TextAt30890Len22()
 
             End If
 
-            sharepointFieldtype = EncodingHelpers.NormalizeTypeName(sharepointFieldtype)
+            sharepointFieldtype = EncodingHelpers.EncodeFieldName(sharepointFieldtype)
 
             ' R marks a read-only field and W a writable one. It is the second format argument at
             ' the end.
@@ -493,7 +494,7 @@ Namespace App.VersionHistory
                             If strDateFormat.Trim = "" Then
                                 dtLocalTime = Date.Parse(value)
                             Else
-                                dtLocalTime = Date.ParseExact(value, strDateFormat.Trim, Globalization.CultureInfo.InvariantCulture)
+                                dtLocalTime = Date.ParseExact(value, strDateFormat.Trim, System.Globalization.CultureInfo.InvariantCulture)
                             End If
 
                             ' When ShowInNavigation is False the parsed time is converted to UTC.
@@ -578,7 +579,7 @@ Namespace App.VersionHistory
                             ' against the choices below.
                             value = spValue
 
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                        Decompressor.TextAt17582Len32(), _
                                                        Decompressor.TextAt16900Len42(), _
                                                        ex.Message)
@@ -590,7 +591,7 @@ Namespace App.VersionHistory
 
                             If (value.IndexOf(Decompressor.FieldValueDelimiter(), StringComparison.InvariantCultureIgnoreCase) >= 0) Then
 
-                                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                             Decompressor.TextAt17582Len32(), _
                                                             Decompressor.TextAt15828Len284(), _
                                                             Me.DisplayName, _
@@ -654,7 +655,7 @@ Namespace App.VersionHistory
                             For Each strChoice As String In valueArr
 
                                 If (strChoice.IndexOf(Decompressor.FieldValueDelimiter(), StringComparison.InvariantCultureIgnoreCase) >= 0) Then
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                                 Decompressor.TextAt17582Len32(), _
                                                                 Decompressor.TextAt41574Len296(), _
                                                                 Me.DisplayName, _
@@ -736,7 +737,7 @@ Namespace App.VersionHistory
 
                             strDefault = String.Empty
 
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                 Decompressor.TextAt17582Len32(), _
                                                 Decompressor.LookupTypeName(), _
                                                 Me.DisplayName, _
@@ -863,7 +864,7 @@ Namespace App.VersionHistory
 
                             strDefault = String.Empty
 
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                 Decompressor.TextAt17582Len32(), _
                                                 Decompressor.UserTypeName(), _
                                                 Me.DisplayName, _
@@ -983,7 +984,7 @@ Namespace App.VersionHistory
                             value = strDefault
                         Catch ex As Exception
                             strDefault = value
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                    Decompressor.TextAt17582Len32(), _
                                                    Decompressor.TextAt1538Len8(), _
                                                    Decompressor.TextAt25586Len60(), _
@@ -1037,7 +1038,7 @@ Namespace App.VersionHistory
                     End If
 
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                         Decompressor.TextAt39894Len40(), value, ex.Message)
                 End Try
             End If
@@ -1074,7 +1075,7 @@ Namespace App.VersionHistory
                     End If
 
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                            Decompressor.TextAt21786Len38(), value, ex.Message)
                 End Try
 
@@ -1104,7 +1105,7 @@ Namespace App.VersionHistory
 
                     ' Matching is case-insensitive with the invariant culture, and both sides are
                     ' trimmed. The first match wins.
-                    If (String.Compare(sChoice.Trim(), value, True, Globalization.CultureInfo.InvariantCulture) = 0) Then
+                    If (String.Compare(sChoice.Trim(), value, True, System.Globalization.CultureInfo.InvariantCulture) = 0) Then
                         valueToSet = sChoice.Trim()
                         bContains = True
                         Exit For
@@ -1144,7 +1145,7 @@ Namespace App.VersionHistory
                         returnValue = value
                 End Select
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt20638Len22(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt20638Len22(), ex.Message)
             End Try
             Return returnValue
         End Function
@@ -1210,7 +1211,7 @@ Namespace App.VersionHistory
                     End If
                 End If
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                       Decompressor.TextAt24360Len52(), _
                                                       str, ex.Message)
             End Try
@@ -1283,13 +1284,13 @@ Namespace App.VersionHistory
                 ' warning.
                 strError = soapEx.Detail.InnerText & Decompressor.TextAt3930Len4() & Me.DisplayName & _
                            Decompressor.TextAt3928Len6() & value & Decompressor.TextAt342Len4()
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt38630Len38(), strError)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt38630Len38(), strError)
 
             Catch ex As Exception
 
                 strError = ex.Message & Decompressor.TextAt3930Len4() & Me.DisplayName & _
                            Decompressor.TextAt3928Len6() & value & Decompressor.TextAt342Len4()
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt38630Len38(), strError)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt38630Len38(), strError)
 
             Finally
                 ' The service proxy is disposed on every path, including after an exception.
@@ -1332,7 +1333,7 @@ Namespace App.VersionHistory
 
                     ' This exception is caught by the general handler below and comes back as
                     ' strError text rather than propagating.
-                    If (Me.SiteContext.SiteContext.VersionFamily = SPVersionFamily.SharePoint2003) Then
+                    If (Me.SiteContext.SiteContext.Family = SPVersionFamily.SharePoint2003) Then
                         Throw New AreaException(Decompressor.TextAt11392Len152())
                     End If
 
@@ -1416,13 +1417,13 @@ Namespace App.VersionHistory
 
                 strError = soapEx.Detail.InnerText & Decompressor.TextAt3930Len4() & Me.DisplayName & _
                            Decompressor.TextAt3928Len6() & value & Decompressor.TextAt342Len4()
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt24496Len56(), strError)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt24496Len56(), strError)
 
             Catch ex As Exception
 
                 strError = ex.Message & Decompressor.TextAt3930Len4() & Me.DisplayName & _
                            Decompressor.TextAt3928Len6() & value & Decompressor.TextAt342Len4()
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt24496Len56(), strError)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt24496Len56(), strError)
 
             Finally
                 If (listsService IsNot Nothing) Then
@@ -1464,13 +1465,13 @@ Namespace App.VersionHistory
 
                 strError = Decompressor.TextAt324Len2() & Me.DisplayName & Decompressor.TextAt7014Len8() & _
                            soapEx.Detail.InnerText & Decompressor.TextAt208Len2() & String.Concat(userLogin)
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt22202Len34(), strError)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt22202Len34(), strError)
 
             Catch ex As Exception
 
                 strError = Decompressor.TextAt324Len2() & Me.DisplayName & _
                            Decompressor.TextAt30282Len62() & String.Concat(userLogin)
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                       Decompressor.TextAt22202Len34(), _
                                                       Decompressor.TextAt21184Len22(), _
                                                       strError, _
@@ -1567,7 +1568,7 @@ Namespace App.VersionHistory
 
                     strError = soapEx.Detail.InnerText & Decompressor.TextAt3930Len4() & Me.DisplayName & _
                                Decompressor.TextAt3928Len6() & value & Decompressor.TextAt342Len4()
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), _
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), _
                                                           Decompressor.TextAt15612Len38(), _
                                                           strError, _
                                                           value, _
@@ -1577,7 +1578,7 @@ Namespace App.VersionHistory
 
                     strError = ex.Message & Decompressor.TextAt3930Len4() & Me.DisplayName & _
                                Decompressor.TextAt3928Len6() & value & Decompressor.TextAt342Len4()
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt15612Len38(), strError)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18012Len14(), Decompressor.TextAt15612Len38(), strError)
 
                 Finally
                     If (listsService IsNot Nothing) Then

@@ -93,7 +93,7 @@ Namespace App.VersionHistory
       Public Sub OnCollect(ByVal result As CollectResult) Implements IPrepareCollectable.OnCollect
         Dim x As XmlElement
         Dim r As CollectItem = DirectCast(result, CollectItem)
-        x = r.cpn
+        x = r.Node
         Dim contentType As String = ""
         If x.HasAttribute(Decompressor.ayp()) Then
           contentType = x.Attributes(Decompressor.ayp()).Value

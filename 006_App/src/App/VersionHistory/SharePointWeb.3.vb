@@ -1,9 +1,10 @@
 Imports App.Resources
 Imports App.SharePoint.Sync
 Imports Logging
-Imports __n5115890d8f19ba919e69eddd
+Imports App.Text
 Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
 Imports Pelvera.Office.SharePoint.Remoting.Schema
+Imports Pelvera.Office.SharePoint.Remoting.PeopleManagement
 
 Namespace App.VersionHistory
   Partial Public Class SharePointWeb
@@ -20,7 +21,7 @@ Namespace App.VersionHistory
       Private m_web As SharePointWeb = Nothing
       Private m_user As SiteUser = Nothing
       Private m_group As SiteGroup = Nothing
-      Private m_spctype As SPPrincipalType = SPPrincipalType.ADUser
+      Private m_spctype As SPPrincipalType = SPPrincipalType.User
       Private m_userid As Integer = -1
       Private m_userGroupRow As SiteUserGroup.UserGroupRow
 #End Region
@@ -58,7 +59,7 @@ Namespace App.VersionHistory
           End If
           Try
             If Not m_web.m_userGroupTable Is Nothing Then
-              dataRows = m_web.m_userGroupTable.Select(String.Concat(Decompressor.axu(), TextEncoder.__n96f397fa6b31703baea07a75(m_userid)))
+              dataRows = m_web.m_userGroupTable.Select(String.Concat(Decompressor.axu(), TextEncoder.FormatValue(m_userid)))
 
               ' Exactly one row must match. Duplicate IDs give no result.
               If Not dataRows Is Nothing AndAlso dataRows.Length = 1 Then
@@ -67,7 +68,7 @@ Namespace App.VersionHistory
             End If
           Catch ex As Exception
             m_userGroupRow = Nothing
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.axw(), Decompressor.axx(), m_userid, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.axw(), Decompressor.axx(), m_userid, ex.Message)
           Finally
             dataRows = Nothing
           End Try
@@ -79,16 +80,16 @@ Namespace App.VersionHistory
       Private Sub GetUserBasedOnGroupUserRow()
         If Not m_userGroupRow Is Nothing Then
 
-          m_spctype = SPPrincipalType.ADUser
+          m_spctype = SPPrincipalType.User
           Try
             Dim groupsValue As String = CStr(m_userGroupRow(Decompressor.axk()))
             Dim userGroupType As Int32 = CInt(m_spctype)
-            ' When the value does not parse, TryParse writes 0 over the ADUser default.
+            ' When the value does not parse, TryParse writes 0 over the User default.
             Integer.TryParse(groupsValue, userGroupType)
             m_spctype = CType(userGroupType, SPPrincipalType)
 
             'If the given user or group is an AD user or AD group, create an XUser
-            If (m_spctype = SPPrincipalType.ADUser Or m_spctype = SPPrincipalType.ADGroup) Then
+            If (m_spctype = SPPrincipalType.User Or m_spctype = SPPrincipalType.SecurityGroup) Then
               Dim UserInfoId As Integer = -1
               Dim sLoginName As String = String.Empty
               Dim sDisplayName As String = String.Empty
@@ -105,7 +106,7 @@ Namespace App.VersionHistory
                 Email = m_userGroupRow(Decompressor.axo()).ToString()
                 notes = m_userGroupRow(Decompressor.axp()).ToString()
                 Boolean.TryParse(CStr(m_userGroupRow(Decompressor.axq())), userType)
-                bIsDomainGroup = (m_spctype = SPPrincipalType.ADGroup)
+                bIsDomainGroup = (m_spctype = SPPrincipalType.SecurityGroup)
 
                 Dim oXuser As New XUser(UserInfoId, "", sLoginName, sDisplayName, Email, notes, userType, bIsDomainGroup)
                 m_user = New SiteUser(m_web, oXuser)
@@ -132,7 +133,7 @@ Namespace App.VersionHistory
               End If
             End If
           Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.axs(), Decompressor.axt(), m_userid, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axs(), Decompressor.axt(), m_userid, ex.Message)
           End Try
         End If
       End Sub

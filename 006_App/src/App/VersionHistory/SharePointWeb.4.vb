@@ -10,7 +10,7 @@ Namespace App.VersionHistory
     ''' Hands the web's Url to Collector.SearchSite as the search target.
     ''' </summary>
     Friend Class SiteCollectionLookup
-      Implements av
+      Implements SearchSiteScope
 
 #Region "   Member Variables"
       Private m_sitewb As SharePointWeb = Nothing
@@ -23,7 +23,7 @@ Namespace App.VersionHistory
 #End Region
 
 #Region "   Properties"
-      Public ReadOnly Property Url() As String Implements av.Url
+      Public ReadOnly Property Url() As String Implements SearchSiteScope.Url
         Get
           Return m_sitewb.Url
         End Get
@@ -35,11 +35,11 @@ Namespace App.VersionHistory
       ''' Any failure is logged and rethrown as an AreaException carrying the original message.
       ''' EnsureSiteCollection catches it.
       ''' </summary>
-      Public Function FetchSiteCollection() As x
+      Public Function FetchSiteCollection() As SearchService
         Try
           Return m_sitewb.RequestManager.Collector.SearchSite(Me)
         Catch ex As Exception
-          LoggerProvider.GetLogger().WriteToLog(Decompressor.axh(), Decompressor.axi(), ex.Message)
+          Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axh(), Decompressor.axi(), ex.Message)
           Throw New AreaException(String.Concat(Decompressor.axj(), ex.Message))
         End Try
       End Function

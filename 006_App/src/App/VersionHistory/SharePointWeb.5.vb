@@ -9,7 +9,7 @@ Namespace App.VersionHistory
     ''' Principal. Name and Type stay empty and Web unless the second constructor is used.
     ''' </summary>
     Friend Class DefinitionCollector
-      Implements aa
+      Implements GroupUserScope
 
       Private m_collection As ContextCollection
       Private m_web As SharePointWeb
@@ -28,18 +28,18 @@ Namespace App.VersionHistory
         m_type = definitionType
       End Sub
 
-      Public Sub OnCollect(ByVal result As CollectResult) Implements aa.OnCollect
+      Public Sub OnCollect(ByVal result As CollectResult) Implements GroupUserScope.OnCollect
         ' The result must be an al. Any other type makes DirectCast throw InvalidCastException.
-        m_collection.AddPrincipal(New Principal(DirectCast(result, al)))
+        m_collection.AddPrincipal(New Principal(DirectCast(result, CountResult).Count))
       End Sub
 
-      Public ReadOnly Property Name() As String Implements aa.Name
+      Public ReadOnly Property Name() As String Implements GroupUserScope.Name
         Get
           Return m_name
         End Get
       End Property
 
-      Public ReadOnly Property [Type]() As PageSearcher.DefinitionType Implements aa.Type
+      Public ReadOnly Property [Type]() As PageSearcher.DefinitionType Implements GroupUserScope.Type
         Get
           Return m_type
         End Get
@@ -48,13 +48,13 @@ Namespace App.VersionHistory
       ''' <summary>
       ''' Read from the web each time, so it follows the web's current site context.
       ''' </summary>
-      Public ReadOnly Property Family() As SPVersionFamily Implements aa.Family
+      Public ReadOnly Property Family() As SPVersionFamily Implements GroupUserScope.Family
         Get
           Return m_web.SiteContext.Family
         End Get
       End Property
 
-      Public ReadOnly Property Url() As String Implements aa.Url
+      Public ReadOnly Property Url() As String Implements GroupUserScope.Url
         Get
           Return m_web.Url
         End Get

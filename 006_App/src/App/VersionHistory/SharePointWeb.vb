@@ -6,7 +6,7 @@ Imports App.SharePoint.Sync
 Imports Logging
 Imports SharePoint.Search
 Imports WebDefinitionClient
-Imports __n5115890d8f19ba919e69eddd
+Imports App.Text
 Imports Pelvera.Office.SharePoint.Remoting
 Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
 Imports Pelvera.Office.SharePoint.Remoting.Schema
@@ -134,7 +134,7 @@ Namespace App.VersionHistory
         End If
 
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.bba(), locator, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.bba(), locator, ex.Message)
       Finally
         classObj = Nothing
       End Try
@@ -158,7 +158,7 @@ Namespace App.VersionHistory
         End If
 
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.baz(), locator, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.baz(), locator, ex.Message)
       Finally
         classObj = Nothing
       End Try
@@ -179,7 +179,7 @@ Namespace App.VersionHistory
         End If
 
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.bay(), locator, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.bay(), locator, ex.Message)
       Finally
         classObj = Nothing
       End Try
@@ -201,7 +201,7 @@ Namespace App.VersionHistory
         ReturnVal = classObj.List
 
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.avr(), locator, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.avr(), locator, ex.Message)
       Finally
         classObj = Nothing
       End Try
@@ -209,7 +209,7 @@ Namespace App.VersionHistory
       Return ReturnVal
     End Function
 
-    Public Function FindObject(ByVal locator As String, ByRef objtype As RemoteObjectType) As Object Implements IRemoteObject.GetObject
+    Public Function FindObject(ByVal locator As String, ByRef objtype As RemoteObjectType) As Object
       Dim ReturnObject As Object = Nothing
       ' Set before the search so that a caller still sees Unknown if the search throws.
       objtype = RemoteObjectType.Unknown
@@ -237,7 +237,7 @@ Namespace App.VersionHistory
         End Select
 
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.bax(), locator, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.bax(), locator, ex.Message)
       Finally
         classObj = Nothing
       End Try
@@ -265,19 +265,19 @@ Namespace App.VersionHistory
             Case UserIDQueryType.LoginName
               ' Takes the first matching row when several match. FindUserIdByAnyName instead
               ' insists on exactly one match.
-              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.baq(), TextEncoder.__n96f397fa6b31703baea07a75(strUserName)))
+              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.baq(), TextEncoder.FormatValue(strUserName)))
               If (Not (dataRows) Is Nothing) AndAlso dataRows.Length > 0 Then
                 Strreturnvalue = dataRows(0).Item(0).ToString
               End If
 
             Case UserIDQueryType.DisplayName
-              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.__n96f397fa6b31703baea07a75(strUserName)))
+              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.FormatValue(strUserName)))
               If (Not (dataRows) Is Nothing) AndAlso dataRows.Length > 0 Then
                 Strreturnvalue = dataRows(0).Item(0).ToString
               End If
 
             Case UserIDQueryType.Email
-              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bar(), TextEncoder.__n96f397fa6b31703baea07a75(strUserName)))
+              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bar(), TextEncoder.FormatValue(strUserName)))
               If (Not (dataRows) Is Nothing) AndAlso dataRows.Length > 0 Then
                 Strreturnvalue = dataRows(0).Item(0).ToString
               End If
@@ -292,7 +292,7 @@ Namespace App.VersionHistory
 
       Catch ex As Exception
         Strreturnvalue = Decompressor.bac()
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.bav(), Decompressor.baw(), valueType, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.bav(), Decompressor.baw(), valueType, ex.Message)
       Finally
         dataRows = Nothing
       End Try
@@ -318,25 +318,25 @@ Namespace App.VersionHistory
       If Not String.IsNullOrEmpty(impossibleLoginName) Then
         Try
           If Not m_userGroupTable Is Nothing Then
-            dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bam(), TextEncoder.__n96f397fa6b31703baea07a75(String.Concat(Decompressor.ban(), __n70f0193ce42cd4a4ec9aaf16.__ndfb3d05dbb3e022bf5dc94d8(impossibleLoginName))), _
-                                                            Decompressor.bao(), TextEncoder.__n96f397fa6b31703baea07a75(impossibleLoginName), _
-                                                            Decompressor.bap(), TextEncoder.__n96f397fa6b31703baea07a75(impossibleLoginName)))
+            dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bam(), TextEncoder.FormatValue(String.Concat(Decompressor.ban(), TextEncoder.GetAccountName(impossibleLoginName))), _
+                                                            Decompressor.bao(), TextEncoder.FormatValue(impossibleLoginName), _
+                                                            Decompressor.bap(), TextEncoder.FormatValue(impossibleLoginName)))
             If Not (dataRows) Is Nothing Then
               If dataRows.Length = 1 Then
                 Strreturnvalue = dataRows(0).Item(0).ToString
               Else
                 dataRows = Nothing 'reset to nothing for next use
-                dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bam(), TextEncoder.__n96f397fa6b31703baea07a75(String.Concat(Decompressor.ban(), __n70f0193ce42cd4a4ec9aaf16.__ndfb3d05dbb3e022bf5dc94d8(impossibleLoginName)))))
+                dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bam(), TextEncoder.FormatValue(String.Concat(Decompressor.ban(), TextEncoder.GetAccountName(impossibleLoginName)))))
                 ' The cascade continues only while the previous filter returned zero rows.
                 If (Not (dataRows) Is Nothing) AndAlso dataRows.Length <= 0 Then
                   dataRows = Nothing
-                  dataRows = m_userGroupTable.Select(String.Concat(Decompressor.baq(), TextEncoder.__n96f397fa6b31703baea07a75(impossibleLoginName)))
+                  dataRows = m_userGroupTable.Select(String.Concat(Decompressor.baq(), TextEncoder.FormatValue(impossibleLoginName)))
                   If (Not (dataRows) Is Nothing) AndAlso dataRows.Length <= 0 Then
                     dataRows = Nothing
-                    dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bar(), TextEncoder.__n96f397fa6b31703baea07a75(impossibleLoginName)))
+                    dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bar(), TextEncoder.FormatValue(impossibleLoginName)))
                     If (Not (dataRows) Is Nothing) AndAlso dataRows.Length <= 0 Then
                       dataRows = Nothing
-                      dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.__n96f397fa6b31703baea07a75(impossibleLoginName)))
+                      dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.FormatValue(impossibleLoginName)))
                     End If
                   End If
                 End If
@@ -353,7 +353,7 @@ Namespace App.VersionHistory
 
         Catch ex As Exception
           Strreturnvalue = Decompressor.bac()
-          LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.bat(), Decompressor.bau(), ex.Message)
+          Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.bat(), Decompressor.bau(), ex.Message)
         Finally
           dataRows = Nothing
         End Try
@@ -394,22 +394,22 @@ Namespace App.VersionHistory
                 userID = pInfo.UserInfoID
               Else
                 userID = -2
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.bai(), Decompressor.baj(), Decompressor.bak())
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.bai(), Decompressor.baj(), Decompressor.bak())
                 Exit For
               End If
             ElseIf pInfo.MoreMatches IsNot Nothing AndAlso pInfo.MoreMatches.Length > 1 Then
               userID = -2
-              LoggerProvider.GetLogger().WriteToLog(Decompressor.bai(), Decompressor.baj(), Decompressor.bal())
+              Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.bai(), Decompressor.baj(), Decompressor.bal())
             End If
           Next
         End If
         principals = Nothing
       Catch ex As SoapException
         userID = -1
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.bai(), Decompressor.baj(), ex.Detail.InnerText)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.bai(), Decompressor.baj(), ex.Detail.InnerText)
       Catch ex As Exception
         userID = -1
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.bai(), Decompressor.baj(), ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.bai(), Decompressor.baj(), ex.Message)
       Finally
         If (Not (proxy) Is Nothing) Then
           proxy.Dispose()
@@ -437,14 +437,14 @@ Namespace App.VersionHistory
           End If
           Try
             If Not m_userGroupTable Is Nothing And strLoginName <> Decompressor.bac() Then
-              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.axu(), TextEncoder.__n96f397fa6b31703baea07a75(strLoginName)))
+              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.axu(), TextEncoder.FormatValue(strLoginName)))
               If Not dataRows Is Nothing AndAlso dataRows.Length > 0 Then
                 Strreturnvalue = dataRows(0).Item(Decompressor.axn()).ToString
               End If
             End If
           Catch ex As Exception
             Strreturnvalue = String.Empty
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.axw(), Decompressor.axx(), strLoginName, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.axw(), Decompressor.axx(), strLoginName, ex.Message)
           Finally
             dataRows = Nothing
           End Try
@@ -472,11 +472,11 @@ Namespace App.VersionHistory
           End If
           Try
             If Not m_userGroupTable Is Nothing Then
-              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.__n96f397fa6b31703baea07a75(strUserName)))
+              dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.FormatValue(strUserName)))
               If Not dataRows Is Nothing AndAlso dataRows.Length > 0 Then
                 Strreturnvalue = dataRows(0).Item(Decompressor.axn()).ToString
               Else
-                dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bag(), TextEncoder.__n96f397fa6b31703baea07a75(String.Concat(Decompressor.bah(), __n70f0193ce42cd4a4ec9aaf16.__ndfb3d05dbb3e022bf5dc94d8(strUserName)))))
+                dataRows = m_userGroupTable.Select(String.Concat(Decompressor.bag(), TextEncoder.FormatValue(String.Concat(Decompressor.bah(), TextEncoder.GetAccountName(strUserName)))))
                 If Not dataRows Is Nothing AndAlso dataRows.Length > 0 Then
                   Strreturnvalue = dataRows(0).Item(Decompressor.axn()).ToString
                 End If
@@ -484,7 +484,7 @@ Namespace App.VersionHistory
             End If
           Catch ex As Exception
             Strreturnvalue = String.Empty
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.axw(), Decompressor.axx(), queryType, strUserName, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.axw(), Decompressor.axx(), queryType, strUserName, ex.Message)
           Finally
             dataRows = Nothing
           End Try
@@ -513,14 +513,14 @@ Namespace App.VersionHistory
 
       Try
         If Not m_userGroupTable Is Nothing Then
-          dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.__n96f397fa6b31703baea07a75(groupName), Decompressor.bad()))
+          dataRows = m_userGroupTable.Select(String.Concat(Decompressor.czg(), TextEncoder.FormatValue(groupName), Decompressor.bad()))
           If Not dataRows Is Nothing AndAlso dataRows.Length > 0 Then
             Strreturnvalue = dataRows(0).Item(0).ToString
           End If
         End If
       Catch ex As Exception
         Strreturnvalue = Decompressor.bac()
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.bae(), Decompressor.baf(), ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.bae(), Decompressor.baf(), ex.Message)
       Finally
         dataRows = Nothing
       End Try
@@ -549,7 +549,7 @@ Namespace App.VersionHistory
               ' If the append fails, the cache is dropped so that the next read reloads the full
               ' set from the server.
               m_lists = Nothing
-              LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.baa(), Decompressor.bab(), ex.Message)
+              Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.baa(), Decompressor.bab(), ex.Message)
             Finally
               lists = Nothing
             End Try
@@ -559,7 +559,7 @@ Namespace App.VersionHistory
         errorMessage = ex.Message
       Catch ex As Exception
         errorMessage = ex.Message
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.baa(), ex.Message, schema.ListName, schema.Description, schema.TemplateID, Url)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.baa(), ex.Message, schema.ListName, schema.Description, schema.TemplateID, Url)
       Finally
         listNode = Nothing
       End Try
@@ -587,7 +587,7 @@ Namespace App.VersionHistory
         errorMessage = ex.Message
       Catch ex As Exception
         errorMessage = ex.Message
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.avy(), webName, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.avy(), webName, ex.Message)
       End Try
 
       Return ReturnVal
@@ -608,7 +608,7 @@ Namespace App.VersionHistory
       Catch ex As Exception
         bReturn = False
         errorMessage = ex.Message
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.avy(), SiteId, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.avy(), SiteId, ex.Message)
       End Try
 
       Return bReturn
@@ -622,7 +622,7 @@ Namespace App.VersionHistory
       End Get
     End Property
 
-    Public ReadOnly Property Url() As String Implements IRemoteObject.Url
+    Public ReadOnly Property Url() As String
       Get
         Return m_url
       End Get
@@ -646,7 +646,7 @@ Namespace App.VersionHistory
       End Get
     End Property
 
-    Public ReadOnly Property SiteId() As Guid Implements IRemoteObject.ID
+    Public ReadOnly Property SiteId() As Guid
       Get
         If m_siteId.Equals(Guid.Empty) Then
           LoadWebProperties()
@@ -724,7 +724,7 @@ Namespace App.VersionHistory
       End Get
     End Property
 
-    Public ReadOnly Property RequestManager() As SharePointRequestClient
+    Public ReadOnly Property RequestManager() As SharePointRequestClient Implements IRemoteObject.RequestManager
       Get
         Return m_requestManager
       End Get
@@ -740,7 +740,7 @@ Namespace App.VersionHistory
             m_requestManager.ExecuteRequest(RequestType.CollectSubWeb, m_subWebs, False)
           End If
         Catch ex As Exception
-          LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.azz(), ex.Message)
+          Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.azz(), ex.Message)
         End Try
         Return m_subWebs
       End Get
@@ -760,7 +760,7 @@ Namespace App.VersionHistory
             m_requestManager.ExecuteRequest(RequestType.CollectListWithXmlResult, m_lists, False)
           End If
         Catch ex As Exception
-          LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.azy(), ex.Message)
+          Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.azy(), ex.Message)
         End Try
         Return m_lists
       End Get
@@ -806,7 +806,7 @@ Namespace App.VersionHistory
             Call LoadUserGroups()
           End If
         Catch ex As Exception
-          LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.azx(), ex.Message)
+          Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.azx(), ex.Message)
         End Try
         Return m_userGroupTable
       End Get
@@ -884,18 +884,18 @@ Namespace App.VersionHistory
                     m_managedProperties.Add(iFieldID, strFieldName)
                   Next
                 Catch ex2 As Exception
-                  LoggerProvider.GetLogger().WriteToLog(Decompressor.azq(), Decompressor.azr(), Decompressor.azs(), ex2.Message)
+                  Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.azq(), Decompressor.azr(), Decompressor.azs(), ex2.Message)
                 End Try
               End If
 
             Catch ex1 As Exception
-              LoggerProvider.GetLogger().WriteToLog(Decompressor.azq(), Decompressor.azr(), Decompressor.azt(), ex1.Message, d.OuterXml)
+              Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.azq(), Decompressor.azr(), Decompressor.azt(), ex1.Message, d.OuterXml)
             End Try
           Next
         End If
 
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.azq(), Decompressor.azr(), Decompressor.azt(), ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.azq(), Decompressor.azr(), Decompressor.azt(), ex.Message)
       Finally
         e = Nothing
       End Try
@@ -907,7 +907,7 @@ Namespace App.VersionHistory
           m_userGroupTable = New SiteUserGroup.UserGroupDataTable
         End If
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.azm(), ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.azm(), ex.Message)
       End Try
     End Sub
 
@@ -955,7 +955,7 @@ Namespace App.VersionHistory
                                                    bIsDomainGroup, _
                                                    xUserGroup.Attributes(Decompressor.azf()).Value)
                 Catch e As Exception
-                  LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.azg(), Decompressor.azh(), e.Message)
+                  Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.azg(), Decompressor.azh(), e.Message)
                 End Try
               Next
             End If
@@ -981,7 +981,7 @@ Namespace App.VersionHistory
                                                    False, _
                                                    userGroup2.Attributes(Decompressor.axp()).Value)
                 Catch ex As Exception
-                  LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.azg(), Decompressor.azj(), ex.Message)
+                  Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.azg(), Decompressor.azj(), ex.Message)
                 End Try
               Next
             End If
@@ -991,7 +991,7 @@ Namespace App.VersionHistory
 
       Catch ex As Exception
         errorMessage = String.Concat(Decompressor.azk(), Url, Decompressor.azl())
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.azg(), errorMessage, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.azg(), errorMessage, ex.Message)
       Finally
         If (Not (userGroupProxy Is Nothing)) Then
           userGroupProxy.Dispose()
@@ -1025,7 +1025,7 @@ Namespace App.VersionHistory
           End If
         Catch ex As Exception
           m_area = Nothing
-          LoggerProvider.GetLogger().WriteToLog(Decompressor.aza(), Decompressor.azb(), Url, ex.Message)
+          Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.aza(), Decompressor.azb(), Url, ex.Message)
         Finally
           m_portalChecked = True 'Acknowledge that we already checked whether this web belongs to a portal site
         End Try
@@ -1061,7 +1061,7 @@ Namespace App.VersionHistory
           ret = unescapeWebName.Replace(Decompressor.ayg(), "")
         End If
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.ayz(), sValue, ret, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.ayz(), sValue, ret, ex.Message)
       End Try
     End Sub
 
@@ -1075,9 +1075,9 @@ Namespace App.VersionHistory
           Return
         End If
         ' ret is left unchanged when the marker is absent.
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.ayx(), sValue, Decompressor.ayy())
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.ayx(), sValue, Decompressor.ayy())
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.ayz(), sValue, ret, ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.ayz(), sValue, ret, ex.Message)
       End Try
     End Sub
 
@@ -1096,7 +1096,7 @@ Namespace App.VersionHistory
         Catch ex As Exception
           blResult = False
           m_siteCollection = Nothing
-          LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.ayw(), ex.Message)
+          Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.ayw(), ex.Message)
         End Try
       End If
 
@@ -1122,7 +1122,7 @@ Namespace App.VersionHistory
         ' Copies never ask for unique permissions.
         ReturnVal.UseUniquePermissions = False
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.ayv(), ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.ayv(), ex.Message)
       End Try
 
       Return ReturnVal
@@ -1151,7 +1151,7 @@ Namespace App.VersionHistory
           ReturnVal.UpdateType = Pelvera.Office.SharePoint.Remoting.ROMDefinitionManagement.WebUpdateType.UpdateTimeZone Or Pelvera.Office.SharePoint.Remoting.ROMDefinitionManagement.WebUpdateType.UpdateSortOrder
         End If
       Catch ex As Exception
-        LoggerProvider.GetLogger().WriteToLog(Decompressor.axv(), Decompressor.ayu(), ex.Message)
+        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.axv(), Decompressor.ayu(), ex.Message)
       End Try
 
       Return ReturnVal

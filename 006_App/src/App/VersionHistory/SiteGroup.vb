@@ -48,7 +48,7 @@ Namespace App.VersionHistory
             ' A Nothing user is ignored, and no request is sent.
             If user IsNot Nothing Then
                 Try
-                    searcher = Context.RequestClient.Collector
+                    searcher = Context.RequestManager.Collector
                     webUrl = Context.Url
                     descriptor = New AddUserDescriptor()
                     ' Only name, login name, email and notes are sent. The user's Id is not.
@@ -58,7 +58,7 @@ Namespace App.VersionHistory
                 Catch ex As Exception
                     ' Failures are logged and not rethrown, so the caller cannot tell whether the
                     ' user was added.
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt30578Len14(), Decompressor.TextAt1358Len14(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt30578Len14(), Decompressor.TextAt1358Len14(), ex.Message)
                 End Try
             End If
         End Sub
@@ -74,7 +74,7 @@ Namespace App.VersionHistory
             ' A Nothing or empty list sends no request.
             If users IsNot Nothing AndAlso users.Count > 0 Then
                 Try
-                    searcher = Context.RequestClient.Collector
+                    searcher = Context.RequestManager.Collector
                     webUrl = Context.Url
                     descriptor = New AddUserDescriptor()
                     For Each user In users
@@ -83,14 +83,14 @@ Namespace App.VersionHistory
                         Try
                             descriptor.UserInfo.Add(New XUserAdd(user.Name, user.LoginName, user.Email, user.Notes))
                         Catch userEx As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt30578Len14(), Decompressor.TextAt1358Len14(), New Object() {Decompressor.TextAt30172Len14(), userEx.Message})
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt30578Len14(), Decompressor.TextAt1358Len14(), New Object() {Decompressor.TextAt30172Len14(), userEx.Message})
                         End Try
                     Next
                     ' All users go in one request. If that request fails, the error is only
                     ' logged.
                     searcher.AddUsers(webUrl, Name, PageSearcher.DefinitionType.SharePointGroup, descriptor)
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt30578Len14(), Decompressor.TextAt1358Len14(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt30578Len14(), Decompressor.TextAt1358Len14(), ex.Message)
                 End Try
             End If
         End Sub

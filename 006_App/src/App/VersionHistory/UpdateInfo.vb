@@ -152,7 +152,7 @@ Namespace App.VersionHistory
                             m_Title = hash(Decompressor.azq()).ToString()
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bjf(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bjf(), ex.Message)
                         ' After a failure, an empty string is cached so the failing lookup is not
                         ' retried.
                         m_Title = System.String.Empty
@@ -178,7 +178,7 @@ Namespace App.VersionHistory
                             m_Summary = hash(Decompressor.azn()).ToString()
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bjf(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bjf(), ex.Message)
                         m_Summary = System.String.Empty
                     Finally
                         hash = Nothing
@@ -202,7 +202,7 @@ Namespace App.VersionHistory
                             m_Link = hash(Decompressor.bje()).ToString()
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bjf(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bjf(), ex.Message)
                         m_Link = System.String.Empty
                     Finally
                         hash = Nothing
@@ -260,7 +260,7 @@ Namespace App.VersionHistory
                 ' Names containing the marker are kept as they are. Other names are replaced by
                 ' the display name looked up through the owning web.
                 If Not m_CreatedBy.Contains(Decompressor.bjb()) Then
-                    m_CreatedBy = m_File.Web.ZGeodZ(m_CreatedBy, Pelvera.Office.SharePoint.Remoting.RequestManagement.UserNameQueryType.DisplayName)
+                    m_CreatedBy = m_File.Web.GetUserName(m_CreatedBy, Pelvera.Office.SharePoint.Remoting.RequestManagement.UserNameQueryType.DisplayName)
                 End If
                 m_ItemChecksum = GetAttributeValue(Decompressor.biv(), VersionData)
                 Dim strVersion As String = GetAttributeValue(Decompressor.bit(), VersionData)
@@ -274,7 +274,7 @@ Namespace App.VersionHistory
             Catch ex As Exception
                 ' Any exception ends loading at that step and is only logged. Later fields keep
                 ' their defaults, e.g. a failed author lookup leaves version 0.0 and size 0.
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.boo(), ex)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.boo(), ex)
             End Try
         End Sub
 
@@ -293,7 +293,7 @@ Namespace App.VersionHistory
                     m_Properties = Nothing
                 End If
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bja(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt28664Len26(), Decompressor.bja(), ex.Message)
             End Try
         End Sub
 

@@ -129,7 +129,7 @@ Namespace App.VersionHistory
                             Me._email = serverProp(CConstants.ServerProperty_VirtualPath).ToString()
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ServerProperty_VirtualPathFailure, ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ServerProperty_VirtualPathFailure, ex.Message)
                         Me._email = ""
                     Finally
                         serverProp = Nothing
@@ -153,7 +153,7 @@ Namespace App.VersionHistory
                             Me._category = serverProp(CConstants.ServerProperty_AuthenticateServer).ToString()
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ServerProperty_AuthenticateServerFailure, ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ServerProperty_AuthenticateServerFailure, ex.Message)
                         Me._category = ""
                     Finally
                         serverProp = Nothing
@@ -180,7 +180,7 @@ Namespace App.VersionHistory
                             Me._location = serverProp(CConstants.ServerProperty_UrlEncodingServer).ToString()
                         End If
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ServerProperty_UrlEncodingServerFailure, ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ServerProperty_UrlEncodingServerFailure, ex.Message)
                         Me._location = ""
                     Finally
                         serverProp = Nothing
@@ -231,11 +231,11 @@ Namespace App.VersionHistory
                 If (strLastUpdate IsNot Nothing AndAlso Not strLastUpdate = String.Empty) Then
                     ' False ignores the local user's overrides, so parsing follows only the server
                     ' culture's standard formats.
-                    dateFormat = New CultureInfo(Context.ParentList.Culture, False)
+                    dateFormat = New CultureInfo(Context.ParentList.LanguageCode, False)
                     If DateTime.TryParse(strLastUpdate, dateFormat, DateTimeStyles.None, _lastModified) Then
                         ' TimeZone is added as minutes, so a parsed 10:00 with TimeZone 60 becomes
                         ' 11:00, and a negative value moves it earlier.
-                        _lastModified = _lastModified.AddMinutes(Context.ParentList.TimeZone)
+                        _lastModified = _lastModified.AddMinutes(Context.ParentList.TimeZoneId)
                     Else
                         ' An unparsable date falls back to the current UTC time, which is not
                         ' shifted by TimeZone.
@@ -254,7 +254,7 @@ Namespace App.VersionHistory
                 ' display name from the server.
                 If Not _author.Contains(CConstants.UsernameStringSsecHostName) Then
 
-                    _author = Context.Context.ConvertUsername(_author, UserNameQueryType.DisplayName)
+                    _author = Context.Context.GetUserName(_author, UserNameQueryType.DisplayName)
 
                 End If
 
@@ -274,7 +274,7 @@ Namespace App.VersionHistory
 
             Catch ex As Exception
 
-                LoggerProvider.GetLogger().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ReadConfiguration, ex.Message, ex.StackTrace)
+                Global.Logging.LogManager.GetInstance().WriteToLog(CConstants.ErrCtx_Configuration, CConstants.LogDetail_ReadConfiguration, ex.Message, ex.StackTrace)
 
             End Try
 
@@ -295,7 +295,7 @@ Namespace App.VersionHistory
                 End If
             Catch ex As Exception
                 ' just log the messge
-                LoggerProvider.GetLogger().WriteToLog(CConstants.ErrCtx_Configuration, _
+                Global.Logging.LogManager.GetInstance().WriteToLog(CConstants.ErrCtx_Configuration, _
                                       CConstants.LogDetail_SetServerProperty, ex.Message)
             End Try
         End Sub

@@ -354,7 +354,7 @@ Namespace App.VersionHistory
                     ' Loaded on first access by fetching the view again from the server, keyed by
                     ' the parent list's Id and this view's Id. Context must be set, or the member
                     ' access throws a NullReferenceException.
-                    Dim FieldNodes As XmlElement = CType(Me.Context.Context.oaEI1.coy.tNNK7(Me.Context.Context.cxq, Me.Context.Id, Me.Id), XmlElement)
+                    Dim FieldNodes As XmlElement = CType(Me.Context.Context.RequestManager.Collector.GetViewXml(Me.Context.Context.Url, Me.Context.Id, Me.Id), XmlElement)
                     ReadViewFromRootElement(FieldNodes)
                 End If
                 Return m_Schema
@@ -372,7 +372,7 @@ Namespace App.VersionHistory
                 If Me.m_ViewFields Is Nothing Then
                     ' Same fetch as Schema. A view built without a parent list throws here the
                     ' first time its fields are read while m_ViewFields is still Nothing.
-                    Dim FieldNodes As XmlElement = CType(Me.Context.Context.oaEI1.coy.tNNK7(Me.Context.Context.cxq, Me.Context.Id, Me.Id), XmlElement)
+                    Dim FieldNodes As XmlElement = CType(Me.Context.Context.RequestManager.Collector.GetViewXml(Me.Context.Context.Url, Me.Context.Id, Me.Id), XmlElement)
                     ReadViewFromRootElement(FieldNodes)
                 End If
                 Return m_ViewFields
@@ -495,7 +495,7 @@ Namespace App.VersionHistory
             If (listResult IsNot Nothing) Then
                 ' Results that are neither list data nor folder data are ignored without any log
                 ' entry.
-                viewObj = New ListView(listResult.BmtMh, listResult.oNmrB.ToString(), listResult.cpi, listResult.cpj)
+                viewObj = New ListView(listResult.Name, listResult.Id.ToString(), listResult.IsEnabled, listResult.IsForced)
             Else
                 ' 2. Try casting the result to folder data, if succeeded then create the view from it
                 Dim folderResult As App.SharePoint.Sync.FolderData = TryCast(result, App.SharePoint.Sync.FolderData)
@@ -503,7 +503,7 @@ Namespace App.VersionHistory
                     ' Needs the parent list from the second constructor. With the Guid-only
                     ' constructor, m_ParentSPList is Nothing and the view is created without a
                     ' parent.
-                    viewObj = New ListView(folderResult.cpk, Me.m_ParentSPList)
+                    viewObj = New ListView(folderResult.Node, Me.m_ParentSPList)
                 End If
             End If
 
@@ -520,7 +520,7 @@ Namespace App.VersionHistory
         ''' <summary>
         ''' Gets the GUID of the list.
         ''' </summary>
-        Public ReadOnly Property ListGuid() As Guid
+        Public ReadOnly Property ListGuid() As Guid Implements App.SharePoint.Sync.ICollectBase.ListGuid
             Get
                 Return m_ListGUID
             End Get
@@ -529,7 +529,7 @@ Namespace App.VersionHistory
         ''' <summary>
         ''' Gets the URL of the list.
         ''' </summary>
-        Public ReadOnly Property Url() As String
+        Public ReadOnly Property Url() As String Implements App.SharePoint.Sync.ICollectBase.Url
             Get
                 Return m_URL
             End Get
@@ -652,7 +652,7 @@ Namespace App.VersionHistory
                     result = Me(ViewTitle)
                 End If
             Catch ex As Exception
-                Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.bbj(), ViewTitle, ViewId, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.bbj(), ViewTitle, ViewId, ex.Message)
             End Try
             Return result
         End Function
@@ -678,11 +678,11 @@ Namespace App.VersionHistory
                     Catch ex As Exception
                         ' A view whose comparison throws is logged and left out of the result. The
                         ' loop continues with the next view.
-                        Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.czh(), App.Resources.Decompressor.bbi(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.czh(), App.Resources.Decompressor.bbi(), ex.Message)
                     End Try
                 Next
             Catch ex As Exception
-                Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.czh(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.czh(), ex.Message)
             End Try
             Return result
         End Function
@@ -721,21 +721,21 @@ Namespace App.VersionHistory
                         Catch ex As Exception
                             ' Log catched error here
                             ExecutionFlag = False
-                            Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.bbh(), ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.bbh(), ex.Message)
                         Finally
                             If (ExecutionFlag = True) Then
                                 ' This server call sits in the Finally block, so it runs only
                                 ' after the schema build for this view succeeded. An exception
                                 ' thrown here leaves the Finally block, reaches the outer Catch,
                                 ' and ends the loop, so the remaining views in diff are not sent.
-                                Me.m_ParentSPList.oaEI1.coy.jz(Me.m_ParentSPList.Context.cxq, Me.m_ParentSPList.Id.ToString(), ViewObject.Title, ViewSchemaObject)
+                                Me.m_ParentSPList.RequestManager.Collector.AddView(Me.m_ParentSPList.Context.Url, Me.m_ParentSPList.Id.ToString(), ViewObject.Title, ViewSchemaObject)
                             End If
                         End Try
                     Next
                 Catch ex As Exception
                     ' Log catched error here
                     ExecutionFlag = False
-                    Logging.LoggerProvider.GetLogger().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.bbh(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.bbh(), ex.Message)
                 End Try
             End If
             Return ResultElement

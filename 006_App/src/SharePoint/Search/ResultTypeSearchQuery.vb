@@ -70,7 +70,7 @@ Namespace SharePoint.Search
             Catch ex As Exception
                 ' Any failure is logged and not rethrown, so the builder can be left holding a
                 ' partial query and the caller gets no exception.
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt30546Len32(), Decompressor.TextAt30074Len32(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt30546Len32(), Decompressor.TextAt30074Len32(), ex.Message)
             End Try
         End Sub
 #End Region 'Protected Internal Methods

@@ -52,7 +52,7 @@ Namespace SharePoint.Search
             Catch ex As Exception
                 ' Failures are logged and not rethrown, which leaves the builder with whatever it
                 ' had reached.
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt30948Len24(), Decompressor.TextAt30074Len32(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt30948Len24(), Decompressor.TextAt30074Len32(), ex.Message)
             End Try
         End Sub
 #End Region 'Protected Internal Methods

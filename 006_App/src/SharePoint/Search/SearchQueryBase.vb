@@ -44,6 +44,7 @@ Namespace SharePoint.Search
         Protected _searchAppPoolIdentityName As String
         Protected _sortField As String
         Protected _queryText As String
+        Protected _resultId As Long
         ''' <summary>
         ''' Initializes a new instance of the <see cref="SearchQueryBase"/> class.
         ''' </summary>
@@ -290,6 +291,17 @@ Namespace SharePoint.Search
         ''' <summary>
         ''' Gets the builder that holds the search query.
         ''' </summary>
+        ''' <summary>
+        ''' The number of results the last answer of the search service reported.
+        ''' </summary>
+        Public Property ResultId() As Long
+            Get
+                Return Me._resultId
+            End Get
+            Set(ByVal value As Long)
+                Me._resultId = value
+            End Set
+        End Property
         Friend ReadOnly Property QueryBuilder() As StringBuilder
             Get
                 ' Returns Nothing until BuildSearchQuery has run, so build the query before

@@ -1,6 +1,7 @@
 Imports System.Xml
 Imports Pelvera.Office.SharePoint.Remoting
 Imports App.Resources
+Imports App.Text
 
 Namespace App.SharePoint.Sync
 Partial Public Class PageSearcher
@@ -11,7 +12,7 @@ Partial Public Class PageSearcher
     ''' Reports each direct sub-area of ReqObj.AreaGuid to the caller. Service faults are raised as
     ''' AreaException. Other errors are logged and end the walk with whatever was already collected.
     ''' </summary>
-    Friend Sub CollectAreas(ByVal ReqObj As AreaCollectRequest)
+    Friend Sub CollectAreas(ByVal ReqObj As ICollectTarget)
         Dim vwssvc As AreaManagement.AreaService = Nothing
 
         Try
@@ -39,10 +40,10 @@ Partial Public Class PageSearcher
             Next
 
         Catch ex As System.Web.Services.Protocols.SoapException
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cec(), ex.Message, ex.Detail.InnerText, ReqObj.Url, ReqObj.AreaGuid)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cec(), ex.Message, ex.Detail.InnerText, ReqObj.Url, ReqObj.AreaGuid)
             Throw New App.VersionHistory.AreaException(Decompressor.ced(), ex)
         Catch ex As Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cec(), ex.Message, ReqObj.Url, ReqObj.AreaGuid)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cec(), ex.Message, ReqObj.Url, ReqObj.AreaGuid)
             Return
         Finally
             If vwssvc IsNot Nothing Then
@@ -73,7 +74,7 @@ Partial Public Class PageSearcher
                         ' webs are still reported.
                         ReqObj.OnCollect(New ScrapeResult(oXmlWeb.Attributes(Decompressor.azu()).Value, oXmlWeb.Attributes(Decompressor.azv()).Value))
                     Catch ex As Exception
-                        Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdz(), ex.Message, oXmlWeb.OuterXml)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdz(), ex.Message, oXmlWeb.OuterXml)
                         Continue For
                     End Try
                 Next oXmlWeb
@@ -81,10 +82,10 @@ Partial Public Class PageSearcher
 
             Return
         Catch ex As System.Web.Services.Protocols.SoapException
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cea(), ex.Message, ex.Detail.InnerText, ReqObj.Url)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cea(), ex.Message, ex.Detail.InnerText, ReqObj.Url)
             Throw New App.VersionHistory.AreaException(Decompressor.ceb(), ex)
         Catch ex As Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cea(), ex.Message, ReqObj.Url)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cea(), ex.Message, ReqObj.Url)
             Throw New App.VersionHistory.AreaException(Decompressor.ceb(), ex)
         Finally
             If oWebService IsNot Nothing Then
@@ -119,14 +120,14 @@ Partial Public Class PageSearcher
                             Dim templateId As Integer = CInt(currentListNode.Attributes(Decompressor.TextAt34838Len28()).Value)
                             ReqObj.OnCollect(New ListNode(currentListNode))
                         Catch ex As Exception
-                            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cds(), Decompressor.cdt(), ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cds(), Decompressor.cdt(), ex.Message)
                         End Try
 
                     Next
                 Catch ex As Exception
                     ' This catches failures of the enumeration itself, for example when listsNode
                     ' is Nothing.
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdu(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdu(), ex.Message)
                 End Try
                 Return
             End If
@@ -139,7 +140,7 @@ Partial Public Class PageSearcher
                     ' Cancellation is checked once per list, so a list already being processed
                     ' finishes first.
                     If Me._clientHelper.Cancelled Then
-                        Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), Decompressor.cdw())
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), Decompressor.cdw())
                         Exit For
                     End If
 
@@ -161,9 +162,9 @@ Partial Public Class PageSearcher
                             listElement = Me.GetListElement(ReqObj.Url, New Guid(currentListNode.Attributes(Decompressor.axl()).Value()))
                         Catch ex As Exception
                             listElement = Nothing
-                            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdx(), ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdx(), ex.Message)
                             If ex.InnerException IsNot Nothing Then
-                                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdx(), ex.InnerException.Message)
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdx(), ex.InnerException.Message)
                             End If
                         End Try
 
@@ -182,17 +183,17 @@ Partial Public Class PageSearcher
                         End If
                     End If
                 Catch ex As Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), Decompressor.ccy(), ex.Message, currentListNode.OuterXml)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), Decompressor.ccy(), ex.Message, currentListNode.OuterXml)
                     Continue For
                 End Try
             Next currentListNode
 
             Return
         Catch ex As System.Web.Services.Protocols.SoapException
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), ex.Message, ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), ex.Message, ex.Detail.InnerText)
             Throw New App.VersionHistory.AreaException(Decompressor.cdy(), ex)
         Catch ex As Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdv(), ex.Message)
             Return
         Finally
             If oWebService IsNot Nothing Then
@@ -230,7 +231,7 @@ Partial Public Class PageSearcher
                         ReqObj.OnCollect(New FolderData(oXmlView))
                     Catch ex As Exception
 
-                        Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), Decompressor.cdq(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), Decompressor.cdq(), ex.Message)
                         Continue For
                     End Try
 
@@ -258,17 +259,17 @@ Partial Public Class PageSearcher
 
                 Catch ex As Exception
 
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), Decompressor.ccy(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), Decompressor.ccy(), ex.Message)
                     Continue For
                 End Try
             Next oXmlView
 
             Return
         Catch ex As System.Web.Services.Protocols.SoapException
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), ex.Message, ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), ex.Message, ex.Detail.InnerText)
             Throw New App.VersionHistory.AreaException(Decompressor.cdr(), ex)
         Catch ex As Exception
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdp(), ex.Message)
             Return
         Finally
             If oWebService IsNot Nothing Then
@@ -298,7 +299,7 @@ Partial Public Class PageSearcher
         Catch ex As System.Exception
             ' Errors are logged with the inner message and stack trace, then swallowed. The caller
             ' cannot tell a failed load from a finished one.
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt6576Len30(), ex.Message, If(ex.InnerException IsNot Nothing, ex.InnerException.Message, String.Empty), If(ex.InnerException IsNot Nothing, ex.InnerException.StackTrace, String.Empty))
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt6576Len30(), ex.Message, If(ex.InnerException IsNot Nothing, ex.InnerException.Message, String.Empty), If(ex.InnerException IsNot Nothing, ex.InnerException.StackTrace, String.Empty))
         Finally
             If results IsNot Nothing Then
                 results.Dispose()
@@ -353,19 +354,19 @@ Partial Public Class PageSearcher
             If Not ReqObj.ViewQuery Is Nothing Then
 
                 xnViewQuery = retXmlDoc.CreateElement(Decompressor.ave())
-                If ReqObj.ViewQuery.TT5nA.Trim = String.Empty Then
+                If ReqObj.ViewQuery.Label.Trim = String.Empty Then
                     xnViewQuery.InnerXml = Decompressor.cdj()
                 Else
-                    xnViewQuery.InnerXml = ReqObj.ViewQuery.TT5nA
+                    xnViewQuery.InnerXml = ReqObj.ViewQuery.Label
                 End If
 
-                If ReqObj.ViewQuery.syDKSZ.Trim() <> String.Empty Then
+                If ReqObj.ViewQuery.SortField.Trim() <> String.Empty Then
                     denyFilter = retXmlDoc.CreateElement(Decompressor.bbs())
-                    denyFilter.InnerXml = ReqObj.ViewQuery.syDKSZ
+                    denyFilter.InnerXml = ReqObj.ViewQuery.SortField
                 End If
 
-                If ReqObj.ViewQuery.cwt.Trim() <> String.Empty Then
-                    ndListQuery.InnerXml &= Decompressor.cdk() & ReqObj.ViewQuery.cwt.Trim() & Decompressor.cdl()
+                If ReqObj.ViewQuery.FilterText.Trim() <> String.Empty Then
+                    ndListQuery.InnerXml &= Decompressor.cdk() & ReqObj.ViewQuery.FilterText.Trim() & Decompressor.cdl()
                 End If
 
             Else
@@ -417,7 +418,7 @@ Partial Public Class PageSearcher
                     ' The paging token is entity-encoded before it is put into InnerXml, because a
                     ' raw '&' or '<' in it would make that assignment throw.
                     pagingInfo = System.Web.HttpUtility.HtmlEncode(pagingInfo)
-                    pagingInfo = __n5115890d8f19ba919e69eddd.TextEncoder.sfiqp("" & pagingInfo & "")
+                    pagingInfo = TextEncoder.FormatValue("" & pagingInfo & "")
 
                     pagingInfo = (Decompressor.TextAt8806Len78() & pagingInfo & Decompressor.ayf())
 
@@ -440,7 +441,7 @@ Partial Public Class PageSearcher
                 For Each oItem As XmlElement In oBatch.ChildNodes
 
                     Dim myItem As CollectItem = New CollectItem(oItem)
-                    myItem.gc = overallRowLimit
+                    myItem.ItemCount = overallRowLimit
                     ReqObj.OnCollect(myItem)
 
                     Exit For
@@ -458,7 +459,7 @@ Partial Public Class PageSearcher
             Dim logParts As String() = {ReqObj.Url, Decompressor.TextAt12544Len4(), ReqObj.RelativeUrl, Decompressor.TextAt12544Len4(), relativeUrl, Decompressor.TextAt12544Len4(), If(xnViewQuery IsNot Nothing, xnViewQuery.OuterXml, String.Empty)}
             Dim strLogInput As String = String.Concat(logParts)
 
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdn(), strLogInput, ex.Message, ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdn(), strLogInput, ex.Message, ex.Detail.InnerText)
             ' Service faults are raised to the caller. Any other failure below is only logged, and
             ' the method returns normally.
             Throw New App.VersionHistory.AreaException(Decompressor.cdo(), ex)
@@ -467,7 +468,7 @@ Partial Public Class PageSearcher
             Dim logParts As String() = {ReqObj.Url, Decompressor.TextAt12544Len4(), ReqObj.RelativeUrl, Decompressor.TextAt12544Len4(), relativeUrl, Decompressor.TextAt12544Len4(), If(xnViewQuery IsNot Nothing, xnViewQuery.OuterXml, String.Empty)}
             Dim strLogInput As String = String.Concat(logParts)
 
-            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdn(), strLogInput, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdn(), strLogInput, ex.Message)
             Return
         Finally
             If ListService IsNot Nothing Then

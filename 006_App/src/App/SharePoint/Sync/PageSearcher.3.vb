@@ -35,7 +35,7 @@ Partial Public Class PageSearcher
             _clientHelper.AttachCookie(VersionWebService)
             VersionResults = CType(VersionWebService.GetVersions(request.RelativeUrl), XmlElement)
         Catch soapEx As SoapException
-            LoggerProvider.GetLogger().WriteToLog( _
+            Global.Logging.LogManager.GetInstance().WriteToLog( _
             Decompressor.TextAt11648Len36(), _
             Decompressor.cdf(), soapEx.Message, _
             soapEx.Detail.InnerText, _
@@ -45,7 +45,7 @@ Partial Public Class PageSearcher
             request.ItemID)
             Throw New AreaException(Decompressor.cdg(), soapEx)
         Catch exp As Exception
-            LoggerProvider.GetLogger().WriteToLog( _
+            Global.Logging.LogManager.GetInstance().WriteToLog( _
           Decompressor.TextAt11648Len36(), _
           Decompressor.cdf(), exp.Message, _
           request.Url, _
@@ -101,7 +101,7 @@ Partial Public Class PageSearcher
                         ' Fire the collect event
                         request.OnCollect(New CollectedItem(VersionNode, AllProps))
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
                             Decompressor.cdf(), _
                             Decompressor.cdi(), request.Url, _
                             request.ServerRelativeUrl, _
@@ -112,7 +112,7 @@ Partial Public Class PageSearcher
             End If
         Catch exp As Exception
             ' Some errors
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdf(), request.Url, _
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cdf(), request.Url, _
                 request.ServerRelativeUrl, request.RelativeUrl, exp.Message)
         End Try
     End Sub
@@ -128,7 +128,7 @@ Partial Public Class PageSearcher
             ' Get History Details
             HistoryXml = Me.GetVersionCollection(request.Url, request.ListGuid, request.ItemID, Decompressor.bid())
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
              Decompressor.cda(), ex.Message)
         End Try
 
@@ -174,7 +174,7 @@ Partial Public Class PageSearcher
                                 request.OnCollect(New CollectedItem(CType(MemberNode.FirstChild, XmlElement), HistoryListItemProperties))
                             End If
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
                              Decompressor.cda(), ex.Message)
                             HistoryItemLastModifieUTC = DateTime.UtcNow
                         Finally
@@ -185,7 +185,7 @@ Partial Public Class PageSearcher
             End If
         Catch exp As Exception
             ' Some errors
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cda(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cda(), exp.Message)
         Finally
             MembersXml = Nothing
         End Try
@@ -233,7 +233,7 @@ Partial Public Class PageSearcher
                                                 userInfoElement.Attributes(Decompressor.ccv()).Value, _
                                                 CStr(IIf(userIDNode.Attributes(Decompressor.ccw()).Value = Decompressor.TextAt10044Len16(), Decompressor.bht(), Decompressor.TextAt1538Len8())), colCount))
                 Catch ex As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
                         Decompressor.ccx(), _
                         Decompressor.ccy(), ex.Message)
                 End Try
@@ -241,13 +241,13 @@ Partial Public Class PageSearcher
 
         Catch soapEx As SoapException
             ' SOAP Exceptions
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
                 Decompressor.ccx(), soapEx.Message, _
                 soapEx.Detail.InnerText)
             Throw New AreaException(Decompressor.ccz(), soapEx)
         Catch exception As Exception
             ' Some errors
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
                 Decompressor.ccx(), exception.Message)
         Finally
             ' Dispose the web services client and set it to null
@@ -282,7 +282,7 @@ Partial Public Class PageSearcher
                         Try
                             request.OnCollect(New CollectedItem2(RoleAuthoringInfoNode))
                         Catch ex As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccp(), ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccp(), ex.Message)
                         Finally
                             RoleAuthoringInfoNode = Nothing
                         End Try
@@ -290,10 +290,10 @@ Partial Public Class PageSearcher
                 End If
             End If
         Catch soapEx As SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccp(), soapEx.Message, soapEx.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccp(), soapEx.Message, soapEx.Detail.InnerText)
             Throw New AreaException(Decompressor.ccq(), soapEx)
         Catch exp As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccp(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccp(), exp.Message)
         Finally
             liItemAttachments = Nothing
             Permissions = Nothing
@@ -328,11 +328,11 @@ Partial Public Class PageSearcher
                         End If
                     End If
                 Catch exp As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccn(), Decompressor.cco(), exp.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccn(), Decompressor.cco(), exp.Message)
                 End Try
             Next
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccn(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccn(), ex.Message)
         End Try
         Return System.Guid.Empty
     End Function
@@ -356,7 +356,7 @@ Partial Public Class PageSearcher
             liItemAttachments = CType(ListsService.GetAttachmentCollection(request.ListGuid, request.ListItemID), XmlElement)
         Catch soapEx As SoapException
             ' SOAP Exceptions
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccl(), soapEx.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccl(), soapEx.Message)
             ' The new exception carries only the SOAP detail text.
             Throw New AreaException(soapEx.Detail.InnerText)
         Finally
@@ -376,7 +376,7 @@ Partial Public Class PageSearcher
                     ' Each child's text is reported as one attachment.
                     request.OnCollect(New AttachmentInfo(xmlAttachment.InnerText))
                 Catch exp As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
                         Decompressor.ccl(), _
                         Decompressor.ccm(), exp.Message)
                 End Try
@@ -426,7 +426,7 @@ Partial Public Class PageSearcher
                         dict.Add(roleexists.GetAttribute(Decompressor.axl()), New RemoteObjectInfo(CLng(roleexists.GetAttribute(Decompressor.axl())), roleexists.GetAttribute(Decompressor.axm()), roleexists.GetAttribute(Decompressor.axp()), CType(CInt(roleexists.GetAttribute(Decompressor.axk())), SPRoleType), SPBasePermissions.EmptyMask, SPRights.EmptyMask))
                     Next
                 Catch exp As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccg(), exp.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccg(), exp.Message)
                 End Try
                 Dim PermissionService As PermissionsSoapClient = Nothing
                 Dim roleGroupXml As XmlElement
@@ -460,15 +460,15 @@ Partial Public Class PageSearcher
                             ' "7" matches, but "007" would not. A missing key throws
                             ' KeyNotFoundException, and that entry is logged and skipped.
                             Dim rolesgroup As RemoteObjectInfo = dict(CStr(masklong))
-                            rolesgroup.AccessMask = mask
-                            rolesgroup.FullAccessMask = maskValue
+                            rolesgroup.Rights = mask
+                            rolesgroup.Permissions = maskValue
                             request.OnCollect(rolesgroup)
                         Catch exp As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccg(), "", exp.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccg(), "", exp.Message)
                         End Try
                     Next
                 Catch exp As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cck(), exp.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.cck(), exp.Message)
                 Finally
                     If Not PermissionService Is Nothing Then
                         PermissionService.Dispose()
@@ -484,7 +484,7 @@ Partial Public Class PageSearcher
             End If
         Catch exception As Exception
             ' Some errors
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccg(), exception.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccg(), exception.Message)
         Finally
             ' Dispose the web services client and set it to null
             If Not UserGroupWebService Is Nothing Then
@@ -515,11 +515,11 @@ Partial Public Class PageSearcher
             ViewResults = CType(ViewsService.GetView(ListId.ToString, ViewId.ToString), XmlElement)
         Catch soapEx As SoapException
             ' SOAP Exceptions
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccd(), soapEx.Message, soapEx.Detail.InnerText, Url, ListId, ViewId)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccd(), soapEx.Message, soapEx.Detail.InnerText, Url, ListId, ViewId)
             Throw New AreaException(Decompressor.cce(), soapEx)
         Catch exp As Exception
             ' Some error
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccd(), exp.Message, Url, ListId, ViewId)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ccd(), exp.Message, Url, ListId, ViewId)
         Finally
             ' Dispose the web services client and set it to null
             If Not ViewsService Is Nothing Then

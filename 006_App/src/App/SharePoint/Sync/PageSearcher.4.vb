@@ -75,12 +75,12 @@ Partial Public Class PageSearcher
 				End If
 			End If
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.GetListLogKey(), ex.Message, ex.Detail.InnerText, _
 				url, id)
 			Throw New AreaException(Decompressor.GetListErrorMessage(), ex)
 		Catch ex As System.Exception
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.GetListLogKey(), ex.Message, _
 				url, id)
 		Finally
@@ -119,12 +119,12 @@ Partial Public Class PageSearcher
 				valid = True
 			End If
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.GetUrlSegmentsLogKey(), ex.Message, ex.Detail.InnerText, _
 				siteUrl, url, siteCollectionUrl, webUrl)
 			Throw New AreaException(Decompressor.GetUrlSegmentsErrorMessage(), ex)
 		Catch ex As System.Exception
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.GetUrlSegmentsLogKey(), ex.Message, _
 				siteUrl, url, siteCollectionUrl, webUrl)
 		Finally
@@ -151,12 +151,12 @@ Partial Public Class PageSearcher
 			' The item ID is sent as text through CStr.
 			node = CType(lists.GetVersionCollection(id.ToString(), CStr(listItemID), fieldName), XmlElement)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.GetVersionCollectionLogKey(), ex.Message, ex.Detail.InnerText, _
 				url, id, listItemID, fieldName)
 			Throw New AreaException(Decompressor.GetVersionCollectionErrorMessage(), ex)
 		Catch ex As System.Exception
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.GetVersionCollectionLogKey(), ex.Message, _
 				url, id, listItemID, fieldName)
 		Finally
@@ -200,12 +200,12 @@ Partial Public Class PageSearcher
 			_clientHelper.AttachCookie(lists)
 			rtn = lists.CheckInFile((url & Decompressor.UrlSeparator() & listName), reservation, String.Format(Decompressor.CheckInTypeFormat(), CInt(checkoutType)))
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.CheckInFileLogKey(), ex.Message, ex.Detail.InnerText, _
 				url, listName, reservation, checkoutType)
 			Throw New AreaException(ex.Detail.InnerText, ex)
 		Catch ex As System.Exception
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.CheckInFileLogKey(), ex.Message, _
 				url, listName, reservation, checkoutType)
 		Finally
@@ -234,11 +234,11 @@ Partial Public Class PageSearcher
 
 			colBase = CType(webs.GetColumns(), XmlElement)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.CheckInFileLogKey(), ex.Message, ex.Detail.InnerText, siteUrl)
 			Throw New AreaException(ex.Detail.InnerText)
 		Catch ex As System.Exception
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.CheckInFileLogKey(), ex.Message, siteUrl)
 		Finally
 			If (Not webs Is Nothing) Then
@@ -269,9 +269,9 @@ Partial Public Class PageSearcher
 			batchElement = CType(ObjectSerializer(Of MethodDescriptor).ToXmlElement(addColumnsMethod, Decompressor.MethodElementName()), XmlElement)
 			output = CType(webs.UpdateColumns(batchElement, Nothing, Nothing), XmlElement)
 			' The raw service reply is logged on success.
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.UpdateColumnsLogKey(), output.OuterXml)
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.UpdateColumnsLogKey(), output.OuterXml)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.UpdateColumnsLogKey(), ex.Message, ex.Detail.InnerText, siteUrl)
 			Throw New AreaException(ex.Detail.InnerText, ex)
 		Finally
@@ -303,7 +303,7 @@ Partial Public Class PageSearcher
 			Dim result As XmlElement = CType(lists.UpdateList(name, Nothing, inner, Nothing, Nothing, listVersion), XmlElement)
 			output = ObjectSerializer(Of ListResultSchema).FromXml(result)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.UpdateListLogKey(), ex.Message, ex.Detail.InnerText, url, name, listVersion)
 			Throw New AreaException(ex.Detail.InnerText, ex)
 		Finally
@@ -330,7 +330,7 @@ Partial Public Class PageSearcher
 			Dim resultXmlDoc As XmlElement = CType(lists.UpdateList(listName, Nothing, Nothing, innerXml, Nothing, listVersion), XmlElement)
 			output = ObjectSerializer(Of ListResultSchema).FromXml(resultXmlDoc)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.UpdateListFieldsLogKey(), ex.Message, ex.Detail.InnerText, _
 				url, listName, listVersion)
 			' The fault is not attached as the inner exception here, unlike in UpdateList.
@@ -372,7 +372,7 @@ Partial Public Class PageSearcher
 			Dim batchXmlElement As XmlElement = CType(ObjectSerializer(Of XBatchListItem).ToXmlElement(batchWrapper, ""), XmlElement)
 			result = CType(lists.UpdateListItems(listName, batchXmlElement), XmlElement)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.UpdateListItemsLogKey(), ex.Message, ex.Detail.InnerText, _
 				siteUrl, rootFolder, listName, version)
 			Throw New AreaException(ex.Detail.InnerText, ex)
@@ -410,7 +410,7 @@ Partial Public Class PageSearcher
 			Dim batchXmlElement As XmlElement = CType(ObjectSerializer(Of XBatchListItemEx).ToXmlElement(batchWrapper, ""), XmlElement)
 			result = CType(lists.UpdateListItems(listName, batchXmlElement), XmlElement)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.UpdateListItemsBatchLogKey(), ex.Message, ex.Detail.InnerText, _
 				siteUrl, rootFolder, listName, version)
 			Throw New AreaException(ex.Detail.InnerText, ex)
@@ -447,7 +447,7 @@ Partial Public Class PageSearcher
 			Dim batchXmlElement As XmlElement = CType(ObjectSerializer(Of XBatchListItem).ToXmlElement(batchWrapper, ""), XmlElement)
 			result = CType(lists.UpdateListItems(url, batchXmlElement), XmlElement)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.UpdateListItemLogKey(), ex.Detail.InnerText, _
 				siteUrl, url, version)
 			Throw New AreaException(ex.Detail.InnerText, ex)
@@ -485,9 +485,9 @@ Partial Public Class PageSearcher
 			' The parent content type ID is fixed. update is sent as Boolean.ToString, that is
 			' "True" or "False".
 			rtn = lists.CreateContentType(listName, displayName, Decompressor.ParentContentTypeId(), newXmlDoc, oldXmlDoc, update.ToString())
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CreateContentTypeLogKey(), rtn)
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CreateContentTypeLogKey(), rtn)
 		Catch ex As SoapException
-			LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), _
+			Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), _
 				Decompressor.UpdateListItemLogKey(), ex.Message, ex.Detail.InnerText, siteUrl, _
 				listName, displayName, update)
 			Throw New AreaException(ex.Detail.InnerText, ex)

@@ -12,6 +12,7 @@ Imports Pelvera.Office.SharePoint.Remoting.Search
 Imports SharePoint.Search
 Imports Logging
 Imports App.Resources
+Imports App.Text
 
 Namespace App.SharePoint.Sync
 Partial Public Class PageSearcher
@@ -53,7 +54,7 @@ Partial Public Class PageSearcher
         ''' collection must set _completedEvent, because the waiting caller blocks until it is
         ''' signalled. A path that requests another batch leaves it unset.
         ''' </summary>
-        Private Sub OnGetListItemsCompleted(ByVal sender As Object, ByVal e As GetListItemsCompletedEventArgs)
+        Private Sub OnGetListItemsCompleted(ByVal sender As Object, ByVal e As ListManagement.GetListItemsCompletedEventArgs)
             Dim pageElement As XmlElement = Nothing
 
             ' A cancelled call ends collection without a retry. The event is set before logging,
@@ -62,7 +63,7 @@ Partial Public Class PageSearcher
                 _isCollecting = False
                 _isFirstRun = False
                 _completedEvent.Set()
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt914Len80())
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt914Len80())
                 Return
             End If
 
@@ -74,7 +75,7 @@ Partial Public Class PageSearcher
                         ' collection stops and no retry is made.
                         If webError.Status = WebExceptionStatus.RequestCanceled Then
                             _isCollecting = False
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt914Len104())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt914Len104())
                             _isFirstRun = False
                             _completedEvent.Set()
                             Return
@@ -89,12 +90,12 @@ Partial Public Class PageSearcher
                             ' the retry is sent.
                             Thread.Sleep(10000)
                             _isCollecting = True
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt41450Len46(), webError.Message, _collectionSource.Url, _collectionSource.RelativeUrl)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt41450Len46(), webError.Message, _collectionSource.Url, _collectionSource.RelativeUrl)
                             RequestNextBatch()
                         Else
                             _isFirstRun = False
                             _completedEvent.Set()
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt15588Len24(), webError.Message, _collectionSource.Url, _collectionSource.RelativeUrl)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt15588Len24(), webError.Message, _collectionSource.Url, _collectionSource.RelativeUrl)
                         End If
                         Return
                     End If
@@ -106,8 +107,8 @@ Partial Public Class PageSearcher
                         Dim soapError As SoapException = CType(e.Error, SoapException)
                         _isFirstRun = False
                         _completedEvent.Set()
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt24262Len26(), soapError.Detail.InnerText, _collectionSource.Url, _collectionSource.RelativeUrl)
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt40078Len38(), soapError.StackTrace)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt24262Len26(), soapError.Detail.InnerText, _collectionSource.Url, _collectionSource.RelativeUrl)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt40078Len38(), soapError.StackTrace)
                         Return
                     End If
 
@@ -116,32 +117,32 @@ Partial Public Class PageSearcher
                     _isCollecting = False
                     _isFirstRun = False
                     _completedEvent.Set()
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt13132Len10(), e.Error.Message, _collectionSource.Url, _collectionSource.RelativeUrl)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt13132Len10(), e.Error.Message, _collectionSource.Url, _collectionSource.RelativeUrl)
                     If e.Error.InnerException IsNot Nothing Then
                         If TypeOf e.Error.InnerException Is SoapException Then
                             Dim innerSoapError As SoapException = CType(e.Error.InnerException, SoapException)
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt13668Len30(), innerSoapError.Detail.InnerText)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt13668Len30(), innerSoapError.Detail.InnerText)
                         Else
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt13132Len22(), e.Error.InnerException.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt13132Len22(), e.Error.InnerException.Message)
                         End If
                     Else
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt12816Len52())
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt12816Len52())
                     End If
                 Catch err As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), err.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), err.Message)
                     Try
                         If e.Error.InnerException IsNot Nothing Then
                             If TypeOf e.Error.InnerException Is SoapException Then
                                 Dim innerSoapError As SoapException = CType(e.Error.InnerException, SoapException)
-                                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt11942Len30(), innerSoapError.Detail.InnerText)
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt11942Len30(), innerSoapError.Detail.InnerText)
                             Else
-                                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt11370Len22(), e.Error.InnerException.Message)
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt11370Len22(), e.Error.InnerException.Message)
                             End If
                         Else
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt11028Len52())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt11028Len52())
                         End If
                     Catch innerErr As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt10102Len44(), innerErr.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt10102Len44(), innerErr.Message)
                     End Try
                 End Try
             Else
@@ -164,7 +165,7 @@ Partial Public Class PageSearcher
                             ' _itemIndex is a running total across batches. For example, batches
                             ' of 100 and then 57 rows give 157.
                             _itemIndex += _batchIndex
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt9258Len34(), _batchIndex)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt22312Len48(), Decompressor.TextAt9258Len34(), _batchIndex)
                             ' The paging attribute is present only while more rows remain. Its
                             ' value is HTML-encoded, passed through TextEncoder, wrapped in query
                             ' options and written into _contentElement. The next request then
@@ -173,7 +174,7 @@ Partial Public Class PageSearcher
                             If pageElement.HasAttribute(Decompressor.TextAt7576Len60()) Then
                                 Dim pagingValue As String = pageElement.Attributes(Decompressor.TextAt7576Len60()).Value
                                 pagingValue = HttpUtility.HtmlEncode(pagingValue)
-                                pagingValue = TextEncoder.Encode("" & pagingValue & "")
+                                pagingValue = TextEncoder.FormatValue("" & pagingValue & "")
                                 pagingValue = Decompressor.TextAt8806Len78() & pagingValue & Decompressor.QueryOptionsClose()
                                 _contentElement.InnerXml = pagingValue
                                 _contentElement.InnerXml &= Decompressor.TextAt13618Len16() & _listName & Decompressor.TextAt13192Len18() & _viewAttributes
@@ -186,15 +187,15 @@ Partial Public Class PageSearcher
                             ' Finally below ends collection instead of looping. The item count and
                             ' current request content are logged for diagnosis.
                             _hasNextPage = False
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), webErr.Message)
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), webErr.Status.ToString())
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & CStr(_itemIndex) & Decompressor.TextAt22504Len14())
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & _contentElement.InnerXml & Decompressor.LogValueEnd())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), webErr.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), webErr.Status.ToString())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & CStr(_itemIndex) & Decompressor.TextAt22504Len14())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & _contentElement.InnerXml & Decompressor.LogValueEnd())
                         Catch err As Exception
                             _hasNextPage = False
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt6576Len30(), err.Message)
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & CStr(_itemIndex) & Decompressor.TextAt22504Len14())
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & _contentElement.InnerXml & Decompressor.LogValueEnd())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt6576Len30(), err.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & CStr(_itemIndex) & Decompressor.TextAt22504Len14())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & _contentElement.InnerXml & Decompressor.LogValueEnd())
                         End Try
 
                         Dim itemName As String = String.Empty
@@ -336,11 +337,11 @@ Partial Public Class PageSearcher
                                                     _currentRow(field.Attributes(Decompressor.FieldNameAttribute()).Value) = ""
                                                 End If
                                             Catch err As Exception
-                                                LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt42162Len68(), err.Message)
+                                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt42162Len68(), err.Message)
                                             End Try
                                         Next
                                     Catch err As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt40896Len84(), err.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt40896Len84(), err.Message)
                                     End Try
                                     _columnTable.Rows.Add(_currentRow)
 
@@ -349,7 +350,7 @@ Partial Public Class PageSearcher
                                     If String.IsNullOrEmpty(itemUrl) Then
                                         itemUrl = _baseUrl & Decompressor.UrlPathPrefix() & itemId & Decompressor.UrlPathSuffix()
                                     End If
-                                    Dim collected As New CollectedItem(itemName, itemTitle, itemUrl, itemId, isFolder, _resultDataSet)
+                                    Dim collected As New FolderResult(itemName, itemTitle, itemUrl, itemId, isFolder, _resultDataSet)
                                     ' ItemCount is the batch size minus the folders skipped so far
                                     ' in this batch. For example, 100 rows with 3 folders already
                                     ' skipped give 97. Items later in the batch can therefore see
@@ -376,7 +377,7 @@ Partial Public Class PageSearcher
                                 End If
                             Next
                         Catch err As Exception
-                            LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt39578Len74(), err.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt39578Len74(), err.Message)
                         Finally
                             ' This runs even when the row loop throws. It either requests the next
                             ' batch or releases the service and XML state. The event is set last,
@@ -400,7 +401,7 @@ Partial Public Class PageSearcher
                         End Try
                     End If
                 Catch err As Exception
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt22312Len48(), Decompressor.TextAt38532Len40(), err.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.ListItemsLogCategory(), Decompressor.TextAt22312Len48(), Decompressor.TextAt38532Len40(), err.Message)
                 End Try
             End If
         End Sub
@@ -449,7 +450,7 @@ Partial Public Class PageSearcher
                             _resultDataSet = Nothing
                         End If
                     Catch err As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt38052Len32(), err.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt38052Len32(), err.Message)
                     End Try
                 End If
             End If
@@ -534,7 +535,7 @@ Partial Public Class PageSearcher
                     _standardSearchService.CancelOperation(Nothing)
                 End If
             Catch err As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt41184Len26(), err.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt41184Len26(), err.Message)
             End Try
         End Sub
 
@@ -552,8 +553,8 @@ Partial Public Class PageSearcher
         ''' </summary>
         Private Sub StartSearch(ByVal searchService As ISearchService)
             Try
-                _pageSize = searchService.SearchQuery.PageSize
-                _currentPage = searchService.SearchQuery.CurrentPage
+                _pageSize = searchService.SearchQuery.StartRow
+                _currentPage = searchService.SearchQuery.RowLimit
                 searchService.SearchQuery.BuildSearchQuery()
 
                 If searchService.SearchServiceType = SearchServiceType.EnterpriseSearch Then
@@ -575,7 +576,7 @@ Partial Public Class PageSearcher
 
             Catch err As Exception
 
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt6742Len38(), err.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt6742Len38(), err.Message)
 
             End Try
         End Sub
@@ -589,7 +590,7 @@ Partial Public Class PageSearcher
             Try
                 _enterpriseSearchService.QueryAsync(queryText)
             Catch err As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt16560Len60(), err.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt16560Len60(), err.Message)
                 _completionEvent.Set()
             End Try
         End Sub
@@ -598,7 +599,7 @@ Partial Public Class PageSearcher
             Try
                 _standardSearchService.QueryAsync(queryText)
             Catch err As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt15154Len76(), err.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt15154Len76(), err.Message)
                 _completionEvent.Set()
             End Try
         End Sub
@@ -611,8 +612,8 @@ Partial Public Class PageSearcher
         ''' </summary>
         Private Sub RequeryNextPage()
             Try
-                _searchEngine.SearchQuery.CurrentPage = _currentPage
-                _searchEngine.SearchQuery.PageSize = _pageSize
+                _searchEngine.SearchQuery.RowLimit = _currentPage
+                _searchEngine.SearchQuery.StartRow = _pageSize
                 _searchEngine.SearchQuery.BuildSearchQuery()
                 If _host.Cancelled Then
                     ExecuteSearch()
@@ -624,7 +625,7 @@ Partial Public Class PageSearcher
 
             Catch err As Exception
 
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt16560Len60(), err.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt16560Len60(), err.Message)
 
 
             End Try

@@ -26,8 +26,8 @@ Partial Public Class PageSearcher
                 _completionEvent.Reset()
                 ' Page and size must be set before BuildSearchQuery so the built text reflects
                 ' them.
-                _searchEngine.SearchQuery.CurrentPage = _currentPage
-                _searchEngine.SearchQuery.PageSize = _pageSize
+                _searchEngine.SearchQuery.RowLimit = _currentPage
+                _searchEngine.SearchQuery.StartRow = _pageSize
                 _searchEngine.SearchQuery.BuildSearchQuery()
 
 
@@ -38,7 +38,7 @@ Partial Public Class PageSearcher
                 End If
 
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt16560Len60(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt16560Len60(), ex.Message)
 
             End Try
         End Sub
@@ -56,15 +56,15 @@ Partial Public Class PageSearcher
             ' decides, because it may retry first.
             Try
                 If e.Cancelled Then
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), Decompressor.TextAt914Len80())
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), Decompressor.TextAt914Len80())
                     _completionEvent.Set()
                     Exit Try
                 End If
 
                 If Not e.Error Is Nothing Then
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), Decompressor.TextAt31768Len42(), e.Error.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), Decompressor.TextAt31768Len42(), e.Error.Message)
                     If Not e.Error.InnerException Is Nothing Then
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), e.Error.InnerException.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), e.Error.InnerException.Message)
 
                     End If
                     _completionEvent.Set()
@@ -77,10 +77,10 @@ Partial Public Class PageSearcher
                     Exit Try
                 End If
                 ' A call that finishes with no error and no result still releases the waiter.
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), Decompressor.TextAt30642Len64())
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt33264Len76(), Decompressor.TextAt30642Len64())
                 _completionEvent.Set()
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt33264Len76(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt33264Len76(), ex.Message)
                 _completionEvent.Set()
             End Try
         End Sub
@@ -97,15 +97,15 @@ Partial Public Class PageSearcher
             ' ProcessResponseWithRetry.
             Try
                 If e.Cancelled Then
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), Decompressor.TextAt914Len80())
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), Decompressor.TextAt914Len80())
                     _completionEvent.Set()
                     Exit Try
                 End If
 
                 If Not e.Error Is Nothing Then
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), Decompressor.TextAt31768Len42(), e.Error.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), Decompressor.TextAt31768Len42(), e.Error.Message)
                     If Not e.Error.InnerException Is Nothing Then
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), e.Error.InnerException.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), e.Error.InnerException.Message)
 
                     End If
                     _completionEvent.Set()
@@ -118,10 +118,10 @@ Partial Public Class PageSearcher
 
                     Exit Try
                 End If
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), Decompressor.TextAt30642Len64())
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18840Len84(), Decompressor.TextAt28824Len72(), Decompressor.TextAt30642Len64())
                 _completionEvent.Set()
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt28824Len72(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt28824Len72(), ex.Message)
                 _completionEvent.Set()
             End Try
 
@@ -141,7 +141,7 @@ Partial Public Class PageSearcher
                 ' blocks this thread. On the seventh such response the count is 6, and it falls
                 ' through to the _resultCount > 5 branch.
                 If SearchResult.Contains(Decompressor.TextAt7898Len76()) And _resultCount <= 5 Then
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), SearchResult)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), SearchResult)
                     Thread.Sleep(10000)
                     _resultCount += 1
 
@@ -149,14 +149,14 @@ Partial Public Class PageSearcher
                     ' a size change made there applies only to queries built afterwards.
                     RequeryNextPage()
                 ElseIf SearchResult.Contains(Decompressor.TextAt24914Len86()) And _resultCount <= 5 Then
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), SearchResult)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), SearchResult)
                     Thread.Sleep(10000)
                     _resultCount += 1
 
                     RequeryNextPage()
                 ElseIf SearchResult.Contains(Decompressor.TextAt23278Len122()) Then
-                    _searchEngine.SearchQuery.FallbackQuery = Decompressor.TextAt20714Len160()
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), SearchResult)
+                    _searchEngine.SearchQuery.QueryText = Decompressor.TextAt20714Len160()
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), SearchResult)
                 ElseIf SearchResult.Contains(Decompressor.TextAt17052Len44()) Then
                     _completionEvent.Set()
                     Exit Sub
@@ -230,7 +230,7 @@ Partial Public Class PageSearcher
 
 
                                 Catch eException As Exception
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt14248Len52(), eException.Message)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt14248Len52(), eException.Message)
                                 End Try
 
 
@@ -242,7 +242,7 @@ Partial Public Class PageSearcher
                         ' LoadXml runs before the node lists are assigned. If it throws,
                         ' _cachedNodes and _pageNodes keep their values from the previous
                         ' response, and the loop below runs over those.
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt13480Len74(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt13480Len74(), ex.Message)
                     End Try
 
                     ' These are declared once for all items and are not reset per item. A field
@@ -277,7 +277,7 @@ Partial Public Class PageSearcher
                                             _fieldValues.Add(dataNode.ChildNodes(0).InnerText.ToUpper, dataNode.ChildNodes(2).InnerText)
 
                                         Catch ex As Exception
-                                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt36840Len76(), ex.Message)
+                                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt36840Len76(), ex.Message)
                                         End Try
 
                                     Next
@@ -308,14 +308,14 @@ Partial Public Class PageSearcher
                                             s = values(0)
                                         End If
                                     Catch ex As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt9856Len72(), s, ex.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt9856Len72(), s, ex.Message)
                                     End Try
 
                                     Try
                                         dt1 = Convert.ToDateTime(s)
 
                                     Catch dateException As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt8158Len40(), s, dateException.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt8158Len40(), s, dateException.Message)
                                     End Try
 
                                 End If
@@ -329,14 +329,14 @@ Partial Public Class PageSearcher
                                             s = values(0)
                                         End If
                                     Catch ex As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt6624Len76(), s, ex.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt6624Len76(), s, ex.Message)
                                     End Try
 
                                     Try
                                         dt2 = Convert.ToDateTime(s)
 
                                     Catch dateException As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt30106Len42(), s, dateException.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt30106Len42(), s, dateException.Message)
                                     End Try
 
                                 End If
@@ -348,7 +348,7 @@ Partial Public Class PageSearcher
                                 _searchEngine.OnCollect(coll)
 
                             Catch eException As Exception
-                                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt4468Len54(), eException.Message)
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt4468Len54(), eException.Message)
                             Finally
                                 ' Clearing here, even after a failure, keeps one item's fields
                                 ' from producing duplicate-key errors in the next item.
@@ -357,7 +357,7 @@ Partial Public Class PageSearcher
                             ' Cancellation is checked after each item. Items already passed to
                             ' OnCollect stay collected.
                             If _host.Cancelled Then
-                                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt3214Len104())
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt3214Len104())
                                 Exit For
                             End If
                         Next
@@ -378,7 +378,7 @@ Partial Public Class PageSearcher
             Catch eException As Exception
                 ' Any unexpected failure still releases the waiter, so the caller is not left
                 ' blocked.
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt1392Len38(), Decompressor.TextAt26134Len58(), eException.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt1392Len38(), Decompressor.TextAt26134Len58(), eException.Message)
                 _completionEvent.Set()
             End Try
 
@@ -395,17 +395,17 @@ Partial Public Class PageSearcher
             Try
                 If SearchResult.Contains(Decompressor.TextAt7898Len76()) And _resultCount <= 5 Then
                     _resultCount = _resultCount + 1
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), SearchResult)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), SearchResult)
                     Thread.Sleep(10000)
                     ExecuteQuery()
                 ElseIf SearchResult.Contains(Decompressor.TextAt24914Len86()) And _resultCount <= 5 Then
                     _resultCount = _resultCount + 1
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), SearchResult)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), SearchResult)
                     Thread.Sleep(10000)
                     ExecuteQuery()
                 ElseIf SearchResult.Contains(Decompressor.TextAt23278Len122()) Then
-                    _searchEngine.SearchQuery.FallbackQuery = Decompressor.TextAt20714Len160()
-                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), SearchResult)
+                    _searchEngine.SearchQuery.QueryText = Decompressor.TextAt20714Len160()
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), SearchResult)
                 ElseIf SearchResult.Contains(Decompressor.TextAt17052Len44()) Then
                     _completionEvent.Set()
                     Exit Sub
@@ -460,7 +460,7 @@ Partial Public Class PageSearcher
                                     _resultCrc = _currentNode.InnerText()
                                     _searchEngine.SearchQuery.ResultId = _resultCrc
                                 Catch eException As Exception
-                                    LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt14248Len52(), eException.Message)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt14248Len52(), eException.Message)
                                 End Try
 
                             Next
@@ -468,7 +468,7 @@ Partial Public Class PageSearcher
                         End If
 
                     Catch ex As Exception
-                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt13480Len74(), ex.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt13480Len74(), ex.Message)
                     End Try
 
                     Dim pr, subject, cc As String
@@ -492,7 +492,7 @@ Partial Public Class PageSearcher
 
                                             _fieldValues.Add(dataNode.ChildNodes(0).InnerText.ToUpper, dataNode.ChildNodes(2).InnerText)
                                         Catch ex As Exception
-                                            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt36840Len76(), ex.Message)
+                                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt36840Len76(), ex.Message)
                                         End Try
                                     Next
                                 End If
@@ -519,14 +519,14 @@ Partial Public Class PageSearcher
                                             s = values(0)
                                         End If
                                     Catch ex As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt9856Len72(), s, ex.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt9856Len72(), s, ex.Message)
                                     End Try
 
                                     Try
                                         dt1 = Convert.ToDateTime(s)
 
                                     Catch dateException As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt8158Len40(), s, dateException.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt8158Len40(), s, dateException.Message)
                                     End Try
 
                                 End If
@@ -539,14 +539,14 @@ Partial Public Class PageSearcher
                                             s = values(0)
                                         End If
                                     Catch ex As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt6624Len76(), s, ex.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt6624Len76(), s, ex.Message)
                                     End Try
 
                                     Try
                                         dt2 = Convert.ToDateTime(s)
 
                                     Catch dateException As Exception
-                                        LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt30106Len42(), s, dateException.Message)
+                                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt30106Len42(), s, dateException.Message)
                                     End Try
 
                                 End If
@@ -556,12 +556,12 @@ Partial Public Class PageSearcher
                                 _searchEngine.OnCollect(coll)
 
                             Catch eException As Exception
-                                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt36840Len76(), eException.Message)
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt36840Len76(), eException.Message)
                             Finally
                                 _fieldValues.Clear()
                             End Try
                             If _host.Cancelled Then
-                                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt3214Len104())
+                                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt530Len54(), Decompressor.TextAt3214Len104())
                                 Exit For
                             End If
                         Next
@@ -579,7 +579,7 @@ Partial Public Class PageSearcher
                 End If
 
             Catch eException As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt1392Len38(), Decompressor.TextAt530Len54(), eException.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt1392Len38(), Decompressor.TextAt530Len54(), eException.Message)
                 _completionEvent.Set()
             End Try
 

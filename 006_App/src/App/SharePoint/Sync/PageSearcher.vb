@@ -18,23 +18,23 @@ Partial Public Class PageSearcher
     ''' <summary>
     ''' Gets a search agent.
     ''' </summary>
-    Friend Function SearchSite(ByVal Scope As SearchSiteScope) As SearchAgent
+    Friend Function SearchSite(ByVal Scope As SearchSiteScope) As SearchService
         Dim errorMessage As String = Nothing
-        Dim search As QueryServiceSoapClient = Nothing
-        Dim scp As SearchScopeBase = Scope
+        Dim search As EventHandlers.QueryServiceSoapClient = Nothing
+        Dim scp As SearchSiteScope = Scope
         Dim xml As String = String.Empty
         ' Stays None unless one of the two GetStatus calls succeeds; each success sets the type of
         ' the endpoint that answered.
         Dim serviceType As Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType = Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType.None
         Try
-            search = New QueryServiceSoapClient()
+            search = New EventHandlers.QueryServiceSoapClient()
             search.ServiceUrl = scp.Url + Decompressor.TextAt8004Len42()
             search.Credentials = Credentials
             _clientHelper.AttachCookie(search)
             xml = search.GetStatus()
             serviceType = Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType.EnterpriseSearch
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.SearchSiteLogMessage(), Decompressor.EnterpriseSearchFailedText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.SearchSiteLogMessage(), Decompressor.EnterpriseSearchFailedText(), ex.Message)
             Try
                 ' The fallback reuses the same client, so the credentials and cookie set for the
                 ' first endpoint carry over. Only the URL suffix changes.
@@ -48,7 +48,7 @@ Partial Public Class PageSearcher
                 End If
                 ' The log gets the unaltered message; only the errorMessage returned to the caller
                 ' has the pattern replaced.
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.SearchSiteLogMessage(), Decompressor.StandardSearchFailedText(), ex1.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.SearchSiteLogMessage(), Decompressor.StandardSearchFailedText(), ex1.Message)
             End Try
 
         Finally
@@ -65,14 +65,14 @@ Partial Public Class PageSearcher
     ''' <summary>
     ''' Collect search service names.
     ''' </summary>
-    Friend Sub CollectUserGroups(ByVal Scope As SearchServiceScope)
-        Dim search As QueryServiceSoapClient = Nothing
+    Friend Sub CollectUserGroups(ByVal Scope As IScopeCollector)
+        Dim search As EventHandlers.QueryServiceSoapClient = Nothing
         Dim ds As DataTable = Nothing
         Dim dr As DataRow = Nothing
         Dim ex As Exception = Nothing
-        Dim serviceScope As SearchServiceScope = Scope
+        Dim serviceScope As IScopeCollector = Scope
         Try
-            search = New QueryServiceSoapClient()
+            search = New EventHandlers.QueryServiceSoapClient()
             search.ServiceUrl = serviceScope.Url + Decompressor.TextAt8004Len42()
             search.Credentials = Credentials
             _clientHelper.AttachCookie(search)
@@ -87,7 +87,7 @@ Partial Public Class PageSearcher
                 Next
             End If
         Catch ex
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectServicesErrorText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectServicesErrorText(), ex.Message)
         Finally
             If Not search Is Nothing Then
                 search.Dispose()
@@ -98,15 +98,15 @@ Partial Public Class PageSearcher
     ''' <summary>
     ''' Collect search scopes.
     ''' </summary>
-    Friend Sub CollectRoles(ByVal Scope As SearchPropertyScope)
+    Friend Sub CollectRoles(ByVal Scope As IPropertyCollector)
         Dim ds As DataTable = Nothing
-        Dim search As QueryServiceSoapClient = Nothing
+        Dim search As EventHandlers.QueryServiceSoapClient = Nothing
         Dim dr As DataRow = Nothing
         Dim ex As Exception = Nothing
-        Dim propertyScope As SearchPropertyScope = Scope
+        Dim propertyScope As IPropertyCollector = Scope
 
         Try
-            search = New QueryServiceSoapClient()
+            search = New EventHandlers.QueryServiceSoapClient()
             search.ServiceUrl = propertyScope.Url + Decompressor.TextAt8004Len42()
             search.Credentials = Credentials
             _clientHelper.AttachCookie(search)
@@ -119,7 +119,7 @@ Partial Public Class PageSearcher
                 Next
             End If
         Catch ex
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectScopesErrorText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectScopesErrorText(), ex.Message)
         Finally
             If Not search Is Nothing Then
                 search.Dispose()
@@ -146,7 +146,7 @@ Partial Public Class PageSearcher
                 task.ExecuteAndWait()
             End If
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt6742Len38(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt6742Len38(), ex.Message)
         Finally
             If Not task Is Nothing Then
                 ' Clearing the local does not clear _currentSyncTask, which keeps the last task.
@@ -171,7 +171,7 @@ Partial Public Class PageSearcher
             _clientHelper.AttachCookie(userGroup)
             userGroup.AddRoleDef(Def.Name, Def.Description, CType(Def.BasePermissions, UInt64))
         Catch ex As System.Web.Services.Protocols.SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddRoleDefinitionErrorText(), ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddRoleDefinitionErrorText(), ex.Detail.InnerText)
             Throw New AreaException(ex.Detail.InnerText)
         Finally
             If Not userGroup Is Nothing Then
@@ -196,7 +196,7 @@ Partial Public Class PageSearcher
             _clientHelper.AttachCookie(userGroup)
             userGroup.RemoveRole(RoleName)
         Catch ex As System.Web.Services.Protocols.SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.RemoveRoleErrorText(), ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.RemoveRoleErrorText(), ex.Detail.InnerText)
             Throw New AreaException(ex.Detail.InnerText)
         Finally
             If Not userGroup Is Nothing Then
@@ -223,7 +223,7 @@ Partial Public Class PageSearcher
             userGroup.UpdateRoleDefInfo(oldRoleName, Def.Name, Def.Description, CType(Def.BasePermissions, UInt64))
 
         Catch ex As System.Web.Services.Protocols.SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.UpdateRoleDefinitionErrorText(), ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.UpdateRoleDefinitionErrorText(), ex.Detail.InnerText)
             Throw New AreaException(ex.Detail.InnerText)
         Finally
             If Not userGroup Is Nothing Then
@@ -247,7 +247,7 @@ Partial Public Class PageSearcher
             _clientHelper.AttachCookie(userGroup)
 
             ' Serialization errors are not SoapException and propagate unwrapped.
-            xmlRequest = SchemaSerialization.ObjectSerializer(Of Pelvera.Office.SharePoint.Remoting.Schema.AddUserDescriptor).Serialize(AddUserDesciptor, Decompressor.AddUserRootElementName())
+            xmlRequest = SchemaSerialization.ObjectSerializer(Of Pelvera.Office.SharePoint.Remoting.Schema.AddUserDescriptor).ToXmlElement(AddUserDesciptor, Decompressor.AddUserRootElementName())
 
             ' Any ObjectType other than these two sends nothing and raises no error.
             If ObjectType = DefinitionType.SharePointGroup Then
@@ -258,7 +258,7 @@ Partial Public Class PageSearcher
 
 
         Catch ex As System.Web.Services.Protocols.SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddUsersErrorText(), ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddUsersErrorText(), ex.Detail.InnerText)
             Throw New AreaException(ex.Detail.InnerText)
         Finally
             If Not userGroup Is Nothing Then
@@ -284,7 +284,7 @@ Partial Public Class PageSearcher
             ' OwnerIsUser holds; only the chosen one is sent.
             userGroup.AddGroup(xGrp.Name, CType(xGrp.OwnerId, String), CType(IIf(xGrp.OwnerIsUser = True, Decompressor.OwnerTypeUserText(), Decompressor.OwnerTypeGroupText()), String), xGrp.DefaultUserLoginName, xGrp.Description)
         Catch ex As System.Web.Services.Protocols.SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddGroupErrorText(), ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddGroupErrorText(), ex.Detail.InnerText)
             Throw New AreaException(ex.Detail.InnerText)
         Finally
             If Not userGroup Is Nothing Then
@@ -309,7 +309,7 @@ Partial Public Class PageSearcher
             ' this method's parameter order.
             userGroup.AddGroupToRole(RoleName, GroupName)
         Catch ex As System.Web.Services.Protocols.SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddGroupErrorText(), GroupName, RoleName, ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AddGroupErrorText(), GroupName, RoleName, ex.Detail.InnerText)
             Throw New AreaException(ex.Detail.InnerText)
         Finally
             If Not userGroup Is Nothing Then
@@ -343,7 +343,7 @@ Partial Public Class PageSearcher
                     xusers = userGroup.GetUserCollectionFromGroup(Scope.Name)
             End Select
         Catch ex As System.Web.Services.Protocols.SoapException
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectGroupUsersErrorText(), Scope.Name, Scope.Type, ex.Detail.InnerText)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectGroupUsersErrorText(), Scope.Name, Scope.Type, ex.Detail.InnerText)
             Throw New AreaException(ex.Detail.InnerText)
         Finally
             If Not userGroup Is Nothing Then
@@ -360,10 +360,10 @@ Partial Public Class PageSearcher
                     ' Each child of the first child element is one user; its id attribute must
                     ' convert to Int32. Users reported before a bad entry stay reported, and the
                     ' rest are skipped.
-                    Scope.OnCollect(New CollectedUser(CType(xuser.Attributes(Decompressor.UserIdAttributeName()).Value, Int32)))
+                    Scope.OnCollect(New CountResult(CType(xuser.Attributes(Decompressor.UserIdAttributeName()).Value, Int32)))
                 Next
             Catch ex As Exception
-                LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectGroupUsersErrorText(), Decompressor.ParseUsersErrorText(), Scope.Name, Scope.Type, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectGroupUsersErrorText(), Decompressor.ParseUsersErrorText(), Scope.Name, Scope.Type, ex.Message)
             End Try
         End If
     End Sub
@@ -383,14 +383,14 @@ Partial Public Class PageSearcher
             Dim count As Integer = principals.Length
             Dim index As Integer
             For index = 0 To count - 1
-                Dim collected = New CollectedPrincipal(principals(index))
+                Dim collected = New PrincipalResult(principals(index))
                 ' Every principal carries the full count. With 3 results, OnCollect runs for
                 ' indexes 0 to 2 and each result has TotalCount 3.
                 collected.TotalCount = count
                 Scope.OnCollect(collected)
             Next
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectPrincipalsErrorText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.CollectPrincipalsErrorText(), ex.Message)
         Finally
             If Not p Is Nothing Then
                 p.Dispose()
@@ -485,7 +485,7 @@ Partial Public Class PageSearcher
             End Select
 
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.FindRemoteObjectErrorText(), WebUrl, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.FindRemoteObjectErrorText(), WebUrl, ex.Message)
         Finally
             If Not Web Is Nothing Then
                 Web.Refresh()
@@ -529,7 +529,7 @@ Partial Public Class PageSearcher
             End Select
 
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.FindOwnedObjectErrorText(), ObjectName, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.FindOwnedObjectErrorText(), ObjectName, ex.Message)
         Finally
             objectSearch = Nothing
         End Try
@@ -550,7 +550,7 @@ Partial Public Class PageSearcher
         Catch ex As Exception
             ' Failure yields Guid.Empty instead of an exception; callers test for Empty.
             homeAreaId = Guid.Empty
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AreaIdErrorText(), WebUrl, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AreaIdErrorText(), WebUrl, ex.Message)
         Finally
             If Not areaService Is Nothing Then
                 areaService.Dispose()
@@ -589,7 +589,7 @@ Partial Public Class PageSearcher
                 resultId = FindAreaByUrl(areaService, areaId, relativeUrl)
             End If
         Catch ex As Exception
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AreaIdErrorText(), childURL, ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.AreaIdErrorText(), childURL, ex.Message)
         Finally
             If Not areaService Is Nothing Then
                 areaService.Dispose()
@@ -626,7 +626,7 @@ Partial Public Class PageSearcher
         Catch ex As Exception
             metadata = Nothing
             ' Failure returns Nothing. The log records the URL but not the exception message.
-            LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.GetWebMetadataErrorText(), WebUrl)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.GetWebMetadataErrorText(), WebUrl)
         Finally
             If Not p Is Nothing Then
                 p.Dispose()

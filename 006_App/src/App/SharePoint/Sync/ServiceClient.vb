@@ -367,7 +367,7 @@ Namespace App.SharePoint.Sync
                 ' requests use the default text and site requests use "".
                 wssServer = ss.ToString
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.chc(), wssServer.ToString)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.chc(), wssServer.ToString)
 
                 Return ss
 
@@ -580,7 +580,7 @@ Namespace App.SharePoint.Sync
                     file_foderOptions.Add(fieldName.Trim, fieldValue.Trim)
 
                 Catch ex As System.Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cgp(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cgp(), ex.Message)
                 End Try
             End While
 
@@ -694,7 +694,7 @@ Namespace App.SharePoint.Sync
 
             Catch ex As System.Exception
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cgo(), sbsoapenveolpe.ToString)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cgo(), sbsoapenveolpe.ToString)
                 response = ex.Message
                 reqerror = False
 
@@ -843,7 +843,7 @@ Namespace App.SharePoint.Sync
 
             Catch ex As System.Exception
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cgm(), sbsoapenveolpe.ToString)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cgm(), sbsoapenveolpe.ToString)
                 response = ex.Message
                 reqerror = False
 
@@ -1033,7 +1033,7 @@ Namespace App.SharePoint.Sync
 
             Catch ex As System.Exception
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cgm(), sbsoapenveolpe.ToString)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cgm(), sbsoapenveolpe.ToString)
                 response = ex.Message
                 reqerror = False
 
@@ -1149,7 +1149,7 @@ Namespace App.SharePoint.Sync
                     file_foder.Add(fieldName.Trim, fieldValue.Trim)
 
                 Catch ex As System.Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cga(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cga(), ex.Message)
                 End Try
             End While
 
@@ -1225,7 +1225,7 @@ Namespace App.SharePoint.Sync
                     file_folder_specs.Item(fieldName.Trim) = fieldValue.Trim
 
                 Catch ex As System.Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cga(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cga(), ex.Message)
                 End Try
             End While
 
@@ -1295,7 +1295,7 @@ Namespace App.SharePoint.Sync
                     file_foder.Add(fieldName.Trim, fieldValue.Trim)
 
                 Catch ex As System.Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cfz(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cfz(), ex.Message)
                 End Try
             End While
 
@@ -1382,7 +1382,7 @@ Namespace App.SharePoint.Sync
                     End If
 
                 Catch ex As System.Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cfx(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cfx(), ex.Message)
                 End Try
             End While
 
@@ -1446,7 +1446,7 @@ Namespace App.SharePoint.Sync
 
                         sb.Append(SharePointRequestClient.EncodeForSharePoint(_key) & Decompressor.bhq() & SharePointRequestClient.EncodeForSharePoint(file_foderOptions(_key).Substring(0, 3)) & SharePointRequestClient.EncodeForSharePoint(file_foderOptions(_key).Substring(3)))
                     Catch ex1 As System.Exception
-                        Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cfq(), ex1.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cfq(), ex1.Message)
                     End Try
                 Next
 
@@ -1499,7 +1499,7 @@ Namespace App.SharePoint.Sync
                         End If
 
                     Catch ex1 As System.Exception
-                        Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cfl(), ex1.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cfl(), ex1.Message)
                     End Try
                 Next
 
@@ -1590,7 +1590,7 @@ Namespace App.SharePoint.Sync
                     End If
 
                 Catch ex As System.Exception
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cfi(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cfi(), ex.Message)
                 End Try
 
             End While
@@ -1640,7 +1640,7 @@ Namespace App.SharePoint.Sync
 
             Catch ex As System.Exception
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cfb(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cfb(), ex.Message)
 
 
                 Try
@@ -1656,7 +1656,7 @@ Namespace App.SharePoint.Sync
 
 
                     ' This logs the message of the first exception, not the Date.Parse one.
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.cfa(), Decompressor.cfc(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.cfa(), Decompressor.cfc(), ex.Message)
 
                     returnMe = Date.Now
 

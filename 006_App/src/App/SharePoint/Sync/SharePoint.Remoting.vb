@@ -48,14 +48,14 @@ Namespace App.SharePoint.Sync
                 webClient.Credentials = Me.Credentials
                 _clientHelper.AttachCookie(webClient)
 
-                siteColumns = CType(ObjectSerializer(Of ContentTypeMethodDescriptor).ToXml(contentTypeDescriptor, Decompressor.ContentTypeSiteColumnsName()), XmlElement)
-                contentTypeFields = CType(ObjectSerializer(Of ContentTypeMethodDescriptor).ToXml(contentTypeDescriptor, Decompressor.ContentTypeFieldsName()), XmlElement)
+                siteColumns = CType(ObjectSerializer(Of ContentTypeMethodDescriptor).ToXmlElement(contentTypeDescriptor, Decompressor.ContentTypeSiteColumnsName()), XmlElement)
+                contentTypeFields = CType(ObjectSerializer(Of ContentTypeMethodDescriptor).ToXmlElement(contentTypeDescriptor, Decompressor.ContentTypeFieldsName()), XmlElement)
                 contentTypeId = webClient.CreateContentType(contentTypeDisplayName, Decompressor.ContentTypeParentId(), siteColumns, contentTypeFields)
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ContentTypeCreatedFormat(), contentTypeId)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ContentTypeCreatedFormat(), contentTypeId)
 
             Catch ex As SoapException
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ContentTypeCreatedFormat(), New Object() {ex.Message, ex.Detail.InnerText, webUrl, contentTypeDisplayName})
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ContentTypeCreatedFormat(), New Object() {ex.Message, ex.Detail.InnerText, webUrl, contentTypeDisplayName})
                 Throw New AreaException(ex.Detail.InnerText, ex)
             Finally
                 ' The proxy is created for each call and disposed here whether or not the request
@@ -98,17 +98,17 @@ Namespace App.SharePoint.Sync
                 viewsWS.Credentials = Me.Credentials
                 _clientHelper.AttachCookie(viewsWS)
 
-                Dim xml As XmlElement = CType(ObjectSerializer(Of ViewDescriptor).ToXml(viewDescriptor, ""), XmlElement)
-                viewFields = CType(ObjectSerializer(Of ViewDescriptor).ToXml(viewDescriptor, Decompressor.ViewFieldsName()), XmlElement)
-                aggregations = CType(ObjectSerializer(Of ViewDescriptor).ToXml(viewDescriptor, Decompressor.ViewAggregationsName()), XmlElement)
-                query = CType(ObjectSerializer(Of ViewDescriptor).ToXml(viewDescriptor, Decompressor.ViewQueryName()), XmlElement)
+                Dim xml As XmlElement = CType(ObjectSerializer(Of ViewDescriptor).ToXmlElement(viewDescriptor, ""), XmlElement)
+                viewFields = CType(ObjectSerializer(Of ViewDescriptor).ToXmlElement(viewDescriptor, Decompressor.ViewFieldsName()), XmlElement)
+                aggregations = CType(ObjectSerializer(Of ViewDescriptor).ToXmlElement(viewDescriptor, Decompressor.ViewAggregationsName()), XmlElement)
+                query = CType(ObjectSerializer(Of ViewDescriptor).ToXmlElement(viewDescriptor, Decompressor.ViewQueryName()), XmlElement)
 
                 ret = CType(viewsWS.AddView(listName, viewName, viewFields, query, Nothing, viewDescriptor.Type, viewDescriptor.MakeViewDefault), XmlElement)
 
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ViewAddedFormat(), ret.OuterXml)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ViewAddedFormat(), ret.OuterXml)
                 Return ret
             Catch ex As SoapException
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ViewAddFailedFormat(), New Object() {ex.Message, ex.Detail.InnerText, locationUrl, listName, viewName})
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ViewAddFailedFormat(), New Object() {ex.Message, ex.Detail.InnerText, locationUrl, listName, viewName})
                 Throw New AreaException(ex.Detail.InnerText, ex)
             Finally
                 If Not viewsWS Is Nothing Then
@@ -141,7 +141,7 @@ Namespace App.SharePoint.Sync
                 ret = CType(listsWS.AddList(listName, listDescription, templateID), XmlElement)
 
             Catch ex As SoapException
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ListAddFailedFormat(), New Object() {ex.Message, ex.Detail.InnerText, listUrl, listName, listDescription})
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ListAddFailedFormat(), New Object() {ex.Message, ex.Detail.InnerText, listUrl, listName, listDescription})
                 Throw New AreaException(ex.Detail.InnerText, ex)
             Finally
                 If Not listsWS Is Nothing Then
@@ -173,11 +173,11 @@ Namespace App.SharePoint.Sync
                 ' The descriptor is serialized under a single element name and sent as the list
                 ' properties. The other update sections are sent as Nothing, and listVersion goes
                 ' last.
-                listProperties = CType(ObjectSerializer(Of ListUpdateDescriptor).ToXml(listUpdateDescriptor, Decompressor.TextAt3124Len50()), XmlElement)
+                listProperties = CType(ObjectSerializer(Of ListUpdateDescriptor).ToXmlElement(listUpdateDescriptor, Decompressor.TextAt3124Len50()), XmlElement)
                 ret = CType(listsWS.UpdateList(listName, listProperties, Nothing, Nothing, Nothing, listVersion), XmlElement)
-                objResult = ObjectSerializer(Of ListResultSchema).FromXmlNode(ret)
+                objResult = ObjectSerializer(Of ListResultSchema).FromXml(ret)
             Catch ex As SoapException
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ListUpdateFailedFormat(), New Object() {ex.Message, ex.Detail.InnerText, locationUrl, listName, listVersion})
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.ListUpdateFailedFormat(), New Object() {ex.Message, ex.Detail.InnerText, locationUrl, listName, listVersion})
                 Throw New AreaException(ex.Detail.InnerText, ex)
             Finally
                 If Not listsWS Is Nothing Then
@@ -203,7 +203,7 @@ Namespace App.SharePoint.Sync
                 _clientHelper.AttachCookie(listsWS)
                 listsWS.DeleteAttachment(sListName, sItemId, Url)
             Catch ex As SoapException
-                Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt32046Len32(), New Object() {ex.Message, ex.Detail.InnerText, oWebUrl, sListName, sItemId, Url})
+                Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt11648Len36(), Decompressor.TextAt32046Len32(), New Object() {ex.Message, ex.Detail.InnerText, oWebUrl, sListName, sItemId, Url})
                 Throw New AreaException(ex.Detail.InnerText, ex)
             Finally
                 If Not listsWS Is Nothing Then
@@ -291,35 +291,35 @@ Namespace App.SharePoint.Sync
                         ' the query assignment throw, so the Where, person-library, recycle-bin
                         ' and user-info steps never run.
                         Try
-                            If coReq.ViewQuery.ViewName Is Nothing OrElse coReq.ViewQuery.ViewName.Trim = String.Empty Then
+                            If coReq.ViewQuery.Label Is Nothing OrElse coReq.ViewQuery.Label.Trim = String.Empty Then
                                 _headerElement2.InnerXml = Decompressor.DefaultQueryXml()
                             Else
-                                _headerElement2.InnerXml = coReq.ViewQuery.ViewName
+                                _headerElement2.InnerXml = coReq.ViewQuery.Label
                             End If
 
-                            If Not coReq.ViewQuery.Where Is Nothing AndAlso coReq.ViewQuery.Where.Trim <> String.Empty Then
+                            If Not coReq.ViewQuery.SortField Is Nothing AndAlso coReq.ViewQuery.SortField.Trim <> String.Empty Then
                                 Me._fieldMapElement = _requestDocument.CreateElement(Decompressor.ViewFieldsElementName())
-                                Me._fieldMapElement.InnerXml = coReq.ViewQuery.Where
+                                Me._fieldMapElement.InnerXml = coReq.ViewQuery.SortField
                             End If
 
-                            If coReq.ViewQuery.IsPersonDocLibrary Then
+                            If coReq.ViewQuery.IncludeCurrent Then
                                 _viewAttributes &= Decompressor.TextAt1856Len54()
                             End If
 
-                            If coReq.ViewQuery.IsRecycleBin Then
+                            If coReq.ViewQuery.IncludeDeleted Then
                                 _viewAttributes &= Decompressor.TextAt762Len72()
                             End If
 
                             ' When a view query is present, exactly one of the two user-info
                             ' fragments is always appended.
-                            If coReq.ViewQuery.IncludeAllUserInfo Then
+                            If coReq.ViewQuery.IncludeHidden Then
                                 _viewAttributes &= Decompressor.TextAt9690Len110()
                             Else
                                 _viewAttributes &= Decompressor.TextAt21886Len112()
                             End If
 
                         Catch viewQueryEx As Exception
-                            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt6576Len30(), New Object() {Decompressor.TextAt12514Len94(), viewQueryEx.Message})
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt6576Len30(), New Object() {Decompressor.TextAt12514Len94(), viewQueryEx.Message})
                         End Try
                     End If
 
@@ -333,7 +333,7 @@ Namespace App.SharePoint.Sync
                             Me._fieldMapElement = _viewsService.GetView(coReq.ListGuid.ToString, coReq.ViewGuid.ToString).Item(Decompressor.ViewFieldsElementName())
                         Catch fx As SoapException
                             Me._fieldMapElement = Nothing
-                            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt6576Len30(), fx.Detail.InnerText)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt6576Len30(), fx.Detail.InnerText)
                         Finally
                             If Not _viewsService Is Nothing Then
                                 _viewsService.Dispose()
@@ -404,7 +404,7 @@ Namespace App.SharePoint.Sync
                         ' of B, A becomes B, A, and X is dropped. When they differ, the map is
                         ' left unchanged and only a log entry is written.
                         If _columnTable.Columns.Count <> metadataSchemaTable.Rows.Count Then
-                            Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt6576Len30(), Decompressor.TextAt31840Len206())
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18890Len34(), Decompressor.TextAt6576Len30(), Decompressor.TextAt31840Len206())
                         Else
 
                             Dim sbQuery As StringBuilder = New StringBuilder
@@ -497,15 +497,15 @@ Namespace App.SharePoint.Sync
                     _listsService.GetListItemsAsync(_collectionSource.ListGuid.ToString, Nothing, Me._headerElement2, Me._fieldMapElement, 50, Me._contentElement, Nothing)
                 Catch wex As System.Net.WebException
                     Me._hasNextPage = False
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), wex.Message)
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), wex.Status.ToString)
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & Me._itemIndex & Decompressor.TextAt22504Len14())
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & Me._contentElement.InnerXml & Decompressor.LogTextSuffix())
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), wex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), wex.Status.ToString)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & Me._itemIndex & Decompressor.TextAt22504Len14())
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt32798Len48(), Decompressor.TextAt23436Len56() & Me._contentElement.InnerXml & Decompressor.LogTextSuffix())
                 Catch ex As Exception
                     Me._hasNextPage = False
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt6576Len30(), ex.Message)
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & Me._itemIndex & Decompressor.TextAt22504Len14())
-                    Logging.LoggerProvider.GetLogger().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & Me._contentElement.InnerXml & Decompressor.LogTextSuffix())
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt6576Len30(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & Me._itemIndex & Decompressor.TextAt22504Len14())
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.CollectorLogSource(), Decompressor.TextAt6576Len30(), Decompressor.TextAt23436Len56() & Me._contentElement.InnerXml & Decompressor.LogTextSuffix())
                 End Try
             End Sub
 

@@ -224,6 +224,8 @@ Namespace App.SharePoint.Sync
 
         Private _itemsTable As DataTable
         Private _metadataSchemaTable As DataTable
+        Private _itemCount As Integer
+        Private _hasMorePages As Boolean
 
         ''' <summary>
         ''' Both tables are fetched by name from the same data set. A null data set throws here. A
@@ -284,12 +286,35 @@ Namespace App.SharePoint.Sync
                 Return _metadataSchemaTable
             End Get
         End Property
+
+        ''' <summary>
+        ''' How many items of the current page were reported so far, and whether another page
+        ''' follows.
+        ''' </summary>
+        Public Property ItemCount() As Integer
+            Get
+                Return _itemCount
+            End Get
+            Friend Set(ByVal value As Integer)
+                _itemCount = value
+            End Set
+        End Property
+
+        Public Property HasMorePages() As Boolean
+            Get
+                Return _hasMorePages
+            End Get
+            Friend Set(ByVal value As Boolean)
+                _hasMorePages = value
+            End Set
+        End Property
     End Class
 
     Public Class CollectItem
         Inherits CollectResult
 
         Private _node As XmlElement
+        Private _itemCount As Integer
         Friend Sub New(ByVal node As XmlElement)
             MyBase.New(0)
             _node = node
@@ -299,6 +324,18 @@ Namespace App.SharePoint.Sync
             Get
                 Return _node
             End Get
+        End Property
+
+        ''' <summary>
+        ''' The number of items the query found over all its pages.
+        ''' </summary>
+        Public Property ItemCount() As Integer
+            Get
+                Return _itemCount
+            End Get
+            Friend Set(ByVal value As Integer)
+                _itemCount = value
+            End Set
         End Property
     End Class
 
@@ -509,6 +546,7 @@ Namespace App.SharePoint.Sync
         Inherits CollectResult
 
         Private _principal As PeopleManagement.PrincipalInfo = Nothing
+        Private _totalCount As Integer = 0
         ''' <summary>
         ''' Kind 1, the same as CountResult. The principal is held by reference and not copied.
         ''' </summary>
@@ -520,6 +558,18 @@ Namespace App.SharePoint.Sync
             Get
                 Return _principal
             End Get
+        End Property
+
+        ''' <summary>
+        ''' The number of principals the search returned.
+        ''' </summary>
+        Public Property TotalCount() As Integer
+            Get
+                Return _totalCount
+            End Get
+            Friend Set(ByVal value As Integer)
+                _totalCount = value
+            End Set
         End Property
     End Class
 End Namespace

@@ -399,4 +399,102 @@ Namespace Pelvera.Office.SharePoint.Remoting.ROMDefinitionManagement
 
         ResetBreak
     End Enum
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.42")> _
+    <System.Serializable()> _
+    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.microsoft.com/sharepoint/soap/")> _
+    Public Enum SecurableObjectType
+        Web
+
+        List
+
+        ListItem
+    End Enum
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.42")> _
+    <System.Serializable()> _
+    <System.Flags()> _
+    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.microsoft.com/sharepoint/soap/")> _
+    Public Enum WebUpdateType
+        UpdateTimeZone = 1
+
+        UpdateSortOrder = 2
+    End Enum
+End Namespace
+
+Namespace Pelvera.Office.SharePoint.Remoting.SiteDataManagement
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.42")> _
+    <System.Serializable()> _
+    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.microsoft.com/sharepoint/soap/")> _
+    Public Enum ObjectType
+        VirtualServer
+
+        ContentDatabase
+
+        SiteCollection
+
+        Site
+
+        List
+
+        Folder
+
+        ListItem
+
+        ListItemAttachments
+    End Enum
+End Namespace
+
+Namespace Pelvera.Office.SharePoint.Remoting.WebManagement
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.42")> _
+    <System.Serializable()> _
+    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.microsoft.com/sharepoint/soap/")> _
+    Public Enum CustomizedPageStatus
+        None
+
+        Uncustomized
+
+        Customized
+    End Enum
+End Namespace
+
+Namespace Pelvera.Office.SharePoint.Remoting.Search
+    ''' <summary>
+    ''' Which search endpoint answered: the enterprise one (search.asmx) or the standard one
+    ''' (spsearch.asmx). None means neither did.
+    ''' </summary>
+    Public Enum SearchServiceType As Integer
+        None = 0
+        EnterpriseSearch = 1
+        StandardSearch = 2
+    End Enum
+
+    Public Enum QueryType As Integer
+        Keyword = 0
+    End Enum
+
+    Public Enum SearchResultType As Integer
+        AllResults
+        Announcements
+        Contacts
+        GenericList
+        DocumentLibrary
+        DataConnectionLibrary
+        DiscussionBoard
+        AllDocuments
+        Events
+        ExcelDocuments
+        FormLibrary
+        Issues
+        KPIList
+        Links
+        PictureLibrary
+        PowerPointPresentation
+        ProjectTasks
+        [Report]
+        Survey
+        Tasks
+        WikiPageLibrary
+        WordDocuments
+    End Enum
 End Namespace
