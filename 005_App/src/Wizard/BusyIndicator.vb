@@ -189,6 +189,9 @@ Namespace Global.Wizard
             _cancelButton.SetBounds(273, 64, 75, 24)
             _cancelButton.Text = "Cancel"
             CancelButton = _cancelButton
+            ' Mono's CancelButton setter gives the button DialogResult.Cancel, which would close
+            ' the wait form even when a handler refuses the cancel.
+            _cancelButton.DialogResult = DialogResult.None
             Controls.AddRange(New Control() {_statusLabel, _progressBar, _cancelButton})
         End Sub
 
