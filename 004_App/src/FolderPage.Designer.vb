@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FolderPage
-    Inherits s9EI3Z.WizardPageBase
+    Inherits Wizard.WizardPageBase
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -52,11 +52,11 @@ Partial Class FolderPage
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.FooterLabel)
         Me.Controls.Add(Me.InfoLabel)
-        Me.SetDescription(EmbeddedStrings.TextAt1734Len176())
+        Me.Description = EmbeddedStrings.TextAt1734Len176()
         Me.Name = "SyncOptionPanel"
         Me.Padding = New System.Windows.Forms.Padding(6)
         Me.Size = New System.Drawing.Size(582, 247)
-        Me.SetTitle(EmbeddedStrings.TextAt4774Len124())
+        Me.Title = EmbeddedStrings.TextAt4774Len124()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -1,5 +1,5 @@
-Partial Friend Class FolderPage : Inherits s9EI3Z.WizardPageBase
-    Implements s9EI3Z.IWizardView
+Partial Friend Class FolderPage : Inherits Wizard.WizardPageBase
+    Implements Wizard.NavigationInformation
     Private pageFlags As Options.OptionFlags
 
     Friend Sub New(ByVal viewName As String, ByVal flags As Options.OptionFlags)
@@ -10,13 +10,13 @@ Partial Friend Class FolderPage : Inherits s9EI3Z.WizardPageBase
         Me.InitializeComponent()
     End Sub
 
-    Public ReadOnly Property SupportsCancel As Boolean Implements s9EI3Z.IWizardView.SupportsCancel
+    Public ReadOnly Property SupportsCancel As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property SupportsFinish As Boolean Implements s9EI3Z.IWizardView.SupportsFinish
+    Public ReadOnly Property SupportsFinish As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             ' Finish shows only on the last page, when no next view is named. VB's = treats
             ' Nothing as equal to String.Empty, so a null name also counts as last.
@@ -24,20 +24,20 @@ Partial Friend Class FolderPage : Inherits s9EI3Z.WizardPageBase
         End Get
     End Property
 
-    Public ReadOnly Property SupportsBack As Boolean Implements s9EI3Z.IWizardView.SupportsBack
+    Public ReadOnly Property SupportsBack As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             ' Back shows only when a previous view is named.
             Return Not (Me.Navigator.PreviousViewName = String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext As Boolean Implements s9EI3Z.IWizardView.SupportsNext
+    Public ReadOnly Property SupportsNext As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return Not (Me.Navigator.NextViewName = String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements s9EI3Z.IWizardView.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             ' Going back leaves this page without validating it.
             Return False

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class OptionsPage
-    Inherits s9EI3Z.WizardPageBase
+    Inherits Wizard.WizardPageBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -130,10 +130,10 @@ Partial Class OptionsPage
         Me.Controls.Add(Me.SelectAllDescription)
         Me.Controls.Add(Me.EnableLabel)
         Me.Controls.Add(Me.CleanTasksCheckBox)
-        Me.__n7fc9f99984959c3a45b80cfe(EmbeddedStrings.TextAt4098Len102())
+        Me.Description = EmbeddedStrings.TextAt4098Len102()
         Me.Name = EmbeddedStrings.Ί()
         Me.Size = New System.Drawing.Size(582, 247)
-        Me.BYMBGZ(EmbeddedStrings.Ρ())
+        Me.Title = EmbeddedStrings.Ρ()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
 Friend Class OptionsPage
-    Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5
+    Implements Wizard.NavigationInformation
 
     Dim selectedOptions As Options.OptionFlags
     Friend Sub New(ByVal viewName As String, _
@@ -17,13 +17,13 @@ Friend Class OptionsPage
 #Region "overrides"
 
 
-    Public ReadOnly Property SupportsCancel() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property SupportsFinish() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             ' Finish is offered only on the last page, and Next only when a page follows, so the
             ' two never show together.
@@ -31,19 +31,19 @@ Friend Class OptionsPage
         End Get
     End Property
 
-    Public ReadOnly Property SupportsBack() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             Return Not Navigator.PreviousViewName = String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return Not (Navigator.NextViewName = String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get
@@ -76,7 +76,7 @@ Friend Class OptionsPage
 
 
         Catch ex As Exception
-            Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.Ί(), EmbeddedStrings.Ό(), ex.Message)
+            Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.Ί(), EmbeddedStrings.Ό(), ex.Message)
         Finally
             ' The base Save always runs, so a logged copy error does not block the wizard.
             MyBase.Save()

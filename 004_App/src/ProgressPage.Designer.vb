@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ProgressPage
-    Inherits s9EI3Z.WizardPageBase
+    Inherits Wizard.WizardPageBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -50,10 +50,10 @@ Partial Class ProgressPage
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.MarqueeProgress)
         Me.Controls.Add(Me.StatusLabel)
-        Me.__n7fc9f99984959c3a45b80cfe(EmbeddedStrings.TextAt4098Len102())
+        Me.Description = EmbeddedStrings.TextAt4098Len102()
         Me.Name = EmbeddedStrings.Έ()
         Me.Size = New System.Drawing.Size(582, 247)
-        Me.BYMBGZ(EmbeddedStrings.Ή())
+        Me.Title = EmbeddedStrings.Ή()
         Me.ResumeLayout(False)
 
     End Sub

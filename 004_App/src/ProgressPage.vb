@@ -4,7 +4,7 @@ Imports Pelvera.Office.Application.WindowsManagement
 Imports System.IO
 
 Partial Friend Class ProgressPage
-    Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5, s9EI3Z.__n1f0f7d57b6a222ceca3960d6
+    Implements Wizard.NavigationInformation, Wizard.IListProcessingStatusNotify
 
     ''' <summary>
     ''' These start true, so Cancel, Finish and Back are offered until StartWork clears them.
@@ -16,7 +16,7 @@ Partial Friend Class ProgressPage
     ''' This points at the page itself, so StatusUpdated receives the page's own ProcessStatusUpdate
     ''' events.
     ''' </summary>
-    Private WithEvents statusSource As s9EI3Z.__n1f0f7d57b6a222ceca3960d6 = Me
+    Private WithEvents statusSource As Wizard.IListProcessingStatusNotify = Me
 
     Dim selectedOptions As Options.OptionFlags
     Dim notifier As App.Tasks.ICompletionNotifier
@@ -31,31 +31,31 @@ Partial Friend Class ProgressPage
     End Sub
 
 #Region "overrides"
-    Public ReadOnly Property SupportsCancel() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return canCancel
         End Get
     End Property
 
-    Public ReadOnly Property SupportsFinish() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             Return canFinish
         End Get
     End Property
 
-    Public ReadOnly Property SupportsBack() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             Return canGoBack
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return False
         End Get
     End Property
 
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements s9EI3Z.__nd37c6febecba7c9bded4ecf5.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get
@@ -116,7 +116,7 @@ Partial Friend Class ProgressPage
     ''' </summary>
     Public Function RemoveScheduledTasks() As Boolean
         Dim ReturnValue As Boolean = True
-        Dim store As Maintenance.DataStore = Nothing
+        Dim store As Global.App.Core.ActivityLogStore = Nothing
         Dim webApp As String
         Dim objDatarow As DataRow
         Dim objDatatable As DataTable = Nothing
@@ -124,12 +124,12 @@ Partial Friend Class ProgressPage
         webApp = String.Empty
         If selectedOptions.FlagOne Or selectedOptions.FlagThree Then
             Try
-                store = New Maintenance.DataStore
-                objDatatable = store.GUYpNZ().Tables(EmbeddedStrings.TextAt402Len8())
+                store = New Global.App.Core.ActivityLogStore
+                objDatatable = store.GetDataSet().Tables(EmbeddedStrings.TextAt402Len8())
                 OnProcessStatusUpdate(EmbeddedStrings.TextAt1288Len60())
                 ' This is called once before the loop, with a path under the application's startup
                 ' folder.
-                ScheduleTaskSettings.__n02c417124d8d019ed1042cf5(Application.StartupPath & EmbeddedStrings.TextAt6114Len44())
+                ScheduleTaskSettings.SetXMLSettingsFileName(Application.StartupPath & EmbeddedStrings.TextAt6114Len44())
                 For Each objDatarow In objDatatable.Rows
                     ' Each row has its own Try, so one failing web application is logged by name
                     ' and the rest still run.
@@ -137,20 +137,20 @@ Partial Friend Class ProgressPage
                         webApp = objDatarow(EmbeddedStrings.TextAt5086Len8()).ToString()
                         ' And, not AndAlso, so both checks are always evaluated before deciding to
                         ' delete.
-                        If ScheduleTaskSettings.RQ2tB(webApp, True) And Not ScheduleTaskSettings.__n481b7b91426f25045890a83d(webApp) Then
+                        If ScheduleTaskSettings.IsTaskScheduled(webApp, True) And Not ScheduleTaskSettings.IsTaskScheduledInProgress(webApp) Then
                             OnProcessStatusUpdate(String.Format(EmbeddedStrings.TextAt4716Len58(), webApp))
-                            Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt1682Len38(), String.Format(EmbeddedStrings.TextAt4716Len58(), webApp))
-                            ScheduleTaskSettings.ayan2(webApp)
+                            Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt1682Len38(), String.Format(EmbeddedStrings.TextAt4716Len58(), webApp))
+                            ScheduleTaskSettings.DeleteScheduleTask(webApp)
                         End If
                     Catch ex As Exception
                         ReturnValue = False
-                        Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt1682Len38(), webApp, ex.Message)
+                        Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt1682Len38(), webApp, ex.Message)
                     End Try
                 Next
 
             Catch ex As Exception
                 ReturnValue = False
-                Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt1682Len38(), ex.Message)
+                Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt1682Len38(), ex.Message)
             Finally
                 ' Each reference is tested because loading may fail before it is assigned.
                 If objDatatable IsNot Nothing Then
@@ -158,7 +158,7 @@ Partial Friend Class ProgressPage
                     objDatatable = Nothing
                 End If
                 If store IsNot Nothing Then
-                    store.GUYpNZ().Dispose()
+                    store.GetDataSet().Dispose()
                     store = Nothing
                 End If
             End Try
@@ -166,8 +166,8 @@ Partial Friend Class ProgressPage
         Return ReturnValue
     End Function
     ''' <summary>
-    ''' This runs only for FlagTwo. Each name is deleted as a generic credential, and one failure is
-    ''' logged without stopping the others.
+    ''' This runs only for FlagTwo. Each name is deleted as a Win32 password credential, the type the
+    ''' profiles are stored under, and one failure is logged without stopping the others.
     ''' </summary>
     Public Function RemoveStoredCredentials() As Boolean
         Dim ReturnValue As Boolean = True
@@ -175,20 +175,20 @@ Partial Friend Class ProgressPage
             Dim Credentials As String()
             Try
                 OnProcessStatusUpdate(EmbeddedStrings.TextAt1056Len64())
-                Credentials = Maintenance.CredentialStore.__n9326507cb5b36068b7c4efee()
+                Credentials = Global.App.Core.ProfileManager.GetProfiles()
                 For Each Credential As String In Credentials
                     Try
                         OnProcessStatusUpdate(String.Format(EmbeddedStrings.TextAt5694Len66(), Credential))
-                        Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt3926Len46(), String.Format(EmbeddedStrings.TextAt2712Len64(), Credential))
-                        StoredCredential.Delete(Credential, StoredCredentialType.Generic)
+                        Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt3926Len46(), String.Format(EmbeddedStrings.TextAt2712Len64(), Credential))
+                        StoredCredential.Delete(Credential, StoredCredentialType.Win32Password)
                     Catch ex As Exception
                         ReturnValue = False
-                        Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt3926Len46(), Credential, ex.Message)
+                        Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt3926Len46(), Credential, ex.Message)
                     End Try
                 Next
             Catch ex As Exception
                 ReturnValue = False
-                Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt3926Len46(), ex.Message)
+                Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt3926Len46(), ex.Message)
             Finally
                 Credentials = Nothing
             End Try
@@ -204,26 +204,26 @@ Partial Friend Class ProgressPage
                 OnProcessStatusUpdate(EmbeddedStrings.TextAt456Len58())
                 ' Each path is checked first because Directory.Delete throws when the folder is
                 ' missing. True removes all contents.
-                If Directory.Exists(Maintenance.DataStore.MZdp3()) Then
-                    Directory.Delete(Maintenance.DataStore.MZdp3(), True)
+                If Directory.Exists(Global.App.Core.ActivityLogStore.GetHistoryFolder()) Then
+                    Directory.Delete(Global.App.Core.ActivityLogStore.GetHistoryFolder(), True)
                 End If
-                If Directory.Exists(Maintenance.DataStore.__n9115f93dbfa2218ae505377e()) Then
-                    Directory.Delete(Maintenance.DataStore.__n9115f93dbfa2218ae505377e(), True)
+                If Directory.Exists(Global.App.Core.ActivityLogStore.GetErrorLogPath()) Then
+                    Directory.Delete(Global.App.Core.ActivityLogStore.GetErrorLogPath(), True)
                 End If
-                If Directory.Exists(Maintenance.DataStore.__n7e8286fcb9486e9e54fdd690()) Then
-                    Directory.Delete(Maintenance.DataStore.__n7e8286fcb9486e9e54fdd690(), True)
+                If Directory.Exists(Global.App.Core.CredentialNameSplitter.UserApplicationPath) Then
+                    Directory.Delete(Global.App.Core.CredentialNameSplitter.UserApplicationPath, True)
                 End If
-                If Directory.Exists(Maintenance.DataStore.__ne2746640d06a190b756fd438()) Then
-                    Directory.Delete(Maintenance.DataStore.__ne2746640d06a190b756fd438(), True)
+                If Directory.Exists(Global.App.Core.ActivityLogStore.GetDataPath()) Then
+                    Directory.Delete(Global.App.Core.ActivityLogStore.GetDataPath(), True)
                 End If
-                If Directory.Exists(Maintenance.DataStore.__n1a3378d979486ed904f19c69()) Then
-                    Directory.Delete(Maintenance.DataStore.__n1a3378d979486ed904f19c69(), True)
+                If Directory.Exists(Global.App.Core.ActivityLogStore.GetDataPath()) Then
+                    Directory.Delete(Global.App.Core.ActivityLogStore.GetDataPath(), True)
                 End If
-                If IO.File.Exists(Path.Combine(Maintenance.DataStore.__ndbed865c45727ee1ab56fa0a(), EmbeddedStrings.TextAt5620Len38())) Then
-                    IO.File.Delete(Path.Combine(Maintenance.DataStore.__ndbed865c45727ee1ab56fa0a(), EmbeddedStrings.TextAt5620Len38()))
+                If IO.File.Exists(Path.Combine(Global.App.Core.ActivityLogStore.GetDataPath(), EmbeddedStrings.TextAt5620Len38())) Then
+                    IO.File.Delete(Path.Combine(Global.App.Core.ActivityLogStore.GetDataPath(), EmbeddedStrings.TextAt5620Len38()))
                 End If
             Catch ex As Exception
-                Logging.LogManager.eWkNW().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt4536Len32(), ex.Message)
+                Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.TextAt3172Len38(), EmbeddedStrings.TextAt4536Len32(), ex.Message)
             Finally
                 ' The working directory is reset to the Desktop whether deletion succeeded or not.
                 Environment.CurrentDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
@@ -234,7 +234,7 @@ Partial Friend Class ProgressPage
 
 #Region "wf"
     Public Sub OnProcessStatusUpdate(ByVal statusText As String)
-        RaiseEvent ProcessStatusUpdate(Me, New s9EI3Z.StatusEventArgs(statusText))
+        RaiseEvent ProcessStatusUpdate(Me, New Wizard.StatusEventArgs(statusText))
     End Sub
 
     ''' <summary>
@@ -242,16 +242,16 @@ Partial Friend Class ProgressPage
     ''' bar's Minimum to Maximum (0 to 100 by default). Otherwise ProgressBar throws.
     ''' </summary>
     Public Sub OnProcessStatusUpdate(ByVal statusText As String, ByVal percentageCompleted As Integer)
-        RaiseEvent ProcessStatusUpdate(Me, New s9EI3Z.StatusEventArgs(statusText, percentageCompleted))
+        RaiseEvent ProcessStatusUpdate(Me, New Wizard.StatusEventArgs(statusText, percentageCompleted))
     End Sub
 
-    Public Event ProcessStatusUpdate As s9EI3Z.__n1f0f7d57b6a222ceca3960d6.p5ONDZ Implements s9EI3Z.__n1f0f7d57b6a222ceca3960d6.ProcessStatusUpdate
+    Public Event ProcessStatusUpdate As Wizard.IListProcessingStatusNotify.ProcessStatusUpdateEventHandler Implements Wizard.IListProcessingStatusNotify.ProcessStatusUpdate
 
-    Private Sub StatusUpdated(ByVal sender As Object, ByVal e As s9EI3Z.StatusEventArgs) Handles statusSource.ProcessStatusUpdate
-        StatusLabel.Text = e.y0hM6Z()
+    Private Sub StatusUpdated(ByVal sender As Object, ByVal e As Wizard.StatusEventArgs) Handles statusSource.ProcessStatusUpdate
+        StatusLabel.Text = e.StatusText
         ' The label is repainted at once instead of waiting for the next paint cycle.
         StatusLabel.Refresh()
-        MarqueeProgress.Value = e.__n68c7e4c1609df8879128c733()
+        MarqueeProgress.Value = e.PercentageCompleted
     End Sub
 
 #End Region

@@ -4,7 +4,7 @@ Option Explicit On
 
 Namespace My
     Partial Friend Class MyApplication
-        Private _eventLog As Global.Logging.ErrorLogger
+        Private _eventLog As Global.Logging.Logger
         Friend _errorReportPending As Boolean = False
         Private Sub MyApplication_Shutdown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shutdown
 
@@ -30,9 +30,9 @@ Namespace My
             System.Windows.Forms.Application.EnableVisualStyles()
 
             SetupBrandingInfo()
-            Dim errorText As String = Global.Maintenance.DataStore.Initialize()
-            If Not String.IsNullOrEmpty(Global.Maintenance.DataStore.GetLastError()) Then
-                System.Windows.Forms.MessageBox.Show(Global.Maintenance.ProductMetadata.ProductName + Global.App.EmbeddedStrings.DataStoreErrorPrefix() & Global.Maintenance.DataStore.GetLastError(), Global.Maintenance.ProductMetadata.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+            Dim errorText As String = Global.App.Core.ActivityLogStore.CheckPrerequisites()
+            If Not String.IsNullOrEmpty(Global.App.Core.ActivityLogStore.CheckPrerequisites()) Then
+                System.Windows.Forms.MessageBox.Show(Global.App.Core.ProductInfo.ProductName + Global.App.EmbeddedStrings.DataStoreErrorPrefix() & Global.App.Core.ActivityLogStore.CheckPrerequisites(), Global.App.Core.ProductInfo.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
                 e.Cancel = True
                 Return
             ElseIf Not InitializeEventLog() Then
@@ -57,9 +57,9 @@ Namespace My
                 afv = Nothing
             End Try
             If (Not (afv Is Nothing)) Then
-                Global.Maintenance.ProductMetadata.LoadVersionInfo(afv)
+                Global.App.Core.ProductInfo.LoadFromVersionInfo(afv)
             Else
-                Global.Maintenance.ProductMetadata.LoadVersionInfo()
+                Global.App.Core.ProductInfo.SetDefaultProductInfo()
             End If
 
         End Sub
@@ -68,12 +68,12 @@ Namespace My
             Dim result As Boolean = False
             Try
                 _eventLog = Global.Logging.LogManager.CreateLogger(Pelvera.Office.Application.Logging.LogFileType.Text)
-                _eventLog.ProductName = Global.Maintenance.ProductMetadata.ProductName
-                _eventLog.ProductLongName = Global.Maintenance.ProductMetadata.ProductLongName
-                _eventLog.ProductVersion = Global.Maintenance.ProductMetadata.ProductVersion
+                _eventLog.ProductName = Global.App.Core.ProductInfo.ProductName
+                _eventLog.ProductLongName = Global.App.Core.ProductInfo.Description
+                _eventLog.ProductVersion = Global.App.Core.ProductInfo.Version
                 _eventLog.GatewaySignalName = Global.App.EmbeddedStrings.GatewaySignalName()
                 _eventLog.EnableSignaling = True
-                _eventLog.ErrorLogPath = Global.Maintenance.DataStore.GetErrorLogPath()
+                _eventLog.ErrorLogPath = Global.App.Core.ActivityLogStore.GetErrorLogPath()
                 result = True
             Catch ex As Exception
                 result = False
@@ -101,12 +101,12 @@ Namespace My
                 End If
             Catch ioEx As System.InvalidOperationException
                 result = True
-                Global.Logging.LogManager.GetLogger().WriteToLog(Global.App.EmbeddedStrings.LogSource(), _
+                Global.Logging.LogManager.GetInstance().WriteToLog(Global.App.EmbeddedStrings.LogSource(), _
                                      Global.App.EmbeddedStrings.ProcessCheckFailed(), _
                                      ioEx.Message)
             Catch ex As Exception
                 result = True
-                Global.Logging.LogManager.GetLogger().WriteToLog(Global.App.EmbeddedStrings.LogSource(), _
+                Global.Logging.LogManager.GetInstance().WriteToLog(Global.App.EmbeddedStrings.LogSource(), _
                                      Global.App.EmbeddedStrings.ProcessCheckFailed(), _
                                      ex.Message)
             End Try
@@ -118,8 +118,8 @@ Namespace My
             Try
                 Dim ex As Exception = t.Exception
                 System.Windows.Forms.MessageBox.Show(Global.App.EmbeddedStrings.ThreadExceptionPrefix() & ex.Message, Global.App.EmbeddedStrings.DialogTitle(), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
-                If Not Global.Logging.LogManager.GetLogger() Is Nothing Then
-                    Global.Logging.LogManager.GetLogger().WriteToLog(Global.App.EmbeddedStrings.LogSource(), Global.App.EmbeddedStrings.ThreadExceptionLogMessage(), ex)
+                If Not Global.Logging.LogManager.GetInstance() Is Nothing Then
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Global.App.EmbeddedStrings.LogSource(), Global.App.EmbeddedStrings.ThreadExceptionLogMessage(), ex)
                 End If
             Catch ex As Exception
             End Try
@@ -128,8 +128,8 @@ Namespace My
             Try
                 Dim ex As Exception = e.Exception
                 System.Windows.Forms.MessageBox.Show(Global.App.EmbeddedStrings.UnhandledExceptionPrefix() & ex.Message, Global.App.EmbeddedStrings.DialogTitle(), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
-                If Not Global.Logging.LogManager.GetLogger() Is Nothing Then
-                    Global.Logging.LogManager.GetLogger().WriteToLog(Global.App.EmbeddedStrings.LogSource(), Global.App.EmbeddedStrings.UnhandledExceptionLogMessage(), ex)
+                If Not Global.Logging.LogManager.GetInstance() Is Nothing Then
+                    Global.Logging.LogManager.GetInstance().WriteToLog(Global.App.EmbeddedStrings.LogSource(), Global.App.EmbeddedStrings.UnhandledExceptionLogMessage(), ex)
                 End If
             Catch ex As Exception
             End Try

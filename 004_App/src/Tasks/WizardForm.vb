@@ -6,7 +6,7 @@ Namespace Tasks
         Implements ICompletionNotifier
 
         'navigator and its settings
-        Friend WithEvents Navigator As WizardNavigator
+        Friend WithEvents Navigator As Wizard.WizardNavigator
         Private mutableSettings As OptionFlags
         Private showConnectionDialog As Boolean
         Public Delegate Sub ApplicationStateSetter(ByVal uninstallInvoke As Boolean)
@@ -34,7 +34,7 @@ Namespace Tasks
 
         Private Sub OKButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FinishButton.Click
             ' Refuses a second run while a cleanup is already in progress.
-            If AppHost.MyServices.Application.IsListItemCleanerRunning() Then
+            If My.Application.IsAlreadyRunning() Then
                 MessageBox.Show(EmbeddedStrings.CleanerRunningMessage(), EmbeddedStrings.CleanerRunningTitle(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
                 Try
@@ -64,12 +64,12 @@ Namespace Tasks
             End Try
         End Sub
 
-        Private Sub NavigatorCurrentViewChanged(ByVal sender As Object, ByVal e As PageStateArgs) Handles Navigator.CurrentViewChanged
+        Private Sub NavigatorCurrentViewChanged(ByVal sender As Object, ByVal e As Wizard.PageChangedEventArgs) Handles Navigator.CurrentViewChanged
             BannerTitleLabel.Text = e.BannerTitle
             BannerDescriptionLabel.Text = e.BannerDescription
             'change the next, back, finish button state 
             If Not e.NavigationInfo Is Nothing Then
-                Dim navInfo As NavigationInformation = e.NavigationInfo
+                Dim navInfo As Wizard.NavigationInformation = e.NavigationInfo
                 FinishButton.Enabled = navInfo.SupportsFinish
                 TaskCancelButton.Enabled = navInfo.SupportsCancel
                 BackButton.Enabled = navInfo.SupportsBack
@@ -121,7 +121,7 @@ Namespace Tasks
         End Sub
 
         Public Sub SetApplicationState(ByVal uninstallInvoke As Boolean)
-            AppHost.MyServices.Application.UninstallInvoked = uninstallInvoke
+            My.Application._errorReportPending = uninstallInvoke
         End Sub
     End Class
 End Namespace

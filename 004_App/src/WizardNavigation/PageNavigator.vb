@@ -2,7 +2,7 @@ Imports Options
 
 Namespace WizardNavigation
     Partial Friend Class PageNavigator
-        Inherits WizardNavigator
+        Inherits Wizard.WizardNavigator
 
         Private mutableTaskSettings As OptionFlags
         Private wizardHost As App.Tasks.ICompletionNotifier
@@ -22,8 +22,8 @@ Namespace WizardNavigation
             MyBase.ViewNames.AddLast(EmbeddedStrings.ProgressPageName())
         End Sub
 
-        Protected Overrides Function CreateFormView(ByVal viewName As String) As WizardPageBase
-            Dim resultView As WizardPageBase = Nothing
+        Protected Overrides Function CreateFormView(ByVal viewName As String) As Wizard.WizardPageBase
+            Dim resultView As Wizard.WizardPageBase = Nothing
             Select Case viewName
                 Case EmbeddedStrings.FolderPageName()
                     resultView = New FolderPage(viewName, mutableTaskSettings)
