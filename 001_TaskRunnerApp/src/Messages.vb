@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Texts, switch names, file names and store keys of the task runner's start-up (Program).
 ''' TasksTableName, TaskNameFilter and VersionColumnName name the store's task table and
-''' columns; file names are appended to folder paths that have no trailing separator.
+''' columns. The log file names follow the data folder, which ends with a separator; the schedule
+''' file name follows StartupPath, which doesn't.
 ''' </summary>
 Friend NotInheritable Class Messages
     Friend Shared Function AccountReadFailedText() As String
@@ -32,10 +33,10 @@ Friend NotInheritable Class Messages
         Return "Dry run."
     End Function
     Friend Shared Function ErrorLogFileName() As String
-        Return "\Logs\ErrorLog.txt"
+        Return "ErrorLog\ErrorLog.txt"
     End Function
     Friend Shared Function ExceptionLogFileName() As String
-        Return "\Logs\Exceptions.txt"
+        Return "ErrorLog\Exceptions.txt"
     End Function
     Friend Shared Function GatewaySignalName() As String
         Return "SPListMErrorLogSignal"

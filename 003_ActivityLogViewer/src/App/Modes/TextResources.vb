@@ -331,7 +331,7 @@ Namespace App.Modes
             Return " could not open its error log: "
         End Function
         Friend Shared Function ErrorLogFolder() As String
-            Return "\Logs"
+            Return "ErrorLog"
         End Function
         Friend Shared Function EXITMENUITEMNAME() As String
             Return "ExitMenuItem"
@@ -517,7 +517,7 @@ Namespace App.Modes
             Return "ActivityLogPath"
         End Function
         Friend Shared Function LogFolderName() As String
-            Return "\Logs"
+            Return "ErrorLog"
         End Function
         Friend Shared Function LoggingFailedMessage() As String
             Return " could not start logging: "
