@@ -72,7 +72,7 @@ Public Class BdcSearchForm
         ' Repaints the form first, so it is not left half-drawn while the indicator works.
         Me.Refresh()
 
-        ProgressIndicator.__n8ac99317c1eaf9a81127e756(Me, FuncKey, Nothing)
+        ProgressIndicator.Start(Me, FuncKey, Nothing)
 
         ' Clearing the WithEvents field detaches the completion handler, which itself uses
         ' ProgressIndicator, so the work must have completed before this line runs.
@@ -108,7 +108,7 @@ Public Class BdcSearchForm
         Catch ex As Exception
 
             'Logging the exception 
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText381(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText381(), ex.Message)
 
         End Try
 
@@ -148,7 +148,7 @@ Public Class BdcSearchForm
         Catch ex As Exception
 
             'Logging exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText386(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText386(), ex.Message)
 
         End Try
 
@@ -224,7 +224,7 @@ Public Class BdcSearchForm
             objCol.SortMode = DataGridViewColumnSortMode.NotSortable
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText301(), ex.Message, ColumnName, Caption)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText301(), ex.Message, ColumnName, Caption)
         End Try
 
     End Sub
@@ -255,28 +255,28 @@ Public Class BdcSearchForm
     ''' raised the Thread Completed event.</param>
     ''' <param name="args">At args we handles the errors and result</param>
     ''' <remarks></remarks>
-    Private Sub ProgressIndicator_Completed(ByVal sender As Object, ByVal args As Wizard.ActionEventArgs) Handles ProgressIndicator.__nebe4f018138b4653f996ff21
+    Private Sub ProgressIndicator_Completed(ByVal sender As Object, ByVal args As Wizard.ActionEventArgs) Handles ProgressIndicator.DoWork
 
         Try
 
-            ProgressIndicator.__n31a2719482419b0b956ec4ca(True)
+            ProgressIndicator.ShowMarqueeProgress(True)
 
             Dim strThreadArg As String
 
             'Based on the args value(Search, Populate) Managing the process.
 
-            strThreadArg = args.jpY74()
+            strThreadArg = args.ActionName
 
             ' The action key must be one of the two strings passed to StartProcess; any other key
             ' does nothing.
             If strThreadArg = StringTable.EncodedText379() Then
 
-                ProgressIndicator.__na8681e1addc28b345904a4d2(StringTable.EncodedText380())
+                ProgressIndicator.UpdateStatus(StringTable.EncodedText380())
                 LoadRecords()
 
             ElseIf strThreadArg = StringTable.EncodedText381() Then
 
-                ProgressIndicator.__na8681e1addc28b345904a4d2(StringTable.EncodedText382())
+                ProgressIndicator.UpdateStatus(StringTable.EncodedText382())
                 LoadFilterFields()
 
             End If
@@ -284,12 +284,12 @@ Public Class BdcSearchForm
         Catch ex As Exception
 
             'Logging the exception 
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText376(), StringTable.TextAt19138Len66(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText376(), StringTable.TextAt19138Len66(), ex.Message)
 
         Finally
 
             ' Runs even when loading throws, so the indicator never stays in its busy state.
-            ProgressIndicator.__n31a2719482419b0b956ec4ca(False)
+            ProgressIndicator.ShowMarqueeProgress(False)
 
         End Try
 
@@ -341,7 +341,7 @@ Public Class BdcSearchForm
 
         Catch ex As Exception
 
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText378(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText378(), ex.Message)
 
         End Try
 
@@ -453,7 +453,7 @@ Public Class BdcSearchForm
                     ' grid's own.
                     If RecordsGrid.InvokeRequired Then
 
-                        Application2.RowInvoker.BPB1nZ(RecordsGrid, row)
+                        App.Core.GridViewHelper.AddRow(RecordsGrid, row)
 
                     Else
                         RecordsGrid.Rows.Add(row)
@@ -465,7 +465,7 @@ Public Class BdcSearchForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText377(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText376(), StringTable.EncodedText377(), ex.Message)
         End Try
 
         Return False

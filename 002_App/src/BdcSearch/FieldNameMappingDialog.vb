@@ -47,7 +47,7 @@ Public Class FieldNameMappingDialog
             Return False
         Catch ex As Exception
             ' Any exception is logged and treated as no match, so the row is then added.
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText403(), StringTable.EncodedText247(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText403(), StringTable.EncodedText247(), ex.Message)
             Return False
         End Try
     End Function
@@ -104,7 +104,7 @@ Public Class FieldNameMappingDialog
         Dim lblFieldsCollection As FieldNameCollection
         FieldTypeComboBox.Text = StringTable.TextAt2634Len8()
         Try
-            For Each lblFieldsCollection In mytaskSettings.FieldNameCollection()
+            For Each lblFieldsCollection In mytaskSettings.FieldNameCollection
                 ' Entries with an empty DisplayName are never shown, so they are not carried into
                 ' the rebuilt list on OK.
                 If Not String.IsNullOrEmpty(lblFieldsCollection.DisplayName) Then
@@ -115,7 +115,7 @@ Public Class FieldNameMappingDialog
             Me.RemoveButton.Enabled = MappingGrid.Rows.Count > 0
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText404(), StringTable.EncodedText405(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText404(), StringTable.EncodedText405(), ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -125,15 +125,15 @@ Public Class FieldNameMappingDialog
     Private Sub ValidateButton(ByVal sender As Object, ByVal e As System.EventArgs) Handles OkButton.Click
         Try
             Dim lblIterator As Integer = 0
-            ListFieldsCollection = mytaskSettings.FieldNameCollection()
-            ' The list returned by FieldNameCollection() is cleared and rebuilt from the grid rows
+            ListFieldsCollection = mytaskSettings.FieldNameCollection
+            ' The list returned by FieldNameCollection is cleared and rebuilt from the grid rows
             ' in grid order, so rows the user removed are dropped.
             ListFieldsCollection.Clear()
             For lblIterator = 0 To MappingGrid.Rows.Count - 1
                 ListFieldsCollection.Add(New FieldNameCollection(CType(MappingGrid.Rows(lblIterator).Cells(0).Value, String), CType(MappingGrid.Rows(lblIterator).Cells(1).Value, String)))
             Next
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText403(), StringTable.TextAt17476Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText403(), StringTable.TextAt17476Len8(), ex.Message)
         End Try
     End Sub
 

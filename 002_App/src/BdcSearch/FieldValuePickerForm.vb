@@ -4,9 +4,9 @@ Imports Pelvera.Office.Application
 Imports Pelvera.Office.Application.UI
 Imports Pelvera.Office.SharePoint.Remoting
 Imports Pelvera.SPListM
-Imports AppLogger
+Imports Logging
 Imports Wizard
-Imports Metadata
+Imports App.VersionHistory
 Imports App.Localization
 
 #End Region
@@ -97,7 +97,7 @@ Partial Friend Class FieldValuePickerForm
         If _allowMultiple Then
             FieldValuesCheckedListBox.Visible = True
             FieldValuesListBox.Visible = False
-            ProgressIndicator.ProcessMethodInSeparateProcess(Me, _metadataItem.GetUIContext(), Nothing)
+            ProgressIndicator.Start(Me, _metadataItem.GetUIContext(), Nothing)
             ' This runs after the load call, so earlier values can only be checked once the list
             ' is filled.
             SelectInitialItems()
@@ -106,7 +106,7 @@ Partial Friend Class FieldValuePickerForm
             'To show the values of metadata column
             FieldValuesListBox.Visible = True
             FieldValuesCheckedListBox.Visible = False
-            ProgressIndicator.ProcessMethodInSeparateProcess(Me, _metadataItem.GetUIContext(), Nothing)
+            ProgressIndicator.Start(Me, _metadataItem.GetUIContext(), Nothing)
             SelectInitialItems()
 
         End If
@@ -151,7 +151,7 @@ Partial Friend Class FieldValuePickerForm
 
         Catch ex As Exception
             ' Failures are only logged. The dialog stays usable with fewer items checked.
-            LogManager.Instance.WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_POPULATE_MULTI_METADATALOOKUPVALUES, ex.Message)
+            LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_POPULATE_MULTI_METADATALOOKUPVALUES, ex.Message)
         End Try
     End Sub
 
@@ -170,7 +170,7 @@ Partial Friend Class FieldValuePickerForm
                 Next
             End If
         Catch ex As Exception
-            LogManager.Instance.WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_GET_COLUMNVALUE, ex.Message)
+            LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_GET_COLUMNVALUE, ex.Message)
         End Try
     End Sub
 
@@ -194,7 +194,7 @@ Partial Friend Class FieldValuePickerForm
             End If
 
         Catch ex As Exception
-            LogManager.Instance.WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_GET_COMPONENTCOLUMNVALUE, ex.Message)
+            LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_GET_COMPONENTCOLUMNVALUE, ex.Message)
         End Try
 
     End Sub
@@ -218,7 +218,7 @@ Partial Friend Class FieldValuePickerForm
             End If
 
         Catch ex As Exception
-            LogManager.Instance.WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILED_GET_METADATAALLVALUES, ex.Message)
+            LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILED_GET_METADATAALLVALUES, ex.Message)
         End Try
 
     End Sub
@@ -234,10 +234,10 @@ Partial Friend Class FieldValuePickerForm
                 ' the empty dictionary from the constructor.
                 _fieldValueMap = ThreadFunction.CollectedItems
             Catch ex As System.Web.Services.Protocols.SoapException
-                LogManager.Instance.WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Detail.Value, _metadataItem.GetListManager().GetTitle())
+                LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Detail.Value, _metadataItem.GetListManager().TaskName)
                 Return
             Catch ex As Exception
-                LogManager.Instance.WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Message, _metadataItem.GetListManager().GetTitle())
+                LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Message, _metadataItem.GetListManager().TaskName)
                 Return
             End Try
         Finally
@@ -289,38 +289,38 @@ Partial Friend Class FieldValuePickerForm
 #End Region
 
 #Region "Suppression of BDC."
-    Private Sub OnProcessStarted(ByVal sender As Object, ByVal e As BDCSuppressionEventArgs) Handles ProgressIndicator.ProcessStarted
-        e.CanCurrentCellChange = True
+    Private Sub OnProcessStarted(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) Handles ProgressIndicator.CancelRequested
+        e.SetCancel(False)
     End Sub
 
-    Private Sub OnActionRequested(ByVal sender As Object, ByVal e As ActionEventArgs) Handles ProgressIndicator.ActionRequested
+    Private Sub OnActionRequested(ByVal sender As Object, ByVal e As ActionEventArgs) Handles ProgressIndicator.DoWork
         Try
             Try
                 ' The cancel option is enabled only while a load runs. The Finally block turns it
                 ' off again even when the load throws.
-                ProgressIndicator.SuppressProcessing = False
+                ProgressIndicator.IsCancelled = False
                 Dim formName As String = e.FormName
                 If formName = My.Resources.APPINFO_PRODUCT_NAME OrElse formName = My.Resources.APPINFO_MET_LANG_TEXT Then
-                    ProgressIndicator.ChangeWaitFormAndCancel(My.Resources.WAITFORM_POPULATE_METADATA)
-                    ProgressIndicator.IsWaitFormHaveCancel = True
+                    ProgressIndicator.UpdateStatus(My.Resources.WAITFORM_POPULATE_METADATA)
+                    ProgressIndicator.SetCancelEnabled(True)
                     ' RequestFieldValues must fill the map before LoadFieldValues reads it. If the
                     ' request fails, the old map is listed.
                     RequestFieldValues()
                     LoadFieldValues()
                 ElseIf formName = My.Resources.APPINFO_PRODUCT_TEXT OrElse formName = My.Resources.APPINFO_MET_LANG_NAME Then
-                    ProgressIndicator.ChangeWaitFormAndCancel(My.Resources.WAITFORM_PREPARE_MULTICOLUMNS)
-                    ProgressIndicator.IsWaitFormHaveCancel = True
+                    ProgressIndicator.UpdateStatus(My.Resources.WAITFORM_PREPARE_MULTICOLUMNS)
+                    ProgressIndicator.SetCancelEnabled(True)
                     LoadFieldNames()
                 ElseIf formName = StringTable.EncodedText222() Then
-                    ProgressIndicator.ChangeWaitFormAndCancel(StringTable.EncodedText320())
-                    ProgressIndicator.IsWaitFormHaveCancel = True
+                    ProgressIndicator.UpdateStatus(StringTable.EncodedText320())
+                    ProgressIndicator.SetCancelEnabled(True)
                     LoadListColumns()
                 End If
             Catch ex As Exception
-                LogManager.Instance.WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, StringTable.EncodedText041(), ex.Message)
+                LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, StringTable.EncodedText041(), ex.Message)
             End Try
         Finally
-            ProgressIndicator.IsWaitFormHaveCancel = False
+            ProgressIndicator.SetCancelEnabled(False)
         End Try
     End Sub
 

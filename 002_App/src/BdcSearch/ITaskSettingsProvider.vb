@@ -5,7 +5,7 @@ Namespace BdcSearch
     ''' connection details.
     ''' </summary>
     Public Interface ITaskSettingsProvider
-        Inherits ConnectionInfo
+        Inherits Wizard.ConnectionInfo
 
         Property Settings() As Global.Pelvera.SPListM.Updating.Model.TaskSettings
 

@@ -20,7 +20,7 @@ Partial Public Class MetadataUpdateForm
     Private Const UseSpecifiedText As String = "Use specified"
 
     Private initialText As String = String.Empty
-    Private traceWriter As AppLogger.LogWriter
+    Private traceWriter As Global.Logging.Logger
     Private settings As TaskSettings
     Private fileMetadataList As List(Of FileMetadata)
     Private folderMetadataList As List(Of FolderMetadata)
@@ -107,7 +107,7 @@ Partial Public Class MetadataUpdateForm
             Next
             Return False
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText246(), StringTable.EncodedText247(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText246(), StringTable.EncodedText247(), ex.Message)
             Return False
         End Try
     End Function
@@ -156,7 +156,7 @@ Partial Public Class MetadataUpdateForm
                 End If
             Next
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText245(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText245(), ex.Message)
         End Try
     End Function
 
@@ -205,7 +205,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText244(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText244(), ex.Message)
         End Try
     End Function
 #End Region
@@ -253,7 +253,7 @@ Partial Public Class MetadataUpdateForm
             ' default, False.
             Return True
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt16024Len20(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt16024Len20(), ex.Message)
         End Try
     End Function
 
@@ -301,7 +301,7 @@ Partial Public Class MetadataUpdateForm
                 End If
             Next
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText239(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText239(), ex.Message)
         End Try
     End Sub
 
@@ -398,7 +398,7 @@ Partial Public Class MetadataUpdateForm
             Next
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText238(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText238(), ex.Message)
         End Try
     End Sub
 
@@ -419,7 +419,7 @@ Partial Public Class MetadataUpdateForm
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText235(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText235(), ex.Message)
         End Try
     End Sub
 
@@ -571,7 +571,7 @@ Partial Public Class MetadataUpdateForm
                 settings.FileOptions.VersionSuppressRequired = True
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt17476Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt17476Len8(), ex.Message)
         End Try
     End Sub
 
@@ -608,10 +608,10 @@ Partial Public Class MetadataUpdateForm
         settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.None
         settings.Metadata.FolderModifiedBy = ""
 
-        settings.Metadata.FileContentTypeOption = ContentTypeOptions.None
+        settings.Metadata.FileContentTypeOption = ContentTypeOptions.UseDefault
         settings.Metadata.FileContentType = ""
 
-        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.None
+        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.UseDefault
         settings.Metadata.FolderContentType = ""
 
         settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.None
@@ -683,7 +683,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt546Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt546Len8(), ex.Message)
         End Try
     End Sub
 
@@ -778,7 +778,7 @@ Partial Public Class MetadataUpdateForm
                 ShowFieldValueEditor(internalName)
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText234(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText234(), ex.Message)
         End Try
     End Sub
 
@@ -826,7 +826,7 @@ Partial Public Class MetadataUpdateForm
                         searchForm = New BdcSearchForm(remoteContext.__n35486bd99d56c30be7b46863(), networkCredentials, selectedField)
                 End Select
             Catch selectEx As Exception
-                AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText224(), selectEx.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText224(), selectEx.Message)
                 System.Windows.Forms.MessageBox.Show(StringTable.EncodedText225() & selectEx.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Try
 
@@ -873,7 +873,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText228(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText228(), ex.Message)
         Finally
             If multiPicker IsNot Nothing Then
                 multiPicker.Dispose()
@@ -897,31 +897,31 @@ Partial Public Class MetadataUpdateForm
             If String.IsNullOrEmpty(settings.DestinationSite.UserContextName) = False Then
                 macroValues.Add(StringTable.ReadText5490Of18(), settings.DestinationSite.UserContextName)
             Else
-                macroValues.Add(StringTable.ReadText5490Of18(), VisualBasicHost.CurrentUserContext.User.Name)
+                macroValues.Add(StringTable.ReadText5490Of18(), My.User.Name)
             End If
 
             ' Without a PF7lmZ value the second macro falls back to ReadText33074Of16. The
             ' dictionary is new on each call, so each key is added only once.
-            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).PF7lmZ()) = False Then
-                macroValues.Add(StringTable.TextAt4196Len18(), CType(settings, Pelvera.SPListM.TaskBase).PF7lmZ())
+            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).TaskName) = False Then
+                macroValues.Add(StringTable.TextAt4196Len18(), CType(settings, Pelvera.SPListM.TaskBase).TaskName)
             Else
                 macroValues.Add(StringTable.TextAt4196Len18(), StringTable.ReadText33074Of16())
             End If
 
             commentEditor = New Wizard.CommentEditorDialog(StringTable.ReadText32916Of124(), ValueTextBox.Text, macroValues)
-            commentEditor.aZlmwZ(True)
+            commentEditor.SetValidation(True)
 
             commentEditor.Text = StringTable.ReadText30778Of34()
-            commentEditor.LBQS3(StringTable.ReadText20462Of10(), StringTable.ReadText30186Of24())
-            commentEditor.__n04f2c44c11eaac0b4afedeaf(Pelvera.Office.Application.UI.MacroFieldParenthesis.Locale)
+            commentEditor.CreateParameters(StringTable.ReadText20462Of10(), StringTable.ReadText30186Of24())
+            commentEditor.SetMacroFieldParenthesis(Pelvera.Office.Application.UI.MacroFieldParenthesis.Locale)
 
             ' The editor's text replaces the box only on OK; any other result keeps the earlier
             ' text.
             If commentEditor.ShowDialog() = DialogResult.OK Then
-                ValueTextBox.Text = commentEditor.__n8fe79d8e1cbe5b12df6fb04a()
+                ValueTextBox.Text = commentEditor.UpdatedExpression()
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText219(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText219(), ex.Message)
         Finally
             macroValues = Nothing
             If commentEditor IsNot Nothing Then
@@ -995,7 +995,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText218(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText218(), ex.Message)
         End Try
     End Sub
 
@@ -1066,7 +1066,7 @@ Partial Public Class MetadataUpdateForm
             End If
             FileMetadataView.Refresh()
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText217(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText217(), ex.Message)
         End Try
     End Sub
 
@@ -1104,7 +1104,7 @@ Partial Public Class MetadataUpdateForm
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText211(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText211(), ex.Message)
         End Try
     End Sub
 
@@ -1159,7 +1159,7 @@ Partial Public Class MetadataUpdateForm
 
                 If settings.Metadata.ImportFileCreatedDate Then
                     'Here we set type of DateUpdateValue, not value
-                    settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                    settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                     ' Text without a zone is read as UTC (AssumeUniversal) and the result stays
                     ' UTC (AdjustToUniversal), using invariant culture rules. Text that fails to
                     ' parse turns the option back to None.
@@ -1178,7 +1178,7 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.ImportFolderCreatedDate = Not String.IsNullOrEmpty(value)
                 If settings.Metadata.ImportFolderCreatedDate Then
                     'Here we set type of DateUpdateValue, not value
-                    settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                    settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                     If Date.TryParse(value, CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal Or DateTimeStyles.AssumeUniversal, folderDate) = False Then
                         settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.None
                     End If
@@ -1188,7 +1188,7 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.FolderCreatedDate = CStr(folderDate)
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText207(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText207(), ex.Message)
         End Try
     End Sub
 
@@ -1205,10 +1205,10 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.None
                         settings.Metadata.FileModifiedDate = ""
                     Case StringTable.ReadText46018Of68()
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.SetCurrentDate
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.SharePointColumn
                         settings.Metadata.FileModifiedDate = ""
                     Case Else
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FileModifiedDate = value
                 End Select
             Else
@@ -1218,15 +1218,15 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.None
                         settings.Metadata.FolderModifiedDate = ""
                     Case StringTable.ReadText46018Of68()
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.SetCurrentDate
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.SharePointColumn
                         settings.Metadata.FolderModifiedDate = ""
                     Case Else
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FolderModifiedDate = value
                 End Select
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText206(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText206(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1238,15 +1238,15 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.ImportFileCreatedBy = Not String.IsNullOrEmpty(value)
                 ' The option is SetSpecifiedValue even for an empty value; only the import flag
                 ' reflects emptiness.
-                settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                 settings.Metadata.FileCreatedBy = value
             Else
                 settings.Metadata.ImportFolderCreatedBy = Not String.IsNullOrEmpty(value)
-                settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                 settings.Metadata.FolderCreatedBy = value
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText204(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText204(), ex.Message)
         End Try
     End Sub
 
@@ -1262,10 +1262,10 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FileModifiedBy = ""
                     Case StringTable.ReadText42954Of78()
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.SetCurrentUser
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.SharePointColumn
                         settings.Metadata.FileModifiedBy = ""
                     Case Else
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FileModifiedBy = value
                 End Select
             Else
@@ -1275,15 +1275,15 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FolderModifiedBy = ""
                     Case StringTable.ReadText42954Of78()
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.SetCurrentUser
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.SharePointColumn
                         settings.Metadata.FolderModifiedBy = ""
                     Case Else
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FolderModifiedBy = value
                 End Select
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText203(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText203(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1295,23 +1295,23 @@ Partial Public Class MetadataUpdateForm
                 ' TextAt23416Len22 leaves the content type unchanged. Any other text is taken as
                 ' the content type to set.
                 If value = StringTable.TextAt23416Len22() Then
-                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.None
+                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.UseDefault
                     settings.Metadata.FileContentType = ""
                 Else
-                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.SetSpecifiedValue
+                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.Specified
                     settings.Metadata.FileContentType = value
                 End If
             Else
                 If value = StringTable.TextAt23416Len22() Then
-                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.None
+                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.UseDefault
                     settings.Metadata.FolderContentType = ""
                 Else
-                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.SetSpecifiedValue
+                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.Specified
                     settings.Metadata.FolderContentType = value
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText201(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText201(), ex.Message)
         End Try
     End Sub
 
@@ -1353,7 +1353,7 @@ Partial Public Class MetadataUpdateForm
                 End Select
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText200(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText200(), ex.Message)
         End Try
     End Sub
 
@@ -1368,7 +1368,7 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.FolderContentApprovalStatusComment = value
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText199(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText199(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1378,11 +1378,11 @@ Partial Public Class MetadataUpdateForm
         Try
             ' Check-in comments apply only to files; a call with isFile False changes nothing.
             If isFile Then
-                settings.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.DefaultCheckInComments
+                settings.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.Default
                 settings.FileOptions.CheckInComments = value
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText198(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText198(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1429,7 +1429,7 @@ Partial Public Class MetadataUpdateForm
     End Sub
 
     Private Sub RefreshButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
-        progressIndicator.__n8ac99317c1eaf9a81127e756(Me, "", Nothing)
+        progressIndicator.Start(Me, "", Nothing)
         ' After reconnecting, the field list is rebuilt and the value editors are cleared, so no
         ' text typed for a field from the old list remains.
         LoadFieldChoices()
@@ -1446,10 +1446,10 @@ Partial Public Class MetadataUpdateForm
 #End Region
 
 #Region "Remote Document Container and Browsing when page loading"
-    Private Sub ProgressIndicator_Initialize(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) Handles progressIndicator.Initialize
+    Private Sub ProgressIndicator_Initialize(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) Handles progressIndicator.DoWork
         Try
-            progressIndicator.__n31a2719482419b0b956ec4ca(True)
-            progressIndicator.__na8681e1addc28b345904a4d2(StringTable.ReadText67868Of54())
+            progressIndicator.ShowMarqueeProgress(True)
+            progressIndicator.UpdateStatus(StringTable.ReadText67868Of54())
             ' remoteContext is Shared, so disposing and replacing it here also changes what every
             ' other instance of this form sees.
             If remoteContext IsNot Nothing Then
@@ -1465,7 +1465,7 @@ Partial Public Class MetadataUpdateForm
             End If
             clientFactory = New __n83f100b874dda354e66bd637.RemoteClientFactory(networkCredentials, AppSettings.up())
             remoteContext = clientFactory.__nf0aee4889e3db025d72c081c(siteUrl, "")
-            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).PF7lmZ()) Then
+            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).TaskName) Then
                 remoteObject = remoteContext.__n86160922911807d518cf89cb(siteUrl, browseObjectType)
             Else
                 remoteObject = remoteContext.__n86160922911807d518cf89cb(settings.DestinationSite.TargetLibraryUrl, browseObjectType)
@@ -1484,10 +1484,10 @@ Partial Public Class MetadataUpdateForm
                 CType(CObj(connection), ITaskSettingsProvider).IsEnabled = isWebServiceEnabled
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
         Finally
             ' Hiding the indicator in Finally keeps it from staying up when connecting fails.
-            progressIndicator.__n31a2719482419b0b956ec4ca(False)
+            progressIndicator.ShowMarqueeProgress(False)
         End Try
     End Sub
 

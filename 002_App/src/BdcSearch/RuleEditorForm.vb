@@ -156,7 +156,7 @@ Public Class RuleEditorForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt16024Len20(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt16024Len20(), ex.Message)
         End Try
     End Sub
 
@@ -197,7 +197,7 @@ Public Class RuleEditorForm
             ' Import; an existing task restores its saved choice.
             If _SitelistPath = StringTable.ReadText84Of12() Then
                 myMetadataRuleSettings = cursettings.UpdateRuleSettings
-                If Not String.IsNullOrEmpty(cursettings.GetTaskId()) Then
+                If Not String.IsNullOrEmpty(cursettings.TaskName) Then
                     ImportRadioButton.Checked = myMetadataRuleSettings.ImportIfRuleSatisfied
                     DontImportRadioButton.Checked = Not myMetadataRuleSettings.ImportIfRuleSatisfied
                 Else
@@ -222,7 +222,7 @@ Public Class RuleEditorForm
                 End If
             Else
                 myDeleteRuleSettings = cursettings.DeleteRuleSettings
-                If Not String.IsNullOrEmpty(cursettings.GetTaskId()) Then
+                If Not String.IsNullOrEmpty(cursettings.TaskName) Then
                     ImportRadioButton.Checked = myDeleteRuleSettings.ImportIfRuleSatisfied
                     DontImportRadioButton.Checked = Not myDeleteRuleSettings.ImportIfRuleSatisfied
                 Else
@@ -244,7 +244,7 @@ Public Class RuleEditorForm
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58956Len18(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58956Len18(), ex.Message)
         End Try
     End Sub
 
@@ -325,7 +325,7 @@ Public Class RuleEditorForm
             Next
 
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58430Len32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58430Len32(), ex.Message)
         Finally
             ' Because this is set in Finally, the partial counts are still compared after a logged
             ' exception.
@@ -352,7 +352,7 @@ Public Class RuleEditorForm
             result -= 1
             numOfString = result
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58156Len18(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58156Len18(), ex.Message)
         End Try
         Return numOfString
     End Function
@@ -378,7 +378,7 @@ Public Class RuleEditorForm
 
         Catch ex As Exception
             rulevaliadtionState = False
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt14666Len16(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt14666Len16(), ex.Message)
         End Try
         Return rulevaliadtionState
     End Function
@@ -431,7 +431,7 @@ Public Class RuleEditorForm
             isValid = True
         Catch ex As Exception
             isValid = False
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt54244Len32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt54244Len32(), ex.Message)
         End Try
         Return isValid
     End Function
@@ -470,19 +470,19 @@ Public Class RuleEditorForm
                 InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text
                 DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text
             ElseIf OperatorComboBox.Text = StringTable.TextAt60592Len22() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(value + StringTable.TextAt854Len2())
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(value + StringTable.TextAt854Len2())
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             ElseIf OperatorComboBox.Text = StringTable.TextAt60356Len18() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt854Len2() + value)
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() + value)
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             ElseIf OperatorComboBox.Text = StringTable.TextAt53566Len8() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2())
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2())
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             ElseIf OperatorComboBox.Text = StringTable.TextAt60088Len16() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2412Len4() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt53024Len6() + value + StringTable.TextAt11846Len6()) + _
-                    StringTable.TextAt52398Len8() + getfieldvalues.ToInternalString() + StringTable.TextAt11478Len6() + DateTextFormatter.EscapeValue(value) + _
-                    StringTable.TextAt52396Len10() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2()) + StringTable.TextAt2512Len2()
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2412Len4() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt53024Len6() + value + StringTable.TextAt11846Len6()) + _
+                    StringTable.TextAt52398Len8() + getfieldvalues.ToInternalString() + StringTable.TextAt11478Len6() + App.Text.TextEncoder.FormatValue(value) + _
+                    StringTable.TextAt52396Len10() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2()) + StringTable.TextAt2512Len2()
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             Else
                 Dim dateValue As DateTime = DateTime.MinValue
                 ' Any value that DateTime.TryParse accepts under the current culture is treated as
@@ -504,8 +504,8 @@ Public Class RuleEditorForm
                         InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + value
                         DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + value
                     Else
-                        InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
-                        DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                        InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
+                        DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
                     End If
                 End If
             End If
@@ -517,7 +517,7 @@ Public Class RuleEditorForm
             OrToFilterButton.Enabled = True
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt52076Len26(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt52076Len26(), ex.Message)
         Finally
             SetControlEnableState()
         End Try
@@ -569,7 +569,7 @@ Public Class RuleEditorForm
             End If
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt10498Len34(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt10498Len34(), ex.Message)
         End Try
     End Sub
 
@@ -615,7 +615,7 @@ Public Class RuleEditorForm
                 RulesList.Items(index) = cI
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt74688Len40(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt74688Len40(), ex.Message)
         End Try
     End Sub
 
@@ -661,7 +661,7 @@ Public Class RuleEditorForm
             End If
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt50608Len36(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt50608Len36(), ex.Message)
         End Try
     End Sub
 
@@ -700,7 +700,7 @@ Public Class RuleEditorForm
             End If
             ValueComboBox.Items.Clear()
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt47570Len68(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt47570Len68(), ex.Message)
         End Try
     End Sub
 
@@ -814,7 +814,7 @@ Public Class RuleEditorForm
             ' End savemetadatarule  
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt17476Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt17476Len8(), ex.Message)
         End Try
     End Sub
 
@@ -840,11 +840,11 @@ Public Class RuleEditorForm
         InitializeData()
 
     End Sub
-    Private Sub BrowseandSaveAction(ByVal sender As Object, ByVal h As Wizard.ActionEventArgs) Handles _EventHandlerObject.BrowseTypeChanged
+    Private Sub BrowseandSaveAction(ByVal sender As Object, ByVal h As Wizard.ActionEventArgs) Handles _EventHandlerObject.DoWork
 
         Try
-            _EventHandlerObject.ShowBusy(True)
-            _EventHandlerObject.SetStatusText(StringTable.ReadText67868Of54())
+            _EventHandlerObject.ShowMarqueeProgress(True)
+            _EventHandlerObject.UpdateStatus(StringTable.ReadText67868Of54())
 
             ' The site URL is read before the old browser is disposed. Without a browser the
             ' previous _SiteUrl is reused, which is Nothing at first.
@@ -860,7 +860,7 @@ Public Class RuleEditorForm
             If Not _ListDataRemoting Is Nothing Then
                 ' A task without an id resolves the site URL; a saved task resolves its
                 ' destination TargetLibraryUrl instead.
-                If String.IsNullOrEmpty(myTaskSettings.GetTaskId()) Then
+                If String.IsNullOrEmpty(myTaskSettings.TaskName) Then
                     _objectToCall = _ListDataRemoting.ResolveObject(_SiteUrl, _RemoteObjectType)
                 Else
                     _objectToCall = _ListDataRemoting.ResolveObject(myTaskSettings.DestinationSite.TargetLibraryUrl, _RemoteObjectType)
@@ -876,10 +876,10 @@ Public Class RuleEditorForm
 
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
         Finally
             ' The busy state is cleared even when connecting fails.
-            _EventHandlerObject.ShowBusy(False)
+            _EventHandlerObject.ShowMarqueeProgress(False)
         End Try
     End Sub
 
@@ -887,7 +887,7 @@ Public Class RuleEditorForm
     ''' Start the browse action and reload the fields 
     ''' </summary>
     Private Sub RefreshButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
-        _EventHandlerObject.RaiseAction(Me, "", Nothing)
+        _EventHandlerObject.Start(Me, "", Nothing)
 
         ' This rebinds from whatever SharepointList5Browser holds once the raise returns.
         BindFieldValues(myTaskSettings)

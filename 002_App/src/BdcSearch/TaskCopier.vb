@@ -26,12 +26,12 @@ Namespace BdcSearch
 
                 If Not dataRow Is Nothing Then
                     Dim tasksFilesDirectory As String = ""
-                    Dim tasksDirectory As String = CredentialResolver.GetTasksFolder() & StringTable.TextAt5610Len2() & sourceTaskName
-                    Dim destinationTaskDirectory As String = CredentialResolver.GetTasksFolder() & StringTable.TextAt5610Len2() & destinationTaskName
+                    Dim tasksDirectory As String = App.Core.CredentialNameSplitter.UserApplicationPath & StringTable.TextAt5610Len2() & sourceTaskName
+                    Dim destinationTaskDirectory As String = App.Core.CredentialNameSplitter.UserApplicationPath & StringTable.TextAt5610Len2() & destinationTaskName
                     ' The destination must resolve inside the tasks folder before anything is
                     ' written, so names with ".." or a rooted path are rejected. The throw lands
                     ' in the catch below and is only logged.
-                    If Not IsInsideFolder(CredentialResolver.GetTasksFolder() & StringTable.TextAt5610Len2(), destinationTaskDirectory) Then
+                    If Not IsInsideFolder(App.Core.CredentialNameSplitter.UserApplicationPath & StringTable.TextAt5610Len2(), destinationTaskDirectory) Then
                         Throw New ArgumentException("The task name does not denote a folder inside the tasks folder.", "destinationTaskName")
                     End If
                     tasksFilesDirectory = dataRow(StringTable.TextAt3194Len8()).ToString
@@ -39,7 +39,7 @@ Namespace BdcSearch
                         ' Settings are saved under the new name before the files are copied. A
                         ' later copy failure therefore leaves the saved settings without their
                         ' files.
-                        objTaskSettings = TaskSettings.Load(sourceTaskName, tasksFilesDirectory)
+                        objTaskSettings = TaskSettings.ReadTaskSettings(sourceTaskName, tasksFilesDirectory)
                         objTaskSettings.Name = destinationTaskName
                         objTaskSettings.ScheduleSettings.UserName = userName
                         objTaskSettings.ScheduleSettings.Password = password
@@ -69,7 +69,7 @@ Namespace BdcSearch
                     End If
 
                     ' This runs even when the source task folder does not exist.
-                    objTaskService.UpdateTask(tasksFilesDirectory, destinationTaskName, StringTable.TextAt37732Len16() & DateTextFormatter.Format(sourceTaskName))
+                    objTaskService.UpdateTask(tasksFilesDirectory, destinationTaskName, StringTable.TextAt37732Len16() & App.Text.TextEncoder.FormatValue(sourceTaskName))
                 End If
 
 

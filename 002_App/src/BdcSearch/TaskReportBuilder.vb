@@ -84,7 +84,7 @@ Public Class TaskReportBuilder
             IsSucceeded = True
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt40562Len16(), StringTable.TextAt40400Len26(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt40562Len16(), StringTable.TextAt40400Len26(), e.Message)
         End Try
         ' This returns False only when creating the builder throws. In that case GenerateReport
         ' writes nothing.
@@ -124,14 +124,14 @@ Public Class TaskReportBuilder
 
                 'Get task settings using taskname.
                 p_SearchString = String.Empty
-                _TaskSettingsObj = TaskSettings.Load(p_TasksFile, p_TaskType, p_UpdateID)
+                _TaskSettingsObj = TaskSettings.ReadTaskSettings(p_TasksFile, p_TaskType, p_UpdateID)
                 ' The text is cleared before loading, so a failed load leaves UserContextText
                 ' empty rather than holding the value from an earlier report.
                 p_SearchString = GetUserContextText(_TaskSettingsObj)
 
             Catch e As Exception
                 ' Log errors, if any.
-                AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt40562Len16(), StringTable.TextAt27642Len12(), e.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt40562Len16(), StringTable.TextAt27642Len12(), e.Message)
                 ' The error message is encoded before it goes into the page. The report is still
                 ' produced and shows the error in place of the settings.
                 b_StringBuilder.AppendLine(StringTable.TextAt27360Len60() & HtmlText(e.Message) & StringTable.TextAt18656Len26())
@@ -169,7 +169,7 @@ Public Class TaskReportBuilder
 
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt27642Len12(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt27642Len12(), e.Message)
         Finally
             ' This only drops the local reference to the loaded settings. Nothing here disposes or
             ' saves them.
@@ -251,14 +251,14 @@ Public Class TaskReportBuilder
             End If
             ' For the logged-in user a fixed label is shown. For any other credential type the
             ' stored name is shown, encoded.
-            If _TaskSettingsObj.DestinationSite.UserContextType = SiteCredentialType.LoggedInUser Then
+            If _TaskSettingsObj.DestinationSite.UserContextType = SiteCredentialType.Current Then
                 AppendSettingRow(StringTable.TextAt38642Len22(), StringTable.ReadText55622Of70())
             Else
                 AppendSettingRow(StringTable.TextAt38642Len22(), HtmlText(_TaskSettingsObj.DestinationSite.UserContextName))
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt13184Len34(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt13184Len34(), e.Message)
         End Try
         ' The close calls are outside the Try, so the table and row are closed even when reading
         ' the destination settings throws partway through.
@@ -292,20 +292,20 @@ Public Class TaskReportBuilder
                 ' none of the listed values, no action row is written.
                 If _TaskSettingsObj.Metadata.MixedActionOption Then
                     AppendSettingRow(StringTable.TextAt9294Len26(), HtmlText(_TaskSettingsObj.Metadata.ActionColumn))
-                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.UpdateOnly Then
+                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.Update Then
                     AppendSettingRow(StringTable.TextAt9012Len22(), StringTable.ReadText84Of12())
-                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.DeleteOnly Then
+                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.Delete Then
                     AppendSettingRow(StringTable.TextAt9012Len22(), StringTable.ReadText2176Of12())
-                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.AddOrUpdate Then
+                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.UpdateOrCreate Then
                     AppendSettingRow(StringTable.TextAt9012Len22(), StringTable.TextAt8212Len32())
-                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.AddOnly Then
+                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.CreateNew Then
                     AppendSettingRow(StringTable.TextAt9012Len22(), StringTable.TextAt6070Len6())
-                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.ReplaceAll Then
+                ElseIf _TaskSettingsObj.Metadata.ItemAction = ItemActionOptions.UpdateAll Then
                     AppendSettingRow(StringTable.TextAt9012Len22(), StringTable.TextAt7792Len20())
                 End If
             Catch e As Exception
                 ' Log errors, if any.
-                AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt7438Len40(), e.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt7438Len40(), e.Message)
             End Try
             CloseSectionTable()
             CloseSectionRow()
@@ -319,16 +319,16 @@ Public Class TaskReportBuilder
         Dim _ColumnList As StringBuilder
         Try
             Select Case _TaskSettingsObj.Lookup.MetadataOption
-                Case MetadataOptions.AllColumns
+                Case MetadataOptions.ImportAll
                     AppendSettingRow(StringTable.TextAt834Len12(), StringTable.ReadText5188Of60())
-                Case MetadataOptions.MatchingColumns
+                Case MetadataOptions.ImportAll
                     AppendSettingRow(StringTable.TextAt834Len12(), StringTable.TextAt3976Len54())
-                Case MetadataOptions.SelectedColumns
+                Case MetadataOptions.ImportSelected
                     AppendSettingRow(StringTable.TextAt834Len12(), StringTable.TextAt3218Len74())
-                Case MetadataOptions.ExcludedColumns
+                Case MetadataOptions.IgnoreSelected
                     AppendSettingRow(StringTable.TextAt834Len12(), StringTable.TextAt1472Len64())
             End Select
-            If _TaskSettingsObj.Lookup.MetadataOption = MetadataOptions.SelectedColumns Or _TaskSettingsObj.Lookup.MetadataOption = MetadataOptions.ExcludedColumns Then
+            If _TaskSettingsObj.Lookup.MetadataOption = MetadataOptions.ImportSelected Or _TaskSettingsObj.Lookup.MetadataOption = MetadataOptions.IgnoreSelected Then
                 _ColumnList = New StringBuilder
                 ' Each column name is encoded before it is formatted into the list.
                 For Each _ColumnName As String In _TaskSettingsObj.Lookup.Columns
@@ -346,7 +346,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt74640Len40(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt74640Len40(), e.Message)
         End Try
         CloseSectionTable()
         CloseSectionRow()
@@ -360,30 +360,30 @@ Public Class TaskReportBuilder
             OpenSectionTable()
             IsSectionOpened = True
             Select Case _TaskSettingsObj.Metadata.FolderContentTypeOption
-                Case ContentTypeOptions.DefaultContentType
+                Case ContentTypeOptions.UseDefault
                     AppendSettingRow(StringTable.TextAt73290Len52(), StringTable.TextAt23416Len22())
-                Case ContentTypeOptions.SpecifiedContentType
+                Case ContentTypeOptions.Specified
                     AppendSettingRow(StringTable.TextAt73290Len52(), StringTable.TextAt26086Len24())
                     AppendSettingRow(StringTable.TextAt72514Len48(), HtmlText(_TaskSettingsObj.Metadata.FolderContentType))
-                Case ContentTypeOptions.FromMetadataColumn
+                Case ContentTypeOptions.FromMetadata
                     AppendSettingRow(StringTable.TextAt73290Len52(), StringTable.TextAt71978Len38())
                     AppendSettingRow(StringTable.TextAt71452Len90(), HtmlText(_TaskSettingsObj.Metadata.FolderContentType))
             End Select
             ' A row with an empty value separates the folder settings from the file settings.
             AppendSettingRow(StringTable.TextAt702Len8(), "")
             Select Case _TaskSettingsObj.Metadata.FileContentTypeOption
-                Case ContentTypeOptions.DefaultContentType
+                Case ContentTypeOptions.UseDefault
                     AppendSettingRow(StringTable.TextAt69740Len48(), StringTable.TextAt23416Len22())
-                Case ContentTypeOptions.SpecifiedContentType
+                Case ContentTypeOptions.Specified
                     AppendSettingRow(StringTable.TextAt69740Len48(), StringTable.TextAt26086Len24())
                     AppendSettingRow(StringTable.TextAt19204Len44(), HtmlText(_TaskSettingsObj.Metadata.FileContentType))
-                Case ContentTypeOptions.FromMetadataColumn
+                Case ContentTypeOptions.FromMetadata
                     AppendSettingRow(StringTable.TextAt69740Len48(), StringTable.TextAt71978Len38())
                     AppendSettingRow(StringTable.TextAt68238Len86(), HtmlText(_TaskSettingsObj.Metadata.FileContentType))
             End Select
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt66230Len46(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt66230Len46(), e.Message)
         Finally
             ' The flag is set only after the opening markup is written, so the closing markup is
             ' added only when the section was actually opened.
@@ -402,9 +402,9 @@ Public Class TaskReportBuilder
             OpenSectionTable()
             IsSectionOpened = True
             Select Case _TaskSettingsObj.Metadata.FolderContentApprovalStatus
-                Case ContentApprovalStatusOptions.NoChange
+                Case ContentApprovalStatusOptions.None
                     AppendSettingRow(StringTable.TextAt64848Len60(), StringTable.TextAt39046Len74())
-                Case ContentApprovalStatusOptions.FromMetadataColumn
+                Case ContentApprovalStatusOptions.MetadataFileColumn
                     AppendSettingRow(StringTable.TextAt64848Len60(), StringTable.TextAt3882Len44())
                     AppendSettingRow(StringTable.TextAt37258Len96(), HtmlText(_TaskSettingsObj.Metadata.FolderContentApprovalStatusColumnName))
                 Case Else
@@ -413,9 +413,9 @@ Public Class TaskReportBuilder
                     AppendSettingRow(StringTable.TextAt64848Len60(), _TaskSettingsObj.Metadata.FolderContentApprovalStatus.ToString().Replace(StringTable.TextAt61246Len12(), StringTable.ReadText40330Of16()))
             End Select
             Select Case _TaskSettingsObj.Metadata.FolderApproverCommentsOption
-                Case ApproverCommentOptions.NoComment
+                Case ApproverCommentOptions.None
                     AppendSettingRow(StringTable.TextAt61090Len64(), StringTable.TextAt9820Len96())
-                Case ApproverCommentOptions.SpecifiedComment
+                Case ApproverCommentOptions.SetSpecifiedComments
                     AppendSettingRow(StringTable.TextAt7896Len100(), HtmlText(_TaskSettingsObj.Metadata.FolderContentApprovalStatusComment))
                 ' Any option other than NoComment and SpecifiedComment shows the stored comment
                 ' under a different label.
@@ -424,25 +424,25 @@ Public Class TaskReportBuilder
             End Select
             AppendSettingRow(StringTable.TextAt702Len8(), "")
             Select Case _TaskSettingsObj.Metadata.FileContentApprovalStatus
-                Case ContentApprovalStatusOptions.NoChange
+                Case ContentApprovalStatusOptions.None
                     AppendSettingRow(StringTable.TextAt4708Len56(), StringTable.TextAt39046Len74())
-                Case ContentApprovalStatusOptions.FromMetadataColumn
+                Case ContentApprovalStatusOptions.MetadataFileColumn
                     AppendSettingRow(StringTable.TextAt4708Len56(), StringTable.TextAt3882Len44())
                     AppendSettingRow(StringTable.TextAt55530Len92(), HtmlText(_TaskSettingsObj.Metadata.FileContentApprovalStatusColumnName))
                 Case Else
                     AppendSettingRow(StringTable.TextAt4708Len56(), _TaskSettingsObj.Metadata.FileContentApprovalStatus.ToString().Replace(StringTable.TextAt61246Len12(), StringTable.ReadText40330Of16()))
             End Select
             Select Case _TaskSettingsObj.Metadata.FileApproverCommentsOption
-                Case ApproverCommentOptions.NoComment
+                Case ApproverCommentOptions.None
                     AppendSettingRow(StringTable.TextAt54006Len60(), StringTable.TextAt9820Len96())
-                Case ApproverCommentOptions.SpecifiedComment
+                Case ApproverCommentOptions.SetSpecifiedComments
                     AppendSettingRow(StringTable.TextAt52908Len96(), HtmlText(_TaskSettingsObj.Metadata.FileContentApprovalStatusComment))
                 Case Else
                     AppendSettingRow(StringTable.TextAt51446Len44(), HtmlText(_TaskSettingsObj.Metadata.FileContentApprovalStatusComment))
             End Select
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt50738Len66(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt50738Len66(), e.Message)
         Finally
             If IsSectionOpened Then
                 CloseSectionTable()
@@ -469,7 +469,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt40110Len36(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt40110Len36(), e.Message)
         Finally
             ' Finally closes the table and row even when opening the section threw, so the closing
             ' markup can appear without its opening.
@@ -495,7 +495,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt38292Len50(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt38292Len50(), e.Message)
         Finally
             ' Finally closes the table and row even when opening the section threw.
             CloseSectionTable()
@@ -538,7 +538,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt31048Len46(), StringTable.TextAt30246Len42(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt31048Len46(), StringTable.TextAt30246Len42(), e.Message)
         Finally
             CloseSectionTable()
             CloseSectionRow()
@@ -576,7 +576,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt31048Len46(), StringTable.TextAt25490Len42(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt31048Len46(), StringTable.TextAt25490Len42(), e.Message)
         Finally
             CloseSectionTable()
             CloseSectionRow()
@@ -600,18 +600,18 @@ Public Class TaskReportBuilder
             AppendSettingRow(StringTable.TextAt9630Len20(), _VersionText)
             ' When the option matches none of the three values, the row is written with an empty
             ' value.
-            If _TaskSettingsObj.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.SkipFile Then
+            If _TaskSettingsObj.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.LeaveAsIs Then
                 _CheckedOutAction = StringTable.ReadText20016Of22()
-            ElseIf _TaskSettingsObj.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.OverrideCheckOut Then
+            ElseIf _TaskSettingsObj.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.Overwrite Then
                 _CheckedOutAction = StringTable.ReadText19318Of50()
-            ElseIf _TaskSettingsObj.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.DiscardCheckOut Then
+            ElseIf _TaskSettingsObj.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.Overwrite Then
                 _CheckedOutAction = StringTable.ReadText18748Of62()
             End If
             AppendSettingRow(StringTable.TextAt17680Len132(), _CheckedOutAction)
             Select Case _TaskSettingsObj.FileOptions.DefaultCheckInCommentOption
-                Case CheckInCommentOptions.DefaultComment
+                Case CheckInCommentOptions.Default
                     AppendSettingRow(StringTable.TextAt15490Len46(), StringTable.TextAt23416Len22())
-                Case CheckInCommentOptions.SpecifiedComment
+                Case CheckInCommentOptions.Specified
                     AppendSettingRow(StringTable.TextAt15490Len46(), StringTable.TextAt26086Len24())
                     _CheckInComment = HtmlText(_TaskSettingsObj.FileOptions.CheckInComments)
                     If Not String.IsNullOrEmpty(_CheckInComment) Then
@@ -625,13 +625,13 @@ Public Class TaskReportBuilder
                         ' than a blank value.
                         AppendSettingRow(StringTable.TextAt14724Len34(), StringTable.TextAt14090Len42())
                     End If
-                Case CheckInCommentOptions.FromMetadataColumn
+                Case CheckInCommentOptions.FromMetadata
                     AppendSettingRow(StringTable.TextAt15490Len46(), StringTable.TextAt71978Len38())
                     AppendSettingRow(StringTable.TextAt13424Len84(), HtmlText(_TaskSettingsObj.FileOptions.CheckInComments))
             End Select
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt12212Len32(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt12212Len32(), e.Message)
         Finally
             CloseSectionTable()
             CloseSectionRow()
@@ -666,7 +666,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt30126Len38(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt30126Len38(), e.Message)
         Finally
             CloseSectionTable()
             CloseSectionRow()
@@ -691,25 +691,25 @@ Public Class TaskReportBuilder
                     ' other option writes no row for that line, unlike the modified dates, which
                     ' also cover CurrentDate and NoChange.
                     Select Case _TaskSettingsObj.Metadata.FolderCreatedDateOptions
-                        Case SystemDateUpdateOptions.SpecifiedValue
+                        Case SystemDateUpdateOptions.UseSpecifiedValue
                             ' The formatted date goes into the page without encoding, between
                             ' fixed text fragments.
-                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.ReadText3882Of70() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderCreatedDate) & StringTable.ReadText2350Of8())
-                        Case SystemDateUpdateOptions.FromMetadataColumn
-                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.TextAt2280Len60() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderCreatedDate) & StringTable.ReadText2350Of8())
+                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.ReadText3882Of70() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderCreatedDate) & StringTable.ReadText2350Of8())
+                        Case SystemDateUpdateOptions.MetadataFileColumn
+                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.TextAt2280Len60() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderCreatedDate) & StringTable.ReadText2350Of8())
                     End Select
                 Else
                     AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.ReadText406Of4())
                 End If
                 If _TaskSettingsObj.Metadata.ImportFolderModifiedDate Then
                     Select Case _TaskSettingsObj.Metadata.FolderModifiedDateOptions
-                        Case SystemDateUpdateOptions.SpecifiedValue
-                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText3882Of70() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderModifiedDate) & StringTable.ReadText2350Of8())
-                        Case SystemDateUpdateOptions.CurrentDate
+                        Case SystemDateUpdateOptions.UseSpecifiedValue
+                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText3882Of70() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderModifiedDate) & StringTable.ReadText2350Of8())
+                        Case SystemDateUpdateOptions.SharePointColumn
                             AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText46018Of68())
-                        Case SystemDateUpdateOptions.FromMetadataColumn
-                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.TextAt2280Len60() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderModifiedDate) & StringTable.ReadText2350Of8())
-                        Case SystemDateUpdateOptions.NoChange
+                        Case SystemDateUpdateOptions.MetadataFileColumn
+                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.TextAt2280Len60() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderModifiedDate) & StringTable.ReadText2350Of8())
+                        Case SystemDateUpdateOptions.None
                             AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText406Of4())
                     End Select
                 Else
@@ -718,23 +718,23 @@ Public Class TaskReportBuilder
                 AppendSettingRow(StringTable.ReadText702Of30(), "")
                 If _TaskSettingsObj.Metadata.ImportFileCreatedDate Then
                     Select Case _TaskSettingsObj.Metadata.FileCreatedDateOptions
-                        Case SystemDateUpdateOptions.SpecifiedValue
-                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.ReadText3882Of70() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileCreatedDate) & StringTable.ReadText2350Of8())
-                        Case SystemDateUpdateOptions.FromMetadataColumn
-                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.TextAt2280Len60() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileCreatedDate) & StringTable.ReadText2350Of8())
+                        Case SystemDateUpdateOptions.UseSpecifiedValue
+                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.ReadText3882Of70() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileCreatedDate) & StringTable.ReadText2350Of8())
+                        Case SystemDateUpdateOptions.MetadataFileColumn
+                            AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.TextAt2280Len60() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileCreatedDate) & StringTable.ReadText2350Of8())
                     End Select
                 Else
                     AppendSettingRow(StringTable.TextAt4670Len38(), StringTable.ReadText406Of4())
                 End If
                 If _TaskSettingsObj.Metadata.ImportFileModifiedDate Then
                     Select Case _TaskSettingsObj.Metadata.FileModifiedDateOptions
-                        Case SystemDateUpdateOptions.SpecifiedValue
-                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText3882Of70() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileModifiedDate) & StringTable.ReadText2350Of8())
-                        Case SystemDateUpdateOptions.CurrentDate
+                        Case SystemDateUpdateOptions.UseSpecifiedValue
+                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText3882Of70() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileModifiedDate) & StringTable.ReadText2350Of8())
+                        Case SystemDateUpdateOptions.SharePointColumn
                             AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText46018Of68())
-                        Case SystemDateUpdateOptions.FromMetadataColumn
-                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.TextAt2280Len60() & DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileModifiedDate) & StringTable.ReadText2350Of8())
-                        Case SystemDateUpdateOptions.NoChange
+                        Case SystemDateUpdateOptions.MetadataFileColumn
+                            AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.TextAt2280Len60() & App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileModifiedDate) & StringTable.ReadText2350Of8())
+                        Case SystemDateUpdateOptions.None
                             AppendSettingRow(StringTable.TextAt1340Len40(), StringTable.ReadText406Of4())
                     End Select
                 Else
@@ -743,7 +743,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt332Len32(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt332Len32(), e.Message)
         Finally
             If IsSectionOpened Then
                 CloseSectionTable()
@@ -765,13 +765,13 @@ Public Class TaskReportBuilder
                 AppendSettingRow(StringTable.ReadText5432Of34(), "")
                 If _TaskSettingsObj.Metadata.ImportFolderCreatedBy Then
                     Select Case _TaskSettingsObj.Metadata.FolderCreatedByOptions
-                        Case SystemUserUpdateOptions.FromMetadataColumn
+                        Case SystemUserUpdateOptions.MetadataFileColumn
                             ' The user value passes through the date formatter and is then encoded
                             ' before insertion.
-                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText74084Of58() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderCreatedBy)) & StringTable.ReadText2350Of8())
-                        Case SystemUserUpdateOptions.SpecifiedValue
-                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText3882Of70() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderCreatedBy)) & StringTable.ReadText2350Of8())
-                        Case SystemUserUpdateOptions.NoChange
+                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText74084Of58() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderCreatedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.UseSpecifiedValue
+                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText3882Of70() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderCreatedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.None
                             AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText406Of4())
                     End Select
                 Else
@@ -779,13 +779,13 @@ Public Class TaskReportBuilder
                 End If
                 If _TaskSettingsObj.Metadata.ImportFolderModifiedBy Then
                     Select Case _TaskSettingsObj.Metadata.FolderModifiedByOptions
-                        Case SystemUserUpdateOptions.FromMetadataColumn
-                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText72628Of56() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderModifiedBy)) & StringTable.ReadText2350Of8())
-                        Case SystemUserUpdateOptions.SpecifiedValue
-                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText72016Of68() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FolderModifiedBy)) & StringTable.ReadText2350Of8())
-                        Case SystemUserUpdateOptions.CurrentUser
+                        Case SystemUserUpdateOptions.MetadataFileColumn
+                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText72628Of56() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderModifiedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.UseSpecifiedValue
+                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText72016Of68() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FolderModifiedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.SharePointColumn
                             AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText42954Of78())
-                        Case SystemUserUpdateOptions.NoChange
+                        Case SystemUserUpdateOptions.None
                             AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText406Of4())
                     End Select
                 Else
@@ -796,23 +796,23 @@ Public Class TaskReportBuilder
                     ' File Created By handles only FromMetadataColumn and SpecifiedValue. NoChange
                     ' and any other option write no row for this line.
                     Select Case _TaskSettingsObj.Metadata.FileCreatedByOptions
-                        Case SystemUserUpdateOptions.FromMetadataColumn
-                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText74084Of58() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileCreatedBy)) & StringTable.ReadText2350Of8())
-                        Case SystemUserUpdateOptions.SpecifiedValue
-                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText3882Of70() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileCreatedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.MetadataFileColumn
+                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText74084Of58() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileCreatedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.UseSpecifiedValue
+                            AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText3882Of70() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileCreatedBy)) & StringTable.ReadText2350Of8())
                     End Select
                 Else
                     AppendSettingRow(StringTable.ReadText74570Of34(), StringTable.ReadText406Of4())
                 End If
                 If _TaskSettingsObj.Metadata.ImportFileModifiedBy Then
                     Select Case _TaskSettingsObj.Metadata.FileModifiedByOptions
-                        Case SystemUserUpdateOptions.FromMetadataColumn
-                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText72628Of56() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileModifiedBy)) & StringTable.ReadText2350Of8())
-                        Case SystemUserUpdateOptions.SpecifiedValue
-                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText3882Of70() & HtmlText(DateTextFormatter.ToDisplayText(_TaskSettingsObj.Metadata.FileModifiedBy)) & StringTable.ReadText2350Of8())
-                        Case SystemUserUpdateOptions.CurrentUser
+                        Case SystemUserUpdateOptions.MetadataFileColumn
+                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText72628Of56() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileModifiedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.UseSpecifiedValue
+                            AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText3882Of70() & HtmlText(App.Text.TextEncoder.FormatValue(_TaskSettingsObj.Metadata.FileModifiedBy)) & StringTable.ReadText2350Of8())
+                        Case SystemUserUpdateOptions.SharePointColumn
                             AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText42954Of78())
-                        Case SystemUserUpdateOptions.NoChange
+                        Case SystemUserUpdateOptions.None
                             AppendSettingRow(StringTable.ReadText73134Of36(), StringTable.ReadText406Of4())
                     End Select
                 Else
@@ -821,7 +821,7 @@ Public Class TaskReportBuilder
             End If
         Catch e As Exception
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt70890Len32(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.TextAt70890Len32(), e.Message)
         Finally
             If IsSectionOpened Then
                 CloseSectionTable()
@@ -862,7 +862,7 @@ Public Class TaskReportBuilder
                 End If
             Catch e As Exception
                 ' Log errors, if any.
-                AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText68128Of52(), e.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText68128Of52(), e.Message)
             End Try
             CloseSectionTable()
             CloseSectionRow()
@@ -870,10 +870,10 @@ Public Class TaskReportBuilder
     End Sub
 
     Private Sub DisplayFolderSelection(ByVal _TaskSettingsObj As TaskSettings)
-        If _TaskSettingsObj.GetContentSettings().ContentTable IsNot Nothing Then
+        If _TaskSettingsObj.UpdateItems.DataSource IsNot Nothing Then
             ' Only whether any row matches the filter decides if the fixed block is written. The
             ' matching rows themselves are not listed in the summary.
-            Dim _SelectedRows As DataRow() = _TaskSettingsObj.GetContentSettings().ContentTable.Select(StringTable.ReadText49970Of34())
+            Dim _SelectedRows As DataRow() = _TaskSettingsObj.UpdateItems.DataSource.Select(StringTable.ReadText49970Of34())
             If _SelectedRows.Length > 0 Then
                 Try
                     OpenSectionRow()
@@ -882,7 +882,7 @@ Public Class TaskReportBuilder
                     ' the table has no title row. The DirectCast requires the settings object to
                     ' be a TaskBase; otherwise InvalidCastException is thrown and logged, and
                     ' Finally still closes the section.
-                    If DirectCast(_TaskSettingsObj, TaskBase).GetTaskType() = StringTable.TextAt41224Len8() Then
+                    If DirectCast(_TaskSettingsObj, TaskBase).TaskType = StringTable.TextAt41224Len8() Then
                         AppendSectionTitle(StringTable.ReadText6258Of30())
                     End If
                     OpenSectionTable()
@@ -891,7 +891,7 @@ Public Class TaskReportBuilder
                     b_StringBuilder.AppendLine(StringTable.ReadText15058Of10())
                 Catch e As Exception
                     ' Log errors, if any.
-                    AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText64180Of36(), e.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText64180Of36(), e.Message)
                 Finally
                     CloseSectionTable()
                     CloseSectionRow()
@@ -901,12 +901,12 @@ Public Class TaskReportBuilder
     End Sub
 
     Private Sub DisplayFileSelection(ByVal _TaskSettingsObj As TaskSettings)
-        If _TaskSettingsObj.GetContentSettings().ContentTable IsNot Nothing Then
-            Dim _SelectedRows As DataRow() = _TaskSettingsObj.GetContentSettings().ContentTable.Select(StringTable.ReadText48666Of34())
+        If _TaskSettingsObj.UpdateItems.DataSource IsNot Nothing Then
+            Dim _SelectedRows As DataRow() = _TaskSettingsObj.UpdateItems.DataSource.Select(StringTable.ReadText48666Of34())
             If _SelectedRows.Length > 0 Then
                 Try
                     OpenSectionRow()
-                    If DirectCast(_TaskSettingsObj, TaskBase).GetTaskType() = StringTable.TextAt41224Len8() Then
+                    If DirectCast(_TaskSettingsObj, TaskBase).TaskType = StringTable.TextAt41224Len8() Then
                         AppendSectionTitle(StringTable.ReadText24032Of30())
                     End If
                     OpenSectionTable()
@@ -915,7 +915,7 @@ Public Class TaskReportBuilder
                     b_StringBuilder.AppendLine(StringTable.ReadText15058Of10())
                 Catch e As Exception
                     ' Log errors, if any.
-                    AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText61054Of36(), e.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText61054Of36(), e.Message)
                 Finally
                     CloseSectionTable()
                     CloseSectionRow()
@@ -939,7 +939,7 @@ Public Class TaskReportBuilder
         Catch e As Exception
             _ContextText = String.Empty
             ' Log errors, if any.
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText60104Of50(), e.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText25928Of34(), StringTable.ReadText60104Of50(), e.Message)
         End Try
         Return _ContextText
     End Function

@@ -4,7 +4,7 @@ Imports Pelvera.Office.Application.Schedule
 
 Namespace ScheduleTaskUi
 Partial Public Class ScheduleTaskPage
-    Implements Wizard.__nd37c6febecba7c9bded4ecf5
+    Implements Wizard.NavigationInformation
 
     Dim taskName As String = ""
     ''' <summary>
@@ -28,7 +28,7 @@ Partial Public Class ScheduleTaskPage
         CustomizeDateTime()
     End Sub
 
-    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.__nd37c6febecba7c9bded4ecf5.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
@@ -37,25 +37,25 @@ Partial Public Class ScheduleTaskPage
     ''' <summary>
     ''' Finish is offered only on the last view, when there is no next view name.
     ''' </summary>
-    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.__nd37c6febecba7c9bded4ecf5.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             Return (Navigator.NextViewName = String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.__nd37c6febecba7c9bded4ecf5.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             Return Not Navigator.PreviousViewName = String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.__nd37c6febecba7c9bded4ecf5.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return Not Navigator.NextViewName = String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.__nd37c6febecba7c9bded4ecf5.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get
@@ -69,9 +69,9 @@ Partial Public Class ScheduleTaskPage
         ' order.
         UpdateControls()
 
-        If taskSettings.PF7lmZ() <> String.Empty Then
-            TaskNameBox.Text = taskSettings.PF7lmZ()
-            taskName = taskSettings.PF7lmZ()
+        If taskSettings.TaskName <> String.Empty Then
+            TaskNameBox.Text = taskSettings.TaskName
+            taskName = taskSettings.TaskName
             TaskNameBox.ReadOnly = True
         Else
             TaskNameBox.Text = ""
@@ -82,7 +82,7 @@ Partial Public Class ScheduleTaskPage
         ' The page is marked dirty and the password flagged when a schedule is enabled and this
         ' check on the stored task name fails. Validation will then ask for credentials if no
         ' password is stored.
-        If Not ScheduleTaskSettings.RQ2tB(taskSettings.ScheduleSettings.ScheduleTaskName, True) Then
+        If Not ScheduleTaskSettings.IsTaskScheduled(taskSettings.ScheduleSettings.ScheduleTaskName, True) Then
             If taskSettings.ScheduleSettings.EnableSchedule = True Then
                 Me.IsDirty = True
                 taskSettings.ScheduleSettings.HasPasswordChanged = True
@@ -126,7 +126,7 @@ Partial Public Class ScheduleTaskPage
                 Return False
             End If
 
-            If Not Application2.CredentialResolver.__n6dbb310a0f34c2517729254c(TaskNameBox.Text.Trim) Then
+            If Not Application2.CredentialResolver.ValidateTaskName(TaskNameBox.Text.Trim) Then
                 MessageBox.Show(Me, String.Format(StringTable.TextAt11930Len150(), StringTable.TextAt4196Len18()), caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 TaskNameBox.Select()
                 Return False
@@ -134,8 +134,8 @@ Partial Public Class ScheduleTaskPage
         End If
         ' Account, weekday and month checks apply only when a schedule is enabled.
         If EnableScheduleRadio.Checked = True Then
-            If Not ScheduleTaskSettings.RQ2tB(TaskNameBox.Text.Trim, True) Then
-                If ScheduleTaskSettings.RQ2tB(TaskNameBox.Text.Trim, False) Then
+            If Not ScheduleTaskSettings.IsTaskScheduled(TaskNameBox.Text.Trim, True) Then
+                If ScheduleTaskSettings.IsTaskScheduled(TaskNameBox.Text.Trim, False) Then
                     ' A read-only name cannot be edited, so the message differs and focus is not
                     ' moved to the box.
                     If TaskNameBox.ReadOnly Then
@@ -198,9 +198,9 @@ Partial Public Class ScheduleTaskPage
     ''' The task name is always copied. The schedule fields are copied only when something changed.
     ''' </summary>
     Public Sub ApplyTaskSettings()
-        taskSettings.PF2p2Z(TaskNameBox.Text.Trim)
+        taskSettings.TaskName = TaskNameBox.Text.Trim
         If Me.IsDirty Then
-            Application2.CredentialResolver.eUOHfZ(UseCurrentUserRadio.Checked)
+            Application2.CredentialResolver.SetRunAsDefaultUser(UseCurrentUserRadio.Checked)
             ' IsDirty is cleared before AssignClassValues, so a repeated Save with no edits skips
             ' the copy.
             Me.IsDirty = False
@@ -214,7 +214,7 @@ Partial Public Class ScheduleTaskPage
     ''' </summary>
     Public Overrides Sub Initialize()
         MyBase.Initialize()
-        If taskSettings.__n092b58ae8835945738faf618() = StringTable.TextAt41224Len8() Or taskSettings.__n092b58ae8835945738faf618() = StringTable.ReadText22244Of8() Then
+        If taskSettings.TaskType = StringTable.TextAt41224Len8() Or taskSettings.TaskType = StringTable.ReadText22244Of8() Then
             taskSettings = CType(Navigator, BdcSearch.ITaskSettingsProvider).Settings
         Else
             taskSettings = CType(Navigator, BdcSearch.ITaskSettingsProvider).Settings
@@ -362,7 +362,7 @@ Partial Public Class ScheduleTaskPage
     End Sub
 
     Private Sub UpdateControls()
-        ScheduleTaskSettings.__n02c417124d8d019ed1042cf5(Application.StartupPath + StringTable.TextAt51692Len44())
+        ScheduleTaskSettings.SetXMLSettingsFileName(Application.StartupPath + StringTable.TextAt51692Len44())
         EnableScheduleRadio.Checked = False
         UserNameBox.Text = Environ(StringTable.TextAt51172Len20()) + StringTable.TextAt5610Len2() + Environ(StringTable.TextAt50804Len16())
         defaultUserName = Environ(StringTable.TextAt51172Len20()) + StringTable.TextAt5610Len2() + Environ(StringTable.TextAt50804Len16())
@@ -562,20 +562,20 @@ Partial Public Class ScheduleTaskPage
                 ToggleControls()
                 WeekPartCombo.SelectedIndex = CInt(taskSettings.ScheduleSettings.WeekPart)
                 WeekDaysCombo.SelectedIndex = CInt(taskSettings.ScheduleSettings.WeekDays)
-            Case ScheduleTaskRunType.OneTime
+            Case ScheduleTaskRunType.OnceOnly
                 ' The date is read back with CDate, which uses the current culture, just as CStr
                 ' does when it is stored.
                 StartDatePicker.Value = CDate(taskSettings.ScheduleSettings.StartDate)
-            Case ScheduleTaskRunType.Logon
-            Case ScheduleTaskRunType.Startup
-            Case ScheduleTaskRunType.WhenIdle
+            Case ScheduleTaskRunType.AtLogOn
+            Case ScheduleTaskRunType.AtComputerStartup
+            Case ScheduleTaskRunType.OnIdle
                 IdleIntervalBox.Value = taskSettings.ScheduleSettings.IdleInterval
         End Select
     End Sub
 
     Private Sub AssignClassValues()
-        taskSettings.ScheduleSettings.ScheduleTaskName = taskSettings.PF7lmZ()
-        ScheduleTaskSettings.__n02c417124d8d019ed1042cf5(Application.StartupPath + StringTable.TextAt51692Len44())
+        taskSettings.ScheduleSettings.ScheduleTaskName = taskSettings.TaskName
+        ScheduleTaskSettings.SetXMLSettingsFileName(Application.StartupPath + StringTable.TextAt51692Len44())
         taskSettings.ScheduleSettings.EnableSchedule = EnableScheduleRadio.Checked
         ' A blank user name keeps the previously stored name.
         If UserNameBox.Text <> "" Then taskSettings.ScheduleSettings.UserName = UserNameBox.Text
@@ -610,14 +610,14 @@ Partial Public Class ScheduleTaskPage
                     taskSettings.ScheduleSettings.WeekDays = CType(WeekDaysCombo.SelectedIndex, ScheduleTaskWeekDays)
                 End If
             Case StringTable.TextAt15744Len8()
-                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.OneTime
+                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.OnceOnly
                 taskSettings.ScheduleSettings.StartDate = CStr(StartDatePicker.Value)
             Case StringTable.TextAt15578Len34()
-                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.Logon
+                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.AtLogOn
             Case StringTable.TextAt15194Len16()
-                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.Startup
+                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.AtComputerStartup
             Case StringTable.TextAt14966Len18()
-                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.WhenIdle
+                taskSettings.ScheduleSettings.ScheduleRunType = ScheduleTaskRunType.OnIdle
                 taskSettings.ScheduleSettings.IdleInterval = Convert.ToInt32(IdleIntervalBox.Value)
         End Select
 
@@ -694,7 +694,7 @@ Partial Public Class ScheduleTaskPage
             StartTimePicker.Format = DateTimePickerFormat.Custom
             StartTimePicker.CustomFormat = CultureInfo.CurrentCulture.DateTimeFormat.ShortTimePattern
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt19368Len32(), StringTable.TextAt62310Len50(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt19368Len32(), StringTable.TextAt62310Len50(), ex.Message)
         End Try
     End Function
 

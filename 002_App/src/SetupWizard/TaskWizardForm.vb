@@ -45,15 +45,15 @@ Namespace SetupWizard
         ''' <summary>
         ''' Updates the banner and the buttons when the page changes
         ''' </summary>
-        Private Sub Navigator_PageChanged(ByVal sender As Object, ByVal e As Wizard.PageChangedEventArgs) Handles Navigator.PageChanged
+        Private Sub Navigator_PageChanged(ByVal sender As Object, ByVal e As Wizard.PageChangedEventArgs) Handles Navigator.CurrentViewChanged
             ' Both labels are overwritten on every page change, so the designer texts show only
             ' until the first PageChanged.
-            BannerTitleLabel.Text = e.__n9b5fe2776c2cfbdb5958dc6d()
-            BannerDescriptionLabel.Text = e.__n9549f012fc6e90ad96f4953a()
+            BannerTitleLabel.Text = e.BannerTitle
+            BannerDescriptionLabel.Text = e.BannerDescription
             ' Without a current page only Cancel stays enabled, so the user can still leave the
             ' wizard.
-            If e.__n7cc56c724b6037443d19eace() IsNot Nothing Then
-                Dim page As Wizard.__nd37c6febecba7c9bded4ecf5 = e.__n7cc56c724b6037443d19eace()
+            If e.NavigationInfo IsNot Nothing Then
+                Dim page As Wizard.NavigationInformation = e.NavigationInfo
                 FinishButton.Enabled = page.SupportsFinish
                 TaskCancelButton.Enabled = page.SupportsCancel
                 BackButton.Enabled = page.SupportsBack

@@ -30,14 +30,14 @@ Public Class TaskWizardForm2
 
     Private Sub Navigator_CurrentViewChanged(ByVal sender As Object, ByVal e As Wizard.PageChangedEventArgs) Handles Navigator.CurrentViewChanged
 
-        BannerTitleLabel.Text = e.__n9b5fe2776c2cfbdb5958dc6d()
-        BannerDescriptionLabel.Text = e.__n9549f012fc6e90ad96f4953a()
+        BannerTitleLabel.Text = e.BannerTitle
+        BannerDescriptionLabel.Text = e.BannerDescription
 
         ' With no page in the event, every navigation button except Cancel is disabled, so the
         ' user can always leave the dialog.
-        If e.__n7cc56c724b6037443d19eace() IsNot Nothing Then
+        If e.NavigationInfo IsNot Nothing Then
 
-            With e.__n7cc56c724b6037443d19eace()
+            With e.NavigationInfo
                 FinishButton.Enabled = .SupportsFinish
                 TaskCancelButton.Enabled = .SupportsCancel
                 BackButton.Enabled = .SupportsBack

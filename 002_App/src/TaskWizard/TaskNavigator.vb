@@ -1,7 +1,7 @@
 Imports r61hVZ
 Imports Wizard
 Imports Pelvera.SPListM.Updating.Model
-Imports AppLogger
+Imports Logging
 Imports App.Localization
 Imports BdcSearch
 
@@ -23,7 +23,7 @@ Public Class TaskNavigator
 
     Public Sub New(ByVal ContainerPanel As Panel, ByVal task As TaskSettings)
         MyBase.New(ContainerPanel)
-        MyBase.__n0fd4403a1edd3cd6b0ac28e1(True)
+        MyBase.AllowRestartFromFirstView(True)
         _taskSettings = task
     End Sub
 
@@ -82,7 +82,7 @@ Public Class TaskNavigator
     ''' reference. They forward to the public Get/Set methods so both paths read and write the same
     ''' fields.
     ''' </summary>
-    Private Property ProviderTaskSettings() As TaskSettings Implements ITaskSettingsProvider.dni
+    Private Property ProviderTaskSettings() As TaskSettings Implements ITaskSettingsProvider.Settings
         Get
             Return GetTaskSettings()
         End Get
@@ -91,19 +91,19 @@ Public Class TaskNavigator
         End Set
     End Property
 
-    Private ReadOnly Property ProviderCredentials() As System.Net.ICredentials Implements ITaskSettingsProvider.dnl
+    Private ReadOnly Property ProviderCredentials() As System.Net.ICredentials Implements ITaskSettingsProvider.SourceCredentials
         Get
             Return GetCredentials()
         End Get
     End Property
 
-    Private ReadOnly Property ProviderParentCredentials() As System.Net.ICredentials Implements ITaskSettingsProvider.dnm
+    Private ReadOnly Property ProviderParentCredentials() As System.Net.ICredentials Implements ITaskSettingsProvider.DestinationCredentials
         Get
             Return GetParentCredentials()
         End Get
     End Property
 
-    Private Property ProviderHasPendingChanges() As Boolean Implements ITaskSettingsProvider.dno
+    Private Property ProviderHasPendingChanges() As Boolean Implements ITaskSettingsProvider.IsEnabled
         Get
             Return GetHasPendingChanges()
         End Get
@@ -117,15 +117,15 @@ Public Class TaskNavigator
     ''' or that page is created as Nothing.
     ''' </summary>
     Protected Overrides Sub Initialize()
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText5914Of14())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText49222Of38())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText48244Of64())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText47404Of46())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText47134Of48())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText49942Of28())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText46184Of38())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText84Of34())
-        MyBase.__nc79228f6f72fd3b8f116fcea.AddLast(StringTable.TextAt8004Len26())
+        MyBase.ViewNames.AddLast(StringTable.ReadText5914Of14())
+        MyBase.ViewNames.AddLast(StringTable.ReadText49222Of38())
+        MyBase.ViewNames.AddLast(StringTable.ReadText48244Of64())
+        MyBase.ViewNames.AddLast(StringTable.ReadText47404Of46())
+        MyBase.ViewNames.AddLast(StringTable.ReadText47134Of48())
+        MyBase.ViewNames.AddLast(StringTable.ReadText49942Of28())
+        MyBase.ViewNames.AddLast(StringTable.ReadText46184Of38())
+        MyBase.ViewNames.AddLast(StringTable.ReadText84Of34())
+        MyBase.ViewNames.AddLast(StringTable.TextAt8004Len26())
     End Sub
 
     ''' <summary>
@@ -161,7 +161,7 @@ Public Class TaskNavigator
             ' The Finally block clears IsDirty and always calls the base method, even after a
             ' logged exception, so a failure here never blocks leaving the page.
             If IsDirty Then ' to detect any change because of which he did not press ok button
-                Select Case ISOx2.ViewName
+                Select Case CurrentView.ViewName
                     ' Edits on this page hide the pages for ReadText47404Of46, ReadText46184Of38
                     ' and ReadText84Of34. Only pages that have already been built are affected.
                     Case StringTable.ReadText48244Of64()
@@ -172,13 +172,13 @@ Public Class TaskNavigator
                         Me.Validate()
                         ' Pages are built on demand, so the schedule page may not exist yet. The
                         ' key check makes sure only a built page is touched.
-                        If MyBase.__n4fcdf216cded4d1ebcf4b029.ContainsKey(StringTable.TextAt8004Len26()) Then
-                            CType(MyBase.__n4fcdf216cded4d1ebcf4b029(StringTable.TextAt8004Len26()), WizardPageBase).Arc3KZ(False)
+                        If MyBase.CreatedViews.ContainsKey(StringTable.TextAt8004Len26()) Then
+                            CType(MyBase.CreatedViews(StringTable.TextAt8004Len26()), WizardPageBase).SetLoaded(False)
                         End If
                 End Select
             End If
         Catch ex As Exception
-            LogManager.eWkNW().WriteToLog(StringTable.ReadText45284Of40(), StringTable.ReadText44690Of38(), ex.Message)
+            LogManager.GetInstance().WriteToLog(StringTable.ReadText45284Of40(), StringTable.ReadText44690Of38(), ex.Message)
         Finally
             IsDirty = False
             MyBase.OnBeforeDeactiviate()
@@ -190,8 +190,8 @@ Public Class TaskNavigator
     End Sub
 
     Private Sub SetViewVisibility(ByVal viewName As String, ByVal visibility As Boolean)
-        If (MyBase.__n4fcdf216cded4d1ebcf4b029.ContainsKey(viewName)) Then
-            CType(MyBase.__n4fcdf216cded4d1ebcf4b029(viewName), WizardPageBase).Arc3KZ(visibility)
+        If (MyBase.CreatedViews.ContainsKey(viewName)) Then
+            CType(MyBase.CreatedViews(viewName), WizardPageBase).SetLoaded(visibility)
         End If
     End Sub
 
@@ -200,10 +200,10 @@ Public Class TaskNavigator
     ''' order never holds a page twice.
     ''' </summary>
     Private Sub AddViewAfter(ByVal existingView As String, ByVal viewToAdd As String)
-        If (Not MyBase.__nc79228f6f72fd3b8f116fcea.Contains(viewToAdd)) Then
-            Dim existingViewNode As LinkedListNode(Of String) = MyBase.__nc79228f6f72fd3b8f116fcea.Find(existingView)
+        If (Not MyBase.ViewNames.Contains(viewToAdd)) Then
+            Dim existingViewNode As LinkedListNode(Of String) = MyBase.ViewNames.Find(existingView)
             If (Not existingViewNode Is Nothing) Then
-                MyBase.__nc79228f6f72fd3b8f116fcea.AddAfter(existingViewNode, viewToAdd)
+                MyBase.ViewNames.AddAfter(existingViewNode, viewToAdd)
             End If
         End If
     End Sub
@@ -213,13 +213,13 @@ Public Class TaskNavigator
     ''' leaves the cache. A name that is in neither is ignored.
     ''' </summary>
     Private Sub RemoveView(ByVal viewName As String)
-        If MyBase.__nc79228f6f72fd3b8f116fcea.Contains(viewName) Then
-            MyBase.__nc79228f6f72fd3b8f116fcea.Remove(viewName)
+        If MyBase.ViewNames.Contains(viewName) Then
+            MyBase.ViewNames.Remove(viewName)
         End If
 
-        If MyBase.__n4fcdf216cded4d1ebcf4b029.ContainsKey(viewName) Then
-            Dim viewObject As WizardPageBase = CType(MyBase.__n4fcdf216cded4d1ebcf4b029(viewName), WizardPageBase)
-            MyBase.__n4fcdf216cded4d1ebcf4b029.Remove(viewName)
+        If MyBase.CreatedViews.ContainsKey(viewName) Then
+            Dim viewObject As WizardPageBase = CType(MyBase.CreatedViews(viewName), WizardPageBase)
+            MyBase.CreatedViews.Remove(viewName)
             viewObject.Dispose()
         End If
     End Sub

@@ -37,13 +37,13 @@ Namespace TaskWizard
         ''' </remarks>
         Public Sub New(ByVal containerPanel As System.Windows.Forms.Panel, ByVal ts As TaskSettings)
             MyBase.New(containerPanel)
-            MyBase.__n0fd4403a1edd3cd6b0ac28e1(True)
+            MyBase.AllowRestartFromFirstView(True)
             _taskSettings = ts
         End Sub
 
 #Region "Properties"
 
-        Public Property TaskSettings() As TaskSettings Implements BdcSearch.ITaskSettingsProvider.dni
+        Public Property TaskSettings() As TaskSettings Implements BdcSearch.ITaskSettingsProvider.Settings
             Get
                 Return _taskSettings
             End Get
@@ -70,7 +70,7 @@ Namespace TaskWizard
             End Set
         End Property
 
-        Public ReadOnly Property GetSourceCredentials() As ICredentials Implements BdcSearch.ITaskSettingsProvider.dnl
+        Public ReadOnly Property GetSourceCredentials() As ICredentials Implements BdcSearch.ITaskSettingsProvider.SourceCredentials
             Get
                 ' Reads through SourceContext, which must be set first; while it is Nothing this
                 ' getter throws NullReferenceException.
@@ -78,14 +78,14 @@ Namespace TaskWizard
             End Get
         End Property
 
-        Public ReadOnly Property GetTargetCredentials() As ICredentials Implements BdcSearch.ITaskSettingsProvider.dnm
+        Public ReadOnly Property GetTargetCredentials() As ICredentials Implements BdcSearch.ITaskSettingsProvider.DestinationCredentials
             Get
                 ' Same precondition as above, for TargetContext.
                 Return _targetContext.RequestManager.eCA40Z()
             End Get
         End Property
 
-        Public Property LinkedSequence() As Boolean Implements BdcSearch.ITaskSettingsProvider.dno
+        Public Property LinkedSequence() As Boolean Implements BdcSearch.ITaskSettingsProvider.IsEnabled
             Get
                 Return _linkedSequence
             End Get
@@ -119,9 +119,9 @@ Namespace TaskWizard
         Protected Overrides Sub Initialize()
             ' The order of these calls is the page order; in CreateFormView the first name builds
             ' ConfigurationPage, the second ExecutionPage and the third ScheduleWizardPage.
-            __nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText5914Of14())
-            __nc79228f6f72fd3b8f116fcea.AddLast(StringTable.ReadText43540Of20())
-            __nc79228f6f72fd3b8f116fcea.AddLast(StringTable.TextAt8004Len26())
+            ViewNames.AddLast(StringTable.ReadText5914Of14())
+            ViewNames.AddLast(StringTable.ReadText43540Of20())
+            ViewNames.AddLast(StringTable.TextAt8004Len26())
         End Sub
 
         ''' <summary>
@@ -145,7 +145,7 @@ Namespace TaskWizard
                 Case StringTable.ReadText43540Of20()
                     returnFormView = New d.ExecutionPage(viewName, _taskSettings)
                 Case StringTable.TextAt8004Len26()
-                    returnFormView = New ScheduleWizardPage(viewName, YijfsZ)
+                    returnFormView = New ScheduleWizardPage(viewName, _taskSettings)
 
             End Select
 
@@ -166,17 +166,17 @@ Namespace TaskWizard
             ' fail here.
             Try
                 If IsDirty Then
-                    Select Case ISOx2.ViewName
+                    Select Case CurrentView.ViewName
                         Case StringTable.ReadText43540Of20()
                             ' Validate runs first so that views removed for a non-linked sequence
                             ' are already gone from the page table and are skipped by the
                             ' ContainsKey checks below.
                             Validate()
-                            If __n4fcdf216cded4d1ebcf4b029.ContainsKey(StringTable.TextAt8004Len26()) Then
-                                CType(__n4fcdf216cded4d1ebcf4b029(StringTable.TextAt8004Len26()), Wizard.WizardPageBase).Arc3KZ(False)
+                            If CreatedViews.ContainsKey(StringTable.TextAt8004Len26()) Then
+                                CType(CreatedViews(StringTable.TextAt8004Len26()), Wizard.WizardPageBase).SetLoaded(False)
                             End If
-                            If __n4fcdf216cded4d1ebcf4b029.ContainsKey(StringTable.ReadText43256Of30()) Then
-                                CType(__n4fcdf216cded4d1ebcf4b029(StringTable.ReadText43256Of30()), BdcSearch.IRefreshablePage).__nb7d1347ff64aca39891be5ff()
+                            If CreatedViews.ContainsKey(StringTable.ReadText43256Of30()) Then
+                                CType(CreatedViews(StringTable.ReadText43256Of30()), BdcSearch.IRefreshablePage).__nb7d1347ff64aca39891be5ff()
                             End If
                             UpdateView(StringTable.ReadText42852Of30(), False)
 
@@ -197,7 +197,7 @@ Namespace TaskWizard
                 End If
             Catch ex As Exception
                 ' Only the message is logged; the stack trace is not kept.
-                AppLogger.LogManager.eWkNW().WriteToLog(StringTable.ReadText45284Of40(), StringTable.ReadText44690Of38(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText45284Of40(), StringTable.ReadText44690Of38(), ex.Message)
             Finally
                 Me.IsDirty = False
                 MyBase.OnBeforeDeactiviate()
@@ -233,8 +233,8 @@ Namespace TaskWizard
         ''' Pages not yet created are not in the table, so for them this does nothing.
         ''' </summary>
         Private Sub UpdateView(ByVal viewName As String, ByVal value As Boolean)
-            If __n4fcdf216cded4d1ebcf4b029.ContainsKey(viewName) Then
-                CType(__n4fcdf216cded4d1ebcf4b029(viewName), Wizard.WizardPageBase).Arc3KZ(value)
+            If CreatedViews.ContainsKey(viewName) Then
+                CType(CreatedViews(viewName), Wizard.WizardPageBase).SetLoaded(value)
             End If
         End Sub
 
@@ -243,10 +243,10 @@ Namespace TaskWizard
         ''' name, so the view goes after that first occurrence.
         ''' </summary>
         Private Sub InsertViewAfter(ByVal previousViewName As String, ByVal viewName As String)
-            If Not __nc79228f6f72fd3b8f116fcea.Contains(viewName) Then
-                Dim previousNode As LinkedListNode(Of String) = __nc79228f6f72fd3b8f116fcea.Find(previousViewName)
+            If Not ViewNames.Contains(viewName) Then
+                Dim previousNode As LinkedListNode(Of String) = ViewNames.Find(previousViewName)
                 If previousNode IsNot Nothing Then
-                    __nc79228f6f72fd3b8f116fcea.AddAfter(previousNode, viewName)
+                    ViewNames.AddAfter(previousNode, viewName)
                 End If
             End If
         End Sub
@@ -256,12 +256,12 @@ Namespace TaskWizard
         ''' repeating the call for the same name does nothing.
         ''' </summary>
         Private Sub RemoveView(ByVal viewName As String)
-            If __nc79228f6f72fd3b8f116fcea.Contains(viewName) Then
-                __nc79228f6f72fd3b8f116fcea.Remove(viewName)
+            If ViewNames.Contains(viewName) Then
+                ViewNames.Remove(viewName)
             End If
-            If __n4fcdf216cded4d1ebcf4b029.ContainsKey(viewName) Then
-                Dim page As Wizard.WizardPageBase = CType(__n4fcdf216cded4d1ebcf4b029(viewName), Wizard.WizardPageBase)
-                __n4fcdf216cded4d1ebcf4b029.Remove(viewName)
+            If CreatedViews.ContainsKey(viewName) Then
+                Dim page As Wizard.WizardPageBase = CType(CreatedViews(viewName), Wizard.WizardPageBase)
+                CreatedViews.Remove(viewName)
                 page.Dispose()
             End If
         End Sub

@@ -55,14 +55,14 @@ Public Class CredentialsDialog
             ' that case the stored profile credential is returned instead of the box contents.
             If String.Compare(CStr(PasswordTextBox.Tag), StringTable.ReadText21536Of46(), _
             StringComparison.InvariantCultureIgnoreCase) = 0 Then
-                Return Application2.ProfileCatalog.GetProfileCredential(ProfileCombo.Text)
+                Return App.Core.ProfileManager.GetNetworkCredential(ProfileCombo.Text)
             End If
             If Application2.CredentialResolver.GetDomainAndUserName(ProfileCombo.Text, userNameTemp, domainName) Then
                 Return New System.Net.NetworkCredential(userNameTemp, user, domainName)
             Else
                 ' If the name cannot be split into user and domain, this logs the failure and
                 ' falls back to the process account.
-                AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText336(), StringTable.EncodedText337(), StringTable.EncodedText338())
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText336(), StringTable.EncodedText337(), StringTable.EncodedText338())
                 Return System.Net.CredentialCache.DefaultCredentials
             End If
 
@@ -102,10 +102,10 @@ Public Class CredentialsDialog
                 ' The password is written to the catalog only when this box is checked. An
                 ' existing profile is updated, and a new one is created otherwise.
                 If UseSpecifiedCredentialsCheck.Checked Then
-                    If Application2.ProfileCatalog.ProfileExists(profile) Then
-                        Application2.ProfileCatalog.UpdateProfile(profile, password)
+                    If App.Core.ProfileManager.IsProfileExists(profile) Then
+                        App.Core.ProfileManager.UpdateProfile(profile, password)
                     Else
-                        Application2.ProfileCatalog.CreateProfile(profile, password)
+                        App.Core.ProfileManager.AddProfile(profile, password)
                     End If
                 End If
             End If
@@ -155,7 +155,7 @@ Public Class CredentialsDialog
             UseSpecifiedCredentialsCheck.Checked = False
         Else
             UseUserContextRadio.Checked = True
-            If Application2.ProfileCatalog.ProfileExists(ProfileCombo.Text) Then
+            If App.Core.ProfileManager.IsProfileExists(ProfileCombo.Text) Then
                 populateCredentialProfileCombo(ProfileCombo, ProfileName)
                 PasswordTextBox.Text = StringTable.ReadText52434Of34()
                 ' Tag must be set after Text, because setting Text raises TextChanged, which
@@ -178,13 +178,13 @@ Public Class CredentialsDialog
                 profileComboControl.SelectedIndex = index
             End If
         Catch excp As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText333(), StringTable.TextAt22594Len52(), excp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText333(), StringTable.TextAt22594Len52(), excp.Message)
         End Try
     End Sub
 
     Private Sub populateProfileList()
         ProfileCombo.Items.Clear()
-        ProfileCombo.Items.AddRange(Application2.ProfileCatalog.FetchProfiles())
+        ProfileCombo.Items.AddRange(App.Core.ProfileManager.GetProfiles())
     End Sub
 
     Private Sub ProfileCombo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ProfileCombo.KeyPress
@@ -198,7 +198,7 @@ Public Class CredentialsDialog
 
     Private Sub ProfileCombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ProfileCombo.SelectedIndexChanged
         Dim credentialKeyName As String = ProfileCombo.Text.Trim()
-        If Application2.ProfileCatalog.ProfileExists(credentialKeyName) Then
+        If App.Core.ProfileManager.IsProfileExists(credentialKeyName) Then
             populateCredentialProfileCombo(ProfileCombo, credentialKeyName)
             PasswordTextBox.Text = StringTable.ReadText52434Of34()
             PasswordTextBox.Tag = StringTable.ReadText21536Of46()
@@ -221,7 +221,7 @@ Public Class CredentialsDialog
     End Sub
 
     Private Sub HelpPictureBox_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HelpPictureBox.Click
-        Help.ShowHelp(HelpPictureBox, String.Concat(StringTable.ReadText38592Of28(), Application2.CredentialResolver.GetApplicationFolder(), StringTable.EncodedText332()))
+        Help.ShowHelp(HelpPictureBox, String.Concat(StringTable.ReadText38592Of28(), App.Core.ActivityLogStore.GetApplicationPath(), StringTable.EncodedText332()))
     End Sub
 End Class
 End Namespace

@@ -25,13 +25,13 @@ Partial Public Class MetadataViewerForm
     Private _RowCount As Double = 0
     Private _ColumnCount As Integer = 0
     Private _IsDownloadCancelled As Boolean = False
-    Private _Browser As Pelvera.Office.SharePoint.Browsing.SharePointBrowser
+    Private _Browser As Pelvera.SPListM.Updating.Model.LookupDataFile
 
-    Public Property DataSource As Pelvera.Office.SharePoint.Browsing.SharePointBrowser
+    Public Property DataSource As Pelvera.SPListM.Updating.Model.LookupDataFile
         Get
             Return _Browser
         End Get
-        Set(ByVal value As Pelvera.Office.SharePoint.Browsing.SharePointBrowser)
+        Set(ByVal value As Pelvera.SPListM.Updating.Model.LookupDataFile)
             _Browser = value
         End Set
     End Property
@@ -114,7 +114,7 @@ Partial Public Class MetadataViewerForm
 
             DataSource.CloseConnection()
         Catch ex As Exception
-            AppLogger.LogManager.GetWriter().WriteToLog(StringTable.EncodedText300(), StringTable.EncodedText307(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText300(), StringTable.EncodedText307(), ex.Message)
         End Try
     End Sub
 
@@ -128,7 +128,7 @@ Partial Public Class MetadataViewerForm
 
         _ErrorMsg = String.Empty
         'Displaying the documents and getting the total count
-        Manager.StartProcess(Me, StringTable.EncodedText306(), Nothing)
+        Manager.Start(Me, StringTable.EncodedText306(), Nothing)
 
         If Not String.IsNullOrEmpty(_ErrorMsg) Then
             MessageBox.Show(_ErrorMsg, StringTable.ReadText1286Of14(), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -140,8 +140,8 @@ Partial Public Class MetadataViewerForm
 
 #Region "Background worker thread section"
 
-    Private Sub Manager_ProcessStarted(ByVal sender As Object, ByVal e As Wizard.ProcessStartedEventArgs) _
-     Handles Manager.ProcessStarted
+    Private Sub Manager_ProcessStarted(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) _
+     Handles Manager.CancelRequested
         ' bool for finding cancel request
         _IsDownloadCancelled = True
 
@@ -159,12 +159,12 @@ Partial Public Class MetadataViewerForm
         Try
             ' shows the marque for indicating the progress of the thread
             Manager.ShowMarqueeProgress(True)
-            Application2.RowInvoker.PrepareGrid(MetadataDataGridView)
+            App.Core.GridViewHelper.SizeColumnsToFill(MetadataDataGridView)
             ' Setting TotalRowCount also turns UsesTotalRowCount off, so the list total is fetched
             ' only on the first load that has it on; later page moves reuse _RowCount.
             If UsesTotalRowCount Then
                 'Get the count of rows present in the list.
-                Manager.SetProgress(StringTable.EncodedText303(), 0)
+                Manager.UpdateStatus(StringTable.EncodedText303(), 0)
                 Dim DocumentError As String = String.Empty
 
                 'Calculating the total Rows by consider filtered data
@@ -179,14 +179,14 @@ Partial Public Class MetadataViewerForm
                 End If
             End If
 
-            Manager.EnableCancel(True)
+            Manager.SetCancelEnabled(True)
             ' ProcessStarted sets this flag to True, and it is cleared only here. The row loop
             ' below returns as soon as it reads True again.
             _IsDownloadCancelled = False
             ' Clears the rows avaiable in the datagridview
             ClearRows(MetadataDataGridView)
             ' this identifies user has clicked next button or back button
-            If e.GetActionName() = StringTable.EncodedText298() Then
+            If e.ActionName = StringTable.EncodedText298() Then
                 _CurrentIndex = _CurrentIndex + MaxBuffer
                 ' Stepping past the end pulls the page back. For example, with _RowCount 25 and
                 ' index 20, the index becomes 30, which is clamped to 15.
@@ -195,7 +195,7 @@ Partial Public Class MetadataViewerForm
                 ' falls back to the first page.
                 If _CurrentIndex < 0 Then _CurrentIndex = 0
 
-            ElseIf e.GetActionName() = StringTable.EncodedText299() Then
+            ElseIf e.ActionName = StringTable.EncodedText299() Then
                 _CurrentIndex = _CurrentIndex - MaxBuffer
                 If _CurrentIndex < 0 Then _CurrentIndex = 0
             Else
@@ -207,7 +207,7 @@ Partial Public Class MetadataViewerForm
             DataSource.ReadPage(_CurrentIndex, MaxBuffer, False)
 
             'Get the Table which contains the rows of the current page.
-            _DataTable = CType(DataSource, Pelvera.Office.SharePoint.Browsing.SharePointListBrowser).ContentTable
+            _DataTable = CType(DataSource, Pelvera.SPListM.Updating.Model.LookupDataFile).DataSource
             ' The column count comes from the page just read and sizes each row's value array.
             _ColumnCount = _DataTable.Columns.Count
 
@@ -228,11 +228,11 @@ Partial Public Class MetadataViewerForm
             'Call the autosize datagridview
             Me.MetadataDataGridView.Invoke(New ApplyLayoutDelegate(AddressOf AutoWidthDataGridViewHeadder))
 
-            Application2.RowInvoker.MessageFilterHandle(IntPtr.Zero)
+            App.Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
             MetadataDataGridView.Refresh()
 
             ' adds the requested rows in the SharPoint Browser.Rows to the datagridview
-            Application2.RowInvoker.MessageFilterHandle(MetadataDataGridView.Handle)
+            App.Core.GridViewHelper.LockWindowUpdate(MetadataDataGridView.Handle)
             Manager.ShowMarqueeProgress(False)
             Manager.GetStatusControl().Refresh()
 
@@ -270,21 +270,21 @@ Partial Public Class MetadataViewerForm
                 Erase rowData
                 rowData = Nothing
                 ' Show the downloading progress
-                Manager.SetProgress(StringTable.EncodedText304(), CInt(RowNumber / TotalRow * 100))
+                Manager.UpdateStatus(StringTable.EncodedText304(), CInt(RowNumber / TotalRow * 100))
             Next
 
 
         Catch ex As Exception
             ' reports errors if any
-            AppLogger.LogManager.GetWriter().WriteToLog(StringTable.EncodedText305(), StringTable.TextAt19138Len66(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText305(), StringTable.TextAt19138Len66(), ex.Message)
         Finally
             ' sets the state to donw
-            Manager.SetProgress(StringTable.EncodedText304(), 100)
+            Manager.UpdateStatus(StringTable.EncodedText304(), 100)
             ' DoWork runs on a background thread, so button and label changes are marshalled to
             ' the UI thread.
             Me.Invoke(New ApplyLayoutDelegate(AddressOf EnableButtons))
             ' releases the control with the main thread
-            Application2.RowInvoker.MessageFilterHandle(IntPtr.Zero)
+            App.Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
 
         End Try
     End Sub
@@ -313,7 +313,7 @@ Partial Public Class MetadataViewerForm
                 grid.Rows.Add(dataGridViewRow)
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetWriter().WriteToLog(StringTable.EncodedText300(), StringTable.EncodedText302(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText300(), StringTable.EncodedText302(), ex.Message)
         End Try
 
     End Sub
@@ -340,7 +340,7 @@ Partial Public Class MetadataViewerForm
             column = grid.Columns(columnIndex)
             column.SortMode = DataGridViewColumnSortMode.NotSortable
         Catch ex As Exception
-            AppLogger.LogManager.GetWriter().WriteToLog(StringTable.EncodedText300(), StringTable.EncodedText301(), ex.Message, columnName, caption)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText300(), StringTable.EncodedText301(), ex.Message, columnName, caption)
         End Try
     End Sub
 
@@ -364,7 +364,7 @@ Partial Public Class MetadataViewerForm
     ''' </summary>
     Private Sub Previous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackButton.Click
         _ErrorMsg = String.Empty
-        Manager.StartProcess(Me, StringTable.EncodedText299(), Nothing)
+        Manager.Start(Me, StringTable.EncodedText299(), Nothing)
 
         If Not String.IsNullOrEmpty(_ErrorMsg) Then
             MessageBox.Show(_ErrorMsg, StringTable.ReadText1286Of14(), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -376,7 +376,7 @@ Partial Public Class MetadataViewerForm
     ''' </summary>
     Private Sub Next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextButton.Click
         _ErrorMsg = String.Empty
-        Manager.StartProcess(Me, StringTable.EncodedText298(), Nothing)
+        Manager.Start(Me, StringTable.EncodedText298(), Nothing)
 
         If Not String.IsNullOrEmpty(_ErrorMsg) Then
             MessageBox.Show(_ErrorMsg, StringTable.ReadText1286Of14(), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -418,7 +418,7 @@ Partial Public Class MetadataViewerForm
         MetadataDataGridView.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
 
         '' AutoSize the width of the headers upto contents. 
-        Application2.RowInvoker.AutoWidthDataGridViewHeadder(MetadataDataGridView)
+        App.Core.GridViewHelper.ResetColumnSizing(MetadataDataGridView)
     End Sub
 
 

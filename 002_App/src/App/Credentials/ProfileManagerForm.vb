@@ -12,7 +12,7 @@ Public Class ProfileManagerForm
             ProgressIndicator.Start(Me, StringTable.EncodedText151(), Nothing)
             SetDisplayState()
         Catch exp As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText164(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText164(), exp.Message)
         Finally
             ' Called in Finally so the Shown event still fires when loading fails.
             MyBase.OnShown(e)
@@ -23,7 +23,7 @@ Public Class ProfileManagerForm
         Try
             ClearProfiles()
         Catch exp As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText163(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText163(), exp.Message)
         Finally
             ' Called in Finally so closing completes even if clearing the list throws.
             MyBase.OnClosed(e)
@@ -35,29 +35,29 @@ Public Class ProfileManagerForm
     Private Sub DisplayProfiles()
         Try
             ' Loading has no countable steps, so only 0 and 100 are reported.
-            ProgressIndicator.DisablePercentageDisplay(True)
-            ProgressIndicator.UpdateProgress(StringTable.EncodedText152(), 0)
+            ProgressIndicator.ShowMarqueeProgress(True)
+            ProgressIndicator.UpdateStatus(StringTable.EncodedText152(), 0)
             'Freeze the display update till we complete
             'updating the profiles
-            Wizard.WindowRedrawHelper.LockWindowUpdate(ProfileList.Handle)
+            App.Core.GridViewHelper.LockWindowUpdate(ProfileList.Handle)
 
             'Clear the profile list
             ProfileList.Items.Clear()
 
             'Add each of the profile to the list box.
-            ProfileList.Items.AddRange(Application2.ProfileCatalog.GetProfileNames())
+            ProfileList.Items.AddRange(App.Core.ProfileManager.GetProfiles())
         Catch exp As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.TextAt546Len8(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.TextAt546Len8(), exp.Message)
         Finally
             'Once the display update is completed. Set the
             'updating back to the normal state
-            Wizard.WindowRedrawHelper.LockWindowUpdate(IntPtr.Zero)
+            App.Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
 
             ' Redraw is unlocked in Finally so a failed load cannot leave the list frozen, and the
             ' refresh paints the changes made while it was locked.
             ProfileList.Refresh()
 
-            ProgressIndicator.UpdateProgress(StringTable.EncodedText152(), 100)
+            ProgressIndicator.UpdateStatus(StringTable.EncodedText152(), 100)
         End Try
     End Sub
 
@@ -76,7 +76,7 @@ Public Class ProfileManagerForm
             selectedCount = ProfileList.SelectedItems.Count
 
             'Initialize the progress indicator
-            ProgressIndicator.UpdateProgress(StringTable.EncodedText161(), 0)
+            ProgressIndicator.UpdateStatus(StringTable.EncodedText161(), 0)
 
             'Deleting the profiles will change the selected items
             'collection. So copy it to an array first
@@ -100,18 +100,18 @@ Public Class ProfileManagerForm
 
                     ' The division is floating point before CInt, so 2 of 3 deleted gives 66.67,
                     ' which reports 67.
-                    ProgressIndicator.UpdateProgress(StringTable.EncodedText161(), CInt(processedCount / selectedCount * 100))
+                    ProgressIndicator.UpdateStatus(StringTable.EncodedText161(), CInt(processedCount / selectedCount * 100))
 
                 Catch exp As Exception
-                    AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText162(), exp.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText162(), exp.Message)
                     found = False
                 End Try
             Next
         Catch exp As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText125(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText125(), exp.Message)
             found = False
         Finally
-            ProgressIndicator.UpdateProgress(StringTable.EncodedText161(), 100)
+            ProgressIndicator.UpdateStatus(StringTable.EncodedText161(), 100)
 
             If Not found Then
                 DisplayProfiles()
@@ -128,7 +128,7 @@ Public Class ProfileManagerForm
             ProfileList.Items.Clear()
 
         Catch exp As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText160(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText159(), StringTable.EncodedText160(), exp.Message)
         End Try
     End Sub
 
@@ -194,12 +194,12 @@ Public Class ProfileManagerForm
     ''' These cases pair with the messages passed to ProgressIndicator.Start in OnShown and the
     ''' button handlers, so each key must stay the same in both places or that work never runs.
     ''' </summary>
-    Private Sub Me_ProgressChanged(ByVal sender As Object, ByVal args As Wizard.ActionEventArgs) Handles ProgressIndicator.ProgressChanged
-        Select Case args.Message
+    Private Sub Me_ProgressChanged(ByVal sender As Object, ByVal args As Wizard.ActionEventArgs) Handles ProgressIndicator.DoWork
+        Select Case args.ActionName
             Case StringTable.EncodedText151()
-                ProgressIndicator.DisablePercentageDisplay(True)
+                ProgressIndicator.ShowMarqueeProgress(True)
                 DisplayProfiles()
-                ProgressIndicator.UpdateProgress(StringTable.EncodedText152(), 100)
+                ProgressIndicator.UpdateStatus(StringTable.EncodedText152(), 100)
             Case StringTable.EncodedText153()
                 RemoveSelectedProfiles()
         End Select

@@ -167,7 +167,7 @@ Partial Public Class UserContextDialog : Implements x038RZ.IContextDialog
                 combo.SelectedIndex = index
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.EncodedText333(), StringTable.TextAt22594Len52(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText333(), StringTable.TextAt22594Len52(), ex.Message)
         End Try
     End Sub
 
@@ -177,7 +177,7 @@ Partial Public Class UserContextDialog : Implements x038RZ.IContextDialog
     ''' <remarks></remarks>
     Private Sub BindProfile()
         ProfileListCombo.Items.Clear()
-        ProfileListCombo.Items.AddRange(CType(Application2.ProfileCatalog.GetProfileList(), Object()))
+        ProfileListCombo.Items.AddRange(CType(App.Core.ProfileManager.GetProfiles(), Object()))
     End Sub
 
     ''' <summary>

@@ -1,8 +1,7 @@
 Imports Pelvera.Office.Application.UI
 Imports Pelvera.SPListM.Updating.Model
-Imports AppLogger
+Imports Logging
 Imports Application2
-Imports VisualBasicHost
 Imports Wizard
 
 Namespace App.Localization
@@ -12,12 +11,12 @@ Namespace App.Localization
     ''' </summary>
     Partial Friend Class CheckInOptionsPage
         Inherits WizardPageBase
-        Implements IWizardView
+        Implements NavigationInformation
 
 #Region "Private Members"
 
         Private m_Task As TaskSettings
-        Private m_Lookup As _Lookup
+        Private m_Lookup As LookupDataFile
 
         ''' <summary>
         ''' Constructor
@@ -42,10 +41,10 @@ Namespace App.Localization
             MyBase.Load()
 
             Try
-                RowInvoker.SetAppStatus(Me.Handle)
+                App.Core.GridViewHelper.LockWindowUpdate(Me.Handle)
                 m_Lookup = m_Task.Lookup
                 Dim dt As DataTable
-                dt = m_Lookup.ContentTable
+                dt = m_Lookup.DataSource
                 CommentComboBox.Items.Clear()
                 ' The column list is filled only when a metadata file is set, otherwise it stays
                 ' empty.
@@ -76,7 +75,7 @@ Namespace App.Localization
 
             ' Every load overwrites the stored value with SuppressDialog, so whatever the task
             ' held before, this page always leaves it as SuppressDialog.
-            m_Task.FileOptions.Option = FileOptions.ExistingFileSettingsOptions.SuppressDialog
+            m_Task.FileOptions.Option = FileOptions.ExistingFileSettingsOptions.DontOverwrite
 
             If m_Task.FileOptions.VersionSuppressRequired Then
                 SuppressVersionRadio.Checked = True
@@ -90,23 +89,23 @@ Namespace App.Localization
             ' CheckInChangesRadio for SilentSuppress. Save must use the same mapping, or a saved
             ' choice would come back as a different radio.
             Select Case m_Task.FileOptions.UserCheckedOutAction
-                Case FileOptions.CheckedOutUserOptions.ProceedWithCheckin
+                Case FileOptions.CheckedOutUserOptions.CheckIn
                     KeepCheckedOutRadio.Checked = True
-                Case FileOptions.CheckedOutUserOptions.CheckOutIntoWorkSpace
+                Case FileOptions.CheckedOutUserOptions.Overwrite
                     UndoCheckOutRadio.Checked = True
-                Case FileOptions.CheckedOutUserOptions.SilentSuppress
+                Case FileOptions.CheckedOutUserOptions.LeaveAsIs
                     CheckInChangesRadio.Checked = True
             End Select
 
             Select Case m_Task.FileOptions.DefaultCheckInCommentOption
-                Case CheckInCommentOptions.Blank
+                Case CheckInCommentOptions.Default
                     NoCommentRadio.Checked = True
                     BrowseCommentButton.Enabled = False
-                Case CheckInCommentOptions.Editable
+                Case CheckInCommentOptions.Specified
                     CustomCommentRadio.Checked = True
                     BrowseCommentButton.Enabled = True
                     CustomCommentTextBox.Text = m_Task.FileOptions.CheckInComments
-                Case CheckInCommentOptions.FromColumn
+                Case CheckInCommentOptions.FromMetadata
                     ComboCommentRadio.Checked = True
                     ' Setting Text does not select anything in a DropDownList combo box, so
                     ' SelectItem makes the actual selection.
@@ -129,14 +128,14 @@ Namespace App.Localization
             MyBase.Save()
 
             If KeepCheckedOutRadio.Checked Then
-                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.ProceedWithCheckin
+                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.CheckIn
             ElseIf UndoCheckOutRadio.Checked Then
-                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.CheckOutIntoWorkSpace
+                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.Overwrite
             ElseIf CheckInChangesRadio.Checked Then
-                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.SilentSuppress
+                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.LeaveAsIs
             Else
                 ' If no radio is checked, SilentSuppress is used, the same as CheckInChangesRadio.
-                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.SilentSuppress
+                m_Task.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.LeaveAsIs
             End If
 
             ' Any state other than KeepVersionRadio checked counts as suppressing versions.
@@ -147,13 +146,13 @@ Namespace App.Localization
             End If
 
             If NoCommentRadio.Checked Then
-                m_Task.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.Blank
+                m_Task.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.Default
                 m_Task.FileOptions.CheckInComments = ""
             ElseIf CustomCommentRadio.Checked Then
-                m_Task.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.Editable
+                m_Task.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.Specified
                 m_Task.FileOptions.CheckInComments = CustomCommentTextBox.Text
             Else
-                m_Task.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.FromColumn
+                m_Task.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.FromMetadata
                 ' When the combo box is empty (no metadata file, or no usable columns),
                 ' SelectedItem is Nothing, so the stored comment is Nothing.
                 m_Task.FileOptions.CheckInComments = CStr(CommentComboBox.SelectedItem)
@@ -182,7 +181,7 @@ Namespace App.Localization
         ''' <summary>
         ''' Method which returns boolean to indicate whether back button should be displayed 
         ''' </summary>
-        Public ReadOnly Property SupportsBack() As Boolean Implements IWizardView.SupportsBack
+        Public ReadOnly Property SupportsBack() As Boolean Implements NavigationInformation.SupportsBack
             Get
                 ' Back is offered only when a previous view exists.
                 Return Navigator.PreviousViewName <> String.Empty
@@ -194,7 +193,7 @@ Namespace App.Localization
         ''' </summary>
         ''' <value>True</value>
         ''' <returns>True</returns>
-        Public ReadOnly Property SupportsCancel() As Boolean Implements IWizardView.SupportsCancel
+        Public ReadOnly Property SupportsCancel() As Boolean Implements NavigationInformation.SupportsCancel
             Get
                 Return True
             End Get
@@ -203,7 +202,7 @@ Namespace App.Localization
         ''' <summary>
         ''' Method which specifies whether finish button should be enabled
         ''' </summary>
-        Public ReadOnly Property SupportsFinish() As Boolean Implements IWizardView.SupportsFinish
+        Public ReadOnly Property SupportsFinish() As Boolean Implements NavigationInformation.SupportsFinish
             Get
                 ' Finish is offered only on the last page, where there is no next view.
                 Return Navigator.NextViewName = String.Empty
@@ -213,7 +212,7 @@ Namespace App.Localization
         ''' <summary>
         ''' Method which specifies whether next button should be enabled
         ''' </summary>
-        Public ReadOnly Property SupportsNext() As Boolean Implements IWizardView.SupportsNext
+        Public ReadOnly Property SupportsNext() As Boolean Implements NavigationInformation.SupportsNext
             Get
                 Return Navigator.NextViewName <> String.Empty
             End Get
@@ -222,7 +221,7 @@ Namespace App.Localization
         ''' <summary>
         ''' Method which specifies whether validation should be done on back 
         ''' </summary>
-        Public ReadOnly Property ValidateOnBack() As Boolean Implements IWizardView.ValidateOnBack
+        Public ReadOnly Property ValidateOnBack() As Boolean Implements NavigationInformation.ValidateOnBack
             Get
                 Return False
             End Get
@@ -279,11 +278,11 @@ Namespace App.Localization
                 If Not String.IsNullOrEmpty(m_Task.DestinationSite.UserContextName) Then
                     metadataTokens.Add(StringTable.ReadText5490Of18(), m_Task.DestinationSite.UserContextName)
                 Else
-                    metadataTokens.Add(StringTable.ReadText5490Of18(), CurrentUserContext.User.Name)
+                    metadataTokens.Add(StringTable.ReadText5490Of18(), My.User.Name)
                 End If
                 ' The URL token falls back to fixed text when the task has no URL.
-                If Not String.IsNullOrEmpty(m_Task.URL()) Then
-                    metadataTokens.Add(StringTable.TextAt4196Len18(), m_Task.URL())
+                If Not String.IsNullOrEmpty(m_Task.TaskName) Then
+                    metadataTokens.Add(StringTable.TextAt4196Len18(), m_Task.TaskName)
                 Else
                     metadataTokens.Add(StringTable.TextAt4196Len18(), StringTable.ReadText33074Of16())
                 End If
@@ -291,7 +290,7 @@ Namespace App.Localization
                 commentEditor.SetValidation(True)
                 commentEditor.Text = StringTable.ReadText30778Of34()
                 commentEditor.CreateParameters(StringTable.ReadText20462Of10(), StringTable.ReadText30186Of24())
-                commentEditor.SetMacroFieldParenthesis(MacroFieldParenthesis.D)
+                commentEditor.SetMacroFieldParenthesis(MacroFieldParenthesis.Locale)
                 ' Only OK replaces the comment text, so Cancel keeps the previous text.
                 If commentEditor.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     CustomCommentTextBox.Text = commentEditor.UpdatedExpression()

@@ -6,9 +6,9 @@ Imports Pelvera.Office.SharePoint.Browsing
 
 Namespace App.Localization
 Partial Friend Class FinishView
-    Implements Wizard.IWizardPage
+    Implements Wizard.NavigationInformation
     Friend currentTask As TaskSettings
-    Dim ruleSettings As UpdateRuleSettings
+    Dim ruleSettings As MetadataRuleSettings
     Dim savedRules As List(Of UpdateRules)
     ''' <summary>
     ''' isDateValue and normalizedDate are set only by TryNormalizeDate.
@@ -110,8 +110,8 @@ Partial Friend Class FinishView
     ''' </summary>
     Private Sub LoadFieldChoices(ByVal taskSettings As TaskSettings)
         FieldComboBox.Items.Clear()
-        If taskSettings.Lookup.MetadataFile <> "" AndAlso Not taskSettings.Lookup.ContentTable Is Nothing Then
-            For Each column As DataColumn In taskSettings.Lookup.ContentTable.Columns
+        If taskSettings.Lookup.MetadataFile <> "" AndAlso Not taskSettings.Lookup.DataSource Is Nothing Then
+            For Each column As DataColumn In taskSettings.Lookup.DataSource.Columns
                 ' Content table columns use the column name as both field name and internal name.
                 ' The fixed metadata columns below do the same with their own names.
                 FieldComboBox.Items.Add(New FieldChoice(column.ColumnName, StringTable.TextAt41732Len26(), column.ColumnName, StringTable.TextAt2634Len8(), ColumnKind.typeSysColumn))
@@ -176,7 +176,7 @@ Partial Friend Class FinishView
         ruleSettings = taskSettings.UpdateRuleSettings
         ' A task with no ID yet starts with import-if-satisfied. Both radios share
         ' ImportModePanel, so checking one unchecks the other.
-        If Not String.IsNullOrEmpty(taskSettings.GetTaskId()) Then
+        If Not String.IsNullOrEmpty(taskSettings.TaskName) Then
             ImportIfSatisfiedRadio.Checked = ruleSettings.ImportIfRuleSatisfied
             ImportIfNotSatisfiedRadio.Checked = (Not ruleSettings.ImportIfRuleSatisfied)
         Else
@@ -275,7 +275,7 @@ Partial Friend Class FinishView
                 End If
             Next
         Catch ex As Exception
-            AppLogger.LogManager.Instance.WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt58430Len32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt58430Len32(), ex.Message)
         Finally
             check_BracketMatch = (check_Bracket_Start = check_Bracket_End)
         End Try
@@ -335,7 +335,7 @@ Partial Friend Class FinishView
             End If
         Catch ex As Exception
             itemsMatched = False
-            AppLogger.LogManager.Instance.WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt14666Len16(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt14666Len16(), ex.Message)
         End Try
     End Function
 
@@ -375,7 +375,7 @@ Partial Friend Class FinishView
         Try
             pcologic = CType(FieldComboBox.SelectedItem, FieldChoice)
             If FieldComboBox.Text.Trim = String.Empty Then
-                ShowValidationMessage(FieldComboBox, StringTable.TextAt55916Len38(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ShowMessageBox(FieldComboBox, StringTable.TextAt55916Len38(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ' Focus moves only when the control can take it, for example not while it is
                 ' hidden.
                 If FieldComboBox.CanFocus Then
@@ -384,7 +384,7 @@ Partial Friend Class FinishView
                 SignalInvalidInput()
                 allDone = False
             ElseIf OperatorComboBox.Text.Trim = String.Empty Then
-                ShowValidationMessage(OperatorComboBox, StringTable.TextAt55242Len36(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ShowMessageBox(OperatorComboBox, StringTable.TextAt55242Len36(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 If OperatorComboBox.CanFocus Then
                     OperatorComboBox.Focus()
                 End If
@@ -394,7 +394,7 @@ Partial Friend Class FinishView
                 If OperatorComboBox.Text.Trim = StringTable.TextAt3566Len14() Or OperatorComboBox.Text.Trim = StringTable.TextAt10418Len22() Then
                     allDone = True
                 ElseIf Not Integer.TryParse(ValueTextBox.Text, bracketpPresent) Then
-                    ShowValidationMessage(ValueTextBox, StringTable.TextAt13624Len28(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    ShowMessageBox(ValueTextBox, StringTable.TextAt13624Len28(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     If ValueTextBox.CanFocus Then
                         ValueTextBox.Focus()
                     End If
@@ -408,7 +408,7 @@ Partial Friend Class FinishView
             End If
         Catch ex As Exception
             allDone = False
-            AppLogger.LogManager.Instance.WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt54244Len32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt54244Len32(), ex.Message)
         End Try
         Return allDone
     End Function
@@ -457,110 +457,110 @@ Partial Friend Class FinishView
                 ' These three operators differ only in where the TextAt854Len2 marker sits in the
                 ' internal rule: after the value here, before it next, and on both sides for the
                 ' third. The display rule always shows the value without it.
-                pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & DateTextFormatter.FormatValue(PCMetadataValue & StringTable.TextAt854Len2())
-                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
+                pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & App.Text.TextEncoder.FormatValue(PCMetadataValue & StringTable.TextAt854Len2())
+                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
             ElseIf OperatorComboBox.Text = StringTable.TextAt60356Len18() Then
-                pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & DateTextFormatter.FormatValue(StringTable.TextAt854Len2() & PCMetadataValue)
-                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
+                pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() & PCMetadataValue)
+                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
             ElseIf OperatorComboBox.Text = StringTable.TextAt53566Len8() Then
-                pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & DateTextFormatter.FormatValue(StringTable.TextAt854Len2() & PCMetadataValue & StringTable.TextAt854Len2())
-                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
+                pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() & PCMetadataValue & StringTable.TextAt854Len2())
+                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
             ElseIf OperatorComboBox.Text = StringTable.TextAt60088Len16() Then
-                pcRelation = bracket & StringTable.TextAt2412Len4() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & DateTextFormatter.FormatValue(StringTable.TextAt53024Len6() & PCMetadataValue & StringTable.TextAt11846Len6()) _
-                    & StringTable.TextAt52398Len8() & pcolumn.ToInternalString() & StringTable.TextAt11478Len6() & DateTextFormatter.FormatValue(PCMetadataValue) & StringTable.TextAt2512Len2()
-                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
+                pcRelation = bracket & StringTable.TextAt2412Len4() & pcolumn.ToInternalString() & StringTable.TextAt53562Len14() & App.Text.TextEncoder.FormatValue(StringTable.TextAt53024Len6() & PCMetadataValue & StringTable.TextAt11846Len6()) _
+                    & StringTable.TextAt52398Len8() & pcolumn.ToInternalString() & StringTable.TextAt11478Len6() & App.Text.TextEncoder.FormatValue(PCMetadataValue) & StringTable.TextAt2512Len2()
+                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
             ElseIf pcolumn.FieldName = StringTable.TextAt49856Len18() Then
                 If PCMetadataValue = StringTable.TextAt46566Len22() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(1200)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(1200)
                 ElseIf PCMetadataValue = StringTable.TextAt46156Len28() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(201)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(201)
                 ElseIf PCMetadataValue = StringTable.TextAt63886Len26() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(104)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(104)
                 ElseIf PCMetadataValue = StringTable.TextAt45372Len20() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(303)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(303)
                 ElseIf PCMetadataValue = StringTable.TextAt5754Len16() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(302)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(302)
                 ElseIf PCMetadataValue = StringTable.TextAt53576Len16() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(105)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(105)
                 ElseIf PCMetadataValue = StringTable.TextAt44670Len20() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(120)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(120)
                 ElseIf PCMetadataValue = StringTable.TextAt61858Len46() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(130)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(130)
                 ElseIf PCMetadataValue = StringTable.TextAt52102Len22() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(110)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(110)
                 ElseIf PCMetadataValue = StringTable.TextAt42634Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(204)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(204)
                 ElseIf PCMetadataValue = StringTable.TextAt41700Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(108)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(108)
                 ElseIf PCMetadataValue = StringTable.TextAt41154Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(101)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(101)
                 ElseIf PCMetadataValue = StringTable.TextAt50316Len16() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(106)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(106)
                 ElseIf PCMetadataValue = StringTable.TextAt40760Len26() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(150)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(150)
                 ElseIf PCMetadataValue = StringTable.TextAt40540Len22() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(100)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(100)
                 ElseIf PCMetadataValue = StringTable.TextAt40296Len34() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(212)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(212)
                 ElseIf PCMetadataValue = StringTable.TextAt39836Len24() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(-1)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(-1)
                 ElseIf PCMetadataValue = StringTable.TextAt39554Len28() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(1100)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(1100)
                 ElseIf PCMetadataValue = StringTable.TextAt39250Len10() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(103)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(103)
                 ElseIf PCMetadataValue = StringTable.TextAt39004Len42() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(114)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(114)
                 ElseIf PCMetadataValue = StringTable.TextAt38446Len38() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(116)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(116)
                 ElseIf PCMetadataValue = StringTable.TextAt37896Len36() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(207)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(207)
                 ElseIf PCMetadataValue = StringTable.TextAt45982Len16() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(200)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(200)
                 ElseIf PCMetadataValue = StringTable.TextAt45828Len34() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(202)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(202)
                 ElseIf PCMetadataValue = StringTable.TextAt36638Len34() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(117)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(117)
                 ElseIf PCMetadataValue = StringTable.TextAt36256Len30() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(109)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(109)
                 ElseIf PCMetadataValue = StringTable.TextAt43926Len10() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(301)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(301)
                 ElseIf PCMetadataValue = StringTable.TextAt35724Len12() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(102)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(102)
                 ElseIf PCMetadataValue = StringTable.TextAt35390Len10() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(107)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(107)
                 ElseIf PCMetadataValue = StringTable.TextAt43226Len30() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(210)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(210)
                 ElseIf PCMetadataValue = StringTable.TextAt34416Len46() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(211)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(211)
                 ElseIf PCMetadataValue = StringTable.TextAt34036Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(112)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(112)
                 ElseIf PCMetadataValue = StringTable.TextAt33040Len34() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(119)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(119)
                 ElseIf PCMetadataValue = StringTable.TextAt32342Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(113)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(113)
                 ElseIf PCMetadataValue = StringTable.TextAt31922Len42() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(111)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(111)
                 ElseIf PCMetadataValue = StringTable.TextAt31586Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(140)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(140)
                 ElseIf PCMetadataValue = StringTable.TextAt30574Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(118)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(118)
                 ElseIf PCMetadataValue = StringTable.TextAt39142Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(115)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(115)
                 End If
-                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
+                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
             ElseIf pcolumn.FieldName = StringTable.TextAt49260Len18() Then
                 If PCMetadataValue = StringTable.TextAt41700Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(3)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(3)
                 ElseIf PCMetadataValue = StringTable.TextAt39554Len28() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(5)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(5)
                 ElseIf PCMetadataValue = StringTable.TextAt29846Len24() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(0)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(0)
                 ElseIf PCMetadataValue = StringTable.TextAt41154Len32() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(1)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(1)
                 ElseIf PCMetadataValue = StringTable.TextAt35724Len12() Then
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(4)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(4)
                 End If
-                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
+                displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
             Else
                 Dim PCDateTime As Date = Date.MinValue
                 ' A value that parses as a date under the current culture is stored as a date even
@@ -573,8 +573,8 @@ Partial Friend Class FinishView
                     pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & PCMetadataValue
                     displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & PCMetadataValue
                 Else
-                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
-                    displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & DateTextFormatter.FormatValue(PCMetadataValue)
+                    pcRelation = bracket & StringTable.TextAt2384Len2() & pcolumn.ToInternalString() & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
+                    displayRule = bracket & StringTable.TextAt2384Len2() & pcolumn.ToString & StringTable.TextAt2408Len4() & OperatorComboBox.Text & StringTable.TextAt8Len2() & App.Text.TextEncoder.FormatValue(PCMetadataValue)
 
                 End If
             End If
@@ -593,7 +593,7 @@ Partial Friend Class FinishView
             AddRuleButton.Enabled = True
 
         Catch ex As Exception
-            AppLogger.LogManager.Instance.WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt52076Len26(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt52076Len26(), ex.Message)
         Finally
             SetBracketButtonsEnabled()
         End Try
@@ -639,7 +639,7 @@ Partial Friend Class FinishView
                 RuleList.Items(selectedIndex) = ItemText
             End If
         Catch ex As Exception
-            AppLogger.LogManager.Instance.WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt10498Len34(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt48218Len26(), StringTable.TextAt10498Len34(), ex.Message)
         End Try
     End Sub
 
@@ -682,7 +682,7 @@ Partial Friend Class FinishView
                 RuleList.Items(selectedIndex) = ItemText
             End If
         Catch ex As Exception
-            AppLogger.LogManager.Instance.WriteToLog(StringTable.TextAt29636Len18(), StringTable.TextAt74688Len40(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt29636Len18(), StringTable.TextAt74688Len40(), ex.Message)
         End Try
     End Sub
 
@@ -717,7 +717,7 @@ Partial Friend Class FinishView
                 SetBracketButtonsEnabled(False)
             End If
         Catch ex As Exception
-            AppLogger.LogManager.Instance.WriteToLog(StringTable.TextAt29636Len18(), StringTable.TextAt50608Len36(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt29636Len18(), StringTable.TextAt50608Len36(), ex.Message)
         End Try
     End Sub
 
@@ -976,12 +976,12 @@ Partial Friend Class FinishView
             Return InternalName & StringTable.TextAt2410Len4() & GroupName & StringTable.TextAt2512Len2()
         End Function
     End Class
-    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.IWizardPage.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             Return Navigator.PreviousViewName <> String.Empty
         End Get
     End Property
-    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.IWizardPage.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
@@ -990,13 +990,13 @@ Partial Friend Class FinishView
     ''' <summary>
     ''' SupportsFinish and SupportsNext are exact opposites, so exactly one of the two is offered.
     ''' </summary>
-    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.IWizardPage.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             Return Navigator.NextViewName = String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.IWizardPage.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return Navigator.NextViewName <> String.Empty
         End Get
@@ -1005,7 +1005,7 @@ Partial Friend Class FinishView
     ''' Going back skips Validate, so an empty or unbalanced rule list does not block leaving the
     ''' page backwards.
     ''' </summary>
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.IWizardPage.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get

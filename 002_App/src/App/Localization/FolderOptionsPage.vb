@@ -3,7 +3,7 @@ Imports Pelvera.SPListM.Updating.Model
 Namespace App.Localization
 Friend Class FolderOptionsPage
     Inherits Wizard.WizardPageBase
-    Implements Wizard.IWizardPage
+    Implements Wizard.NavigationInformation
 
     Private _folderOptions As FolderOptions
     Private _taskSettings As TaskSettings
@@ -14,31 +14,31 @@ Friend Class FolderOptionsPage
         InitializeComponent() 'required
     End Sub
 
-    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.IWizardPage.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.IWizardPage.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             ' An empty next view name marks this as the last page, where Finish is offered.
             Return (Navigator.NextViewName = String.Empty)
         End Get
     End Property
-    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.IWizardPage.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             Return (Navigator.PreviousViewName <> String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.IWizardPage.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return (Navigator.NextViewName <> String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.IWizardPage.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get
@@ -73,7 +73,7 @@ Friend Class FolderOptionsPage
                 CreateUnavailableCheck.Checked = False
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText1980Of34(), StringTable.TextAt546Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText1980Of34(), StringTable.TextAt546Len8(), ex.Message)
         Finally
             ' Runs even when reading the settings fails, so the base page load always completes.
             MyBase.Load()
@@ -117,7 +117,7 @@ Friend Class FolderOptionsPage
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText1980Of34(), StringTable.TextAt17476Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText1980Of34(), StringTable.TextAt17476Len8(), ex.Message)
         Finally
             MyBase.Save()
         End Try

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports Pelvera.SPListM.Updating.Model
-Imports AppLogger
+Imports Logging
 Imports Application2
 Imports Wizard
 Imports BdcSearch
@@ -9,7 +9,7 @@ Imports App.Credentials
 Namespace App.Localization
     Partial Public Class LookupSettingsPage
         Inherits Wizard.WizardPageBase
-        Implements IWizardPage
+        Implements NavigationInformation
 
 #Region "Class Vars"
         Private comboIndex As Boolean = False
@@ -21,7 +21,7 @@ Namespace App.Localization
 #End Region
 
 #Region "Class Objects"
-        Public objLookupSource As LookupSource
+        Public objLookupSource As LookupDataFile
         Public objTaskSettings As TaskSettings
 #End Region
 
@@ -34,32 +34,32 @@ Namespace App.Localization
 #End Region
 
 #Region "Interface Properties"
-        Public ReadOnly Property SupportsCancel() As Boolean Implements IWizardPage.SupportsCancel
+        Public ReadOnly Property SupportsCancel() As Boolean Implements NavigationInformation.SupportsCancel
             Get
                 Return True
             End Get
         End Property
 
-        Public ReadOnly Property SupportsFinish() As Boolean Implements IWizardPage.SupportsFinish
+        Public ReadOnly Property SupportsFinish() As Boolean Implements NavigationInformation.SupportsFinish
             Get
                 ' Finish is offered only when there is no next page.
                 Return Me.Navigator.NextViewName = String.Empty
             End Get
         End Property
 
-        Public ReadOnly Property SupportsBack() As Boolean Implements IWizardPage.SupportsBack
+        Public ReadOnly Property SupportsBack() As Boolean Implements NavigationInformation.SupportsBack
             Get
                 Return Me.Navigator.PreviousViewName <> String.Empty
             End Get
         End Property
 
-        Public ReadOnly Property SupportsNext() As Boolean Implements IWizardPage.SupportsNext
+        Public ReadOnly Property SupportsNext() As Boolean Implements NavigationInformation.SupportsNext
             Get
                 Return Me.Navigator.NextViewName <> String.Empty
             End Get
         End Property
 
-        Public ReadOnly Property ValidateOnBack() As Boolean Implements IWizardPage.ValidateOnBack
+        Public ReadOnly Property ValidateOnBack() As Boolean Implements NavigationInformation.ValidateOnBack
             Get
                 Return False
             End Get
@@ -136,7 +136,7 @@ Namespace App.Localization
                     Me.CountLabel.Text = ""
                     BindColumns()
                 Catch ex As Exception
-                    LogManager.GetLogger().WriteToLog(StringTable.TextAt18424Len40(), StringTable.TextAt6820Len84(), ex.Message)
+                    LogManager.GetInstance().WriteToLog(StringTable.TextAt18424Len40(), StringTable.TextAt6820Len84(), ex.Message)
                 End Try
 
             End If
@@ -155,10 +155,10 @@ Namespace App.Localization
                 If FileDialog.ShowDialog() = DialogResult.Cancel Then
                     ' The file dialog can change the process current directory. It is set back to
                     ' the executing path on cancel and on success.
-                    Environment.CurrentDirectory = CredentialResolver.GetExecutingPath()
+                    Environment.CurrentDirectory = App.Core.ActivityLogStore.GetApplicationPath()
                     Exit Sub
                 End If
-                Environment.CurrentDirectory = CredentialResolver.GetExecutingPath()
+                Environment.CurrentDirectory = App.Core.ActivityLogStore.GetApplicationPath()
 
                 Me.IsDirty = True
                 Me.Result_Clear()
@@ -174,8 +174,8 @@ Namespace App.Localization
                 End If
 
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt18424Len40(), StringTable.TextAt4934Len38(), ex.Message)
-                ShowMessage(FilePathTextBox, ex.Message, StringTable.TextAt4030Len36(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt18424Len40(), StringTable.TextAt4934Len38(), ex.Message)
+                ShowMessageBox(FilePathTextBox, ex.Message, StringTable.TextAt4030Len36(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Clear_UI()
             Finally
                 QueueCompletion = False
@@ -217,7 +217,7 @@ Namespace App.Localization
                             Me.CountLabel.Text = ""
                             BindColumns()
                         Catch ex As Exception
-                            LogManager.GetLogger().WriteToLog(StringTable.TextAt18424Len40(), StringTable.TextAt3676Len90(), ex.Message)
+                            LogManager.GetInstance().WriteToLog(StringTable.TextAt18424Len40(), StringTable.TextAt3676Len90(), ex.Message)
                         Finally
                             Me.IsDirty = True
                         End Try
@@ -240,7 +240,7 @@ Namespace App.Localization
         Public Overrides Sub Load()
 
             Try
-                RowInvoker.SetOwner(Me.Handle)
+                App.Core.GridViewHelper.LockWindowUpdate(Me.Handle)
 
                 ' The column lists are emptied before rebinding, so columns from a previously
                 ' loaded file cannot stay selectable.
@@ -275,7 +275,7 @@ Namespace App.Localization
 
                 objLookupSource = objTaskSettings.Lookup
 
-                Dim _columns As DataTable = objTaskSettings.Lookup.ContentTable
+                Dim _columns As DataTable = objTaskSettings.Lookup.DataSource
                 ' This overrides what BindColumns just set. The action panel stays disabled
                 ' without a file or without a content table.
                 Me.ActionPanel.Enabled = Not (objLookupSource.MetadataFile = String.Empty OrElse _columns Is Nothing)
@@ -285,13 +285,13 @@ Namespace App.Localization
                 If objTaskSettings.Metadata.StandardActionOption = True Then
                     ' Insert maps to SkipActionRadio and DeletesAndUpdates to
                     ' ReferenceActionRadio. Save uses the same mapping in reverse.
-                    If objTaskSettings.Metadata.ItemAction = ItemActionOptions.Insert Then
+                    If objTaskSettings.Metadata.ItemAction = ItemActionOptions.CreateNew Then
                         Me.SkipActionRadio.Checked = True
                     ElseIf objTaskSettings.Metadata.ItemAction = ItemActionOptions.Delete Then
                         Me.DeleteActionRadio.Checked = True
                     ElseIf objTaskSettings.Metadata.ItemAction = ItemActionOptions.Update Then
                         Me.UpdateActionRadio.Checked = True
-                    ElseIf objTaskSettings.Metadata.ItemAction = ItemActionOptions.DeletesAndUpdates Then
+                    ElseIf objTaskSettings.Metadata.ItemAction = ItemActionOptions.UpdateAll Then
                         Me.ReferenceActionRadio.Checked = True
                     End If
                 ElseIf objTaskSettings.Metadata.MixedActionOption = True Then
@@ -315,9 +315,9 @@ Namespace App.Localization
                 End If
 
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt546Len8(), ex.Message)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt546Len8(), ex.Message)
             Finally
-                RowInvoker.SetOwner(IntPtr.Zero)
+                App.Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
                 MyBase.Load()
             End Try
         End Sub
@@ -336,7 +336,7 @@ Namespace App.Localization
                     target.SelectedIndex = selectIndex
                 End If
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt22594Len52(), ex.Message)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt22594Len52(), ex.Message)
             End Try
         End Sub
 
@@ -360,25 +360,25 @@ Namespace App.Localization
 
             If Trim(FilePathTextBox.Text) = "" Then
 
-                ShowMessage(FilePathTextBox, StringTable.TextAt1896Len84(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ShowMessageBox(FilePathTextBox, StringTable.TextAt1896Len84(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
 
             End If
 
             If DetailsButton.Enabled = False Then
-                ShowMessage(FilePathTextBox, StringTable.TextAt406Len108(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ShowMessageBox(FilePathTextBox, StringTable.TextAt406Len108(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
 
             If MixedActionRadio.Checked And ActionColumnBox.SelectedItem = String.Empty Then
-                ShowMessage(ActionColumnBox, StringTable.TextAt73950Len104(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ShowMessageBox(ActionColumnBox, StringTable.TextAt73950Len104(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
             ' The reference column is required unless ReferenceActionRadio is checked. With no
             ' selection, SelectedItem is Nothing, and VB compares Nothing equal to an empty
             ' string, so an unselected box fails this check too.
             If Not ReferenceActionRadio.Checked And ReferenceColumnComboBox.SelectedItem = String.Empty Then
-                ShowMessage(ReferenceColumnComboBox, StringTable.TextAt72404Len110(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ShowMessageBox(ReferenceColumnComboBox, StringTable.TextAt72404Len110(), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
             Return True
@@ -411,7 +411,7 @@ Namespace App.Localization
                 ElseIf SkipActionRadio.Checked = True Then
                     objTaskSettings.Metadata.StandardActionOption = True
                     objTaskSettings.Metadata.MixedActionOption = False
-                    objTaskSettings.Metadata.ItemAction = ItemActionOptions.Insert
+                    objTaskSettings.Metadata.ItemAction = ItemActionOptions.CreateNew
                     objTaskSettings.Metadata.ActionColumn = ""
                 ElseIf DeleteActionRadio.Checked = True Then
                     objTaskSettings.Metadata.StandardActionOption = True
@@ -421,7 +421,7 @@ Namespace App.Localization
                 ElseIf ReferenceActionRadio.Checked = True Then
                     objTaskSettings.Metadata.StandardActionOption = True
                     objTaskSettings.Metadata.MixedActionOption = False
-                    objTaskSettings.Metadata.ItemAction = ItemActionOptions.DeletesAndUpdates
+                    objTaskSettings.Metadata.ItemAction = ItemActionOptions.UpdateAll
                     objTaskSettings.Metadata.ActionColumn = ""
                 ElseIf MixedActionRadio.Checked = True Then
                     objTaskSettings.Metadata.MixedActionOption = True
@@ -452,7 +452,7 @@ Namespace App.Localization
                 End If
 
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt17476Len8(), ex.Message)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt17476Len8(), ex.Message)
             Finally
                 ' The navigator is marked dirty even if saving threw.
                 Navigator.IsDirty = True
@@ -469,9 +469,9 @@ Namespace App.Localization
             ' A read error is only logged. The list stays empty, so the sheet combo stays
             ' disabled.
             Try
-                Me.SheetComboBox.Items.AddRange(SheetNameReader.GetSheets(Me.FilePathTextBox.Text).ToArray)
+                Me.SheetComboBox.Items.AddRange(App.Core.OleDbHelper.GetSheetNames(Me.FilePathTextBox.Text).ToArray)
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt6764Len28(), StringTable.TextAt70192Len20(), ex.Message)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt6764Len28(), StringTable.TextAt70192Len20(), ex.Message)
             End Try
 
         End Sub
@@ -486,22 +486,22 @@ Namespace App.Localization
                 Me.Cursor = Cursors.WaitCursor
                 ' Owner is cleared while the busy indicator runs. It is set to this page's handle
                 ' only between the count and the end of this method.
-                RowInvoker.SetOwner(IntPtr.Zero)
+                App.Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
 
                 Me.Refresh()
 
                 ' The lines below read commandReset and Applicationexception. Only the DoWork
                 ' handler of BindCompleted sets them, and it clears both before it reads the file.
-                Me.BindCompleted.Run(Me, "", Nothing)
+                Me.BindCompleted.Start(Me, "", Nothing)
 
                 If Not String.IsNullOrEmpty(Applicationexception) Then
-                    ShowMessage(FilePathTextBox, Applicationexception, GetCaption(), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    ShowMessageBox(FilePathTextBox, Applicationexception, GetApplicationTitle(), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
                 isAbleToContinue = commandReset
 
                 Me.Refresh()
-                RowInvoker.SetOwner(Me.Handle)
+                App.Core.GridViewHelper.LockWindowUpdate(Me.Handle)
 
                 ' DetailsButton.Enabled doubles as the flag that the last row count succeeded.
                 ' Validate refuses to go on while it is disabled.
@@ -518,7 +518,7 @@ Namespace App.Localization
                 _table = Nothing
 
                 If isAbleToContinue Then
-                    _table = objTaskSettings.Lookup.ContentTable
+                    _table = objTaskSettings.Lookup.DataSource
 
                     If _table IsNot Nothing Then
 
@@ -536,11 +536,11 @@ Namespace App.Localization
 
                 Me.Cursor = Cursors.Default
 
-                RowInvoker.SetOwner(IntPtr.Zero)
+                App.Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
                 Me.Refresh()
 
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt69888Len38(), ex.Message)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt69888Len38(), ex.Message)
             End Try
         End Sub
 
@@ -556,7 +556,7 @@ Namespace App.Localization
 
                 QueueCompletion = True
 
-                If String.IsNullOrEmpty(objTaskSettings.TaskId()) AndAlso objTaskSettings.TaskType() = StringTable.TextAt73282Len8() Then
+                If String.IsNullOrEmpty(objTaskSettings.TaskName) AndAlso objTaskSettings.TaskType() = StringTable.TextAt73282Len8() Then
 
                     If String.IsNullOrEmpty(objTaskSettings.Lookup.MetadataFile) Then
                         Me.FilePathTextBox.Text = objTaskSettings.BatchOptions.BatchFileName
@@ -568,7 +568,7 @@ Namespace App.Localization
                 End If
 
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt69260Len28(), ex.Message)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt8030Len28(), StringTable.TextAt69260Len28(), ex.Message)
             Finally
                 QueueCompletion = False
             End Try
@@ -607,16 +607,16 @@ Namespace App.Localization
             commandReset = False
             Applicationexception = String.Empty
             Try
-                Me.BindCompleted.SetMessage(StringTable.TextAt68834Len44())
-                Me.BindCompleted.SetAllowCancel(True)
+                Me.BindCompleted.UpdateStatus(StringTable.TextAt68834Len44())
+                Me.BindCompleted.SetCancelEnabled(True)
                 ' The row count ends up in Recordcount. The count label, the details form and the
                 ' Validate check all depend on the outcome of this call.
-                commandReset = objTaskSettings.Lookup.ReadRowCount(Me.FilePathTextBox.Text.ToLower(), Me.SheetComboBox.Text.ToString(), Me.Recordcount)
+                commandReset = objTaskSettings.Lookup.Read(Me.FilePathTextBox.Text.ToLower(), Me.SheetComboBox.Text.ToString(), Me.Recordcount)
             Catch ex As Exception
                 commandReset = False
                 Applicationexception = ex.Message
             Finally
-                Me.BindCompleted.SetAllowCancel(False)
+                Me.BindCompleted.SetCancelEnabled(False)
             End Try
         End Sub
 #End Region
@@ -654,7 +654,7 @@ Namespace App.Localization
                 End If
 
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt29970Len36(), StringTable.TextAt55692Len36(), ex)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt29970Len36(), StringTable.TextAt55692Len36(), ex)
             Finally
                 If ReadStream IsNot Nothing Then
                     ReadStream.Close()
@@ -701,7 +701,7 @@ Namespace App.Localization
                 End If
 
             Catch ex As Exception
-                LogManager.GetLogger().WriteToLog(StringTable.TextAt29970Len36(), StringTable.TextAt55692Len36(), ex)
+                LogManager.GetInstance().WriteToLog(StringTable.TextAt29970Len36(), StringTable.TextAt55692Len36(), ex)
 
             Finally
                 If ReadStream IsNot Nothing Then

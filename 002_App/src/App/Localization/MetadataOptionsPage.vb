@@ -2,7 +2,7 @@ Imports Pelvera.SPListM.Updating.Model
 
 Namespace App.Localization
 Public Class MetadataOptionsPage
-    Implements Wizard.IHasNavigateControls
+    Implements Wizard.NavigationInformation
 
     Private settings As TaskSettings = Nothing
     Private metadata As Object
@@ -25,7 +25,7 @@ Public Class MetadataOptionsPage
     End Sub
 #Region "IHasNavigateControls"
 
-    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.IHasNavigateControls.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             ' True when the navigator names a previous view; an empty name means this is the first
             ' page.
@@ -33,13 +33,13 @@ Public Class MetadataOptionsPage
         End Get
     End Property
 
-    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.IHasNavigateControls.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.IHasNavigateControls.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             ' Offered only when there is no next view, so Next and Finish are never offered
             ' together.
@@ -47,7 +47,7 @@ Public Class MetadataOptionsPage
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.IHasNavigateControls.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return Not Navigator.NextViewName = String.Empty
         End Get
@@ -56,7 +56,7 @@ Public Class MetadataOptionsPage
     ''' <summary>
     ''' Going back skips validation, and Validate below always returns True.
     ''' </summary>
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.IHasNavigateControls.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get
@@ -81,7 +81,7 @@ Public Class MetadataOptionsPage
             End If
         Catch ex As Exception
             shouldCancel = True
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText14666Of26(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText14666Of26(), ex.Message)
         End Try
         Return shouldCancel
     End Function
@@ -174,69 +174,69 @@ Public Class MetadataOptionsPage
             FieldList.Items.Add(FileCommentsItem)
             PopulateApproverCommentsColumn(FileCommentsItem, Me.settings.Metadata.FileApproverCommentsOption)
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText13218Of44(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText13218Of44(), ex.Message)
         End Try
     End Sub
     Private Sub PopulateDateColumn(ByVal item As ListViewItem, ByVal option1 As SystemDateUpdateOptions)
         Try
             Select Case option1
-                Case SystemDateUpdateOptions.DoNotModifyDateValue
+                Case SystemDateUpdateOptions.None
                     ' These texts are shared with the user, content-type, approval and comments
                     ' rows. ReadText52274Of56 is also the caption of every list radio, and
                     ' ReadText46018Of68 is the caption of DateNoChangeRadio, so the row repeats
                     ' the chosen radio's words.
                     item.SubItems.Add(StringTable.ReadText12478Of44())
-                Case SystemDateUpdateOptions.CurrentDateTime
+                Case SystemDateUpdateOptions.UseSpecifiedValue
                     item.SubItems.Add(StringTable.ReadText11808Of38())
-                Case SystemDateUpdateOptions.CreateOrModifiedDateofSourceItem
+                Case SystemDateUpdateOptions.MetadataFileColumn
                     item.SubItems.Add(StringTable.ReadText52274Of56())
-                Case SystemDateUpdateOptions.DoNotUpdateColumn
+                Case SystemDateUpdateOptions.SharePointColumn
                     item.SubItems.Add(StringTable.ReadText46018Of68())
             End Select
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText11016Of46(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText11016Of46(), ex.Message)
         End Try
     End Sub
     Private Sub PopulateUserColumn(ByVal item As ListViewItem, ByVal option1 As SystemUserUpdateOptions)
         Try
             Select Case option1
-                Case SystemUserUpdateOptions.DoNotModifyUserValue
+                Case SystemUserUpdateOptions.None
                     item.SubItems.Add(StringTable.ReadText12478Of44())
-                Case SystemUserUpdateOptions.CurrentLoggedInUser
+                Case SystemUserUpdateOptions.UseSpecifiedValue
                     item.SubItems.Add(StringTable.ReadText11808Of38())
-                Case SystemUserUpdateOptions.CreatedModifiedUserOfSourceItem
+                Case SystemUserUpdateOptions.MetadataFileColumn
                     item.SubItems.Add(StringTable.ReadText52274Of56())
-                Case SystemUserUpdateOptions.DoNotUpdateColumn
+                Case SystemUserUpdateOptions.SharePointColumn
                     ' ReadText42954Of78 is also the UserNoChangeRadio caption.
                     item.SubItems.Add(StringTable.ReadText42954Of78())
             End Select
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText10154Of46(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText10154Of46(), ex.Message)
         End Try
     End Sub
     Private Sub PopulateContentColumn(ByVal item As ListViewItem, ByVal option1 As ContentTypeOptions)
         Try
             Select Case option1
-                Case ContentTypeOptions.DoNotUpdateColumn
+                Case ContentTypeOptions.UseDefault
                     ' ReadText38100Of48 is the ContentTypeDefaultRadio caption, so
                     ' DoNotUpdateColumn is shown with the default radio's words.
                     item.SubItems.Add(StringTable.ReadText38100Of48())
-                Case ContentTypeOptions.FixedValue
+                Case ContentTypeOptions.Specified
                     item.SubItems.Add(StringTable.ReadText11808Of38())
-                Case ContentTypeOptions.Column
+                Case ContentTypeOptions.FromMetadata
                     item.SubItems.Add(StringTable.ReadText52274Of56())
             End Select
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText9472Of48(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText9472Of48(), ex.Message)
         End Try
     End Sub
     Private Sub PopulateApprovalColumn(ByVal item As ListViewItem, ByVal option1 As ContentApprovalStatusOptions)
         Try
             Select Case option1
-                Case ContentApprovalStatusOptions.DoNotUpdateColumn
+                Case ContentApprovalStatusOptions.None
                     ' ReadText65998Of54 is also the ApprovalPendingRadio caption.
                     item.SubItems.Add(StringTable.ReadText65998Of54())
-                Case ContentApprovalStatusOptions.TakeFromMetadataFile
+                Case ContentApprovalStatusOptions.MetadataFileColumn
                     item.SubItems.Add(StringTable.ReadText52274Of56())
                 ' Every fixed status falls here and shows the same fixed-value text. The chosen
                 ' status itself appears only in StatusLabel.
@@ -244,21 +244,21 @@ Public Class MetadataOptionsPage
                     item.SubItems.Add(StringTable.ReadText11808Of38())
             End Select
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText8586Of54(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText8586Of54(), ex.Message)
         End Try
     End Sub
     Private Sub PopulateApproverCommentsColumn(ByVal item As ListViewItem, ByVal option1 As ApproverCommentOptions)
         Try
             Select Case option1
-                Case ApproverCommentOptions.DoNotUpdateColumn
+                Case ApproverCommentOptions.None
                     item.SubItems.Add(StringTable.ReadText23416Of58())
-                Case ApproverCommentOptions.TakeFromMetadataFile
+                Case ApproverCommentOptions.MetadataFileColumn
                     item.SubItems.Add(StringTable.ReadText52274Of56())
                 Case Else
                     item.SubItems.Add(StringTable.ReadText11808Of38())
             End Select
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText6202Of56(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText6202Of56(), ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -271,7 +271,7 @@ Public Class MetadataOptionsPage
             Me.metadata = settings.Metadata
             Dim contentTable As DataTable
             Try
-                contentTable = settings.Lookup.ContentTable
+                contentTable = settings.Lookup.DataSource
                 ' The combos are cleared even when no metadata file is set, so without one every
                 ' column list stays empty.
                 ClearComboBoxesItems()
@@ -287,13 +287,13 @@ Public Class MetadataOptionsPage
                     Next
                 End If
             Catch ex As Exception
-                AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt546Len8(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt546Len8(), ex.Message)
             End Try
             ' Still runs when reading the content table failed, because the inner Try logs the
             ' error and continues.
             PopulateControls()
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt546Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt546Len8(), ex.Message)
         End Try
     End Sub
 
@@ -409,7 +409,7 @@ Public Class MetadataOptionsPage
                         ' Comments can be applied only while the matching approval row is not
                         ' DoNotUpdateColumn. GetApprovalCommentsVal leaves Apply alone, so this
                         ' line decides it.
-                        ApplyButton.Enabled = Not (Me.settings.Metadata.FolderContentApprovalStatus = ContentApprovalStatusOptions.DoNotUpdateColumn)
+                        ApplyButton.Enabled = Not (Me.settings.Metadata.FolderContentApprovalStatus = ContentApprovalStatusOptions.None)
                         If ApplyButton.Enabled = False Then
                             HintToolTip.Show(StringTable.ReadText4764Of148(), Me, ApplyButton.Location + ApplyButton.Size, 3000)
                             HintToolTip.Show(StringTable.ReadText4764Of148(), Me, ApplyButton.Location + ApplyButton.Size, 3000)
@@ -419,12 +419,12 @@ Public Class MetadataOptionsPage
                         UpdateSelectedItem(StringTable.ReadText5736Of34(), 1)
                         ' Same rule for the file comments row, checked against the file approval
                         ' option.
-                        ApplyButton.Enabled = Not (Me.settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.DoNotUpdateColumn)
+                        ApplyButton.Enabled = Not (Me.settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.None)
                     End If
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText2028Of94(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText2028Of94(), ex.Message)
         End Try
     End Sub
 
@@ -437,18 +437,18 @@ Public Class MetadataOptionsPage
             ' SetComboValue moves it on only when the option reads from a column.
             DateListCombo.SelectedIndex = 0
             Select Case option1
-                Case SystemDateUpdateOptions.DoNotModifyDateValue
+                Case SystemDateUpdateOptions.None
                     DateDefaultRadio.Checked = True
                     FillRightPanel(StringTable.ReadText12478Of44(), "")
-                Case SystemDateUpdateOptions.CurrentDateTime
+                Case SystemDateUpdateOptions.UseSpecifiedValue
                     DateCustomRadio.Checked = True
                     DatePicker.Text = dateVal
                     FillRightPanel(StringTable.ReadText11808Of38(), dateVal)
-                Case SystemDateUpdateOptions.CreateOrModifiedDateofSourceItem
+                Case SystemDateUpdateOptions.MetadataFileColumn
                     DateFixedRadio.Checked = True
                     SetComboValue(DateListCombo, dateVal)
                     FillRightPanel(StringTable.ReadText52274Of56(), dateVal)
-                Case SystemDateUpdateOptions.DoNotUpdateColumn
+                Case SystemDateUpdateOptions.SharePointColumn
                     DateNoChangeRadio.Checked = True
                     FillRightPanel(StringTable.ReadText46018Of68(), "")
             End Select
@@ -456,52 +456,52 @@ Public Class MetadataOptionsPage
             ' GetApprovalCommentsVal ends this way.
             ApplyButton.Enabled = True
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText546Of40(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText546Of40(), ex.Message)
         End Try
     End Sub
     Private Sub GetUser(ByVal option1 As SystemUserUpdateOptions, ByVal uservalue1 As String)
         Try
             UserCombo.SelectedIndex = 0
             Select Case option1
-                Case SystemUserUpdateOptions.DoNotModifyUserValue
+                Case SystemUserUpdateOptions.None
                     UserDefaultRadio.Checked = True
                     FillRightPanel(StringTable.ReadText12478Of44(), "")
-                Case SystemUserUpdateOptions.CurrentLoggedInUser
+                Case SystemUserUpdateOptions.UseSpecifiedValue
                     UserTextRadio.Checked = True
                     UserTextBox.Text = uservalue1
                     FillRightPanel(StringTable.ReadText11808Of38(), uservalue1)
-                Case SystemUserUpdateOptions.CreatedModifiedUserOfSourceItem
+                Case SystemUserUpdateOptions.MetadataFileColumn
                     UserListRadio.Checked = True
                     SetComboValue(UserCombo, uservalue1)
                     FillRightPanel(StringTable.ReadText52274Of56(), uservalue1)
-                Case SystemUserUpdateOptions.DoNotUpdateColumn
+                Case SystemUserUpdateOptions.SharePointColumn
                     UserNoChangeRadio.Checked = True
                     FillRightPanel(StringTable.ReadText42954Of78(), "")
             End Select
             ApplyButton.Enabled = True
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText75040Of40(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText75040Of40(), ex.Message)
         End Try
     End Sub
     Private Sub GetContentType(ByVal option1 As ContentTypeOptions, ByVal contentval As String)
         Try
             ContentTypeCombo.SelectedIndex = 0
             Select Case option1
-                Case ContentTypeOptions.DoNotUpdateColumn
+                Case ContentTypeOptions.UseDefault
                     ContentTypeDefaultRadio.Checked = True
                     FillRightPanel(StringTable.ReadText38100Of48(), "")
-                Case ContentTypeOptions.FixedValue
+                Case ContentTypeOptions.Specified
                     ContentTypeTextRadio.Checked = True
                     ContentTypeTextBox.Text = contentval
                     FillRightPanel(StringTable.ReadText11808Of38(), contentval)
-                Case ContentTypeOptions.Column
+                Case ContentTypeOptions.FromMetadata
                     ContentTypeListRadio.Checked = True
                     SetComboValue(ContentTypeCombo, contentval)
                     FillRightPanel(StringTable.ReadText52274Of56(), contentval)
             End Select
             ApplyButton.Enabled = True
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText74468Of40(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText74468Of40(), ex.Message)
         End Try
     End Sub
     Private Sub GetApprovalVal(ByVal option1 As ContentApprovalStatusOptions, ByVal approvalVal As String)
@@ -511,10 +511,10 @@ Public Class MetadataOptionsPage
             ApprovalStatusCombo.SelectedIndex = 0
             ApprovalCombo.SelectedIndex = 0
             Select Case option1
-                Case ContentApprovalStatusOptions.DoNotUpdateColumn
+                Case ContentApprovalStatusOptions.None
                     ApprovalPendingRadio.Checked = True
                     FillRightPanel(StringTable.ReadText65998Of54(), "")
-                Case ContentApprovalStatusOptions.TakeFromMetadataFile
+                Case ContentApprovalStatusOptions.MetadataFileColumn
                     ApprovalListRadio.Checked = True
                     SetComboValue(ApprovalCombo, approvalVal)
                     FillRightPanel(StringTable.ReadText52274Of56(), approvalVal)
@@ -545,29 +545,29 @@ Public Class MetadataOptionsPage
             End Select
             ApplyButton.Enabled = True
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText15210Of60(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText15210Of60(), ex.Message)
         End Try
     End Sub
     Private Sub GetApprovalCommentsVal(ByVal option1 As ApproverCommentOptions, ByVal commentVal As String)
         Try
             CommentCombo.SelectedIndex = 0
             Select Case option1
-                Case ApproverCommentOptions.DoNotUpdateColumn
+                Case ApproverCommentOptions.None
                     CommentNoneRadio.Checked = True
                     FillRightPanel(StringTable.ReadText23416Of58(), "")
-                Case ApproverCommentOptions.NewApproverComments
+                Case ApproverCommentOptions.SetSpecifiedComments
                     'textbox input value
                     CommentTextRadio.Checked = True
                     CommentTextBox.Text = commentVal
                     FillRightPanel(StringTable.ReadText11808Of38(), commentVal)
-                Case ApproverCommentOptions.TakeFromMetadataFile
+                Case ApproverCommentOptions.MetadataFileColumn
                     'combo value
                     CommentListRadio.Checked = True
                     SetComboValue(CommentCombo, commentVal)
                     FillRightPanel(StringTable.ReadText52274Of56(), commentVal)
             End Select
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText72868Of50(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText72868Of50(), ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -599,7 +599,7 @@ Public Class MetadataOptionsPage
             If ind < 0 Then ind = 0
             If combo.Items.Count > 0 Then combo.SelectedIndex = ind
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt22594Len52(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.TextAt22594Len52(), ex.Message)
         End Try
     End Sub
     Private Sub UpdateValues()
@@ -623,7 +623,7 @@ Public Class MetadataOptionsPage
                 UpdateApprovalComments(selTem)
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText72160Of22(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText72160Of22(), ex.Message)
         End Try
     End Sub
     Private Sub ApplyButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
@@ -642,25 +642,25 @@ Public Class MetadataOptionsPage
 
                     If DateDefaultRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText12478Of44()
-                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.DoNotModifyDateValue
+                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.None
                         settings.Metadata.FolderCreatedDate = String.Empty
                     ElseIf DateCustomRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.CurrentDateTime
+                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                         ' The picker's display text is stored, not its Value, so the stored form
                         ' follows the picker's format. GetDateValue writes it back through
                         ' DatePicker.Text.
                         settings.Metadata.FolderCreatedDate = DatePicker.Text
                     ElseIf DateFixedRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.CreateOrModifiedDateofSourceItem
+                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.MetadataFileColumn
                         ' SelectedItem is stored as the column name. It is Nothing when the combo
                         ' is empty or has no selection, and StatusLabel then shows the status
                         ' alone.
                         settings.Metadata.FolderCreatedDate = DateListCombo.SelectedItem
                     Else
                         SelectedSubItem = StringTable.ReadText46018Of68()
-                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.DoNotUpdateColumn
+                        settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.SharePointColumn
                         settings.Metadata.FolderCreatedDate = String.Empty
                     End If
                     If String.IsNullOrEmpty(settings.Metadata.FolderCreatedDate) Then
@@ -676,22 +676,22 @@ Public Class MetadataOptionsPage
 
                     If DateDefaultRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText12478Of44()
-                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.DoNotModifyDateValue
+                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.None
                         settings.Metadata.FileCreatedDate = String.Empty
 
                     ElseIf DateCustomRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.CurrentDateTime
+                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
 
                         settings.Metadata.FileCreatedDate = DatePicker.Text
                     ElseIf DateFixedRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.CreateOrModifiedDateofSourceItem
+                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.MetadataFileColumn
                         settings.Metadata.FileCreatedDate = DateListCombo.SelectedItem
 
                     Else
                         SelectedSubItem = StringTable.ReadText46018Of68()
-                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.DoNotUpdateColumn
+                        settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.SharePointColumn
                         settings.Metadata.FileCreatedDate = String.Empty
 
                     End If
@@ -711,24 +711,24 @@ Public Class MetadataOptionsPage
                     If DateDefaultRadio.Checked Then
 
                         SelectedSubItem = StringTable.ReadText12478Of44()
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.DoNotModifyDateValue
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.None
 
                         settings.Metadata.FolderModifiedDate = String.Empty
                     ElseIf DateCustomRadio.Checked Then
 
                         SelectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.CurrentDateTime
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
 
                         settings.Metadata.FolderModifiedDate = DatePicker.Text
                     ElseIf DateFixedRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.CreateOrModifiedDateofSourceItem
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.MetadataFileColumn
                         settings.Metadata.FolderModifiedDate = DateListCombo.SelectedItem
 
                     Else
                         SelectedSubItem = StringTable.ReadText46018Of68()
 
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.DoNotUpdateColumn
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.SharePointColumn
 
                         settings.Metadata.FolderModifiedDate = String.Empty
                     End If
@@ -745,20 +745,20 @@ Public Class MetadataOptionsPage
 
                         SelectedSubItem = StringTable.ReadText12478Of44()
 
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.DoNotModifyDateValue
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.None
                         settings.Metadata.FileModifiedDate = String.Empty
                     ElseIf DateCustomRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.CurrentDateTime
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
 
                         settings.Metadata.FileModifiedDate = DatePicker.Text
                     ElseIf DateFixedRadio.Checked Then
                         SelectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.CreateOrModifiedDateofSourceItem
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.MetadataFileColumn
                         settings.Metadata.FileModifiedDate = DateListCombo.SelectedItem
                     Else
                         SelectedSubItem = StringTable.ReadText46018Of68()
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.DoNotUpdateColumn
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.SharePointColumn
                         settings.Metadata.FileModifiedDate = String.Empty
                     End If
                     If String.IsNullOrEmpty(settings.Metadata.FileModifiedDate) Then
@@ -773,7 +773,7 @@ Public Class MetadataOptionsPage
             ' there, so the list matches the stored options.
             item.SubItems(1).Text = SelectedSubItem
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText71946Of32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText71946Of32(), ex.Message)
         End Try
     End Sub
     Private Sub UpdateUsers(ByVal item As ListViewItem)
@@ -797,17 +797,17 @@ Public Class MetadataOptionsPage
                     If UserDefaultRadio.Checked Then
 
                         selectedSubItem = StringTable.ReadText12478Of44()
-                        settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.DoNotModifyUserValue
+                        settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FolderCreatedBy = String.Empty
                     ElseIf UserTextRadio.Checked Then
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.CurrentLoggedInUser
+                        settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FolderCreatedBy = UserTextBox.Text
                     Else
                         ' The do-not-update radio is hidden on created-by rows, so any choice
                         ' other than default or text is taken as the column choice.
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.CreatedModifiedUserOfSourceItem
+                        settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.MetadataFileColumn
                         settings.Metadata.FolderCreatedBy = UserCombo.SelectedItem
                     End If
                     If String.IsNullOrEmpty(settings.Metadata.FolderCreatedBy) Then
@@ -822,15 +822,15 @@ Public Class MetadataOptionsPage
                     If UserDefaultRadio.Checked Then
 
                         selectedSubItem = StringTable.ReadText12478Of44()
-                        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.DoNotModifyUserValue
+                        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FileCreatedBy = String.Empty
                     ElseIf UserTextRadio.Checked Then
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.CurrentLoggedInUser
+                        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FileCreatedBy = UserTextBox.Text
                     Else
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.CreatedModifiedUserOfSourceItem
+                        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.MetadataFileColumn
                         settings.Metadata.FileCreatedBy = UserCombo.SelectedItem
                     End If
                     If String.IsNullOrEmpty(settings.Metadata.FileCreatedBy) Then
@@ -847,21 +847,21 @@ Public Class MetadataOptionsPage
                     settings.Metadata.ImportFolderModifiedBy = Not UserDefaultRadio.Checked
                     If UserDefaultRadio.Checked Then
                         selectedSubItem = StringTable.ReadText12478Of44()
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.DoNotModifyUserValue
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FolderModifiedBy = String.Empty
                     ElseIf UserTextRadio.Checked Then
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.CurrentLoggedInUser
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FolderModifiedBy = UserTextBox.Text
                     ElseIf UserListRadio.Checked Then
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.CreatedModifiedUserOfSourceItem
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.MetadataFileColumn
                         settings.Metadata.FolderModifiedBy = UserCombo.SelectedItem
                     Else
                         ' Reached only through UserNoChangeRadio, which GetValue shows only on
                         ' modified-by rows.
                         selectedSubItem = StringTable.ReadText42954Of78()
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.DoNotUpdateColumn
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.SharePointColumn
                         settings.Metadata.FolderModifiedBy = String.Empty
                     End If
                     If String.IsNullOrEmpty(settings.Metadata.FolderModifiedBy) Then
@@ -874,19 +874,19 @@ Public Class MetadataOptionsPage
                     settings.Metadata.ImportFileModifiedBy = Not UserDefaultRadio.Checked
                     If UserDefaultRadio.Checked Then
                         selectedSubItem = StringTable.ReadText12478Of44()
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.DoNotModifyUserValue
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FileModifiedBy = String.Empty
                     ElseIf UserTextRadio.Checked Then
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.CurrentLoggedInUser
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FileModifiedBy = UserTextBox.Text
                     ElseIf UserListRadio.Checked Then
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.CreatedModifiedUserOfSourceItem
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.MetadataFileColumn
                         settings.Metadata.FileModifiedBy = UserCombo.SelectedItem
                     Else
                         selectedSubItem = StringTable.ReadText42954Of78()
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.DoNotUpdateColumn
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.SharePointColumn
                         settings.Metadata.FileModifiedBy = String.Empty
                     End If
                     If String.IsNullOrEmpty(settings.Metadata.FileModifiedBy) Then
@@ -898,7 +898,7 @@ Public Class MetadataOptionsPage
             End If
             item.SubItems(1).Text = selectedSubItem
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText71628Of32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText71628Of32(), ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -929,7 +929,7 @@ Public Class MetadataOptionsPage
                 Return True
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText64596Of30(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText64596Of30(), ex.Message)
             Return False
         End Try
     End Function
@@ -952,17 +952,17 @@ Public Class MetadataOptionsPage
                     If ContentTypeDefaultRadio.Checked Then
                         selectedSubItem = StringTable.ReadText38100Of48()
 
-                        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.DoNotUpdateColumn
+                        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.UseDefault
 
                         settings.Metadata.FolderContentType = String.Empty
                     ElseIf ContentTypeTextRadio.Checked Then
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.FixedValue
+                        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.Specified
 
                         settings.Metadata.FolderContentType = ContentTypeTextBox.Text
                     Else
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.Column
+                        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.FromMetadata
 
                         settings.Metadata.FolderContentType = ContentTypeCombo.SelectedItem
                     End If
@@ -977,17 +977,17 @@ Public Class MetadataOptionsPage
                     If ContentTypeDefaultRadio.Checked Then
                         selectedSubItem = StringTable.ReadText38100Of48()
 
-                        settings.Metadata.FileContentTypeOption = ContentTypeOptions.DoNotUpdateColumn
+                        settings.Metadata.FileContentTypeOption = ContentTypeOptions.UseDefault
 
                         settings.Metadata.FileContentType = String.Empty
                     ElseIf ContentTypeTextRadio.Checked Then
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FileContentTypeOption = ContentTypeOptions.FixedValue
+                        settings.Metadata.FileContentTypeOption = ContentTypeOptions.Specified
 
                         settings.Metadata.FileContentType = ContentTypeTextBox.Text
                     Else
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FileContentTypeOption = ContentTypeOptions.Column
+                        settings.Metadata.FileContentTypeOption = ContentTypeOptions.FromMetadata
 
                         settings.Metadata.FileContentType = ContentTypeCombo.SelectedItem
                     End If
@@ -1003,7 +1003,7 @@ Public Class MetadataOptionsPage
             End If
             item.SubItems(1).Text = selectedSubItem
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText64256Of46(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText64256Of46(), ex.Message)
 
         End Try
     End Sub
@@ -1020,7 +1020,7 @@ Public Class MetadataOptionsPage
 
                         selectedSubItem = StringTable.ReadText65998Of54()
 
-                        settings.Metadata.FolderContentApprovalStatus = ContentApprovalStatusOptions.DoNotUpdateColumn
+                        settings.Metadata.FolderContentApprovalStatus = ContentApprovalStatusOptions.None
 
                         settings.Metadata.FolderContentApprovalStatusColumnName = String.Empty
                         StatusLabel.Text = selectedSubItem
@@ -1031,7 +1031,7 @@ Public Class MetadataOptionsPage
                         ' approval status.
                         lItem = FieldList.Items(6)
 
-                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.DoNotUpdateColumn
+                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.None
 
                         settings.Metadata.FolderContentApprovalStatusComment = String.Empty
                         lItem.SubItems(1).Text = StringTable.ReadText23416Of58()
@@ -1060,7 +1060,7 @@ Public Class MetadataOptionsPage
                     Else
                         'Column Check
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FolderContentApprovalStatus = ContentApprovalStatusOptions.TakeFromMetadataFile
+                        settings.Metadata.FolderContentApprovalStatus = ContentApprovalStatusOptions.MetadataFileColumn
 
                         ' The chosen column's name is stored as is; with an empty combo it is
                         ' Nothing.
@@ -1074,7 +1074,7 @@ Public Class MetadataOptionsPage
 
                         selectedSubItem = StringTable.ReadText65998Of54()
 
-                        settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.DoNotUpdateColumn
+                        settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.None
 
                         settings.Metadata.FileContentApprovalStatusColumnName = String.Empty
                         StatusLabel.Text = selectedSubItem
@@ -1083,7 +1083,7 @@ Public Class MetadataOptionsPage
                         ' PopulateControls breaks this lookup.
                         lItem = FieldList.Items(13)
 
-                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.DoNotUpdateColumn
+                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.None
 
                         settings.Metadata.FileContentApprovalStatusComment = String.Empty
                         lItem.SubItems(1).Text = StringTable.ReadText23416Of58()
@@ -1106,7 +1106,7 @@ Public Class MetadataOptionsPage
                     Else
                         'Column Check
                         selectedSubItem = StringTable.ReadText52274Of56()
-                        settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.TakeFromMetadataFile
+                        settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.MetadataFileColumn
                         settings.Metadata.FileContentApprovalStatusColumnName = ApprovalCombo.SelectedItem
                         StatusLabel.Text = selectedSubItem & StringTable.ReadText2328Of4() & settings.Metadata.FileContentApprovalStatusColumnName
 
@@ -1115,7 +1115,7 @@ Public Class MetadataOptionsPage
             End If
             item.SubItems(1).Text = selectedSubItem
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText63692Of54(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText63692Of54(), ex.Message)
 
         End Try
     End Sub
@@ -1131,14 +1131,14 @@ Public Class MetadataOptionsPage
 
                         selectedSubItem = StringTable.ReadText23416Of58()
 
-                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.DoNotUpdateColumn
+                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.None
 
                         settings.Metadata.FolderContentApprovalStatusComment = String.Empty
 
                     ElseIf CommentTextRadio.Checked Then
 
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.NewApproverComments
+                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.SetSpecifiedComments
 
                         ' Stored as typed, empty included; unlike the user and content-type boxes,
                         ' this text is not checked.
@@ -1146,7 +1146,7 @@ Public Class MetadataOptionsPage
                     Else
                         selectedSubItem = StringTable.ReadText52274Of56()
 
-                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.TakeFromMetadataFile
+                        settings.Metadata.FolderApproverCommentsOption = ApproverCommentOptions.MetadataFileColumn
 
                         settings.Metadata.FolderContentApprovalStatusComment = CommentCombo.SelectedItem
                     End If
@@ -1163,20 +1163,20 @@ Public Class MetadataOptionsPage
 
                         selectedSubItem = StringTable.ReadText23416Of58()
 
-                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.DoNotUpdateColumn
+                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.None
 
                         settings.Metadata.FileContentApprovalStatusComment = String.Empty
 
                     ElseIf CommentTextRadio.Checked Then
 
                         selectedSubItem = StringTable.ReadText11808Of38()
-                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.NewApproverComments
+                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.SetSpecifiedComments
 
                         settings.Metadata.FileContentApprovalStatusComment = CommentTextBox.Text
                     Else
                         selectedSubItem = StringTable.ReadText52274Of56()
 
-                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.TakeFromMetadataFile
+                        settings.Metadata.FileApproverCommentsOption = ApproverCommentOptions.MetadataFileColumn
 
                         settings.Metadata.FileContentApprovalStatusComment = CommentCombo.SelectedItem
                     End If
@@ -1191,7 +1191,7 @@ Public Class MetadataOptionsPage
             End If
             item.SubItems(1).Text = selectedSubItem
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText62408Of54(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt2028Len44(), StringTable.ReadText62408Of54(), ex.Message)
 
         End Try
     End Sub

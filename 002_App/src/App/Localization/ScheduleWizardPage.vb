@@ -7,7 +7,7 @@ Imports Pelvera.SPListM.Updating.Model
 
 Namespace App.Localization
   Partial Public Class ScheduleWizardPage
-    Implements Wizard.IWizardPage
+    Implements Wizard.NavigationInformation
 
 #Region "Class Variables"
     Dim originalTitle As String = ""
@@ -42,25 +42,25 @@ Namespace App.Localization
 #End Region
 #Region "Interface Properties"
 #Region "WizardPageAttributes"
-    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.IWizardPage.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.IWizardPage.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             Return (Navigator.NextViewName = String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.IWizardPage.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             Return (Not Navigator.PreviousViewName = String.Empty)
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.IWizardPage.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return Not (Navigator.NextViewName = String.Empty)
         End Get
@@ -70,7 +70,7 @@ Namespace App.Localization
     ''' Back skips ValidateInput, so the user can leave this page with input that would not
     ''' validate.
     ''' </summary>
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.IWizardPage.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get
@@ -85,9 +85,9 @@ Namespace App.Localization
             scheduleSettings = CType(Navigator, BdcSearch.ITaskSettingsProvider).Settings
             ResetControls()
 
-            If scheduleSettings.GetTitle() <> String.Empty Then
-                TaskNameBox.Text = scheduleSettings.GetTitle()
-                originalTitle = scheduleSettings.GetTitle()
+            If scheduleSettings.TaskName <> String.Empty Then
+                TaskNameBox.Text = scheduleSettings.TaskName
+                originalTitle = scheduleSettings.TaskName
                 TaskNameBox.ReadOnly = True
             Else
                 TaskNameBox.Text = ""
@@ -99,7 +99,7 @@ Namespace App.Localization
             ' If settings say the schedule is enabled but no task is found, IsDirty and
             ' HasPasswordChanged are set. The next ValidateInput then asks for credentials and
             ' SaveToTask writes the schedule fields.
-            If ScheduleTaskSettings.GetScheduleTaskExist(scheduleSettings.ScheduleSettings.ScheduleTaskName, True) = False Then
+            If ScheduleTaskSettings.IsTaskScheduled(scheduleSettings.ScheduleSettings.ScheduleTaskName, True) = False Then
                 If scheduleSettings.ScheduleSettings.EnableSchedule = True Then
                     Me.IsDirty = True
                     scheduleSettings.ScheduleSettings.HasPasswordChanged = True
@@ -153,7 +153,7 @@ Namespace App.Localization
         If Me.RunAsSpecificUserRadio.Checked = True Then
             ' Blocks the save when the lookup with True finds no task but the lookup with False
             ' does. Focus goes back to the name only when it can be edited.
-            If ScheduleTaskSettings.GetScheduleTaskExist(TaskNameBox.Text.Trim(), True) = False AndAlso ScheduleTaskSettings.GetScheduleTaskExist(TaskNameBox.Text.Trim(), False) = True Then
+            If ScheduleTaskSettings.IsTaskScheduled(TaskNameBox.Text.Trim(), True) = False AndAlso ScheduleTaskSettings.IsTaskScheduled(TaskNameBox.Text.Trim(), False) = True Then
                 If TaskNameBox.ReadOnly Then
                     MessageBox.Show(StringTable.TextAt9238Len56() + TaskNameBox.Text.Trim() + StringTable.TextAt62932Len196(), strTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
@@ -208,7 +208,7 @@ Namespace App.Localization
     ''' IsDirty is cleared before writing, so a repeated Save does not write again.
     ''' </summary>
     Public Sub SaveToTask()
-        scheduleSettings.SetTitle(TaskNameBox.Text.Trim())
+        scheduleSettings.TaskName = TaskNameBox.Text.Trim()
         If Me.IsDirty Then
             Application2.CredentialResolver.SetRunAsDefaultUser(RunAsDefaultUserRadio.Checked)
             Me.IsDirty = False
@@ -225,7 +225,7 @@ Namespace App.Localization
             CredentialsLabel.Text = String.Concat(StringTable.TextAt28546Len384(), scheduleSettings.DestinationSite.UserContextName, StringTable.TextAt13848Len152())
             UserNameBox.Text = String.Concat(Environ(StringTable.TextAt51172Len20()), StringTable.TextAt5610Len2(), Environ(StringTable.TextAt50804Len16()))
             dupUsername = String.Concat(Environ(StringTable.TextAt51172Len20()), StringTable.TextAt5610Len2(), Environ(StringTable.TextAt50804Len16()))
-            If scheduleSettings.GetCredentialMode() = StringTable.TextAt41224Len8() Then
+            If scheduleSettings.TaskType = StringTable.TextAt41224Len8() Then
                 RunAsDefaultUserRadio.Checked = True
             Else
                 RunAsSpecificUserRadio.Checked = True
@@ -529,7 +529,7 @@ Namespace App.Localization
     ''' blank user name keeps the stored one.
     ''' </summary>
     Private Sub SaveControlScheduleTask()
-        scheduleSettings.ScheduleSettings.ScheduleTaskName = scheduleSettings.GetTitle()
+        scheduleSettings.ScheduleSettings.ScheduleTaskName = scheduleSettings.TaskName
         ScheduleTaskSettings.SetXMLSettingsFileName(String.Concat(System.Windows.Forms.Application.StartupPath, StringTable.TextAt51692Len44()))
         scheduleSettings.ScheduleSettings.EnableSchedule = RunAsSpecificUserRadio.Checked
         If UserNameBox.Text <> "" Then
@@ -688,7 +688,7 @@ Namespace App.Localization
             Me.StartTimePicker.CustomFormat = CultureInfo.CurrentCulture.DateTimeFormat.ShortTimePattern
 
         Catch exp As Exception
-            AppLogger.LogManager.GetLogWriter().WriteToLog(StringTable.TextAt19368Len32(), StringTable.TextAt62310Len50(), exp.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt19368Len32(), StringTable.TextAt62310Len50(), exp.Message)
         End Try
         Return objColumnHeader
     End Function

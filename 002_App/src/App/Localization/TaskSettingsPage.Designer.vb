@@ -262,10 +262,10 @@ Partial Class TaskSettingsPage
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.FormatPanel)
         Me.Controls.Add(Me.ColumnsPanel)
-        Me.HelpFile = StringTable.ReadText62542Of200()
+        Me.Description = StringTable.ReadText62542Of200()
         Me.Name = StringTable.ReadText59896Of40()
         Me.Size = New System.Drawing.Size(643, 308)
-        Me.HelpTopic = StringTable.ReadText6160Of34()
+        Me.Title = StringTable.ReadText6160Of34()
         Me.AttachmentPanel.ResumeLayout(False)
         Me.AttachmentPanel.PerformLayout()
         Me.ColumnsPanel.ResumeLayout(False)

@@ -4,12 +4,12 @@ Imports Pelvera.SPListM.Updating.Model
 
 Namespace App.Localization
 Public Class TaskSettingsPage
-    Implements Wizard.IWizardPage
+    Implements Wizard.NavigationInformation
 
 #Region "Private Variables"
 
     Private settingsModel As TaskSettings
-    Private _lookupModel As LookupSettings
+    Private _lookupModel As LookupDataFile
     Private _metadataModel As MetadataSettings
 
 
@@ -35,26 +35,26 @@ Public Class TaskSettingsPage
 
 #Region "Properties"
 
-    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.IWizardPage.SupportsBack
+    Public ReadOnly Property SupportsBack() As Boolean Implements Wizard.NavigationInformation.SupportsBack
         Get
             Return Navigator.PreviousViewName <> String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.IWizardPage.SupportsCancel
+    Public ReadOnly Property SupportsCancel() As Boolean Implements Wizard.NavigationInformation.SupportsCancel
         Get
             Return True
         End Get
     End Property
 
-    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.IWizardPage.SupportsFinish
+    Public ReadOnly Property SupportsFinish() As Boolean Implements Wizard.NavigationInformation.SupportsFinish
         Get
             ' Finish is offered only on the last page, where there is no next view.
             Return Navigator.NextViewName = String.Empty
         End Get
     End Property
 
-    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.IWizardPage.SupportsNext
+    Public ReadOnly Property SupportsNext() As Boolean Implements Wizard.NavigationInformation.SupportsNext
         Get
             Return Navigator.NextViewName <> String.Empty
         End Get
@@ -63,7 +63,7 @@ Public Class TaskSettingsPage
     ''' <summary>
     ''' Going back does not run Validate, so an invalid column choice does not block Back.
     ''' </summary>
-    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.IWizardPage.ValidateOnBack
+    Public ReadOnly Property ValidateOnBack() As Boolean Implements Wizard.NavigationInformation.ValidateOnBack
         Get
             Return False
         End Get
@@ -94,13 +94,13 @@ Public Class TaskSettingsPage
                 ' names.
                 settingsModel.Lookup.Columns.Clear()
             ElseIf AllColumnsRadio.Checked = True Then
-                settingsModel.Lookup.MetadataOption = MetadataOptions.AllColumns
+                settingsModel.Lookup.MetadataOption = MetadataOptions.ImportAll
                 settingsModel.Lookup.Columns.Clear()
             Else
                 If IncludeColumnsRadio.Checked = True Then
-                    settingsModel.Lookup.MetadataOption = MetadataOptions.SelectedColumns
+                    settingsModel.Lookup.MetadataOption = MetadataOptions.ImportSelected
                 Else
-                    settingsModel.Lookup.MetadataOption = MetadataOptions.NonblankColumns
+                    settingsModel.Lookup.MetadataOption = MetadataOptions.IgnoreSelected
                 End If
                 settingsModel.Lookup.Columns.Clear()
 
@@ -120,7 +120,7 @@ Public Class TaskSettingsPage
 
 
         Catch errorException As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt17476Len8(), errorException.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt17476Len8(), errorException.Message)
         Finally
 
             ' This runs even when the save above failed and was logged, so the wizard still marks
@@ -139,7 +139,7 @@ Public Class TaskSettingsPage
 
 
             Try
-                Dim dsContent As DataTable = settingsModel.Lookup.ContentTable
+                Dim dsContent As DataTable = settingsModel.Lookup.DataSource
                 ClearAttachments()
                 ' The list is rebuilt here so that index 0 is always this first entry. Save and
                 ' SetComboBoxValue treat index 0 as "no attachment column".
@@ -179,12 +179,12 @@ Public Class TaskSettingsPage
                 Select Case settingsModel.Lookup.MetadataOption
                     Case MetadataOptions.NoMetadata
                         NoMetadataRadio.Checked = True
-                    Case MetadataOptions.AllColumns
+                    Case MetadataOptions.ImportAll
                         AllColumnsRadio.Checked = True
                     Case Else
                         '++ Fields options
-                        IncludeColumnsRadio.Checked = settingsModel.Lookup.MetadataOption = MetadataOptions.SelectedColumns
-                        ExcludeColumnsRadio.Checked = settingsModel.Lookup.MetadataOption = MetadataOptions.NonblankColumns
+                        IncludeColumnsRadio.Checked = settingsModel.Lookup.MetadataOption = MetadataOptions.ImportSelected
+                        ExcludeColumnsRadio.Checked = settingsModel.Lookup.MetadataOption = MetadataOptions.IgnoreSelected
                         ' Uncheck every column first, so only the saved names end up checked. A
                         ' saved name that is no longer a column gives IndexOf -1 and is skipped.
                         SelectItems(False)
@@ -208,10 +208,10 @@ Public Class TaskSettingsPage
 
 
             Catch errorException As Exception
-                AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt546Len8(), errorException.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt546Len8(), errorException.Message)
             End Try
         Catch errorException As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt546Len8(), errorException.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt546Len8(), errorException.Message)
         Finally
             MyBase.Load()
         End Try
@@ -231,7 +231,7 @@ Public Class TaskSettingsPage
                 targetComboBox.SelectedIndex = index
             End If
         Catch errorException As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt22594Len52(), errorException.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.TextAt22594Len52(), errorException.Message)
         End Try
     End Sub
 
@@ -285,7 +285,7 @@ Public Class TaskSettingsPage
 
             Me.IsChanging = False
         Catch errorException As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.ReadText69582Of28(), errorException.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.ReadText69582Of28(), errorException.Message)
 
         End Try
     End Sub
@@ -297,9 +297,9 @@ Public Class TaskSettingsPage
             ColumnsCheckedList.Items.Clear()
             ' Every column starts checked. If None was selected, the page moves to All so the
             ' checked list matches the option.
-            If settingsModel.Lookup.ContentTable.Columns.Count > 0 Then
+            If settingsModel.Lookup.DataSource.Columns.Count > 0 Then
                 Dim dc As DataColumn
-                For Each dc In settingsModel.Lookup.ContentTable.Columns
+                For Each dc In settingsModel.Lookup.DataSource.Columns
                     ColumnsCheckedList.Items.Add(dc.ColumnName, True)
                 Next
                 If NoMetadataRadio.Checked Then
@@ -308,7 +308,7 @@ Public Class TaskSettingsPage
             End If
             Refresh()
         Catch errorException As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.ReadText46294Of46(), errorException.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.ReadText59896Of40(), StringTable.ReadText46294Of46(), errorException.Message)
         End Try
     End Sub
 

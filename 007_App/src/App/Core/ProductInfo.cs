@@ -28,6 +28,19 @@ namespace App.Core
         public static string ProductCode;
         public static string InstallPath;
         public static bool Is64Bit;
+        // The licence state the wizard's licence check (002 Evaluation.EvaluationRunner) reads
+        // from the licence component; LicenseKey is its serial number, EvalType its licence type.
+        public static string ActivationCode;
+        public static string LicenseFilePath;
+        public static bool IsEvaluationExpired;
+        public static string LicensedTo;
+        public static string LicensedCompany;
+        public static string LicenseEdition;
+        public static string ExpiryText;
+        public static string RemainingDays;
+        public static string AllowedDays;
+        public static string TitleText;
+        public static string StatusText;
         #endregion
 
         #region Public Properties
