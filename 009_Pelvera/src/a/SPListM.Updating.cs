@@ -2,14 +2,14 @@ using System;
 using Pelvera.Office.SharePoint.Remoting;
 using SPListM.Properties;
 using Pelvera.Office.SharePoint.Remoting.RequestManagement;
-using Pelvera.SPListM.Services;
+using Pelvera.SPListM.Updating.SPListMListManagement;
 
 
-namespace a
+namespace Pelvera.SPListM.Updating
 {
     public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
     {
-           private partial class j : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+           private partial class ListItemScanCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
                 {
          
                     public void OnCollect(__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7 serverResult)
@@ -53,7 +53,7 @@ namespace a
                                         view = drDtpZ.__nfa66ca5b2f4facc246ff30ee(e.Vr9RTZ(), e.__n8de5f258ea26856270be522a());
                                         if (view.__ncaf97de34d89f8a7e0b0c006())
                                         {
-                                            kp.id(view, view.__na125081a0ea7a5c88b26f709(), ((Double)1));
+                                            kp.ProcessItem(view, view.__na125081a0ea7a5c88b26f709(), ((Double)1));
                                         }
                                         
                                     }
@@ -67,7 +67,7 @@ namespace a
                                         kp.bWxRE = -11;
                                         kp.dc = Resources.CannotModifyANewServerItem;
                                         kp.xmw2z = ex.Message;
-                                        Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
+                                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                                     }
                                     finally
                                     {
@@ -91,14 +91,14 @@ namespace a
                                     // also logs.
                                     if (kp.VQ4KzZ % 100 == 0)
                                     {
-                                        Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + kp.VQ4KzZ.ToString());
+                                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + kp.VQ4KzZ.ToString());
                                     }
                       
                                 
                             }
                             catch(Exception ex)
                             {
-                                    Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(this.GetType().FullName + "."+System.Reflection.MethodBase.GetCurrentMethod().Name, "Unexpected Exception - Update process continues", ex.Message);
+                                    Logging.LogManager.GetInstance().WriteToLog(this.GetType().FullName + "."+System.Reflection.MethodBase.GetCurrentMethod().Name, "Unexpected Exception - Update process continues", ex.Message);
                             }
 
                             return;
@@ -273,7 +273,7 @@ namespace a
                     ky.bWxRE = -11;
                     ky.dc = Resources.CannotModifyANewServerItem;
                     ky.xmw2z = ex.Message;
-                    Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                 }
                 finally
                 {
@@ -301,13 +301,13 @@ namespace a
                     // Progress is logged at every multiple of 100 of ky.VQ4KzZ, including 0.
                     if (ky.VQ4KzZ % 100 == 0)
                     {
-                        Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + ky.VQ4KzZ.ToString());
+                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + ky.VQ4KzZ.ToString());
                     }
                 
             }
             catch(Exception ex)
             {
-                    Pelvera.SPListM.Services.Tracer.ProcessingTracer.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Unexpected Exception - Update process continues", ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Unexpected Exception - Update process continues", ex.Message);
             }
 
             return;

@@ -1,6 +1,6 @@
 using Pelvera.SPListM.Updating.BdcResolveManagement;
 
-namespace a
+namespace Pelvera.SPListM.Updating
 {
 	public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
 	{
@@ -15,7 +15,7 @@ namespace a
             {
                 return;
             }
-            j8osm.j request = null;
+            j8osm.ListItemScanCollector request = null;
             // da and db are set before eaBt runs, so they already describe this folder when it is
             // called.
             da = c.s.agw();
@@ -23,16 +23,16 @@ namespace a
             eaBt();
             try
             {
-                request = new j8osm.j(this, item, progress);
+                request = new j8osm.ListItemScanCollector(this, item, progress);
                 dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.Folder, request, false);
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
             }
             catch (System.Exception exception)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
             }
             finally
             {
@@ -64,12 +64,12 @@ namespace a
             {
                 // Failures count as true, the same value returned when the check is skipped.
                 result = true;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
             }
             catch (System.Exception exception)
             {
                 result = true;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
             }
             finally
             {
@@ -83,22 +83,22 @@ namespace a
             {
                 return;
             }
-            j8osm.g request = null;
+            j8osm.ListFolderCollector request = null;
             da = c.s.agu();
             db = item.__na125081a0ea7a5c88b26f709();
             eaBt();
             try
             {
-                request = new j8osm.g(this, item, progress, flag);
+                request = new j8osm.ListFolderCollector(this, item, progress, flag);
                 dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.ListItem, request, false);
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
             }
             catch (System.Exception exception)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
             }
             finally
             {
@@ -116,7 +116,7 @@ namespace a
         {
             // The audience map is built only when ee is present and aqv is set. Otherwise dv keeps
             // its earlier value, which may be null, and gv then skips the audience stage.
-            if (ee == null || !ee.aqv)
+            if (ee == null || !ee.HasPermission)
             {
                 return;
             }
@@ -125,7 +125,7 @@ namespace a
             try
             {
                 audiences = null;
-                audiences = ee.bw();
+                audiences = ee.GetGlobalAudiences();
                 if (audiences != null)
                 {
                     foreach (Pelvera.SPListM.Updating.SPListMListManagement.SPGlobalAudience audience in audiences)
@@ -139,7 +139,7 @@ namespace a
             catch (System.Exception exception)
             {
                 string message = c.s.ags() + ec.KsvQaZ().__n35486bd99d56c30be7b46863() + c.s.ul();
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agt(), new System.Object[2] { message, exception.Message });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agt(), new System.Object[2] { message, exception.Message });
             }
         }
         internal string gv(string values, out string resolvedValues)
@@ -166,7 +166,7 @@ namespace a
             }
             catch (System.Exception exception)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agk(), exception.Message });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agk(), exception.Message });
             }
             string[] entries = null;
             try
@@ -199,7 +199,7 @@ namespace a
             }
             catch (System.Exception exception1)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agm(), exception1.Message });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agm(), exception1.Message });
             }
             entries = null;
             try
@@ -250,14 +250,14 @@ namespace a
             }
             catch (System.Exception exception2)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agn(), exception2.Message });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agn(), exception2.Message });
             }
             entries = null;
             try
             {
                 // Distribution lists are looked up only when ee is present and aqv is set;
                 // otherwise the remaining entries stay as they were.
-                if (ee != null && ee.aqv)
+                if (ee != null && ee.HasPermission)
                 {
                     entries = pending.ToArray();
                     foreach (string entry in entries)
@@ -265,7 +265,7 @@ namespace a
                         string distributionList = c.s.vf();
                         if (entry.Trim() != string.Empty)
                         {
-                            distributionList = ee.pgQ0jZ(entry.Trim());
+                            distributionList = ee.GetADsPath(entry.Trim());
                             if (!string.IsNullOrEmpty(distributionList))
                             {
                                 if (distributionList.StartsWith(c.s.ago(), System.StringComparison.InvariantCultureIgnoreCase))
@@ -300,7 +300,7 @@ namespace a
             }
             catch (System.Exception exception3)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agp(), exception3.Message });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agj(), new System.Object[2] { c.s.agp(), exception3.Message });
             }
             entries = null;
             // The stored value always has three sections in fixed order: audience IDs,
@@ -402,7 +402,7 @@ namespace a
                                     }
                                     catch (System.Exception exception)
                                     {
-                                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.agh(), new System.Object[2] { c.s.agi(), exception.Message });
+                                        Logging.LogManager.GetInstance().WriteToLog(c.s.afq(), c.s.agh(), new System.Object[2] { c.s.agi(), exception.Message });
                                     }
                                 }
                             }
@@ -411,7 +411,7 @@ namespace a
                 }
                 catch (System.Exception exception1)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.agh(), exception1.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.afq(), c.s.agh(), exception1.Message);
                 }
             }
             return errorMessage;
@@ -463,7 +463,7 @@ namespace a
                 }
                 catch (System.Exception exception)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afu(), c.s.age(), new System.Object[2] { c.s.agf(), exception.Message });
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.afu(), c.s.age(), new System.Object[2] { c.s.agf(), exception.Message });
                 }
             }
             else
@@ -482,7 +482,7 @@ namespace a
                 }
                 catch (System.Exception exception1)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afu(), c.s.age(), new System.Object[2] { c.s.agg(), exception1.Message });
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.afu(), c.s.age(), new System.Object[2] { c.s.agg(), exception1.Message });
                 }
             }
             return parsed;
@@ -498,16 +498,16 @@ namespace a
                 // writes nothing.
                 if (bdcValue != null && bdcValue.Trim() != string.Empty)
                 {
-                    if (ee == null || !ee.aqv)
+                    if (ee == null || !ee.HasPermission)
                     {
                         errorMessage = c.s.aga() + field.ytPx1Z() + c.s.aan();
                     }
                     else if (dw != null && dw.ContainsKey(bdcValue))
                     {
-                        j8osm.i cachedEntry = dw[bdcValue];
+                        j8osm.LobSystemInfo cachedEntry = dw[bdcValue];
                         identifier = cachedEntry.kh;
                         lobSystem = cachedEntry.nwvvwZ;
-                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afu(), c.s.afv(), new System.Object[2] { c.s.afw(), bdcValue });
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.afu(), c.s.afv(), new System.Object[2] { c.s.afw(), bdcValue });
                     }
                     else
                     {
@@ -519,7 +519,7 @@ namespace a
                             string primaryKey;
                             if (gw(bdcValue, out strName, out primaryKey))
                             {
-                                lobSystem = ee.qLDL2Z(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), strName, primaryKey, out errorMessage);
+                                lobSystem = ee.GetBdcFieldDetails(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), strName, primaryKey, out errorMessage);
                             }
                             else
                             {
@@ -528,7 +528,7 @@ namespace a
                         }
                         else
                         {
-                            lobSystem = ee.qLDL2Z(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), bdcValue, out errorMessage);
+                            lobSystem = ee.GetBdcFieldDetails(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), bdcValue, out errorMessage);
                         }
                         // Only successful lookups are cached. Failed values are looked up again
                         // each time they come up.
@@ -537,11 +537,11 @@ namespace a
                             identifier = oBEHl(field, lobSystem.PropertyFieldName, lobSystem.PropertyFieldKey);
                             if (dw == null)
                             {
-                                dw = new System.Collections.Generic.Dictionary<string, j8osm.i>();
+                                dw = new System.Collections.Generic.Dictionary<string, j8osm.LobSystemInfo>();
                             }
                             if (dw != null && !dw.ContainsKey(bdcValue))
                             {
-                                dw.Add(bdcValue, new j8osm.i(identifier, lobSystem));
+                                dw.Add(bdcValue, new j8osm.LobSystemInfo(identifier, lobSystem));
                             }
                         }
                         else
@@ -557,7 +557,7 @@ namespace a
                 // error. lobSystem may already be set at that point.
                 identifier = string.Empty;
                 errorMessage = exception.Message;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.afv(), new System.Object[2] { c.s.agb(), exception.Message });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.afq(), c.s.afv(), new System.Object[2] { c.s.agb(), exception.Message });
             }
             return errorMessage;
         }
@@ -566,14 +566,14 @@ namespace a
             string str = string.Empty;
             try
             {
-                if (ee != null && ee.aqv)
+                if (ee != null && ee.HasPermission)
                 {
-                    str = ee.bx(value);
+                    str = ee.GetEncodedPropertyID(value);
                 }
             }
             catch (System.Exception exception)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.afs(), new System.Object[2] { c.s.aft(), exception.Message });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.afq(), c.s.afs(), new System.Object[2] { c.s.aft(), exception.Message });
             }
             return str;
         }
@@ -597,7 +597,7 @@ namespace a
             }
             catch (System.Exception exception)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.afq(), c.s.afr(), exception.Message);
+                Logging.LogManager.GetInstance().WriteToLog(c.s.afq(), c.s.afr(), exception.Message);
             }
             finally
             {
@@ -632,7 +632,7 @@ namespace a
             VVec4Z = "";
             u0tZSZ = "";
             G9UG9 = "";
-            eo = j8osm.ItemActionOptions.UpdateOrCreate;
+            eo = Model.ItemActionOptions.UpdateOrCreate;
             ep = true;
             B7msN = string.Empty;
             rRgYy = string.Empty;
@@ -739,7 +739,7 @@ namespace a
             aqz = 1;
             ara = 0;
             // Returns false only for UpdateOrCreate and true for every other option.
-            if (dz.Lookup.MetadataOption == j8osm.ItemActionOptions.UpdateOrCreate)
+            if (dz.Metadata.ItemAction == Model.ItemActionOptions.UpdateOrCreate)
             {
                 return false;
             }

@@ -3,11 +3,11 @@ using System.Text;
 using System.Security;
 using System.Net;
 using System.Xml;
-using RG6vRZ;
+using Logging;
 
 using Pelvera.SPListM.Updating.SPListMListManagement;
 
-using Pelvera.SPListM.Services;
+using Pelvera.SPListM.Updating.SPListMListManagement;
 
 namespace b
 {
@@ -29,7 +29,7 @@ namespace b
   		public SPServiceWrapper()
 		{
 			//creating web service object
-			Pelvera.SPListM.Services.SPMetadataUpdaterService service = new Pelvera.SPListM.Services.SPMetadataUpdaterService();
+			Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdaterService service = new Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdaterService();
 		}
 
 		//constructor used to acceess share function
@@ -113,7 +113,7 @@ namespace b
 			catch (System.Exception ex)
 			{
 				hasPermission = false ;
-				RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.rd(), ex.Message);
+				Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.rd(), ex.Message);
 			}
 		}
 
@@ -177,7 +177,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
 				}
 			}
 		}
@@ -205,7 +205,7 @@ namespace b
 				}	
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
 				}
 			}
 		}
@@ -234,7 +234,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
 				}
 			}
 		}
@@ -271,7 +271,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajm(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajm(), ex.Message);
 				}
 			}
 		}
@@ -303,12 +303,12 @@ namespace b
 					}
 					catch (System.Exception ex)
 					{
-						RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajl(), c.s.ajk(), ex.Message) ;
+						Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajl(), c.s.ajk(), ex.Message) ;
 					}
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajl(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajl(), ex.Message);
 				}
 			}
 		}
@@ -340,12 +340,12 @@ namespace b
 					catch (System.Exception ex)
 					{
 						errorMessage = ex.Message ;
-						RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.aao(), c.s.ajk(), ex.Message) ;
+						Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.aao(), c.s.ajk(), ex.Message) ;
 					}
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.aao(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.aao(), ex.Message);
 				}
 			}
 			
@@ -379,12 +379,12 @@ namespace b
 					catch (System.Exception ex)
 					{
 						errorMessage = ex.Message ;
-						RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajj(), c.s.ajk(), ex.Message) ;
+						Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajj(), c.s.ajk(), ex.Message) ;
 					}
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajj(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajj(), ex.Message);
 				}
 			}
 			
@@ -420,7 +420,7 @@ namespace b
 				}	
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.agt(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.agt(), ex.Message);
 				}
 			}
 			
@@ -451,7 +451,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajh(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajh(), ex.Message);
 				}
 			}
 			
@@ -487,7 +487,7 @@ namespace b
 				catch (System.Exception ex)
 				{
 					errorMessage = ex.Message ;
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
 				}
 			}
 			
@@ -524,7 +524,7 @@ namespace b
 				catch (System.Exception ex)
 				{
 					errorMessage = ex.Message ;
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
 				}
 			}
 			
@@ -554,7 +554,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.afs(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.afs(), ex.Message);
 				}
 			}
 			
@@ -580,7 +580,7 @@ namespace b
 				{
 					succeeded = false ;
 					errorMessage = ex.Message;
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.zf(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.zf(), ex.Message);
 				}
 			}
 			

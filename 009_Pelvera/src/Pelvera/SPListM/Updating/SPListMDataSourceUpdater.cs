@@ -3,7 +3,7 @@ using System.Data;
 using System.Globalization;
 namespace Pelvera.SPListM.Updating
 {
-    public partial class SPListMDataSourceUpdater : d, __n0b908ba614f01a12a4faf90b.C0mct
+    public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
     {
         bool IsCompatibleType(string valueType, string columnType)
         {
@@ -43,7 +43,7 @@ namespace Pelvera.SPListM.Updating
             catch (System.Exception ex)
             {
                 isCompatible = false;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.tm(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.tm(), ex.Message);
             }
             return isCompatible;
         }
@@ -80,7 +80,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (System.Exception ex)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.tf(), ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.tf(), ex.Message);
                 }
             }
         }
@@ -123,7 +123,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (System.Exception ex)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.te(), ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.te(), ex.Message);
                 }
             }
         }
@@ -205,7 +205,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (System.Exception ex)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.sr(), ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.sr(), ex.Message);
                 }
             }
         }
@@ -287,7 +287,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (System.Exception ex)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.sq(), ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.sq(), ex.Message);
                 }
             }
         }
@@ -369,7 +369,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (System.Exception ex)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.so(), file.__na125081a0ea7a5c88b26f709() + c.s.sp() + ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.so(), file.__na125081a0ea7a5c88b26f709() + c.s.sp() + ex.Message);
                 }
             }
         }
@@ -443,7 +443,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     result = MetadataRuleValidationResult.ErrorOccurred;
                     errorMessage = c.s.sc() + ex.Message;
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.se(), ex.Message, this.ga);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.se(), ex.Message, this.ga);
                 }
             }
             return result;
@@ -484,7 +484,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     result = MetadataRuleValidationResult.ErrorOccurred;
                     errorMessage = c.s.sc() + ex.Message;
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.sd(), ex.Message, ga);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.sd(), ex.Message, ga);
                 }
             }
             return result;
@@ -510,7 +510,7 @@ namespace Pelvera.SPListM.Updating
                         catch (System.Exception ex)
                         {
                             foundColumn = null;
-                            RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.rz(), c.s.sa(), ex.Message);
+                            Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.rz(), c.s.sa(), ex.Message);
                         }
                     }
                 }
@@ -518,13 +518,13 @@ namespace Pelvera.SPListM.Updating
             catch (System.Exception ex)
             {
                 foundColumn = null;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.rz(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.rz(), ex.Message);
             }
             return foundColumn;
         }
         private partial class ListItemCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
         {
-            internal ListItemCollector(SPListMDataSourceUpdater owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress)
+            internal ListItemCollector(j8osm owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress)
             {
                 jv = owner;
                 js = list;
@@ -624,7 +624,7 @@ namespace Pelvera.SPListM.Updating
                         jv.bWxRE = -11;
                         jv.dc = c.s.rt();
                         jv.xmw2z = ex.Message;
-                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.rj(), ex.Message);
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rj(), ex.Message);
                     }
                     finally
                     {
@@ -640,12 +640,12 @@ namespace Pelvera.SPListM.Updating
                     }
                     if ((jv.VQ4KzZ % 100) == 0)
                     {
-                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.rj(), c.s.ru() + jv.VQ4KzZ.ToString());
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rj(), c.s.ru() + jv.VQ4KzZ.ToString());
                     }
                 }
                 catch (System.Exception ex)
                 {
-                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.rv(), ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rv(), ex.Message);
                 }
             }
             public int arf
@@ -655,7 +655,7 @@ namespace Pelvera.SPListM.Updating
         }
         private partial class ListFolderCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
         {
-            internal ListFolderCollector(SPListMDataSourceUpdater owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress, bool processChildren)
+            internal ListFolderCollector(j8osm owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress, bool processChildren)
             {
                 kf = owner;
                 kb = list;
@@ -766,7 +766,7 @@ namespace Pelvera.SPListM.Updating
                             kf.bWxRE = -12;
                             kf.dc = c.s.ro();
                             kf.xmw2z = ex.Message;
-                            RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.rp(), ex.Message);
+                            Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rp(), ex.Message);
                         }
                         finally
                         {
@@ -783,7 +783,7 @@ namespace Pelvera.SPListM.Updating
                     }
                     catch (System.Exception ex)
                     {
-                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.rq(), c.s.rr(), ex.Message);
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.rq(), c.s.rr(), ex.Message);
                     }
                 }
             }
@@ -798,7 +798,7 @@ namespace Pelvera.SPListM.Updating
         }
         private partial class ListItemScanCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
         {
-            internal ListItemScanCollector(SPListMDataSourceUpdater owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress)
+            internal ListItemScanCollector(j8osm owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress)
             {
                 kp = owner;
                 km = list;

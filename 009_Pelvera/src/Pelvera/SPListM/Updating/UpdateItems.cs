@@ -1,5 +1,5 @@
 using System;
-using Pelvera.SPListM.Services;
+using Pelvera.SPListM.Updating.SPListMListManagement;
 using Pelvera.SPListM.Updating.Model;
 using System.Data;
 using System.Security;
@@ -277,7 +277,7 @@ namespace Pelvera.SPListM.Updating
            {
                // Failures are only logged and never passed on, so the caller cannot tell a failed
                // write from a good one.
-               ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodSaveFileName(), ex.Message);
+               Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodSaveFileName(), ex.Message);
            }
 
        }
@@ -334,7 +334,7 @@ namespace Pelvera.SPListM.Updating
            }
            catch (Exception ex)
            {
-               ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodSaveFileName(), ex.Message);
+               Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodSaveFileName(), ex.Message);
            }
        }
 
@@ -354,7 +354,7 @@ namespace Pelvera.SPListM.Updating
            }
            catch (Exception ex)
            {
-               ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodDataTableSource(), ex.Message);
+               Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodDataTableSource(), ex.Message);
            }
        }
 
@@ -434,7 +434,7 @@ namespace Pelvera.SPListM.Updating
            {
                EXCEPTION = true;
                errorMessage = ex.Message;
-               ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFileSource(), ex.Message);
+               Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFileSource(), ex.Message);
            }
            finally
            {
@@ -487,7 +487,7 @@ namespace Pelvera.SPListM.Updating
             {
                 EXCEPTION = true;
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFileSource(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFileSource(), ex.Message);
             }
             if (EXCEPTION == true)
             {
@@ -532,7 +532,7 @@ namespace Pelvera.SPListM.Updating
             catch (Exception ex)
             {
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodGetRowCount(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodGetRowCount(), ex.Message);
                 return -1;
             }
         }

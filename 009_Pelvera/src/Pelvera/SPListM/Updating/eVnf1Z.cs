@@ -5,7 +5,7 @@ namespace Pelvera.SPListM.Updating
     using System.Collections.Specialized;
     using System.Data;
     using System.Globalization;
-    using Pelvera.Office.Logging;
+    using Logging;
     using Pelvera.Office.SharePoint.Remoting;
     using Pelvera.SPListM.Updating.Model;
     using Pelvera.SPListM.Updating.ProcessManagement;
@@ -45,7 +45,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception exception)
             {
-                WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.ClassName, exception.Message);
+                LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.ClassName, exception.Message);
                 throw;
             }
         }
@@ -63,7 +63,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception exception)
             {
-                WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.LoadFieldsMethod, exception.Message);
+                LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.LoadFieldsMethod, exception.Message);
             }
         }
 
@@ -141,7 +141,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception exception)
             {
-                WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.CollectSystemFieldsMethod, exception.Message);
+                LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.CollectSystemFieldsMethod, exception.Message);
             }
         }
 
@@ -171,7 +171,7 @@ namespace Pelvera.SPListM.Updating
             {
                 if (this.SG0O7 != null && this.SG0O7.Contains(field))
                 {
-                    WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.IsSystemFieldMethod, field.Name);
+                    LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.IsSystemFieldMethod, field.Name);
                     return true;
                 }
                 return false;
@@ -229,13 +229,13 @@ namespace Pelvera.SPListM.Updating
                             }
                             catch (Exception exception)
                             {
-                                WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.MapColumnsMethod, new object[] { Constants.Localization.MetadataSourceColumnMappingError, exception.Message });
+                                LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.MapColumnsMethod, new object[] { Constants.Localization.MetadataSourceColumnMappingError, exception.Message });
                             }
                         }
                     }
                     catch (Exception exception2)
                     {
-                        WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.MapColumnsMethod, exception2.Message);
+                        LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.MapColumnsMethod, exception2.Message);
                     }
                 }
             }
@@ -331,7 +331,7 @@ namespace Pelvera.SPListM.Updating
                     }
                     catch (Exception exception)
                     {
-                        WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.CollectExcludedColumnsMethod, exception.Message);
+                        LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.CollectExcludedColumnsMethod, exception.Message);
                     }
                 }
             }
@@ -398,12 +398,12 @@ namespace Pelvera.SPListM.Updating
                 }
                 else
                 {
-                    WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.StoreChoiceValuesMethod, string.Concat(field.Name, Constants.Localization.MetadataColumnAlreadyMapped));
+                    LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.StoreChoiceValuesMethod, string.Concat(field.Name, Constants.Localization.MetadataColumnAlreadyMapped));
                 }
             }
             catch (Exception exception)
             {
-                WSPLogger.Instance.WriteToLog(Constants.ClassName, Constants.StoreChoiceValuesMethod, exception.Message);
+                LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.StoreChoiceValuesMethod, exception.Message);
             }
         }
 

@@ -78,7 +78,7 @@ namespace Pelvera.SPListM.Updating
                                         {
                                             xmw2z = c.s.aax();
 
-                                            RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.xx(), c.s.aay(), c.s.aax());
+                                            Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aay(), c.s.aax());
                                         }
                                     }
                                     // A successful update sets status 1 and adds ey to the running
@@ -112,7 +112,7 @@ namespace Pelvera.SPListM.Updating
                                     dc = c.s.aaz();
 
                                     // Log that the list item was not updated successfully and the error message
-                                    RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.aba(), error.Message);
+                                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.aba(), error.Message);
                                 }
                                 finally
                                 {
@@ -145,7 +145,7 @@ namespace Pelvera.SPListM.Updating
                         dc = c.s.aaz();
 
                         // Log that the list item was not updated successfully and the error message
-                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.abc(), error.Message);
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.abc(), error.Message);
                     }
                     finally
                     {
@@ -258,13 +258,13 @@ namespace Pelvera.SPListM.Updating
                     if (messages.Length > 0)
                     {
                         xmw2z = ho(xmw2z, c.s.yt() + messages.ToString());
-                        RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.xx(), c.s.aav(), xmw2z);
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aav(), xmw2z);
                     }
                 }
             }
             catch (System.Exception error)
             {
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ry(), c.s.aav(), error.Message);
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.aav(), error.Message);
             }
             finally
             {
@@ -306,14 +306,14 @@ namespace Pelvera.SPListM.Updating
                 else
                 {
                     message = c.s.aat();
-                    RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                    Logging.Logger logger = Logging.LogManager.GetInstance();
                     logger.WriteToLog(c.s.ry(), c.s.aau(), new object[] { c.s.aat(), folderPath, item.__na125081a0ea7a5c88b26f709() });
                 }
             }
             catch (System.Exception error)
             {
                 message = error.Message;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ri(), c.s.aau(), error.Message);
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.aau(), error.Message);
             }
         }
         /// <summary>
@@ -342,7 +342,7 @@ namespace Pelvera.SPListM.Updating
                             {
                                 content = reader.ReadBytes((int)stream.Length);
 
-                                message = ee.CUCwG(item, file.Name, content);
+                                message = ee.AddAttachment(item, file.Name, content);
 
                                 if (!string.IsNullOrEmpty(message))
                                 {
@@ -366,21 +366,21 @@ namespace Pelvera.SPListM.Updating
 
                     if (!string.IsNullOrEmpty(message))
                     {
-                        RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                        Logging.Logger logger = Logging.LogManager.GetInstance();
                         logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { message, file.FullName, item.__na125081a0ea7a5c88b26f709() });
                     }
                 }
                 else
                 {
                     message = c.s.aap() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(file.FullName) + c.s.wr();
-                    RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                    Logging.Logger logger = Logging.LogManager.GetInstance();
                     logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { c.s.aaq(), file.FullName, item.__na125081a0ea7a5c88b26f709() });
                 }
             }
             catch (System.Exception error)
             {
                 message = c.s.aar() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(file.FullName) + c.s.aas() + error.Message + c.s.wr();
-                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                Logging.Logger logger = Logging.LogManager.GetInstance();
                 logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { error.Message, file.FullName, item.__na125081a0ea7a5c88b26f709() });
             }
             finally
@@ -558,14 +558,14 @@ namespace Pelvera.SPListM.Updating
             bool succeeded = true;
             if (item.__ncaf97de34d89f8a7e0b0c006() && !item.__n3a58cf484cbab43c1b6169c8())
             {
-                if (ee != null && ee.aqv && ec.__ne8c9393ff2519c6b3e0ef511() && dz.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
+                if (ee != null && ee.HasPermission && ec.__ne8c9393ff2519c6b3e0ef511() && dz.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
                 {
                     SPMetadataUpdateDetails details = new SPMetadataUpdateDetails();
                     details.UpdateType = SPMetadataUpdateType.UpdateApprovalStatus;
                     details.ApprovalStatusType = SPContentApprovalStatusType.Pending;
                     details.Comment = fx;
 
-                    ee.uc8pi(item.__na125081a0ea7a5c88b26f709(), details);
+                    ee.UpdateFileMetadata(item.__na125081a0ea7a5c88b26f709(), details);
                 }
                 succeeded = CommitFile(item);
             }
@@ -641,7 +641,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (System.Exception error)
             {
-                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                Logging.Logger logger = Logging.LogManager.GetInstance();
                 logger.WriteToLog(c.s.ry(), c.s.aaa(), new object[] { error.Message, itemKey });
             }
 
@@ -666,7 +666,7 @@ namespace Pelvera.SPListM.Updating
                     fv = rows[0];
                     // R18Bs runs only in the wu() mode; that is the only difference between the
                     // two branches.
-                    R18Bs(fv);
+                    LoadCurrentRow(fv);
                 }
                 else if (ooBIY != null)
                 {
@@ -674,7 +674,7 @@ namespace Pelvera.SPListM.Updating
                     ubryP = true;
                 }
 
-                jj(KUZEz, fe, 0d, ff, Rvpqe, fh, "", WEw05, fg, qnBPAZ, AXP7rZ, true);
+                FillItemProperties(KUZEz, fe, 0d, ff, Rvpqe, fh, "", WEw05, fg, qnBPAZ, AXP7rZ, true);
             }
             else
             {
@@ -689,7 +689,7 @@ namespace Pelvera.SPListM.Updating
                     ubryP = true;
                 }
 
-                jj(KUZEz, fe, 0d, ff, Rvpqe, fh, "", WEw05, fg, qnBPAZ, AXP7rZ, true);
+                FillItemProperties(KUZEz, fe, 0d, ff, Rvpqe, fh, "", WEw05, fg, qnBPAZ, AXP7rZ, true);
             }
 
             if (useFileItem)
@@ -698,7 +698,7 @@ namespace Pelvera.SPListM.Updating
             }
             else
             {
-                jk(item);
+                FillColumnValues(item);
             }
 
             if (eo != ItemActionOptions.Delete)
@@ -792,7 +792,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (System.Exception error)
                 {
-                    RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                    Logging.Logger logger = Logging.LogManager.GetInstance();
                     logger.WriteToLog(c.s.ry(), c.s.zx(), new object[] { c.s.zy(), error.Message });
                 }
             }
@@ -836,7 +836,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (System.Exception error)
             {
-                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                Logging.Logger logger = Logging.LogManager.GetInstance();
                 logger.WriteToLog(c.s.ri(), c.s.zv(), new object[] { c.s.zw(), error.Message });
             }
         }
@@ -853,7 +853,7 @@ namespace Pelvera.SPListM.Updating
             catch (System.Exception error)
             {
                 isEmpty = true;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.uv(), c.s.zt(), error.Message);
+                Logging.LogManager.GetInstance().WriteToLog(c.s.uv(), c.s.zt(), error.Message);
             }
             return isEmpty;
         }
@@ -889,7 +889,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (System.Exception error)
             {
-                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                Logging.Logger logger = Logging.LogManager.GetInstance();
                 logger.WriteToLog(c.s.ry(), c.s.zs(), new object[] { error.Message, itemKey });
             }
             finally
@@ -925,7 +925,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (System.Exception error)
             {
-                RG6vRZ.PSEsA logger = RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW();
+                Logging.Logger logger = Logging.LogManager.GetInstance();
                 logger.WriteToLog(c.s.ry(), c.s.zr(), new object[] { error.Message, itemKey });
             }
             finally
@@ -959,7 +959,7 @@ namespace Pelvera.SPListM.Updating
             dd = System.DateTime.Now;
 
             eaBt();
-            pXiaR();
+            ClearCurrentRow();
 
             if (useFileItem)
             {
@@ -980,7 +980,7 @@ namespace Pelvera.SPListM.Updating
             {
                 if (umLokZ)
                 {
-                    ruleResult = jl(out ruleMessage);
+                    ruleResult = ValidateMetadataRule(out ruleMessage);
                     if (ruleResult == MetadataRuleValidationResult.Satisfied)
                     {
                         // Satisfied rules proceed only if import-on-satisfied is set for update or
@@ -1217,7 +1217,7 @@ namespace Pelvera.SPListM.Updating
             {
                 errorMessage = error.Message;
                 succeeded = false;
-                RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.xx(), c.s.zf(), error.Message);
+                Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.zf(), error.Message);
             }
             finally
             {

@@ -8,7 +8,7 @@ using Pelvera.SPListM;
 using Pelvera.SPListM.Updating;
 using System.Data;
 using System.Data.OleDb;
-using Pelvera.SPListM.Services;
+using Pelvera.SPListM.Updating.SPListMListManagement;
 
 namespace Pelvera.SPListM.Updating.Model
 {
@@ -222,7 +222,7 @@ namespace Pelvera.SPListM.Updating.Model
                     {
                         return;
                     }
-                    Utils.ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilename(), this.BatchOptions.BatchFileName);
+                    Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilename(), this.BatchOptions.BatchFileName);
                     // A batch file is read from its own path and sheet, not from the model path.
                     _updateItems.FileName = this.BatchOptions.BatchFileName;
                     _updateItems.SheetName = this.BatchOptions.BatchSheetName;
@@ -292,7 +292,7 @@ namespace Pelvera.SPListM.Updating.Model
                 }
                 catch (Exception ex)
                 {
-                    Utils.ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodCompareBatch(), ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodCompareBatch(), ex.Message);
                 }
                 return isBatchFileUsedAsLooup;
             }
@@ -427,7 +427,7 @@ namespace Pelvera.SPListM.Updating.Model
             {
                 EXCEPTION = true;
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
             }
             finally
             {
@@ -490,7 +490,7 @@ namespace Pelvera.SPListM.Updating.Model
             {
                 EXCEPTION = true;
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
             }
             if (EXCEPTION == true)
             {
@@ -618,7 +618,7 @@ namespace Pelvera.SPListM.Updating.Model
             }
             catch (Exception ex)
             {
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodDataTableSource(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodDataTableSource(), ex.Message);
             }
         }
 
@@ -657,7 +657,7 @@ namespace Pelvera.SPListM.Updating.Model
             catch (Exception ex)
             {
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodGetRowCount(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodGetRowCount(), ex.Message);
                 // -1 means the count failed, and errorMessage then holds the reason.
                 return -1;
             }
