@@ -521,6 +521,18 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
+        /// <summary>
+        /// Reads the batch file's columns and counts its rows: false when it has none; an invalid
+        /// file throws as Read does.
+        /// </summary>
+        public bool BatchValidation(string filename, string sheetName, out DataTable table)
+        {
+            long rowCount;
+            Read(filename, sheetName, out rowCount);
+            table = _updateItems;
+            return rowCount > 0;
+        }
+
         public long GetTotalRowCount(out string errorMessage)
         {
             errorMessage = string.Empty;

@@ -95,6 +95,26 @@ namespace Pelvera.SPListM.Updating.Model
         [XmlArray("ErrorNumbers")]
         [XmlArrayItem("ErrorCode")]
         public List<int> ErrorNumbers = new List<int>();
+        /// <summary>
+        /// Where the items to update come from: "BatchFile" (the batch file), "MetadataData" or
+        /// "Spreadsheet" (the task's own item list, kept in TaskSettingsCSVFile).
+        /// </summary>
+        [XmlAttribute]
+        public string TargetCategory = "BatchFile";
+        /// <summary>
+        /// The file the task's own item list was taken from; empty when it has none.
+        /// </summary>
+        [XmlAttribute]
+        public string FilePath = "";
+
+        /// <summary>
+        /// GlobalConstants.SelectedMetadata when the task has no metadata file and its documents
+        /// take the values of FileMetadataColumns and FolderMetadataColumns; else the metadata file.
+        /// </summary>
+        public string DocumentMetadata()
+        {
+            return Lookup.MetadataFile == "" ? GlobalConstants.SelectedMetadata : Lookup.MetadataFile;
+        }
 
         /// <summary>
         /// Default constructor.
@@ -183,14 +203,14 @@ namespace Pelvera.SPListM.Updating.Model
             {
                 return false;
             }
-            Utilities.SerializeMetadata(this, this.FullName);
+            Utilities.SerializeMetadata(this, this.TaskSettingsFile);
             // Only spreadsheet and CSV targets write the item list. That list always goes out
             // through CSVSave, even for spreadsheet targets.
             if ((this.TargetCategory == Utils.ExcelDataTarget()) || (this.TargetCategory == Utils.CSVDataTarget()))
             {
                 // Reading UpdateItems here may load the saved items first if they have not been
                 // loaded yet.
-                UpdateItems.FileName = this.BuildModelFullPath();
+                UpdateItems.FileName = this.TaskSettingsCSVFile;
                 UpdateItems.CSVSave();
             }
             return true;
@@ -213,7 +233,7 @@ namespace Pelvera.SPListM.Updating.Model
                     {
                         return;
                     }
-                    _updateItems.FileName = this.BuildModelFullPath();
+                    _updateItems.FileName = this.TaskSettingsCSVFile;
                     break;
                 case "BatchFile":
                     _updateItems = new UpdateItems(this.TargetCategory);
