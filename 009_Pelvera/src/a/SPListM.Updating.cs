@@ -1,6 +1,6 @@
 using System;
 using Pelvera.Office.SharePoint.Remoting;
-using SPListM.Properties;
+using Pelvera.SPListM.Properties;
 using Pelvera.Office.SharePoint.Remoting.RequestManagement;
 using Pelvera.SPListM.Updating.SPListMListManagement;
 
@@ -9,17 +9,17 @@ namespace Pelvera.SPListM.Updating
 {
     public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
     {
-           private partial class ListItemScanCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+           private partial class ListItemScanCollector : App.SharePoint.Sync.IPrepareCollectable
                 {
          
-                    public void OnCollect(__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7 serverResult)
+                    public void OnCollect(App.SharePoint.Sync.CollectResult serverResult)
                     {
 
-                            __n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b e = (__n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b)serverResult;
+                            App.SharePoint.Sync.FolderResult e = (App.SharePoint.Sync.FolderResult)serverResult;
 
                             bool loaded = true;
 
-                            r61hVZ.__n5b65c8d2f999be42dfda165b view = null;
+                            App.VersionHistory.RemoteObject2 view = null;
 
                             try
                             {
@@ -34,7 +34,7 @@ namespace Pelvera.SPListM.Updating
                                 if (kj == 0)
                                 {
                                     kp.ara = 0;
-                                    kp.aqz = ((__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7)e).__nf39aa3e85a3b7f8f08a00fcd();
+                                    kp.aqz = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
                                     kp.ara = kj++;
                                 }
 
@@ -43,17 +43,17 @@ namespace Pelvera.SPListM.Updating
                                 // progress line is not written for this result.
                                 if (!kp.ard)
                                 {                                    
-                                    kn.RequestManager.ZYKeJ(RequestType.Update);
+                                    kn.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                                     return;
                                 }
                                 
 
                                     try
                                     {
-                                        view = drDtpZ.__nfa66ca5b2f4facc246ff30ee(e.Vr9RTZ(), e.__n8de5f258ea26856270be522a());
-                                        if (view.__ncaf97de34d89f8a7e0b0c006())
+                                        view = drDtpZ.CreateItemEntry(e.FolderUrl, e.ParentUrl);
+                                        if (view.Exists)
                                         {
-                                            kp.ProcessItem(view, view.__na125081a0ea7a5c88b26f709(), ((Double)1));
+                                            kp.ProcessItem(view, view.Url, ((Double)1));
                                         }
                                         
                                     }
@@ -65,7 +65,7 @@ namespace Pelvera.SPListM.Updating
                                         // then skipped.
                                         loaded = false;
                                         kp.bWxRE = -11;
-                                        kp.dc = Resources.CannotModifyANewServerItem;
+                                        kp.dc = Properties.Resources.CannotModifyANewServerItem;
                                         kp.xmw2z = ex.Message;
                                         Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                                     }
@@ -111,29 +111,29 @@ namespace Pelvera.SPListM.Updating
 
                 }
 
-        private partial class k : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+        private partial class k : App.SharePoint.Sync.IPrepareCollectable
         {
             /// <summary>
             /// The list URL, relative URL and list id are captured from the view once here. The
             /// properties below return these cached values.
             /// </summary>
-            internal k(j8osm enclosingInstance, r61hVZ.__na01460f4534938b7c36e111a view, double dataCount)
+            internal k(j8osm enclosingInstance, App.VersionHistory.RemoteObject view, double dataCount)
             {
 
                 ky = enclosingInstance;
                 kv = view;
-                FHnhGZ = view.KsvQaZ().__n35486bd99d56c30be7b46863();
-                kr = view.__n67ac09b0dd1dbc46bcbe3dee();
-                PqdTaZ = view.xmaZdZ().__n75d6f53eed260574c386292f();
+                FHnhGZ = view.Site.Url;
+                kr = view.RelativeUrl;
+                PqdTaZ = view.Context.Id;
                 // ku and slfJ7 both start from the same dataCount.
                 ku = dataCount;
                 slfJ7 = dataCount;
                 kt = enclosingInstance.ara;
-                kw = enclosingInstance.ec.KsvQaZ();
+                kw = enclosingInstance.ec.Context;
                 drDtpZ = enclosingInstance.ec;
                 // The query is created once and returned by ViewQuery on every call.
-                kx = new r61hVZ.__n0d77f28bb91e25be3b67b950();
-                kx.iNo03Z("");
+                kx = new App.VersionHistory.HistoryOptions();
+                kx.Label = "";
 
             }
 
@@ -182,7 +182,7 @@ namespace Pelvera.SPListM.Updating
             get { return Guid.Empty; }
         }
 
-        public r61hVZ.__n0d77f28bb91e25be3b67b950 ViewQuery
+        public App.VersionHistory.HistoryOptions ViewQuery
         {
             get { return kx; }
         }
@@ -202,14 +202,14 @@ namespace Pelvera.SPListM.Updating
             get { return HdOfTZ; }
         }
 
-        public void OnCollect(__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7 serverResult)
+        public void OnCollect(App.SharePoint.Sync.CollectResult serverResult)
         {
-            __n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b e = (__n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b)serverResult;
+            App.SharePoint.Sync.FolderResult e = (App.SharePoint.Sync.FolderResult)serverResult;
 
             bool loaded = true;
 
-            r61hVZ.__n39ffb7a14bf91d51421f087a file = null;
-            r61hVZ.__n5b65c8d2f999be42dfda165b view = null;
+            App.VersionHistory.RemoteDocument file = null;
+            App.VersionHistory.RemoteObject2 view = null;
             Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType md = default(Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType);
             try
             {
@@ -222,14 +222,14 @@ namespace Pelvera.SPListM.Updating
                 if (ks == 0)
                 {
                     ky.ara = 0;
-                    ky.aqz = ((__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7)e).__nf39aa3e85a3b7f8f08a00fcd();
+                    ky.aqz = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
                     ky.ara = ks++;
                 }
 
                 
                 if (!ky.ard)
                 {                    
-                    kw.RequestManager.ZYKeJ(RequestType.Update);
+                    kw.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                     return;
                 }
 
@@ -237,17 +237,17 @@ namespace Pelvera.SPListM.Updating
                 {
                     // md is filled by ref from the view before the branch below. It is read
                     // nowhere else in this method.
-                    drDtpZ.__n86160922911807d518cf89cb(kv.__na125081a0ea7a5c88b26f709(), ref md);
+                    drDtpZ.ResolveRemoteObject(kv.FullUrl, ref md);
 
                     // When this value is 1 the result is loaded as a file, otherwise as an item
                     // view. Both paths issue the same Update request.
-                    if (kv.xmaZdZ().__n44743630dc4ac83e8f128480() != 1)
+                    if (kv.Context.BaseType != 1)
                     {
-                            view = drDtpZ.__nfa66ca5b2f4facc246ff30ee(e.Vr9RTZ(), e.__n8de5f258ea26856270be522a());
+                            view = drDtpZ.CreateItemEntry(e.FolderUrl, e.ParentUrl);
                             
-                            if (view.__ncaf97de34d89f8a7e0b0c006())
+                            if (view.Exists)
                             {
-                                drDtpZ.RequestManager.ZYKeJ(RequestType.Update);
+                                drDtpZ.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                                 // HdOfTZ is only ever set to true here, never reset, so
                                 // UpdateCompleted stays true once any result was applied.
                                 HdOfTZ = true;
@@ -255,11 +255,11 @@ namespace Pelvera.SPListM.Updating
                     }
                     else
                     {
-                        file = drDtpZ.r0cFN(e.Vr9RTZ(), e.__n8de5f258ea26856270be522a());
+                        file = drDtpZ.CreateFileEntry(e.FolderUrl, e.ParentUrl);
                         
-                        if (file.__ncaf97de34d89f8a7e0b0c006())
+                        if (file.Exists())
                         {
-                            drDtpZ.RequestManager.ZYKeJ(RequestType.Update);
+                            drDtpZ.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                             HdOfTZ = true;
                         }
                         
@@ -271,7 +271,7 @@ namespace Pelvera.SPListM.Updating
                     // text. The item is then ignored.
                     loaded = false;
                     ky.bWxRE = -11;
-                    ky.dc = Resources.CannotModifyANewServerItem;
+                    ky.dc = Properties.Resources.CannotModifyANewServerItem;
                     ky.xmw2z = ex.Message;
                     Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                 }

@@ -4,7 +4,7 @@ namespace Pelvera.SPListM.Updating
 {
 	public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
 	{
-        internal void gr(r61hVZ.__na01460f4534938b7c36e111a item, double progress)
+        internal void gr(App.VersionHistory.RemoteObject item, double progress)
         {
             // In folder-structure-only mode, folders are created only when nZeH5 is set.
             if (dz.FolderOptions.UpdateFolderStructureOnly && !nZeH5)
@@ -19,20 +19,20 @@ namespace Pelvera.SPListM.Updating
             // da and db are set before eaBt runs, so they already describe this folder when it is
             // called.
             da = c.s.agw();
-            db = item.__na125081a0ea7a5c88b26f709();
+            db = item.FullUrl;
             eaBt();
             try
             {
                 request = new j8osm.ListItemScanCollector(this, item, progress);
-                dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.Folder, request, false);
+                dy.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
             {
-                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { soapException.Detail.Value, item.FullUrl });
             }
             catch (System.Exception exception)
             {
-                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agy(), new System.Object[2] { exception.Message, item.FullUrl });
             }
             finally
             {
@@ -43,7 +43,7 @@ namespace Pelvera.SPListM.Updating
         /// Returns true whenever ard is false or the request fails. The result comes from the
         /// request only when it completes.
         /// </summary>
-        internal bool gs(r61hVZ.__na01460f4534938b7c36e111a item, double progress)
+        internal bool gs(App.VersionHistory.RemoteObject item, double progress)
         {
             bool result = true;
             if (!ard)
@@ -52,24 +52,24 @@ namespace Pelvera.SPListM.Updating
             }
             j8osm.k request = null;
             da = c.s.agw();
-            db = item.__na125081a0ea7a5c88b26f709();
+            db = item.FullUrl;
             eaBt();
             try
             {
                 request = new j8osm.k(this, item, progress);
-                dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.Folder, request, false);
-                result = request.arj;
+                dy.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
+                result = request.UpdateCompleted;
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
             {
                 // Failures count as true, the same value returned when the check is skipped.
                 result = true;
-                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { soapException.Detail.Value, item.FullUrl });
             }
             catch (System.Exception exception)
             {
                 result = true;
-                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agx(), new System.Object[2] { exception.Message, item.FullUrl });
             }
             finally
             {
@@ -77,7 +77,7 @@ namespace Pelvera.SPListM.Updating
             }
             return result;
         }
-        internal void gt(r61hVZ.__na01460f4534938b7c36e111a item, double progress, bool flag)
+        internal void gt(App.VersionHistory.RemoteObject item, double progress, bool flag)
         {
             if (!ard)
             {
@@ -85,20 +85,20 @@ namespace Pelvera.SPListM.Updating
             }
             j8osm.ListFolderCollector request = null;
             da = c.s.agu();
-            db = item.__na125081a0ea7a5c88b26f709();
+            db = item.FullUrl;
             eaBt();
             try
             {
                 request = new j8osm.ListFolderCollector(this, item, progress, flag);
-                dy.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.ListItem, request, false);
+                dy.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
             {
-                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { soapException.Detail.Value, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { soapException.Detail.Value, item.FullUrl });
             }
             catch (System.Exception exception)
             {
-                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { exception.Message, item.__na125081a0ea7a5c88b26f709() });
+                Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agv(), new System.Object[2] { exception.Message, item.FullUrl });
             }
             finally
             {
@@ -138,7 +138,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (System.Exception exception)
             {
-                string message = c.s.ags() + ec.KsvQaZ().__n35486bd99d56c30be7b46863() + c.s.ul();
+                string message = c.s.ags() + ec.Context.Url + c.s.ul();
                 Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agt(), new System.Object[2] { message, exception.Message });
             }
         }
@@ -157,7 +157,7 @@ namespace Pelvera.SPListM.Updating
                 // sections.
                 if (values.StartsWith(c.s.xe()) && values.EndsWith(c.s.xe()))
                 {
-                    pending.AddRange(__n5115890d8f19ba919e69eddd.__n66bd94bb5555c071efd6c080.disuv(values));
+                    pending.AddRange(App.Text.EncodingHelpers.ParseArray(values));
                 }
                 else
                 {
@@ -182,7 +182,7 @@ namespace Pelvera.SPListM.Updating
                     string groupValue = c.s.vf();
                     if (entry.Trim() != string.Empty)
                     {
-                        groupValue = ec.KsvQaZ().__nab0829e35669fd19f4ec588d(entry.Trim());
+                        groupValue = ec.Context.ResolveGroupId(entry.Trim());
                         if (groupValue != c.s.vf())
                         {
                             // Remove drops only the first equal string, so a duplicate entry stays
@@ -325,7 +325,7 @@ namespace Pelvera.SPListM.Updating
             // resolved form comes back through resolvedValues.
             return string.Join(c.s.agr(), unresolved.ToArray());
         }
-        internal string uBzz8Z(__n83f100b874dda354e66bd637.__n9d3725be7786878e408922eb listItem, r61hVZ.__nd840af5e531319a76129f339 field, string fieldValue, out string bdcIdentifier)
+        internal string uBzz8Z(App.SharePoint.Sync.IRemoteObject listItem, App.VersionHistory.SharePointField field, string fieldValue, out string bdcIdentifier)
         {
             string errorMessage = null;
             string fieldName = null;
@@ -340,7 +340,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     // Items of type __n5b65c8d2f999be42dfda165b take the bare identifier. Every
                     // other item type gets the xw() prefix in front of it.
-                    if (typeof(r61hVZ.__n5b65c8d2f999be42dfda165b).Equals(listItem.GetType()))
+                    if (typeof(App.VersionHistory.RemoteObject2).Equals(listItem.GetType()))
                     {
                         fieldValue = bdcIdentifier;
                     }
@@ -348,12 +348,12 @@ namespace Pelvera.SPListM.Updating
                     {
                         fieldValue = c.s.xw() + bdcIdentifier;
                     }
-                    fieldName = field.__nc1a920e2c1f180b1350e976a();
+                    fieldName = field.Reference;
                     // When ec reports mode 1, the internal field name is converted by
                     // __nf642d4821b67aa20eb580cb8 before it is written.
-                    if (ec != null && ec.__n44743630dc4ac83e8f128480() == 1)
+                    if (ec != null && ec.BaseType == 1)
                     {
-                        fieldName = __n5115890d8f19ba919e69eddd.__n66bd94bb5555c071efd6c080.__nf642d4821b67aa20eb580cb8(field.__nc1a920e2c1f180b1350e976a());
+                        fieldName = App.Text.EncodingHelpers.EncodeFieldName(field.Reference);
                     }
                     uqd8VZ(listItem, fieldName, fieldValue);
                     fieldValue = null;
@@ -361,10 +361,10 @@ namespace Pelvera.SPListM.Updating
                     {
                         // A secondary value whose name matches this field's own secondary name is
                         // written into the field's d6vDpZ column.
-                        if (string.Equals(secondary.SecondaryBdcFieldName, field.__nfe992a2d57fd59caf07fdf47(), System.StringComparison.InvariantCultureIgnoreCase))
+                        if (string.Equals(secondary.SecondaryBdcFieldName, field.DisplayTemplate, System.StringComparison.InvariantCultureIgnoreCase))
                         {
                             bdcIdentifier = secondary.SecondaryBdcFieldValue;
-                            if (typeof(r61hVZ.__n5b65c8d2f999be42dfda165b).Equals(listItem.GetType()))
+                            if (typeof(App.VersionHistory.RemoteObject2).Equals(listItem.GetType()))
                             {
                                 fieldValue = bdcIdentifier;
                             }
@@ -372,27 +372,27 @@ namespace Pelvera.SPListM.Updating
                             {
                                 fieldValue = c.s.xw() + bdcIdentifier;
                             }
-                            uqd8VZ(listItem, field.d6vDpZ(), fieldValue);
+                            uqd8VZ(listItem, field.InternalName, fieldValue);
                         }
                         // Related fields are keyed by the URL-encoded secondary name, so names
                         // with spaces or symbols must be encoded the same way when the map is
                         // filled.
                         string encodedName = System.Web.HttpUtility.UrlEncode(secondary.SecondaryBdcFieldName);
-                        if (field.__nc312caf21eec4c970d231878().ContainsKey(encodedName))
+                        if (field.Mappings.ContainsKey(encodedName))
                         {
                             string relatedError = string.Empty;
                             string relatedFieldName = string.Empty;
-                            relatedFieldName = field.__nc312caf21eec4c970d231878()[encodedName];
+                            relatedFieldName = field.Mappings[encodedName];
                             if (ec != null)
                             {
-                                foreach (r61hVZ.__nd840af5e531319a76129f339 otherField in ec.__nec6e1c77fb34b500939e1aa0())
+                                foreach (App.VersionHistory.SharePointField otherField in ec.Fields)
                                 {
                                     try
                                     {
                                         // The field being resolved is skipped so it does not
                                         // resolve itself. The loop stops at the first field whose
                                         // name matches, ignoring case.
-                                        if (!otherField.Equals(field) && string.Equals(relatedFieldName, otherField.d6vDpZ(), System.StringComparison.InvariantCultureIgnoreCase))
+                                        if (!otherField.Equals(field) && string.Equals(relatedFieldName, otherField.InternalName, System.StringComparison.InvariantCultureIgnoreCase))
                                         {
                                             // The error from the related resolution is discarded.
                                             // Only failures thrown as exceptions are logged.
@@ -416,29 +416,29 @@ namespace Pelvera.SPListM.Updating
             }
             return errorMessage;
         }
-        internal void uqd8VZ(__n83f100b874dda354e66bd637.__n9d3725be7786878e408922eb listItem, string fieldName, string fieldValue)
+        internal void uqd8VZ(App.SharePoint.Sync.IRemoteObject listItem, string fieldName, string fieldValue)
         {
             // Matching uses the exact runtime type, so subclasses of these types do not match. Any
             // other item type is ignored without a write.
-            if (typeof(r61hVZ.__n39ffb7a14bf91d51421f087a).Equals(listItem.GetType()))
+            if (typeof(App.VersionHistory.RemoteDocument).Equals(listItem.GetType()))
             {
-                r61hVZ.__n39ffb7a14bf91d51421f087a item1 = null;
-                item1 = listItem as r61hVZ.__n39ffb7a14bf91d51421f087a;
-                item1.__n0dbb4f2970696647f5a04bd4(fieldName, fieldValue);
+                App.VersionHistory.RemoteDocument item1 = null;
+                item1 = listItem as App.VersionHistory.RemoteDocument;
+                item1.SetProperty(fieldName, fieldValue);
                 item1 = null;
             }
-            else if (typeof(r61hVZ.__na01460f4534938b7c36e111a).Equals(listItem.GetType()))
+            else if (typeof(App.VersionHistory.RemoteObject).Equals(listItem.GetType()))
             {
-                r61hVZ.__na01460f4534938b7c36e111a item2 = null;
-                item2 = listItem as r61hVZ.__na01460f4534938b7c36e111a;
-                item2.__n0dbb4f2970696647f5a04bd4(fieldName, fieldValue);
+                App.VersionHistory.RemoteObject item2 = null;
+                item2 = listItem as App.VersionHistory.RemoteObject;
+                item2.SetQueryParam(fieldName, fieldValue);
                 item2 = null;
             }
-            else if (typeof(r61hVZ.__n5b65c8d2f999be42dfda165b).Equals(listItem.GetType()))
+            else if (typeof(App.VersionHistory.RemoteObject2).Equals(listItem.GetType()))
             {
-                r61hVZ.__n5b65c8d2f999be42dfda165b item3 = null;
-                item3 = listItem as r61hVZ.__n5b65c8d2f999be42dfda165b;
-                item3.__n0dbb4f2970696647f5a04bd4(fieldName, fieldValue);
+                App.VersionHistory.RemoteObject2 item3 = null;
+                item3 = listItem as App.VersionHistory.RemoteObject2;
+                item3.SetQueryParam(fieldName, fieldValue);
                 item3 = null;
             }
         }
@@ -487,7 +487,7 @@ namespace Pelvera.SPListM.Updating
             }
             return parsed;
         }
-        internal string gx(r61hVZ.__nd840af5e531319a76129f339 field, string bdcValue, out string identifier, out Pelvera.SPListM.Updating.SPListMListManagement.LobSystemDetails lobSystem)
+        internal string gx(App.VersionHistory.SharePointField field, string bdcValue, out string identifier, out Pelvera.SPListM.Updating.SPListMListManagement.LobSystemDetails lobSystem)
         {
             string errorMessage = string.Empty;
             identifier = string.Empty;
@@ -500,7 +500,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (ee == null || !ee.HasPermission)
                     {
-                        errorMessage = c.s.aga() + field.ytPx1Z() + c.s.aan();
+                        errorMessage = c.s.aga() + field.DisplayName + c.s.aan();
                     }
                     else if (dw != null && dw.ContainsKey(bdcValue))
                     {
@@ -519,16 +519,16 @@ namespace Pelvera.SPListM.Updating
                             string primaryKey;
                             if (gw(bdcValue, out strName, out primaryKey))
                             {
-                                lobSystem = ee.GetBdcFieldDetails(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), strName, primaryKey, out errorMessage);
+                                lobSystem = ee.GetBdcFieldDetails(ec.Context.Url, ec.Id.ToString(), field.InternalName, strName, primaryKey, out errorMessage);
                             }
                             else
                             {
-                                errorMessage = c.s.afx() + field.ytPx1Z() + c.s.aan();
+                                errorMessage = c.s.afx() + field.DisplayName + c.s.aan();
                             }
                         }
                         else
                         {
-                            lobSystem = ee.GetBdcFieldDetails(ec.KsvQaZ().__n35486bd99d56c30be7b46863(), ec.__n75d6f53eed260574c386292f().ToString(), field.d6vDpZ(), bdcValue, out errorMessage);
+                            lobSystem = ee.GetBdcFieldDetails(ec.Context.Url, ec.Id.ToString(), field.InternalName, bdcValue, out errorMessage);
                         }
                         // Only successful lookups are cached. Failed values are looked up again
                         // each time they come up.
@@ -546,7 +546,7 @@ namespace Pelvera.SPListM.Updating
                         }
                         else
                         {
-                            errorMessage = c.s.afy() + field.ytPx1Z() + c.s.afz() + errorMessage + c.s.yo();
+                            errorMessage = c.s.afy() + field.DisplayName + c.s.afz() + errorMessage + c.s.yo();
                         }
                     }
                 }
@@ -577,7 +577,7 @@ namespace Pelvera.SPListM.Updating
             }
             return str;
         }
-        internal string oBEHl(r61hVZ.__nd840af5e531319a76129f339 field, string propertyFieldName, string propertyFieldKey)
+        internal string oBEHl(App.VersionHistory.SharePointField field, string propertyFieldName, string propertyFieldKey)
         {
             BDCFieldsResolver resolver = null;
             ResolveResult resolveResult = null;
@@ -585,9 +585,9 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 resolver = new BDCFieldsResolver();
-                resolver.Url = ec.KsvQaZ().__n35486bd99d56c30be7b46863() + c.s.afp();
-                resolver.Credentials = ec.RequestManager.eCA40Z();
-                resolveResult = resolver.Resolve(field.__na926ff220eac670eb1b30521(), field.__n13c71e0221d1c68306f4e8bc(), propertyFieldKey, propertyFieldName);
+                resolver.Url = ec.Context.Url + c.s.afp();
+                resolver.Credentials = ec.RequestManager.Credentials;
+                resolveResult = resolver.Resolve(field.AdditionalSettings, field.SourcePath, propertyFieldKey, propertyFieldName);
                 // Both a unique match and a multiple match yield the returned identifier. Any
                 // other status leaves it empty.
                 if (resolveResult.Status == Pelvera.SPListM.Updating.BdcResolveManagement.ResolveStatus.UniqueMatch || resolveResult.Status == Pelvera.SPListM.Updating.BdcResolveManagement.ResolveStatus.MultipleMatch)

@@ -33,7 +33,7 @@ namespace b
 		}
 
 		//constructor used to acceess share function
-  		public SPServiceWrapper(string url, __n83f100b874dda354e66bd637.__n5c33da6c697bf53fb91bfc94 connection) 
+  		public SPServiceWrapper(string url, App.SharePoint.Sync.SharePointRequestClient connection) 
   		{
   			this.siteUrl = string.Empty;
 			this.serviceTicket = string.Empty;
@@ -47,7 +47,7 @@ namespace b
 				
 			//passing the website url and current user to private members
 			this.siteUrl = url;
-			this.credentials = connection.eCA40Z();
+			this.credentials = connection.Credentials;
 			this.hasPermission = false;
 			
 			// The three parity values are transformed here, before Initialize runs, because
@@ -81,7 +81,7 @@ namespace b
 					// This runs only when a connection was supplied. The parameterless constructor
 					// never calls Initialize, so metadataService stays null there and every method
 					// below does nothing.
-					bo.__nb1343bf9a33e126fafe2768a(metadataService);
+					bo.AttachCookie(metadataService);
 				}
 				
 				// The service header has to be on the proxy before Verify. Verify both checks
@@ -211,7 +211,7 @@ namespace b
 		}
 		
 		//this function is used to set list item mertadata properties based on UpdateTypes
-		public void UpdateListItemMetadata(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdateDetails details)
+		public void UpdateListItemMetadata(App.VersionHistory.RemoteObject2 listItem, Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdateDetails details)
 		{
 			if (metadataService != null && details != null)
 			{
@@ -230,7 +230,7 @@ namespace b
 					metadataService.SPMetadataUpdaterHeaderValue = header;
 					
 					//updating list item metadata
-					metadataService.UpdateListItemSystemMetadata(listItem.__na125081a0ea7a5c88b26f709(), details);
+					metadataService.UpdateListItemSystemMetadata(listItem.Url, details);
 				}
 				catch (System.Exception ex)
 				{
@@ -277,7 +277,7 @@ namespace b
 		}
 
 		//this function is used to updata sharepoint item(s) 
-		public void UpdateListItem(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, bool overwrite)
+		public void UpdateListItem(App.VersionHistory.RemoteObject2 listItem, bool overwrite)
 		{
 			if (metadataService != null)
 			{
@@ -299,7 +299,7 @@ namespace b
 					// header.
 					try
 					{
-						metadataService.UpdateListItem(listItem.__na125081a0ea7a5c88b26f709(), overwrite, listItem.q132Z(string.Empty));
+						metadataService.UpdateListItem(listItem.Url, overwrite, listItem.BuildBatchXml(string.Empty));
 					}
 					catch (System.Exception ex)
 					{
@@ -314,7 +314,7 @@ namespace b
 		}
 		
 		//this function is used to add attachment
-		public string AddAttachment(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, string fileName, byte[] content)
+		public string AddAttachment(App.VersionHistory.RemoteObject2 listItem, string fileName, byte[] content)
 		{
 			// The method returns an empty string on success, when the proxy is null, or when
 			// header setup failed. Only a failed service call fills in the message.
@@ -335,7 +335,7 @@ namespace b
 					
 					try
 					{
-						metadataService.AddAttachment(listItem.__na125081a0ea7a5c88b26f709(), fileName, content);
+						metadataService.AddAttachment(listItem.Url, fileName, content);
 					}
 					catch (System.Exception ex)
 					{
@@ -353,7 +353,7 @@ namespace b
 		}
 		
 		//this function is used to delete attachment
-		public string RemoveAttachment(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, string fileName)
+		public string RemoveAttachment(App.VersionHistory.RemoteObject2 listItem, string fileName)
 		{
 			// This follows the same return rule as AddAttachment: the string is non-empty only
 			// when the RemoveAttachment call itself threw.
@@ -374,7 +374,7 @@ namespace b
 					
 					try
 					{
-						metadataService.RemoveAttachment(listItem.__na125081a0ea7a5c88b26f709(), fileName);
+						metadataService.RemoveAttachment(listItem.Url, fileName);
 					}
 					catch (System.Exception ex)
 					{

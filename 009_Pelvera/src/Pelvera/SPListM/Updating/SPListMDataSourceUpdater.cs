@@ -97,8 +97,8 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        createdLocal = createdDate.AddMinutes((double)(-ec.b3xyB()));
-                        modifiedLocal = modifiedDate.AddMinutes((double)(-ec.b3xyB()));
+                        createdLocal = createdDate.AddMinutes((double)(-ec.TimeZoneId));
+                        modifiedLocal = modifiedDate.AddMinutes((double)(-ec.TimeZoneId));
                         qFzLeZ[c.s.ss()] = (createdLocal.ToShortDateString());
                         qFzLeZ[c.s.st()] = (modifiedLocal.ToShortDateString());
                         qFzLeZ[c.s.su()] = (this.hm(size));
@@ -127,7 +127,7 @@ namespace Pelvera.SPListM.Updating
                 }
             }
         }
-        void FillColumnValues(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        void FillColumnValues(App.VersionHistory.RemoteDocument item)
         {
             DateTime parsedDate = System.DateTime.MinValue;
             if (fy || ZISES)
@@ -140,64 +140,64 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        foreach (r61hVZ.__nd840af5e531319a76129f339 column in ec.__nec6e1c77fb34b500939e1aa0())
+                        foreach (App.VersionHistory.SharePointField column in ec.Fields)
                         {
-                            if (column.q4CKF() && column.d6vDpZ() != c.s.sf())
+                            if (column.IsEditable && column.InternalName != c.s.sf())
                             {
-                                if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sg())
+                                if (column.Type == c.s.sg())
                                 {
-                                    if (DateTime.TryParse(item.TqrxlZ()[column.d6vDpZ()].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
+                                    if (DateTime.TryParse(item.Fields[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.b3xyB())).ToShortDateString());
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (DateTime.MinValue);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (DateTime.MinValue);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.si())
+                                else if (column.Type == c.s.si())
                                 {
-                                    if (string.IsNullOrEmpty(item.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(item.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (Convert.ToInt32(double.Parse(item.TqrxlZ()[column.d6vDpZ()].ToString())));
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(item.Fields[column.InternalName].ToString())));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ((int)0);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ((int)0);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sj())
+                                else if (column.Type == c.s.sj())
                                 {
-                                    if (string.IsNullOrEmpty(item.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(item.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (double.Parse(item.TqrxlZ()[column.d6vDpZ()].ToString()));
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (double.Parse(item.Fields[column.InternalName].ToString()));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ((double)0);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ((double)0);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sk())
+                                else if (column.Type == c.s.sk())
                                 {
-                                    if (string.IsNullOrEmpty(item.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(item.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        if (item.TqrxlZ()[column.d6vDpZ()].ToString() == c.s.sl())
+                                        if (item.Fields[column.InternalName].ToString() == c.s.sl())
                                         {
-                                            qFzLeZ[column.d6vDpZ() + c.s.sh()] = (c.s.sm());
+                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sm());
                                         }
                                         else
                                         {
-                                            qFzLeZ[column.d6vDpZ() + c.s.sh()] = (c.s.sn());
+                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sn());
                                         }
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ("");
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ("");
                                     }
                                 }
                                 else
                                 {
-                                    qFzLeZ[column.d6vDpZ() + c.s.sh()] = (item.TqrxlZ()[column.d6vDpZ()].ToString());
+                                    qFzLeZ[column.InternalName + c.s.sh()] = (item.Fields[column.InternalName].ToString());
                                 }
                             }
                         }
@@ -209,7 +209,7 @@ namespace Pelvera.SPListM.Updating
                 }
             }
         }
-        void FillColumnValues(r61hVZ.__na01460f4534938b7c36e111a folder)
+        void FillColumnValues(App.VersionHistory.RemoteObject folder)
         {
             DateTime parsedDate = System.DateTime.MinValue;
             if (fy || ZISES)
@@ -222,64 +222,64 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        foreach (r61hVZ.__nd840af5e531319a76129f339 column in ec.__nec6e1c77fb34b500939e1aa0())
+                        foreach (App.VersionHistory.SharePointField column in ec.Fields)
                         {
-                            if (column.q4CKF() && column.d6vDpZ() != c.s.sf())
+                            if (column.IsEditable && column.InternalName != c.s.sf())
                             {
-                                if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sg())
+                                if (column.Type == c.s.sg())
                                 {
-                                    if (DateTime.TryParse(folder.TqrxlZ()[column.d6vDpZ()].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
+                                    if (DateTime.TryParse(folder.Values[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.b3xyB())).ToShortDateString());
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (DateTime.MinValue);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (DateTime.MinValue);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.si())
+                                else if (column.Type == c.s.si())
                                 {
-                                    if (string.IsNullOrEmpty(folder.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(folder.Values[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (Convert.ToInt32(double.Parse(folder.TqrxlZ()[column.d6vDpZ()].ToString())));
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(folder.Values[column.InternalName].ToString())));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ((int)0);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ((int)0);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sj())
+                                else if (column.Type == c.s.sj())
                                 {
-                                    if (string.IsNullOrEmpty(folder.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(folder.Values[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (double.Parse(folder.TqrxlZ()[column.d6vDpZ()].ToString()));
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (double.Parse(folder.Values[column.InternalName].ToString()));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ((double)0);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ((double)0);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sk())
+                                else if (column.Type == c.s.sk())
                                 {
-                                    if (string.IsNullOrEmpty(folder.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(folder.Values[column.InternalName].ToString()) == false)
                                     {
-                                        if (folder.TqrxlZ()[column.d6vDpZ()].ToString() == c.s.sl())
+                                        if (folder.Values[column.InternalName].ToString() == c.s.sl())
                                         {
-                                            qFzLeZ[column.d6vDpZ() + c.s.sh()] = (c.s.sm());
+                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sm());
                                         }
                                         else
                                         {
-                                            qFzLeZ[column.d6vDpZ() + c.s.sh()] = (c.s.sn());
+                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sn());
                                         }
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ("");
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ("");
                                     }
                                 }
                                 else
                                 {
-                                    qFzLeZ[column.d6vDpZ() + c.s.sh()] = (folder.TqrxlZ()[column.d6vDpZ()].ToString());
+                                    qFzLeZ[column.InternalName + c.s.sh()] = (folder.Values[column.InternalName].ToString());
                                 }
                             }
                         }
@@ -291,7 +291,7 @@ namespace Pelvera.SPListM.Updating
                 }
             }
         }
-        void FillFileColumnValues(r61hVZ.__n5b65c8d2f999be42dfda165b file)
+        void FillFileColumnValues(App.VersionHistory.RemoteObject2 file)
         {
             DateTime parsedDate = System.DateTime.MinValue;
             if (fy || ZISES)
@@ -304,64 +304,64 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        foreach (r61hVZ.__nd840af5e531319a76129f339 column in ec.__nec6e1c77fb34b500939e1aa0())
+                        foreach (App.VersionHistory.SharePointField column in ec.Fields)
                         {
-                            if (column.q4CKF() && column.d6vDpZ() != c.s.sf())
+                            if (column.IsEditable && column.InternalName != c.s.sf())
                             {
-                                if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sg())
+                                if (column.Type == c.s.sg())
                                 {
-                                    if (DateTime.TryParse(file.TqrxlZ()[column.d6vDpZ()].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
+                                    if (DateTime.TryParse(file.Fields[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.b3xyB())).ToShortDateString());
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (DateTime.MinValue);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (DateTime.MinValue);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.si())
+                                else if (column.Type == c.s.si())
                                 {
-                                    if (string.IsNullOrEmpty(file.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(file.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (Convert.ToInt32(double.Parse(file.TqrxlZ()[column.d6vDpZ()].ToString())));
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(file.Fields[column.InternalName].ToString())));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ((int)0);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ((int)0);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sj())
+                                else if (column.Type == c.s.sj())
                                 {
-                                    if (string.IsNullOrEmpty(file.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(file.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = (double.Parse(file.TqrxlZ()[column.d6vDpZ()].ToString()));
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (double.Parse(file.Fields[column.InternalName].ToString()));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ((double)0);
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ((double)0);
                                     }
                                 }
-                                else if (column.__nb0abfb095c5eae6afe17cf63() == c.s.sk())
+                                else if (column.Type == c.s.sk())
                                 {
-                                    if (string.IsNullOrEmpty(file.TqrxlZ()[column.d6vDpZ()].ToString()) == false)
+                                    if (string.IsNullOrEmpty(file.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        if (file.TqrxlZ()[column.d6vDpZ()].ToString() == c.s.sl())
+                                        if (file.Fields[column.InternalName].ToString() == c.s.sl())
                                         {
-                                            qFzLeZ[column.d6vDpZ() + c.s.sh()] = (c.s.sm());
+                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sm());
                                         }
                                         else
                                         {
-                                            qFzLeZ[column.d6vDpZ() + c.s.sh()] = (c.s.sn());
+                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sn());
                                         }
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.d6vDpZ() + c.s.sh()] = ("");
+                                        qFzLeZ[column.InternalName + c.s.sh()] = ("");
                                     }
                                 }
                                 else
                                 {
-                                    qFzLeZ[column.d6vDpZ() + c.s.sh()] = (file.TqrxlZ()[column.d6vDpZ()].ToString());
+                                    qFzLeZ[column.InternalName + c.s.sh()] = (file.Fields[column.InternalName].ToString());
                                 }
                             }
                         }
@@ -369,7 +369,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (System.Exception ex)
                 {
-                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.so(), file.__na125081a0ea7a5c88b26f709() + c.s.sp() + ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.so(), file.Url + c.s.sp() + ex.Message);
                 }
             }
         }
@@ -389,7 +389,7 @@ namespace Pelvera.SPListM.Updating
                     }
                     if (this.ZLQ3L == c.s.sb())
                     {
-                        if (eo == 0 || eo == ItemActionOptions.UpdateAll)
+                        if (eo == 0 || eo == Model.ItemActionOptions.UpdateAll)
                         {
                             if (this.ga != System.String.Empty)
                             {
@@ -405,7 +405,7 @@ namespace Pelvera.SPListM.Updating
                                 }
                             }
                         }
-                        else if (this.eo == ItemActionOptions.Delete)
+                        else if (this.eo == Model.ItemActionOptions.Delete)
                         {
                             if (NcQwL != System.String.Empty)
                             {
@@ -489,19 +489,19 @@ namespace Pelvera.SPListM.Updating
             }
             return result;
         }
-        r61hVZ.__nd840af5e531319a76129f339 FindColumn(string columnName)
+        App.VersionHistory.SharePointField FindColumn(string columnName)
         {
-            r61hVZ.__nd840af5e531319a76129f339 foundColumn;
+            App.VersionHistory.SharePointField foundColumn;
             foundColumn = null;
             try
             {
                 if (ec != null)
                 {
-                    foreach (r61hVZ.__nd840af5e531319a76129f339 column in ec.__nec6e1c77fb34b500939e1aa0())
+                    foreach (App.VersionHistory.SharePointField column in ec.Fields)
                     {
                         try
                         {
-                            if (string.Compare(column.ytPx1Z(), columnName.Trim(), true, CultureInfo.InvariantCulture) == 0 || string.Compare(column.ytPx1Z().Replace(c.s.rw(), c.s.rx()), columnName, true, CultureInfo.InvariantCulture) == 0)
+                            if (string.Compare(column.DisplayName, columnName.Trim(), true, CultureInfo.InvariantCulture) == 0 || string.Compare(column.DisplayName.Replace(c.s.rw(), c.s.rx()), columnName, true, CultureInfo.InvariantCulture) == 0)
                             {
                                 foundColumn = column;
                                 break;
@@ -522,22 +522,22 @@ namespace Pelvera.SPListM.Updating
             }
             return foundColumn;
         }
-        private partial class ListItemCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+        private partial class ListItemCollector : App.SharePoint.Sync.IPrepareCollectable
         {
-            internal ListItemCollector(j8osm owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress)
+            internal ListItemCollector(j8osm owner, App.VersionHistory.RemoteObject list, double progress)
             {
                 jv = owner;
                 js = list;
-                FHnhGZ = list.KsvQaZ().__n35486bd99d56c30be7b46863();
-                jo = list.__n67ac09b0dd1dbc46bcbe3dee();
-                PqdTaZ = list.xmaZdZ().__n75d6f53eed260574c386292f();
+                FHnhGZ = list.Site.Url;
+                jo = list.RelativeUrl;
+                PqdTaZ = list.Context.Id;
                 jr = progress;
                 slfJ7 = progress;
                 jq = jv.ara;
-                jt = jv.ec.KsvQaZ();
+                jt = jv.ec.Context;
                 drDtpZ = jv.ec;
-                ju = new r61hVZ.__n0d77f28bb91e25be3b67b950();
-                ju.iNo03Z(c.s.rn());
+                ju = new App.VersionHistory.HistoryOptions();
+                ju.Label = c.s.rn();
             }
             ~ListItemCollector()
             {
@@ -570,7 +570,7 @@ namespace Pelvera.SPListM.Updating
                     return Guid.Empty;
                 }
             }
-            public r61hVZ.__n0d77f28bb91e25be3b67b950 ViewQuery
+            public App.VersionHistory.HistoryOptions ViewQuery
             {
                 get
                 {
@@ -591,38 +591,38 @@ namespace Pelvera.SPListM.Updating
                     return FHnhGZ;
                 }
             }
-            public void OnCollect(__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7 serverResult)
+            public void OnCollect(App.SharePoint.Sync.CollectResult serverResult)
             {
-                __n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b result = (__n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b)(serverResult);
+                App.SharePoint.Sync.FolderResult result = (App.SharePoint.Sync.FolderResult)(serverResult);
                 bool succeeded = true;
-                r61hVZ.__n39ffb7a14bf91d51421f087a listItem = null;
+                App.VersionHistory.RemoteDocument listItem = null;
                 try
                 {
                     succeeded = true;
                     if (jp == 0)
                     {
                         jv.ara = 0;
-                        jv.aqz = serverResult.__nf39aa3e85a3b7f8f08a00fcd();
+                        jv.aqz = result.ItemCount;
                         jv.ara = jp++;
                     }
                     if (jv.ard == false)
                     {
-                        jt.RequestManager.ZYKeJ(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.DM);
+                        jt.RequestManager.ReleaseRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult);
                         return;
                     }
                     try
                     {
-                        listItem = drDtpZ.r0cFN(result.Vr9RTZ(), result.__n8de5f258ea26856270be522a());
-                        if (listItem.__ncaf97de34d89f8a7e0b0c006())
+                        listItem = drDtpZ.CreateFileEntry(result.FolderUrl, result.ParentUrl);
+                        if (listItem.Exists())
                         {
-                            jv.ic(listItem, listItem.__na125081a0ea7a5c88b26f709(), 1);
+                            jv.ic(listItem, listItem.ServerUrl, 1);
                         }
                     }
                     catch (System.Exception ex)
                     {
                         succeeded = false;
                         jv.bWxRE = -11;
-                        jv.dc = c.s.rt();
+                        jv.dc = Properties.Resources.CannotModifyANewServerItem;
                         jv.xmw2z = ex.Message;
                         Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rj(), ex.Message);
                     }
@@ -653,23 +653,23 @@ namespace Pelvera.SPListM.Updating
                 get { return K9P64Z; }
             }
         }
-        private partial class ListFolderCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+        private partial class ListFolderCollector : App.SharePoint.Sync.IPrepareCollectable
         {
-            internal ListFolderCollector(j8osm owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress, bool processChildren)
+            internal ListFolderCollector(j8osm owner, App.VersionHistory.RemoteObject list, double progress, bool processChildren)
             {
                 kf = owner;
                 kb = list;
-                FHnhGZ = list.KsvQaZ().__n35486bd99d56c30be7b46863();
-                jx = list.__n67ac09b0dd1dbc46bcbe3dee();
-                PqdTaZ = list.xmaZdZ().__n75d6f53eed260574c386292f();
+                FHnhGZ = list.Site.Url;
+                jx = list.RelativeUrl;
+                PqdTaZ = list.Context.Id;
                 ka = progress;
                 slfJ7 = progress;
                 jz = kf.ara;
                 ke = processChildren;
-                kc = kf.ec.KsvQaZ();
+                kc = kf.ec.Context;
                 drDtpZ = kf.ec;
-                kd = new r61hVZ.__n0d77f28bb91e25be3b67b950();
-                kd.iNo03Z(c.s.rs());
+                kd = new App.VersionHistory.HistoryOptions();
+                kd.Label = c.s.rs();
             }
             ~ListFolderCollector()
             {
@@ -704,7 +704,7 @@ namespace Pelvera.SPListM.Updating
                     return Guid.Empty;
                 }
             }
-            public r61hVZ.__n0d77f28bb91e25be3b67b950 ViewQuery
+            public App.VersionHistory.HistoryOptions ViewQuery
             {
                 get
                 {
@@ -729,32 +729,32 @@ namespace Pelvera.SPListM.Updating
             {
                 get { return K9P64Z; }
             }
-            public void OnCollect(__n83f100b874dda354e66bd637.__nac89c6f4c3baaaebcfa10cd7 serverResult)
+            public void OnCollect(App.SharePoint.Sync.CollectResult serverResult)
             {
                 bool succeeded = true;
-                __n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b result = (__n83f100b874dda354e66bd637.__nd9172e51a80f0712c934a77b)(serverResult);
-                if (result.__n51b0e44f0f36780eba9f2d55())
+                App.SharePoint.Sync.FolderResult result = (App.SharePoint.Sync.FolderResult)(serverResult);
+                if (result.IsRoot)
                 {
                     try
                     {
                         succeeded = true;
-                        r61hVZ.__na01460f4534938b7c36e111a folder;
+                        App.VersionHistory.RemoteObject folder;
                         if (jy == 0)
                         {
                             kf.ara = 0;
-                            kf.aqz = serverResult.__nf39aa3e85a3b7f8f08a00fcd();
+                            kf.aqz = result.ItemCount;
                             kf.ara = jy++;
                         }
                         if (kf.ard == false)
                         {
-                            kc.RequestManager.ZYKeJ(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.FM);
+                            kc.RequestManager.ReleaseRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult);
                             return;
                         }
                         folder = null;
                         try
                         {
-                            folder = drDtpZ.__n605f9407d1c0af6311c4b237(result.Vr9RTZ(), result.__n8de5f258ea26856270be522a());
-                            if (folder.__ncaf97de34d89f8a7e0b0c006() && kf.it(folder, jx, kf.dz.FolderOptions.UpdateWithFolderStructure, 1, ke) == false)
+                            folder = drDtpZ.CreateFolderEntry(result.FolderUrl, result.ParentUrl);
+                            if (folder.CheckExists() && kf.it(folder, jx, kf.dz.FolderOptions.UpdateWithFolderStructure, 1, ke) == false)
                             {
                                 kf.ara = kf.ara + 1;
                                 kf.eaBt();
@@ -796,22 +796,22 @@ namespace Pelvera.SPListM.Updating
                 nwvvwZ = details;
             }
         }
-        private partial class ListItemScanCollector : __n83f100b874dda354e66bd637.NXEyb, __n83f100b874dda354e66bd637.uA5kPZ, __n83f100b874dda354e66bd637.dgJFgZ, __n83f100b874dda354e66bd637.__nf0dd661e32956137fd58a1ea, __n83f100b874dda354e66bd637.weXdf
+        private partial class ListItemScanCollector : App.SharePoint.Sync.IPrepareCollectable
         {
-            internal ListItemScanCollector(j8osm owner, r61hVZ.__na01460f4534938b7c36e111a list, double progress)
+            internal ListItemScanCollector(j8osm owner, App.VersionHistory.RemoteObject list, double progress)
             {
                 kp = owner;
                 km = list;
-                FHnhGZ = list.KsvQaZ().__n35486bd99d56c30be7b46863();
-                ki = list.__n67ac09b0dd1dbc46bcbe3dee();
-                PqdTaZ = list.xmaZdZ().__n75d6f53eed260574c386292f();
+                FHnhGZ = list.Site.Url;
+                ki = list.RelativeUrl;
+                PqdTaZ = list.Context.Id;
                 kl = progress;
                 slfJ7 = progress;
                 kk = kp.ara;
-                kn = kp.ec.KsvQaZ();
+                kn = kp.ec.Context;
                 drDtpZ = kp.ec;
-                ko = new r61hVZ.__n0d77f28bb91e25be3b67b950();
-                ko.iNo03Z(c.s.rn());
+                ko = new App.VersionHistory.HistoryOptions();
+                ko.Label = c.s.rn();
             }
             ~ListItemScanCollector()
             {
@@ -844,7 +844,7 @@ namespace Pelvera.SPListM.Updating
                     return Guid.Empty;
                 }
             }
-            public r61hVZ.__n0d77f28bb91e25be3b67b950 ViewQuery
+            public App.VersionHistory.HistoryOptions ViewQuery
             {
                 get
                 {

@@ -6,7 +6,7 @@ namespace Pelvera.SPListM.Updating
     using System.Data;
     using System.Globalization;
     using Logging;
-    using Pelvera.Office.SharePoint.Remoting;
+    using App.VersionHistory;
     using Pelvera.SPListM.Updating.Model;
     using Pelvera.SPListM.Updating.ProcessManagement;
 
@@ -21,7 +21,7 @@ namespace Pelvera.SPListM.Updating
         private string sourceSiteUrl = string.Empty;
         private string sourceLibraryPath = string.Empty;
 
-        public eVnf1Z(SPList list, TaskSettings taskSettings, List<DataColumn> selectedDataColumns, string sourceSiteUrl, string sourceLibraryPath)
+        public eVnf1Z(SharePointList list, TaskSettings taskSettings, List<DataColumn> selectedDataColumns, string sourceSiteUrl, string sourceLibraryPath)
         {
             try
             {
@@ -29,9 +29,9 @@ namespace Pelvera.SPListM.Updating
                 this.taskSettings = taskSettings;
                 this.sourceSiteUrl = sourceSiteUrl;
                 this.sourceLibraryPath = sourceLibraryPath;
-                this.lu = new Dictionary<string, SPField>();
-                this.lv = new Dictionary<SPField, StringCollection>();
-                this.lw = new Dictionary<DataColumn, SPField>();
+                this.lu = new Dictionary<string, SharePointField>();
+                this.lv = new Dictionary<SharePointField, StringCollection>();
+                this.lw = new Dictionary<DataColumn, SharePointField>();
                 this.fileColumns = new List<DataColumn>();
                 this.folderColumns = new List<DataColumn>();
                 this.contentTypeSources = new Dictionary<string, ContentTypeSource>();
@@ -58,8 +58,8 @@ namespace Pelvera.SPListM.Updating
         {
             try
             {
-                this.mb = this.ls.Fields.GetField(Constants.PrimaryFieldName);
-                this.sdTYiZ = this.ls.Fields.GetField(Constants.SecondaryFieldName);
+                this.mb = this.ls.Fields[Constants.PrimaryFieldName];
+                this.sdTYiZ = this.ls.Fields[Constants.SecondaryFieldName];
             }
             catch (Exception exception)
             {
@@ -151,9 +151,9 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void AddSystemFields(string columnName)
         {
-            foreach (SPField field in this.ls.Fields)
+            foreach (SharePointField field in this.ls.Fields)
             {
-                if (string.Compare(field.Name, columnName, true, CultureInfo.InvariantCulture) == 0)
+                if (string.Compare(field.InternalName, columnName, true, CultureInfo.InvariantCulture) == 0)
                 {
                     this.SG0O7.Add(field);
                 }
@@ -165,13 +165,13 @@ namespace Pelvera.SPListM.Updating
         /// leave it alone. Otherwise it returns true only when the field was gathered by
         /// CollectSystemFields. If that list is null, the answer is false.
         /// </summary>
-        public bool rKMP4Z(SPField field)
+        public bool rKMP4Z(SharePointField field)
         {
             if (field != null)
             {
                 if (this.SG0O7 != null && this.SG0O7.Contains(field))
                 {
-                    LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.IsSystemFieldMethod, field.Name);
+                    LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.IsSystemFieldMethod, field.InternalName);
                     return true;
                 }
                 return false;
@@ -199,7 +199,7 @@ namespace Pelvera.SPListM.Updating
                         // value. Adding the same DataColumn twice throws here; the outer catch
                         // logs it and moves on to the next column.
                         this.lw.Add(column, null);
-                        foreach (SPField field in this.ls.Fields)
+                        foreach (SharePointField field in this.ls.Fields)
                         {
                             try
                             {
@@ -208,9 +208,9 @@ namespace Pelvera.SPListM.Updating
                                 // case. A column "Project Code" therefore maps to a field whose
                                 // internal name is "Project_x0020_Code". Only the first matching
                                 // field is taken, because of the break below.
-                                if (string.Compare(field.Name.Trim(), column.ColumnName.Trim(), true, CultureInfo.InvariantCulture) == 0 || string.Compare(field.Name.Replace("_x0020_", " "), column.ColumnName.Trim(), true, CultureInfo.InvariantCulture) == 0)
+                                if (string.Compare(field.InternalName.Trim(), column.ColumnName.Trim(), true, CultureInfo.InvariantCulture) == 0 || string.Compare(field.InternalName.Replace("_x0020_", " "), column.ColumnName.Trim(), true, CultureInfo.InvariantCulture) == 0)
                                 {
-                                    this.lu[field.Name] = field;
+                                    this.lu[field.InternalName] = field;
                                     this.lw[column] = field;
                                     // A column can land in both the folder list and the file list.
                                     // When the task does not use selected metadata, every matched
@@ -378,13 +378,13 @@ namespace Pelvera.SPListM.Updating
         /// only logs a notice and keeps the first list. Fields that are not choice or multi-choice
         /// are not stored, so lookups in this dictionary must allow for a missing key.
         /// </summary>
-        private void StoreChoiceValues(SPField field)
+        private void StoreChoiceValues(SharePointField field)
         {
             try
             {
                 if (!this.lv.ContainsKey(field))
                 {
-                    string fieldType = field.TypeAsString;
+                    string fieldType = field.Type;
                     if (fieldType != null && (fieldType == Constants.ChoiceFieldType || fieldType == Constants.MultiChoiceFieldType))
                     {
                         // The choices are copied into an independent StringCollection, so later
@@ -398,7 +398,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 else
                 {
-                    LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.StoreChoiceValuesMethod, string.Concat(field.Name, Constants.Localization.MetadataColumnAlreadyMapped));
+                    LogManager.GetInstance().WriteToLog(Constants.ClassName, Constants.StoreChoiceValuesMethod, string.Concat(field.InternalName, Constants.Localization.MetadataColumnAlreadyMapped));
                 }
             }
             catch (Exception exception)
@@ -407,7 +407,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        public SPList arl
+        public SharePointList arl
         {
             get
             {
@@ -415,7 +415,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        public SPList arm
+        public SharePointList arm
         {
             get
             {
@@ -423,7 +423,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        public SPField arn
+        public SharePointField arn
         {
             get
             {
@@ -431,7 +431,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        public SPField BtwH3Z
+        public SharePointField BtwH3Z
         {
             get
             {
@@ -439,7 +439,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        public Dictionary<DataColumn, SPField> lzLcFZ
+        public Dictionary<DataColumn, SharePointField> lzLcFZ
         {
             get
             {
@@ -479,7 +479,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        public Dictionary<SPField, StringCollection> arr
+        public Dictionary<SharePointField, StringCollection> arr
         {
             get
             {
@@ -487,7 +487,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        public Dictionary<string, SPField> ars
+        public Dictionary<string, SharePointField> ars
         {
             get
             {

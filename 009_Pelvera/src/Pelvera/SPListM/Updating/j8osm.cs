@@ -21,7 +21,7 @@ namespace Pelvera.SPListM.Updating
         /// attachments or updates it according to eo. Items rejected by hy only set ex and are not
         /// counted or logged here.
         /// </summary>
-        private void ProcessItem(r61hVZ.__n5b65c8d2f999be42dfda165b item, string itemName, double itemSize)
+        private void ProcessItem(App.VersionHistory.RemoteObject2 item, string itemName, double itemSize)
         {
             bool updated = false;
             if (hy(item, itemName, itemSize))
@@ -70,7 +70,7 @@ namespace Pelvera.SPListM.Updating
                                         // When the check on ec fails, the attachment step is
                                         // skipped and a warning is appended instead of stopping
                                         // the update.
-                                        if (ec != null && ec.gZyGOZ())
+                                        if (ec != null && ec.EnableAttachments)
                                         {
                                             AddAttachments(item);
                                         }
@@ -98,7 +98,7 @@ namespace Pelvera.SPListM.Updating
                                     {
                                         dk--;
                                     }
-                                    __n0b908ba614f01a12a4faf90b.__nb572e6d50f507556cf64d7e2.__n7de03e01a18803236d03966f();
+                                    App.Core.EvalRestrictor.ConsumeImport();
                                 }
                                 catch (System.Exception error)
                                 {
@@ -119,7 +119,7 @@ namespace Pelvera.SPListM.Updating
                                     item.ResetStatus();
                                     // df is refreshed in the finally block, so it holds the item's
                                     // current value even after an exception.
-                                    df = item.__nb51a80b70327edd44be69cbd().ToString();
+                                    df = item.Id.ToString();
                                 }
                             }
                         }
@@ -215,7 +215,7 @@ namespace Pelvera.SPListM.Updating
         /// contributes all of its top-level files; any other entry is tried as a single file. Empty
         /// entries, for example from "a;;b" or a trailing ';', are skipped.
         /// </summary>
-        private void AddAttachments(r61hVZ.__n5b65c8d2f999be42dfda165b item)
+        private void AddAttachments(App.VersionHistory.RemoteObject2 item)
         {
             System.IO.FileInfo file = null;
             System.IO.DirectoryInfo directory = null;
@@ -276,7 +276,7 @@ namespace Pelvera.SPListM.Updating
         /// Attaches each file directly in folderPath, without subfolders. An empty folder returns
         /// the aat() message and writes a log entry, but it is not treated as an exception.
         /// </summary>
-        private void AddAttachmentsFromFolder(r61hVZ.__n5b65c8d2f999be42dfda165b item, string folderPath, out string message)
+        private void AddAttachmentsFromFolder(App.VersionHistory.RemoteObject2 item, string folderPath, out string message)
         {
             string[] files = null;
             string fileMessage = string.Empty;
@@ -307,7 +307,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     message = c.s.aat();
                     Logging.Logger logger = Logging.LogManager.GetInstance();
-                    logger.WriteToLog(c.s.ry(), c.s.aau(), new object[] { c.s.aat(), folderPath, item.__na125081a0ea7a5c88b26f709() });
+                    logger.WriteToLog(c.s.ry(), c.s.aau(), new object[] { c.s.aat(), folderPath, item.Url });
                 }
             }
             catch (System.Exception error)
@@ -320,7 +320,7 @@ namespace Pelvera.SPListM.Updating
         /// Uploads one file as an attachment and returns the error text, or an empty string on
         /// success. A missing file gives a not-found message rather than an exception.
         /// </summary>
-        private string AddAttachmentFile(r61hVZ.__n5b65c8d2f999be42dfda165b item, System.IO.FileInfo file)
+        private string AddAttachmentFile(App.VersionHistory.RemoteObject2 item, System.IO.FileInfo file)
         {
             System.IO.FileStream stream = null;
             string message = string.Empty;
@@ -356,7 +356,7 @@ namespace Pelvera.SPListM.Updating
                         }
                         else
                         {
-                            message = item.__nfc0d25438ea2676ecba47270().__n138185cae3d844996c13fdf7(file.Name, stream);
+                            message = item.ItemManager.UploadItem(file.Name, stream);
                             if (!string.IsNullOrEmpty(message))
                             {
                                 message = message + c.s.xm() + file.Name + c.s.aan();
@@ -367,21 +367,21 @@ namespace Pelvera.SPListM.Updating
                     if (!string.IsNullOrEmpty(message))
                     {
                         Logging.Logger logger = Logging.LogManager.GetInstance();
-                        logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { message, file.FullName, item.__na125081a0ea7a5c88b26f709() });
+                        logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { message, file.FullName, item.Url });
                     }
                 }
                 else
                 {
-                    message = c.s.aap() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(file.FullName) + c.s.wr();
+                    message = c.s.aap() + App.Text.TextEncoder.FormatValue(file.FullName) + c.s.wr();
                     Logging.Logger logger = Logging.LogManager.GetInstance();
-                    logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { c.s.aaq(), file.FullName, item.__na125081a0ea7a5c88b26f709() });
+                    logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { c.s.aaq(), file.FullName, item.Url });
                 }
             }
             catch (System.Exception error)
             {
-                message = c.s.aar() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(file.FullName) + c.s.aas() + error.Message + c.s.wr();
+                message = c.s.aar() + App.Text.TextEncoder.FormatValue(file.FullName) + c.s.aas() + error.Message + c.s.wr();
                 Logging.Logger logger = Logging.LogManager.GetInstance();
-                logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { error.Message, file.FullName, item.__na125081a0ea7a5c88b26f709() });
+                logger.WriteToLog(c.s.ry(), c.s.aao(), new object[] { error.Message, file.FullName, item.Url });
             }
             finally
             {
@@ -403,7 +403,7 @@ namespace Pelvera.SPListM.Updating
         /// that contains the aab() marker is refused with a message and counts as success; an empty
         /// name is a no-op that also counts as success. Any failure sets status -705.
         /// </summary>
-        private bool ApplyItemName(r61hVZ.__n39ffb7a14bf91d51421f087a item, string name)
+        private bool ApplyItemName(App.VersionHistory.RemoteDocument item, string name)
         {
             bool succeeded = true;
             string errorMessage = string.Empty;
@@ -414,15 +414,15 @@ namespace Pelvera.SPListM.Updating
                     if (name.Contains(c.s.aab()))
                     {
                         // The refusal text is placed ahead of the existing message, not after it.
-                        xmw2z = ho(c.s.aak() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name) + c.s.aah(), xmw2z);
+                        xmw2z = ho(c.s.aak() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), xmw2z);
                     }
                     else
                     {
-                        succeeded = item.__n751e1d710104b7dcb595cd24(name);
+                        succeeded = item.DeleteSibling(name);
 
                         if (succeeded)
                         {
-                            dc = c.s.aal() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                            dc = c.s.aal() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -444,7 +444,7 @@ namespace Pelvera.SPListM.Updating
                 if (!succeeded)
                 {
                     bWxRE = -705;
-                    dc = c.s.aam() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                    dc = c.s.aam() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
                         xmw2z = ho(xmw2z, errorMessage);
@@ -453,7 +453,7 @@ namespace Pelvera.SPListM.Updating
             }
             return succeeded;
         }
-        private bool ApplyItemName(r61hVZ.__n5b65c8d2f999be42dfda165b item, string name)
+        private bool ApplyItemName(App.VersionHistory.RemoteObject2 item, string name)
         {
             bool succeeded = true;
             string errorMessage = string.Empty;
@@ -463,15 +463,15 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        xmw2z = ho(c.s.aag() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name) + c.s.aah(), xmw2z);
+                        xmw2z = ho(c.s.aag() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), xmw2z);
                     }
                     else
                     {
-                        succeeded = item.__n751e1d710104b7dcb595cd24(name);
+                        succeeded = item.RenameTo(name);
 
                         if (succeeded)
                         {
-                            dc = c.s.aai() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                            dc = c.s.aai() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -491,7 +491,7 @@ namespace Pelvera.SPListM.Updating
                 if (!succeeded)
                 {
                     bWxRE = -705;
-                    dc = c.s.aaj() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                    dc = c.s.aaj() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
                         xmw2z = ho(xmw2z, errorMessage);
@@ -501,7 +501,7 @@ namespace Pelvera.SPListM.Updating
 
             return succeeded;
         }
-        private bool ApplyItemName(r61hVZ.__na01460f4534938b7c36e111a item, string name)
+        private bool ApplyItemName(App.VersionHistory.RemoteObject item, string name)
         {
             bool succeeded = true;
             string errorMessage = string.Empty;
@@ -511,15 +511,15 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        xmw2z = ho(c.s.aac() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name) + c.s.aad(), xmw2z);
+                        xmw2z = ho(c.s.aac() + App.Text.TextEncoder.FormatValue(name) + c.s.aad(), xmw2z);
                     }
                     else
                     {
-                        succeeded = item.__n751e1d710104b7dcb595cd24(name);
+                        succeeded = item.RenameTo(name);
 
                         if (succeeded)
                         {
-                            dc = c.s.aae() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                            dc = c.s.aae() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -539,7 +539,7 @@ namespace Pelvera.SPListM.Updating
                 if (!succeeded)
                 {
                     bWxRE = -705;
-                    dc = c.s.aaf() + __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(name);
+                    dc = c.s.aaf() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
                         xmw2z = ho(xmw2z, errorMessage);
@@ -553,19 +553,19 @@ namespace Pelvera.SPListM.Updating
         /// Commits a checked-out file that is not yet committed. When file approval is on and
         /// ee.aqv holds, approval is set to Pending with comment fx before the commit.
         /// </summary>
-        private bool FinalizeFileItem(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        private bool FinalizeFileItem(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
-            if (item.__ncaf97de34d89f8a7e0b0c006() && !item.__n3a58cf484cbab43c1b6169c8())
+            if (item.Exists() && !string.IsNullOrEmpty(item.CheckedOutTo))
             {
-                if (ee != null && ee.HasPermission && ec.__ne8c9393ff2519c6b3e0ef511() && dz.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
+                if (ee != null && ee.HasPermission && ec.EnableModeration && dz.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
                 {
                     SPMetadataUpdateDetails details = new SPMetadataUpdateDetails();
                     details.UpdateType = SPMetadataUpdateType.UpdateApprovalStatus;
                     details.ApprovalStatusType = SPContentApprovalStatusType.Pending;
                     details.Comment = fx;
 
-                    ee.UpdateFileMetadata(item.__na125081a0ea7a5c88b26f709(), details);
+                    ee.UpdateFileMetadata(item.ServerUrl, details);
                 }
                 succeeded = CommitFile(item);
             }
@@ -631,7 +631,7 @@ namespace Pelvera.SPListM.Updating
                         // The key is passed through the escaping helper before it goes into the
                         // Select filter, so quote characters in item keys do not break the filter
                         // expression.
-                        rows = ooBIY.Select(string.Format(c.s.zz(), __n5115890d8f19ba919e69eddd.__nf9f807550aebec68990221df.__n96f397fa6b31703baea07a75(itemKey)));
+                        rows = ooBIY.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
                     }
                 }
                 else if (ZLQ3L == c.s.sb() && mEDxvZ != null && mEDxvZ.Rows.Count > 0)
@@ -653,10 +653,10 @@ namespace Pelvera.SPListM.Updating
         /// exists (ubryP), maps values, and works out the folder approval status and comment.
         /// Delete jobs skip everything after the item is loaded.
         /// </summary>
-        private void InitializeItemMetadata(r61hVZ.__na01460f4534938b7c36e111a item, bool useFileItem)
+        private void InitializeItemMetadata(App.VersionHistory.RemoteObject item, bool useFileItem)
         {
             System.Data.DataRow[] rows = null;
-            rows = GetMetadataRows(item.__na125081a0ea7a5c88b26f709());
+            rows = GetMetadataRows(item.FullUrl);
 
             if (ZLQ3L == c.s.wu())
             {
@@ -694,7 +694,7 @@ namespace Pelvera.SPListM.Updating
 
             if (useFileItem)
             {
-                pjszUZ(item.__n0e1977c003de40bf4804af25());
+                FillFileColumnValues(item.XmlRequest);
             }
             else
             {
@@ -705,7 +705,7 @@ namespace Pelvera.SPListM.Updating
             {
                 if (useFileItem)
                 {
-                    Hd6Am(item.__n0e1977c003de40bf4804af25(), true);
+                    Hd6Am(item.XmlRequest, true);
                 }
                 else
                 {
@@ -716,7 +716,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (useFileItem)
                     {
-                        LzuhVZ = PZzPXZ(item.__n0e1977c003de40bf4804af25(), fv, out es, true);
+                        LzuhVZ = PZzPXZ(item.XmlRequest, fv, out es, true);
                     }
                     else
                     {
@@ -749,8 +749,8 @@ namespace Pelvera.SPListM.Updating
                                 fx = "";
                                 break;
                             case ContentApprovalStatusOptions.MetadataFileColumn:
-                                // With the column option, fw is left at its reset default and only
-                                // itg8QZ is set from jc. With no matching row, nothing changes.
+                                // With the column option, jc sets fw from the column's value, or
+                                // itg8QZ when it names no status. With no matching row, nothing changes.
                                 if (rows != null && rows.Length != 0)
                                 {
                                     itg8QZ = jc(rows[0][dz.Metadata.FolderContentApprovalStatusColumnName].ToString(), true);
@@ -804,7 +804,7 @@ namespace Pelvera.SPListM.Updating
         /// value, is not mapped in eb.ars, and is empty on the item. Each such column is added to
         /// the message in LzuhVZ.
         /// </summary>
-        private void AddMissingRequiredColumns(r61hVZ.__na01460f4534938b7c36e111a item)
+        private void AddMissingRequiredColumns(App.VersionHistory.RemoteObject item)
         {
             if (LzuhVZ != string.Empty && !LzuhVZ.EndsWith(c.s.wr()))
             {
@@ -815,11 +815,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (ei != null)
                 {
-                    foreach (r61hVZ.__nd840af5e531319a76129f339 column in ec.__nec6e1c77fb34b500939e1aa0())
+                    foreach (App.VersionHistory.SharePointField column in ec.Fields)
                     {
-                        if (column != null && column.q4CKF()
-                            && ei.__n52f93d682d7c9df3b8bd9705.Contains(column.d6vDpZ()) && column.rtMrnZ() == string.Empty
-                            && !eb.ars.ContainsValue(column) && item != null && IsColumnValueEmpty(item, column.d6vDpZ()))
+                        if (column != null && column.IsEditable
+                            && ei.Contains(column.InternalName) && column.DefaultValue == string.Empty
+                            && !eb.ars.ContainsValue(column) && item != null && IsColumnValueEmpty(item, column.InternalName))
                         {
                             es = true;
 
@@ -828,7 +828,7 @@ namespace Pelvera.SPListM.Updating
                                 LzuhVZ += c.s.wr();
                             }
 
-                            LzuhVZ = LzuhVZ + c.s.tq() + column.ytPx1Z() + c.s.zu();
+                            LzuhVZ = LzuhVZ + c.s.tq() + column.DisplayName + c.s.zu();
                             ubryP = ubryP || LzuhVZ != string.Empty;
                         }
                     }
@@ -843,12 +843,12 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// A failed read counts as empty, so a column that cannot be read is reported as missing.
         /// </summary>
-        private bool IsColumnValueEmpty(r61hVZ.__na01460f4534938b7c36e111a item, string columnName)
+        private bool IsColumnValueEmpty(App.VersionHistory.RemoteObject item, string columnName)
         {
             bool isEmpty = true;
             try
             {
-                isEmpty = item.TqrxlZ()[columnName] == null || string.IsNullOrEmpty(item.TqrxlZ()[columnName].ToString());
+                isEmpty = item.Values[columnName] == null || string.IsNullOrEmpty(item.Values[columnName].ToString());
             }
             catch (System.Exception error)
             {
@@ -939,11 +939,11 @@ namespace Pelvera.SPListM.Updating
         /// Resets and loads the per-item state, then decides from the rules whether to process the
         /// item. Returns false for skipped, rule-error and es items, after ZmeCY has recorded them.
         /// </summary>
-        private bool PrepareItem(r61hVZ.__na01460f4534938b7c36e111a item, string itemName, bool useFileItem)
+        private bool PrepareItem(App.VersionHistory.RemoteObject item, string itemName, bool useFileItem)
         {
             // The return value is discarded; the call is made only for its side effects, before
             // the state is reset.
-            item.__na125081a0ea7a5c88b26f709();
+            item.FullUrl.ToString();
 
             // Set item-related variables to their default values
             ResetItemState();
@@ -952,7 +952,7 @@ namespace Pelvera.SPListM.Updating
             ht(item, useFileItem);
 
             da = c.s.wm();
-            db = item.__na125081a0ea7a5c88b26f709();
+            db = item.FullUrl;
             bWxRE = 0;
             xmw2z = "";
             dc = "";
@@ -1085,7 +1085,7 @@ namespace Pelvera.SPListM.Updating
             return true;
         }
 
-        private bool CommitFile(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        private bool CommitFile(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
 
@@ -1093,7 +1093,7 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                succeeded = item.__nf22d5e8c1c3e0d020680362b();
+                succeeded = item.SaveProperties();
             }
             catch (System.Exception error)
             {
@@ -1114,7 +1114,7 @@ namespace Pelvera.SPListM.Updating
             }
             return succeeded;
         }
-        private bool SubmitItem(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        private bool SubmitItem(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
 
@@ -1122,7 +1122,7 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                succeeded = item.__nb35b0913b14336cc9dd2c929();
+                succeeded = item.ForceCheckIn(fm);
             }
             catch (System.Web.Services.Protocols.SoapException error)
             {
@@ -1153,7 +1153,7 @@ namespace Pelvera.SPListM.Updating
         /// the option off and tries once more. The first error is still reported if the retry fails
         /// too.
         /// </summary>
-        private bool ApplyMetadataWithFallback(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        private bool ApplyMetadataWithFallback(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
             string errorMessage = string.Empty;
@@ -1166,7 +1166,7 @@ namespace Pelvera.SPListM.Updating
                     metadata = xNtNZZ(fm, true);
                 }
 
-                item.__n36ae2ca89cc5856aeffc43a5(metadata, true);
+                item.CheckIn(metadata, true);
             }
             catch (System.Exception error)
             {
@@ -1177,7 +1177,7 @@ namespace Pelvera.SPListM.Updating
                 metadata = xNtNZZ(fm, false);
                 try
                 {
-                    item.__n36ae2ca89cc5856aeffc43a5(metadata, false);
+                    item.CheckIn(metadata, false);
                     succeeded = true;
                 }
                 catch (System.Exception)
@@ -1198,7 +1198,7 @@ namespace Pelvera.SPListM.Updating
             }
             return succeeded;
         }
-        private bool ApplyMetadata(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        private bool ApplyMetadata(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
             string errorMessage = string.Empty;
@@ -1211,7 +1211,7 @@ namespace Pelvera.SPListM.Updating
                     metadata = xNtNZZ(fm, false);
                 }
 
-                item.__n778109c20e81a12f59e8cadf(metadata);
+                item.CheckIn(metadata);
             }
             catch (System.Exception error)
             {
@@ -1237,7 +1237,7 @@ namespace Pelvera.SPListM.Updating
         /// Runs the item's action. On success the action counter is incremented and the message is
         /// cleared; on failure it holds the zc() text and the error.
         /// </summary>
-        private bool RunItemAction(r61hVZ.__n39ffb7a14bf91d51421f087a item)
+        private bool RunItemAction(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
             string errorMessage = string.Empty;
@@ -1245,10 +1245,10 @@ namespace Pelvera.SPListM.Updating
             {
                 dd = System.DateTime.Now;
                 da = c.s.zb();
-                db = item.__na125081a0ea7a5c88b26f709();
+                db = item.ServerUrl;
 
                 item.ResetStatus();
-                succeeded = item.JDuol();
+                succeeded = item.Delete();
             }
             catch (System.Exception error)
             {
@@ -1271,7 +1271,7 @@ namespace Pelvera.SPListM.Updating
                     xmw2z = "";
                     dc = c.s.ze();
 
-                    __n0b908ba614f01a12a4faf90b.__nb572e6d50f507556cf64d7e2.__n7de03e01a18803236d03966f();
+                    App.Core.EvalRestrictor.ConsumeImport();
                 }
             }
             return succeeded;

@@ -338,7 +338,7 @@ namespace Pelvera.SPListM.Updating.Model
         /// Indicates the user ID query mode used for fetching the user information.
         /// </summary>
         [XmlAttribute]
-        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType MetadataUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.AppendValuesUsingInAdditionToDefaultQuery;
+        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType MetadataUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.Automatic;
         /// <summary>
         /// Specifies date format of the import items.
         /// </summary>
@@ -978,7 +978,7 @@ namespace Pelvera.SPListM.Updating.Model
         /// </summary>
         /// <see cref="Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType"/>
         [XmlAttribute]
-        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType SystemUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.AppendValuesUsingInAdditionToDefaultQuery;
+        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType SystemUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.Automatic;
         /// <summary>
         /// Indicates actions to be performed when there is a mismatch is authentication mode between <see cref="MetadataImporter"/> and <seealso cref="TaskSettings.TargetWeb"/>.
         /// </summary>

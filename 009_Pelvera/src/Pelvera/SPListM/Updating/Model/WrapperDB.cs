@@ -85,6 +85,12 @@ namespace Pelvera.SPListM.Updating.Model
         {
             if (source.DBConnection == null)
             {
+                // Mono's OleDbConnection constructor throws, and the half-built object's finalizer
+                // then ends the process: no connection is made there.
+                if (Type.GetType("Mono.Runtime") != null)
+                {
+                    throw new NotSupportedException("OLE DB is not implemented by this runtime.");
+                }
                 string sheet = source.SheetName ?? "";
                 source.DBConnection = new OleDbConnection(OleDbHelper.BuildConnectionString(source.FileName, ref sheet));
             }

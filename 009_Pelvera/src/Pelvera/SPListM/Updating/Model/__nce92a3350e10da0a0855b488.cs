@@ -1,4 +1,4 @@
-using __n5115890d8f19ba919e69eddd;
+using App.Text;
 using c;
 using System.Xml;
 using System.Xml.Serialization;

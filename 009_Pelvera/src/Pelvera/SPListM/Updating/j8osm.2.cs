@@ -1,0 +1,822 @@
+using System;
+using System.Collections.Generic;
+using System.Collections.Specialized;
+using System.Data;
+using System.IO;
+using App.SharePoint.Sync;
+using App.VersionHistory;
+using Pelvera.Office.SharePoint.Remoting.RequestManagement;
+using Pelvera.SPListM.Updating.Model;
+using Pelvera.SPListM.Updating.SPListMListManagement;
+
+namespace Pelvera.SPListM.Updating
+{
+    /// <summary>
+    /// The engine's state and the steps its other halves call: reading the metadata and batch
+    /// files, the action and metadata of each item, and the update of folders, files and list
+    /// items. Each item ends with one record (ZmeCY): status bWxRE, text dc, details xmw2z.
+    /// </summary>
+    public partial class j8osm
+    {
+        internal __n0b908ba614f01a12a4faf90b.mjAlQ C2TRfZ;
+        internal string TBRI1Z, cy, dg, dh, dx, eh, DHnxq, Z4Pz7Z, el, em, en, aAgrYZ, VVec4Z, u0tZSZ, rRgYy;
+        internal string eKgRG, fk, y0wycZ, BVbw8, fl, t8jNQZ, fn, fo, BP2AZ, PjDBl, fi, fj, fp, fq, fr, Lg3ShZ, fs, ft;
+        internal bool du, ep, nZeH5, er, ev;
+        internal DateTime YU5yFZ, l1yHZ, ez, fa, qPBhn, fb, fc, fd;
+        /// <summary>The item's created and modified dates, its author, editor, content type, version, content type id, name and path, for the rule table.</summary>
+        internal DateTime KUZEz, fe;
+        internal string ff, Rvpqe, fh, WEw05, fg, qnBPAZ, AXP7rZ;
+        /// <summary>The state of the metadata file (aYoSiZ) and of the batch file (eg): c.s.sm() when valid, else the reason.</summary>
+        internal string aYoSiZ, eg;
+        /// <summary>Rule texts (ek), update and delete rule filters (ga, NcQwL) of the rule table XDP31 and its current row qFzLeZ.</summary>
+        internal string ek, ga, NcQwL;
+        internal DataTable XDP31;
+        internal DataRow qFzLeZ;
+        internal bool fy, ZISES, umLokZ;
+        /// <summary>The item's action.</summary>
+        internal ItemActionOptions eo;
+        /// <summary>Attachment paths (G9UG9), new name (B7msN), check-in comment (fm) of the item.</summary>
+        internal string G9UG9, B7msN, fm;
+        internal SPContentApprovalStatusType fw;
+        internal string fx, itg8QZ, LzuhVZ, fu;
+        /// <summary>The item's record: operation, url, time, status, text and details.</summary>
+        internal string da, db, dc, xmw2z, df, de;
+        internal DateTime dd;
+        internal int bWxRE;
+        /// <summary>Per item: rule passed (eq), values missing (es), row found (et), label to record (ubryP), criteria (eu), name too long (yVWHu).</summary>
+        internal bool eq, es, et, ubryP, eu, ef, ex, yVWHu;
+        internal DataRow fv;
+        /// <summary>The metadata rows (ooBIY) and the batch rows (mEDxvZ).</summary>
+        internal DataTable ooBIY, mEDxvZ;
+        internal List<DataColumn> metadataColumnsList = new List<DataColumn>();
+        internal eVnf1Z eb;
+        /// <summary>Names of the list's required fields.</summary>
+        internal StringCollection ei;
+        internal Dictionary<string, SPGlobalAudience> dv;
+        internal Dictionary<string, j8osm.LobSystemInfo> dw;
+        /// <summary>Attachments go through the service (it answered Verify).</summary>
+        internal bool arc;
+        /// <summary>Counters: items tried, skipped, updated, deleted; size updated; progress.</summary>
+        internal int VQ4KzZ, dn, WgTMFZ, dk, dq, MUwWw;
+        internal double di, ey;
+        /// <summary>The list row (folder entry) of the item being processed; its XmlRequest holds the values.</summary>
+        private RemoteObject currentEntry;
+
+        /// <summary>
+        /// The rule table: the item's own properties; gi adds a column per editable field.
+        /// </summary>
+        internal void gk()
+        {
+            XDP31 = new DataTable();
+            foreach (string column in new string[] { c.s.ss(), c.s.st(), c.s.sv(), c.s.sw(), c.s.sx(), c.s.sy(), c.s.sz(), c.s.ta(), c.s.tb(), c.s.tc(), c.s.td() })
+            {
+                XDP31.Columns.Add(column, typeof(string));
+            }
+            XDP31.Columns.Add(c.s.su(), typeof(double));
+        }
+
+        internal void gm()
+        {
+            VQ4KzZ = dn = WgTMFZ = dk = dq = 0;
+            di = 0;
+            ef = false;
+        }
+
+        /// <summary>
+        /// Takes the run's settings: default action, rules, required fields, the field columns of
+        /// the rule table and whether attachments go through the service.
+        /// </summary>
+        internal void gi()
+        {
+            eo = dz.Metadata.ItemAction;
+            fy = dz.UpdateRuleSettings.ApplyImportCondition;
+            ZISES = dz.DeleteRuleSettings.ApplyImportCondition;
+            ga = JoinRules(dz.metadataRules.ConvertAll(rule => rule.InternalRule));
+            NcQwL = JoinRules(dz.deleteRules.ConvertAll(rule => rule.InternalRule));
+            ek = string.Join("; ", dz.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
+            umLokZ = ga != string.Empty || NcQwL != string.Empty;
+            arc = ee != null && ee.HasPermission;
+            ei = new StringCollection();
+            foreach (SharePointField field in ec.Fields)
+            {
+                if (field.Required)
+                {
+                    ei.Add(field.InternalName);
+                }
+                if (field.IsEditable && field.InternalName != c.s.sf() && !XDP31.Columns.Contains(field.InternalName + c.s.sh()))
+                {
+                    XDP31.Columns.Add(field.InternalName + c.s.sh(), field.Type == c.s.sg() ? typeof(DateTime) : field.Type == c.s.si() ? typeof(int) : field.Type == c.s.sj() ? typeof(double) : typeof(string));
+                }
+            }
+        }
+
+        /// <summary>
+        /// All rules must hold: "(rule 1) AND (rule 2)".
+        /// </summary>
+        internal static string JoinRules(List<string> rules)
+        {
+            rules.RemoveAll(string.IsNullOrEmpty);
+            return rules.Count == 0 ? string.Empty : "(" + string.Join(") AND (", rules.ToArray()) + ")";
+        }
+
+        /// <summary>
+        /// Logs the run's mode and the state of its metadata and batch files.
+        /// </summary>
+        internal void gn()
+        {
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", ZLQ3L, aYoSiZ, eg);
+        }
+
+        /// <summary>
+        /// Maps the metadata columns to the list's fields and loads the audiences once.
+        /// </summary>
+        internal void go()
+        {
+            if (eb != null)
+            {
+                eb.Dispose();
+            }
+            eb = new eVnf1Z(ec, dz, metadataColumnsList, siteUrl, ec.Name);
+            if (dv == null)
+            {
+                gu();
+            }
+        }
+
+        /// <summary>
+        /// Reads the whole metadata file (hi) as ooBIY and picks its metadata columns.
+        /// </summary>
+        internal void hi()
+        {
+            try
+            {
+                dz.Lookup.Read(dz.Lookup.MetadataFile, dz.Lookup.MetadataSheet);
+                aYoSiZ = c.s.sm();
+                ooBIY = dz.Lookup.DataSource;
+                SelectMetadataColumns(ooBIY);
+            }
+            catch (Exception exception)
+            {
+                aYoSiZ = exception.Message.Trim();
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hi", dz.Lookup.MetadataFile, exception.Message);
+            }
+        }
+
+        /// <summary>
+        /// The metadata file is also the batch file: read a page at a time, rows counts its rows.
+        /// </summary>
+        internal void hj(out long rows)
+        {
+            rows = 0;
+            dz.Paginate = true;
+            try
+            {
+                dz.Lookup.Read(dz.Lookup.MetadataFile, dz.Lookup.MetadataSheet, out rows);
+                aYoSiZ = c.s.sm();
+                eg = c.s.sm();
+                ooBIY = dz.Lookup.DataSource;
+                SelectMetadataColumns(ooBIY);
+            }
+            catch (Exception exception)
+            {
+                aYoSiZ = exception.Message.Trim();
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hj", dz.Lookup.MetadataFile, exception.Message);
+            }
+        }
+
+        /// <summary>
+        /// The metadata columns: all, the selected ones (those the file has), or all but the
+        /// ignored ones.
+        /// </summary>
+        internal void SelectMetadataColumns(DataTable table)
+        {
+            metadataColumnsList = new List<DataColumn>();
+            foreach (DataColumn column in table.Columns)
+            {
+                bool selected = dz.Lookup.Columns.Contains(column.ColumnName);
+                if (dz.Lookup.MetadataOption == MetadataOptions.ImportAll
+                    || (dz.Lookup.MetadataOption == MetadataOptions.ImportSelected && selected)
+                    || (dz.Lookup.MetadataOption == MetadataOptions.IgnoreSelected && !dz.Metadata.Columns.Contains(column.ColumnName)))
+                {
+                    metadataColumnsList.Add(column);
+                }
+            }
+        }
+
+        /// <summary>
+        /// No metadata file: the columns are those of the task's folder and file metadata.
+        /// </summary>
+        internal void n7MJd()
+        {
+            DataTable table = new DataTable();
+            foreach (FolderMetadata metadata in dz.FolderMetadataColumns)
+            {
+                if (!table.Columns.Contains(metadata.ColumnName))
+                {
+                    table.Columns.Add(metadata.ColumnName);
+                }
+            }
+            foreach (FileMetadata metadata in dz.FileMetadataColumns)
+            {
+                if (!table.Columns.Contains(metadata.ColumnName))
+                {
+                    table.Columns.Add(metadata.ColumnName);
+                }
+            }
+            metadataColumnsList = new List<DataColumn>();
+            foreach (DataColumn column in table.Columns)
+            {
+                metadataColumnsList.Add(column);
+            }
+        }
+
+        /// <summary>
+        /// Checks a batch file other than the metadata file: eg holds c.s.sm() when it has rows,
+        /// else the reason; its rows are mEDxvZ.
+        /// </summary>
+        internal void W1Lgh()
+        {
+            if (dz.BatchOptions.BatchFileName == "" || dz.IsBatchFileUsedAsLookupFile)
+            {
+                return;
+            }
+            try
+            {
+                eg = dz.UpdateItems.BatchValidation(dz.BatchOptions.BatchFileName, dz.BatchOptions.BatchSheetName, out mEDxvZ) ? c.s.sm() : c.s.sn();
+            }
+            catch (Exception exception)
+            {
+                eg = exception.Message.Trim();
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "W1Lgh", dz.BatchOptions.BatchFileName, exception.Message);
+            }
+        }
+
+        /// <summary>
+        /// The action a row asks for: its action column when the task mixes actions, else the
+        /// fallback. Text that names no action gives None.
+        /// </summary>
+        internal ItemActionOptions ActionOf(DataRow row, ItemActionOptions fallback)
+        {
+            string column = dz.Metadata.ActionColumn;
+            if (!dz.Metadata.MixedActionOption || row == null || string.IsNullOrEmpty(column) || !row.Table.Columns.Contains(column) || row[column].ToString().Trim() == "")
+            {
+                return fallback;
+            }
+            ItemActionOptions action;
+            if (Enum.TryParse(row[column].ToString().Trim(), true, out action) && Enum.IsDefined(typeof(ItemActionOptions), action))
+            {
+                return action;
+            }
+            return ItemActionOptions.None;
+        }
+
+        internal override void UpdateRow(DataRow row)
+        {
+            da = c.s.wm();
+            db = row == null || !row.Table.Columns.Contains(Utils.TargetPath()) ? string.Empty : row[Utils.TargetPath()].ToString().Trim();
+            dd = DateTime.Now;
+            bWxRE = 0;
+            dc = xmw2z = string.Empty;
+            if (ActionOf(row, dz.Metadata.ItemAction) == ItemActionOptions.None)
+            {
+                bWxRE = -7;
+            }
+            else if (db == string.Empty)
+            {
+                bWxRE = -701;
+            }
+            else
+            {
+                RemoteObjectType type = RemoteObjectType.Unknown;
+                object target = ec.ResolveRemoteObject(db, ref type);
+                if (type == RemoteObjectType.Folder)
+                {
+                    it((RemoteObject)target, db, dz.FolderOptions.UpdateWithFolderStructure, 1, dz.FolderOptions.UpdateFolderItems);
+                    return;
+                }
+                if (type == RemoteObjectType.File)
+                {
+                    ic((RemoteDocument)target, db, 1);
+                    return;
+                }
+                if (type == RemoteObjectType.ListItem)
+                {
+                    ProcessItem((RemoteObject2)target, db, 1);
+                    return;
+                }
+                bWxRE = -702;
+            }
+            ZmeCY();
+            eaBt();
+        }
+
+        /// <summary>
+        /// Its subfolders (and theirs unless only the root folder is updated), then its files or
+        /// items unless only the folder structure is.
+        /// </summary>
+        internal override void UpdateFolder(RemoteObject folder)
+        {
+            gt(folder, 1, !dz.FolderOptions.UpdateRootFolderOnly);
+            if (dz.FolderOptions.UpdateFolderStructureOnly || !ard)
+            {
+                return;
+            }
+            if (ec.BaseType == 1)
+            {
+                dy.ExecuteRequest(RequestType.CollectListItemWithXmlResult, new ListItemCollector(this, folder, 1), false);
+            }
+            else
+            {
+                gr(folder, 1);
+            }
+        }
+
+        /// <summary>
+        /// Updates or deletes a folder; true when it was handled here (and recorded).
+        /// </summary>
+        internal bool it(RemoteObject folder, string relativeUrl, bool withStructure, int weight, bool processChildren)
+        {
+            if (!ard || !PrepareItem(folder, folder.DisplayName, false))
+            {
+                return false;
+            }
+            VQ4KzZ++;
+            bool updated = false;
+            try
+            {
+                if (eo == ItemActionOptions.Delete)
+                {
+                    updated = folder.Delete();
+                }
+                else
+                {
+                    updated = folder.CheckExists() && ApplyItemName(folder, B7msN);
+                    if (updated && dz.Metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None && itg8QZ == "")
+                    {
+                        SPMetadataUpdateDetails details = new SPMetadataUpdateDetails();
+                        details.UpdateType = SPMetadataUpdateType.UpdateApprovalStatus;
+                        details.ApprovalStatusType = fw;
+                        details.Comment = fx;
+                        ee.UpdateFolderMetadata(folder.FullUrl, details);
+                    }
+                }
+                RecordResult(updated);
+            }
+            catch (Exception exception)
+            {
+                bWxRE = -7;
+                xmw2z = exception.Message;
+            }
+            finally
+            {
+                ara += weight;
+                ZmeCY();
+                eaBt();
+            }
+            if (processChildren && withStructure && eo != ItemActionOptions.Delete)
+            {
+                UpdateFolder(folder);
+            }
+            return true;
+        }
+
+        /// <summary>
+        /// Updates or deletes a file of a document library.
+        /// </summary>
+        internal void ic(RemoteDocument file, string url, int weight)
+        {
+            currentEntry = ec.CreateFolderEntry(file.FileName, file.Path);
+            if (!ard || !PrepareItem(currentEntry, file.FileName, true))
+            {
+                return;
+            }
+            VQ4KzZ++;
+            try
+            {
+                if (eo == ItemActionOptions.Delete)
+                {
+                    RunItemAction(file);
+                }
+                else
+                {
+                    fm = file.CheckInComment;
+                    RecordResult(it(currentEntry.XmlRequest, out df, out de) && ApplyItemName(file, B7msN) && FinalizeFileItem(file));
+                }
+            }
+            catch (Exception exception)
+            {
+                bWxRE = -7;
+                xmw2z = exception.Message;
+            }
+            finally
+            {
+                ara += weight;
+                ZmeCY();
+                eaBt();
+            }
+        }
+
+        /// <summary>
+        /// Status 1 for a done update (consuming one evaluation unit), else -7 unless a step set
+        /// another status.
+        /// </summary>
+        private void RecordResult(bool updated)
+        {
+            if (updated)
+            {
+                bWxRE = 1;
+                WgTMFZ++;
+                App.Core.EvalRestrictor.ConsumeImport();
+            }
+            else if (bWxRE == 0)
+            {
+                bWxRE = -7;
+            }
+        }
+
+        /// <summary>
+        /// First gate of a list item: its row and rules (PrepareItem on the item's list row).
+        /// </summary>
+        private bool hy(RemoteObject2 item, string itemName, double itemSize)
+        {
+            currentEntry = ec.CreateFolderEntry(item.Name, item.Path);
+            return ard && PrepareItem(currentEntry, itemName, true);
+        }
+
+        /// <summary>
+        /// Second gate: the item's size counts, and the run may go on.
+        /// </summary>
+        private bool ib(RemoteObject2 item, double itemSize)
+        {
+            ey = itemSize;
+            return ard;
+        }
+
+        /// <summary>
+        /// Saves the values mapped into the row's item: through the service (keeping or not the
+        /// version, as the file options say), else through the lists service.
+        /// </summary>
+        private bool it(RemoteObject2 item, out string df, out string de)
+        {
+            RemoteObject2 values = currentEntry.XmlRequest;
+            de = currentEntry.FullUrl;
+            df = item.Id.ToString();
+            if (arc)
+            {
+                ee.UpdateListItem(values, dz.FileOptions.VersionSuppressRequired);
+                return true;
+            }
+            return values.Update();
+        }
+
+        private void iu(RemoteObject2 item)
+        {
+            da = c.s.zb();
+            dd = DateTime.Now;
+            if (item.Delete())
+            {
+                bWxRE = 1;
+                dq++;
+                dc = c.s.ze();
+                App.Core.EvalRestrictor.ConsumeImport();
+            }
+            else
+            {
+                bWxRE = -7;
+                dc = c.s.zc();
+            }
+        }
+
+        /// <summary>
+        /// Removes the item's attachments; their errors become the details.
+        /// </summary>
+        private void b1ClYZ(RemoteObject2 item)
+        {
+            string errors = string.Empty;
+            foreach (string name in new List<string>(item.ItemManager.CollectedNames))
+            {
+                string error = arc ? ee.RemoveAttachment(item, name) : item.ItemManager.Remove(name);
+                if (!string.IsNullOrEmpty(error))
+                {
+                    errors = ho(errors, error);
+                }
+            }
+            bWxRE = errors == string.Empty ? 1 : -7;
+            xmw2z = errors;
+        }
+
+        /// <summary>
+        /// The item's own properties for the rule table.
+        /// </summary>
+        private void gj(RemoteObject item)
+        {
+            KUZEz = item.CreatedDate;
+            fe = item.ModifiedDate;
+            ff = item.AuthorName;
+            Rvpqe = item.EditorName;
+            fh = item.ContentType;
+            WEw05 = item.VersionLabel;
+            fg = item.ContentTypeId;
+            qnBPAZ = item.LeafName;
+            AXP7rZ = item.FullPath;
+        }
+
+        /// <summary>
+        /// The item's action: that of its metadata row, else the default for files or folders.
+        /// </summary>
+        private void ht(RemoteObject item, bool useFileItem)
+        {
+            DataRow[] rows = dz.Metadata.MixedActionOption ? GetMetadataRows(item.FullUrl) : null;
+            eo = ActionOf(rows != null && rows.Length != 0 ? rows[0] : null, useFileItem ? dz.Metadata.ItemAction : dz.Metadata.FolderAction);
+        }
+
+        private DataRow[] hu(string itemKey)
+        {
+            return mEDxvZ == null ? null : mEDxvZ.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
+        }
+
+        /// <summary>
+        /// The item's attachments, from its row's attachment column.
+        /// </summary>
+        private void iz(RemoteObject item)
+        {
+            string column = dz.Metadata.AttachmentColumn;
+            G9UG9 = dz.Metadata.AttachmentOption && fv != null && fv.Table.Columns.Contains(column) ? fv[column].ToString() : string.Empty;
+        }
+
+        /// <summary>
+        /// The item's new name, from the batch row or else the metadata row.
+        /// </summary>
+        private void ja(RemoteObject item)
+        {
+            if (mEDxvZ != null)
+            {
+                ReadLookupColumnValue(item.FullUrl);
+            }
+            else
+            {
+                ReadMetadataColumnValue(item.FullUrl);
+            }
+        }
+
+        /// <summary>
+        /// The approval status named by a column value; the value itself when it names none.
+        /// </summary>
+        private string jc(string value, bool setStatus)
+        {
+            SPContentApprovalStatusType status;
+            if (Enum.TryParse(value.Trim(), true, out status) && Enum.IsDefined(typeof(SPContentApprovalStatusType), status))
+            {
+                if (setStatus)
+                {
+                    fw = status;
+                }
+                return string.Empty;
+            }
+            return value;
+        }
+
+        /// <summary>
+        /// Empty when the approval option can be applied (none asked, or the list moderates and
+        /// the service answers); else the option.
+        /// </summary>
+        private string jf(bool forFile)
+        {
+            ContentApprovalStatusOptions option = forFile ? dz.Metadata.FileContentApprovalStatus : dz.Metadata.FolderContentApprovalStatus;
+            if (option == ContentApprovalStatusOptions.None || (ec.EnableModeration && arc))
+            {
+                return string.Empty;
+            }
+            return option.ToString();
+        }
+
+        /// <summary>
+        /// The task's own folder values, when it has no metadata file.
+        /// </summary>
+        private void Hd6Am(RemoteObject folder)
+        {
+            if (dz.DocumentMetadata() == GlobalConstants.SelectedMetadata)
+            {
+                foreach (FolderMetadata metadata in dz.FolderMetadataColumns)
+                {
+                    folder.SetQueryParam(metadata.InternalName, metadata.Value);
+                }
+            }
+        }
+
+        private void Hd6Am(RemoteObject2 item, bool isFile)
+        {
+            if (dz.DocumentMetadata() == GlobalConstants.SelectedMetadata)
+            {
+                if (isFile)
+                {
+                    foreach (FileMetadata metadata in dz.FileMetadataColumns)
+                    {
+                        item.SetQueryParam(metadata.InternalName, metadata.Value);
+                    }
+                }
+                else
+                {
+                    Hd6Am(item.Folder);
+                }
+            }
+        }
+
+        private string PZzPXZ(RemoteObject folder, DataRow row, out bool failed)
+        {
+            return MapRowValues(folder, eb.arp, row, out failed);
+        }
+
+        private string PZzPXZ(RemoteObject2 item, DataRow row, out bool failed, bool isFile)
+        {
+            return MapRowValues(item, isFile ? eb.aro : eb.arp, row, out failed);
+        }
+
+        /// <summary>
+        /// Writes the row's values of the mapped columns into the item's fields, system fields
+        /// aside; returns the fields whose values could not be written.
+        /// </summary>
+        private string MapRowValues(IRemoteObject item, List<DataColumn> columns, DataRow row, out bool failed)
+        {
+            string messages = string.Empty;
+            failed = false;
+            foreach (DataColumn column in columns)
+            {
+                SharePointField field;
+                if (!eb.lzLcFZ.TryGetValue(column, out field) || eb.rKMP4Z(field) || !row.Table.Columns.Contains(column.ColumnName))
+                {
+                    continue;
+                }
+                string error;
+                PfXV6Z(item, field, row.IsNull(column.ColumnName) ? string.Empty : row[column.ColumnName].ToString(), out error);
+                if (!string.IsNullOrEmpty(error))
+                {
+                    failed = true;
+                    messages = ho(messages, error);
+                }
+            }
+            return messages;
+        }
+
+        /// <summary>
+        /// Writes a value into a field of the item: a BDC field through its resolver, a choice
+        /// field only with one of its choices (error: the field's name).
+        /// </summary>
+        internal void PfXV6Z(IRemoteObject item, SharePointField field, string value, out string error)
+        {
+            error = string.Empty;
+            StringCollection choices;
+            if (!string.IsNullOrEmpty(field.AdditionalSettings))
+            {
+                string identifier;
+                error = uBzz8Z(item, field, value, out identifier);
+            }
+            else if (value != "" && !field.AllowAnyChoice && eb.arr.TryGetValue(field, out choices) && !choices.Contains(value))
+            {
+                error = field.DisplayName;
+            }
+            else
+            {
+                uqd8VZ(item, field.InternalName, value);
+            }
+        }
+
+        /// <summary>
+        /// The check-in comment: as the file options say, else the file's own.
+        /// </summary>
+        private string xNtNZZ(string comment, bool fromOptions)
+        {
+            if (fromOptions && dz.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.Specified)
+            {
+                return dz.FileOptions.CheckInComments;
+            }
+            if (fromOptions && dz.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.FromMetadata && fv != null && fv.Table.Columns.Contains(dz.FileOptions.CheckInComments))
+            {
+                return fv[dz.FileOptions.CheckInComments].ToString();
+            }
+            return comment;
+        }
+
+        /// <summary>
+        /// The size in whole megabytes of a size in kilobytes, at least 1 for any positive size.
+        /// </summary>
+        private double hm(double size)
+        {
+            return size <= 0 ? 0 : size > 1024 ? Math.Round(size / 1024) : 1;
+        }
+
+        /// <summary>
+        /// Joins value onto text with the separator, unless text is empty or already ends with one.
+        /// </summary>
+        private string ho(string text, string value)
+        {
+            if (text != string.Empty && !text.EndsWith(c.s.wr()))
+            {
+                text += c.s.ws();
+            }
+            return text + value;
+        }
+
+        /// <summary>
+        /// Records a message against the metadata row.
+        /// </summary>
+        private void gh(DataRow row, string message)
+        {
+            if (row != null)
+            {
+                row.RowError = message;
+            }
+        }
+
+        /// <summary>
+        /// Progress of the run in percent: rows done of dt, or items done of aqz.
+        /// </summary>
+        internal void eaBt()
+        {
+            double done = dt > 0 ? (ds + 1) * NEChGZ : aqz > 0 ? ara * 100 / aqz : 0;
+            MUwWw = (int)Math.Min(100, Math.Max(0, done));
+        }
+
+        /// <summary>
+        /// Writes the item's record; a failed item (status below 0) clears du.
+        /// </summary>
+        internal void ZmeCY()
+        {
+            du = du && bWxRE >= 0;
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "ZmeCY", da, db, bWxRE, dc, xmw2z);
+        }
+
+        private partial class ListItemScanCollector
+        {
+            private j8osm kp;
+            private RemoteObject km;
+            private string FHnhGZ, ki;
+            private Guid PqdTaZ;
+            private double kl, slfJ7, kk;
+            private SharePointWeb kn;
+            private SharePointList drDtpZ;
+            private HistoryOptions ko;
+            private int kj, K9P64Z;
+        }
+
+        private partial class k
+        {
+            private j8osm ky;
+            private RemoteObject kv;
+            private string FHnhGZ, kr;
+            private Guid PqdTaZ;
+            private double ku, slfJ7, kt;
+            private SharePointWeb kw;
+            private SharePointList drDtpZ;
+            private HistoryOptions kx;
+            private int ks, K9P64Z;
+            private bool HdOfTZ;
+        }
+
+        private partial class ListItemCollector
+        {
+            private j8osm jv;
+            private RemoteObject js;
+            private string FHnhGZ, jo;
+            private Guid PqdTaZ;
+            private double jr, slfJ7, jq;
+            private SharePointWeb jt;
+            private SharePointList drDtpZ;
+            private HistoryOptions ju;
+            private int jp, K9P64Z;
+        }
+
+        private partial class ListFolderCollector
+        {
+            private j8osm kf;
+            private RemoteObject kb;
+            private string FHnhGZ, jx;
+            private Guid PqdTaZ;
+            private double ka, slfJ7, jz;
+            private bool ke;
+            private SharePointWeb kc;
+            private SharePointList drDtpZ;
+            private HistoryOptions kd;
+            private int jy, K9P64Z;
+        }
+
+        internal partial class LobSystemInfo
+        {
+            internal string kh;
+            internal LobSystemDetails nwvvwZ;
+        }
+    }
+}
+
+namespace Pelvera.SPListM.Updating
+{
+    /// <summary>
+    /// Outcome of checking an item against the update or delete rules.
+    /// </summary>
+    public enum MetadataRuleValidationResult
+    {
+        Satisfied,
+        NotSatisfied,
+        ErrorOccurred
+    }
+}

@@ -1,0 +1,147 @@
+using System;
+using System.Data;
+using System.Net;
+using App.Core;
+using App.SharePoint.Sync;
+using App.VersionHistory;
+using Pelvera.Office.SharePoint.Remoting.RequestManagement;
+using Pelvera.SPListM.Updating.Model;
+
+/// <summary>
+/// Base of the list-updating engine (j8osm): the session on the site, the target list and the
+/// request/row loop. Run opens the list, lets the engine prepare (__n5c1e…) and check its
+/// metadata and batch files (FTcjlZ), then hands it each row of the items to update, or with no
+/// rows the list's root folder, and lets it finish (__nbb30…). Cancel and the evaluation allowance
+/// (ard) end the loop.
+/// </summary>
+public abstract class d
+{
+    internal SharePointRequestClient dy;
+    internal SharePointList ec;
+    internal TaskSettings dz;
+    internal b.SPServiceWrapper ee;
+    internal string ZLQ3L;
+    internal long dt;
+    internal long ds;
+    internal double NEChGZ;
+    internal double aqz;
+    internal double ara;
+    internal string siteUrl;
+    private string listName;
+    private bool cancelled;
+
+    protected d(string siteUrl, string listName, ICredentials credentials)
+    {
+        this.siteUrl = siteUrl;
+        this.listName = listName;
+        dy = new SharePointRequestClient(credentials, null);
+        dz = new TaskSettings();
+    }
+
+    /// <summary>
+    /// False once the run is cancelled or the evaluation allowance is used up.
+    /// </summary>
+    internal bool ard
+    {
+        get { return !cancelled && EvalRestrictor.CanImport; }
+    }
+
+    /// <summary>
+    /// After the loop.
+    /// </summary>
+    internal virtual void __nbb30a77463b4d9f9b2dba59f()
+    {
+    }
+
+    /// <summary>
+    /// Before the sources are read: false ends the run.
+    /// </summary>
+    internal virtual bool __n5c1e09783da1c7be7dfb7583()
+    {
+        return true;
+    }
+
+    /// <summary>
+    /// Checks the metadata and batch files and counts the rows (dt); false when the rows must name
+    /// their targets, so that the list is not walked.
+    /// </summary>
+    internal virtual bool FTcjlZ()
+    {
+        return true;
+    }
+
+    /// <summary>
+    /// Applies one row of the items to update to the object its target path names.
+    /// </summary>
+    internal abstract void UpdateRow(DataRow row);
+
+    /// <summary>
+    /// Applies the metadata to every folder and item under the folder.
+    /// </summary>
+    internal abstract void UpdateFolder(RemoteObject folder);
+
+    /// <summary>
+    /// Updates the list with the task's settings; inputMode is the task's kind of input.
+    /// </summary>
+    public void Run(TaskSettings settings, string inputMode)
+    {
+        dz = settings;
+        ZLQ3L = inputMode;
+        try
+        {
+            string relativeUrl = string.Empty;
+            SharePointWeb web = dy.OpenSession(siteUrl, ref relativeUrl);
+            ec = web.FindList(listName);
+            ee = new b.SPServiceWrapper(web.Url, dy);
+            if (!__n5c1e09783da1c7be7dfb7583())
+            {
+                return;
+            }
+            bool walkList = FTcjlZ();
+            if (dt > 0)
+            {
+                while (ard && ++ds < dt)
+                {
+                    UpdateRow(NextRow());
+                }
+            }
+            else if (walkList && ard)
+            {
+                UpdateFolder(ec.RootFolder);
+            }
+            __nbb30a77463b4d9f9b2dba59f();
+        }
+        catch (Exception exception)
+        {
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "Run", siteUrl, listName, exception.Message);
+        }
+    }
+
+    /// <summary>
+    /// Row ds of the batch file, or of the metadata file when it is also the batch file.
+    /// </summary>
+    internal DataRow NextRow()
+    {
+        DataTable page;
+        if (dz.IsBatchFileUsedAsLookupFile)
+        {
+            dz.Lookup.ReadPage((int)ds, 1, false);
+            page = dz.Lookup.PageTable;
+        }
+        else
+        {
+            dz.UpdateItems.ReadPage((int)ds, 1, false);
+            page = dz.UpdateItems.PageTable;
+        }
+        return page.Rows.Count > 0 ? page.Rows[0] : null;
+    }
+
+    /// <summary>
+    /// Stops the run: the loop and the collectors end at their next check of ard.
+    /// </summary>
+    public void Cancel()
+    {
+        cancelled = true;
+        dy.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
+    }
+}
