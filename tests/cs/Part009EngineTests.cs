@@ -1,0 +1,231 @@
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.IO;
+using System.Net;
+using System.Net.Sockets;
+using System.Reflection;
+using System.Text;
+using System.Threading;
+using Logging;
+using Pelvera.Office.Application.Logging;
+using Pelvera.SPListM.Updating;
+using Pelvera.SPListM.Updating.Model;
+using Xunit;
+
+/// <summary>
+/// Part 009's engine (j8osm over its base d). Its string table c.s is hidden (every accessor
+/// returns null), so the mode names compare equal to a null mode, and the run itself stops in
+/// 006's session at the hidden server-version request.
+/// </summary>
+public class Part009EngineTests
+{
+    private static j8osm NewEngine(TaskSettings settings)
+    {
+        j8osm engine = new j8osm("http://127.0.0.1:9/sites/team", "Docs", new NetworkCredential("jdoe", "secret", "DOM"));
+        engine.dz = settings;
+        return engine;
+    }
+
+    /// <summary>
+    /// A private rule check of the engine (ValidateMetadataRule, ValidateDeleteRule); error gets its message.
+    /// </summary>
+    private static MetadataRuleValidationResult Check(j8osm engine, string rule, out string error)
+    {
+        object[] arguments = new object[1];
+        object result = typeof(j8osm).GetMethod(rule, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(engine, arguments);
+        error = (string)arguments[0];
+        return (MetadataRuleValidationResult)result;
+    }
+
+    private static string MissingFile(string name)
+    {
+        return Path.Combine(Path.GetTempPath(), "Part009-" + Guid.NewGuid().ToString("N"), name);
+    }
+
+    [Fact]
+    public void RunOpensTheSiteAndStopsAtTheHiddenVersionRequest()
+    {
+        TcpListener probe = new TcpListener(IPAddress.Loopback, 0);
+        probe.Start();
+        string root = "http://127.0.0.1:" + ((IPEndPoint)probe.LocalEndpoint).Port;
+        probe.Stop();
+        List<string> asked = new List<string>();
+        HttpListener server = new HttpListener();
+        server.Prefixes.Add(root + "/");
+        server.Start();
+        new Thread(delegate()
+        {
+            while (server.IsListening)
+            {
+                HttpListenerContext context;
+                try { context = server.GetContext(); } catch (Exception) { return; }
+                string action = (context.Request.Headers["SOAPAction"] ?? "").Trim('"');
+                action = action.Substring(action.LastIndexOf('/') + 1);
+                lock (asked) { asked.Add(context.Request.Url.AbsolutePath + " " + action); }
+                string body = action == "WebUrlFromPageUrl"
+                    ? "<WebUrlFromPageUrlResponse xmlns=\"http://schemas.microsoft.com/sharepoint/soap/\"><WebUrlFromPageUrlResult>" + root + "/sites/team</WebUrlFromPageUrlResult></WebUrlFromPageUrlResponse>"
+                    : "<soap:Fault><faultcode>soap:Server</faultcode><faultstring>none</faultstring></soap:Fault>";
+                context.Response.StatusCode = action == "WebUrlFromPageUrl" ? 200 : 500;
+                byte[] bytes = Encoding.UTF8.GetBytes("<?xml version=\"1.0\" encoding=\"utf-8\"?><soap:Envelope xmlns:soap=\"http://schemas.xmlsoap.org/soap/envelope/\"><soap:Body>" + body + "</soap:Body></soap:Envelope>");
+                context.Response.ContentType = "text/xml; charset=utf-8";
+                context.Response.OutputStream.Write(bytes, 0, bytes.Length);
+                context.Response.Close();
+            }
+        }) { IsBackground = true }.Start();
+        string log = MissingFile("Run.log");
+        Logger logger = LogManager.CreateLogger(LogFileType.CustomLogFile);
+        try
+        {
+            logger.ErrorLogPath = log;
+            j8osm engine = new j8osm(root + "/sites/team/Docs", "Docs", new NetworkCredential("jdoe", "secret", "DOM"));
+
+            engine.Run(new TaskSettings(), null);
+
+            Assert.Contains("/sites/team/Docs/_vti_bin/webs.asmx WebUrlFromPageUrl", asked);
+            Assert.Null(engine.ec);
+            Assert.Contains(File.ReadAllLines(log), delegate(string line) { return line.Contains("\tPelvera.SPListM.Updating.j8osm\tRun\t" + root + "/sites/team/Docs Docs "); });
+        }
+        finally
+        {
+            server.Close();
+            LogManager.Destroy(logger);
+            Directory.Delete(Path.GetDirectoryName(log), true);
+        }
+    }
+
+    [Fact]
+    public void RulesDecideOnTheItemsRowAndCancelStopsTheRun()
+    {
+        j8osm engine = NewEngine(new TaskSettings());
+        engine.XDP31.Columns.Add("Status");
+        string error = null;
+        Func<string, string, MetadataRuleValidationResult> check = delegate(string status, string rule)
+        {
+            // Each item gets a new row of the rule table, as PrepareItem's fill does.
+            engine.qFzLeZ = engine.XDP31.NewRow();
+            engine.qFzLeZ["Status"] = status;
+            return Check(engine, rule, out error);
+        };
+        engine.ZLQ3L = "documents";
+        engine.ga = j8osm.JoinRules(new List<string> { "Status = 'Final'", "", "Status <> 'Draft'" });
+
+        Assert.Equal("(Status = 'Final') AND (Status <> 'Draft')", engine.ga);
+        Assert.Equal(MetadataRuleValidationResult.Satisfied, check("Final", "ValidateMetadataRule"));
+        Assert.Equal(MetadataRuleValidationResult.NotSatisfied, check("Draft", "ValidateMetadataRule"));
+        engine.ga = "Missing = 1";
+        Assert.Equal(MetadataRuleValidationResult.ErrorOccurred, check("Final", "ValidateMetadataRule"));
+        Assert.Contains("Missing", error);
+
+        // The batch mode (its hidden name is null, like this mode) checks deletes against the delete rules.
+        engine.ZLQ3L = null;
+        engine.eo = ItemActionOptions.Delete;
+        engine.NcQwL = "Status = 'Draft'";
+        Assert.Equal(MetadataRuleValidationResult.Satisfied, check("Draft", "ValidateMetadataRule"));
+        Assert.Equal(MetadataRuleValidationResult.NotSatisfied, check("Final", "ValidateDeleteRule"));
+        engine.eo = ItemActionOptions.CreateNew;
+        Assert.Equal(MetadataRuleValidationResult.ErrorOccurred, check("Draft", "ValidateMetadataRule"));
+
+        Assert.True(engine.ard);
+        engine.Cancel();
+        Assert.False(engine.ard);
+    }
+
+    [Fact]
+    public void EachRowTakesItsOwnActionAndGetsAStatus()
+    {
+        TaskSettings settings = new TaskSettings();
+        settings.Metadata.ActionColumn = "Action";
+        j8osm engine = NewEngine(settings);
+        DataTable rows = new DataTable();
+        rows.Columns.Add("Action");
+        rows.Columns.Add(Utils.TargetPath());
+        DataRow row = rows.Rows.Add("Delete", "");
+
+        Assert.Equal(ItemActionOptions.CreateNew, engine.ActionOf(row, ItemActionOptions.CreateNew));
+        settings.Metadata.MixedActionOption = true;
+        Assert.Equal(ItemActionOptions.Delete, engine.ActionOf(row, ItemActionOptions.CreateNew));
+        row["Action"] = "deleteattachments";
+        Assert.Equal(ItemActionOptions.DeleteAttachments, engine.ActionOf(row, ItemActionOptions.Update));
+        row["Action"] = " ";
+        Assert.Equal(ItemActionOptions.Update, engine.ActionOf(row, ItemActionOptions.Update));
+        row["Action"] = "42";
+        Assert.Equal(ItemActionOptions.None, engine.ActionOf(row, ItemActionOptions.Update));
+
+        // Statuses decided before the target is looked up: -7 an unknown action, -701 no target path.
+        Assert.True(engine.du);
+        row["Action"] = "Archive";
+        engine.UpdateRow(row);
+        Assert.Equal(-7, engine.bWxRE);
+        Assert.False(engine.du);
+        row["Action"] = "Update";
+        engine.UpdateRow(row);
+        Assert.Equal(-701, engine.bWxRE);
+    }
+
+    [Fact]
+    public void MetadataColumnsAreChosenAndSystemColumnsKeptOffTheFields()
+    {
+        TaskSettings settings = new TaskSettings();
+        j8osm engine = NewEngine(settings);
+        DataTable file = new DataTable();
+        foreach (string name in new string[] { "Title", "Owner", "Modified", "Action", "Files" })
+        {
+            file.Columns.Add(name);
+        }
+        Func<string> chosen = delegate { return string.Join(",", engine.metadataColumnsList.ConvertAll(column => column.ColumnName).ToArray()); };
+
+        engine.SelectMetadataColumns(file);
+        Assert.Equal("Title,Owner,Modified,Action,Files", chosen());
+        settings.Lookup.MetadataOption = MetadataOptions.ImportSelected;
+        settings.Lookup.Columns.AddRange(new string[] { "Owner", "Gone" });
+        engine.SelectMetadataColumns(file);
+        Assert.Equal("Owner", chosen());
+        settings.Lookup.MetadataOption = MetadataOptions.IgnoreSelected;
+        settings.Metadata.Columns.Add("Files");
+        engine.SelectMetadataColumns(file);
+        Assert.Equal("Title,Owner,Modified,Action", chosen());
+
+        // Columns that feed a system value, the action, the attachments, the name and the path never map to a field.
+        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.MetadataFileColumn;
+        settings.Metadata.FileModifiedDate = "modified";
+        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.UseSpecifiedValue;
+        settings.Metadata.FileCreatedBy = "Owner";
+        settings.Metadata.ActionColumn = "Action";
+        settings.Metadata.AttachmentColumn = "Files";
+        List<DataColumn> columns = new List<DataColumn>();
+        foreach (DataColumn column in file.Columns)
+        {
+            columns.Add(column);
+        }
+        using (eVnf1Z mapping = new eVnf1Z(null, settings, columns, "", ""))
+        {
+            Assert.Equal(new DataColumn[] { file.Columns["Modified"], file.Columns["Action"], file.Columns["Files"] }, mapping.arq.ToArray());
+            Assert.True(mapping.lzLcFZ.ContainsKey(file.Columns["Owner"]));
+            Assert.False(mapping.lzLcFZ.ContainsKey(file.Columns["Action"]));
+        }
+    }
+
+    [Fact]
+    public void MissingMetadataAndBatchFilesAreReported()
+    {
+        TaskSettings settings = new TaskSettings();
+        settings.Lookup.MetadataFile = MissingFile("metadata.xlsx");
+        settings.Lookup.MetadataSheet = "Sheet1";
+        settings.BatchOptions.BatchFileName = MissingFile("batch.xlsx");
+        settings.BatchOptions.BatchSheetName = "Sheet1";
+        j8osm engine = NewEngine(settings);
+
+        engine.hi();
+        Assert.False(string.IsNullOrEmpty(engine.aYoSiZ));
+        Assert.Null(engine.ooBIY);
+        engine.W1Lgh();
+        Assert.False(string.IsNullOrEmpty(engine.eg));
+        Assert.Null(engine.mEDxvZ);
+
+        // In the batch mode the rows are counted first: a batch file that can't be read stops the run.
+        engine.ZLQ3L = null;
+        Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.FTcjlZ(); });
+        Assert.Equal(engine.eg, stop.Message);
+    }
+}
