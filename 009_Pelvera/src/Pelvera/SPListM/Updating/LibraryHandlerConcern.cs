@@ -5,7 +5,7 @@ using System.Text;
 using System.Xml;
 using System.Web;
 using Pelvera.Office.SharePoint.Remoting;
-using Pelvera.SPListM.Updating.ListManagement;
+using Pelvera.Office.SharePoint.Remoting.ListManagement;
 using Pelvera.SPListM.Updating.Schema;
 using Pelvera.SPListM.Updating.Content;
 

@@ -6,7 +6,7 @@ using System.Security;
 using System.Text;
 using Microsoft.Win32;
 using Pelvera.Office.SharePoint.Remoting;
-using Pelvera.Office.SharePoint.Remoting.Lists;
+using Pelvera.Office.SharePoint.Remoting.ListManagement;
 using Pelvera.Office.SharePoint.Remoting.RequestManagement;
 using Pelvera.SPListM;
 using Pelvera.SPListM.Services;
