@@ -92,7 +92,16 @@ public abstract class d
             string relativeUrl = string.Empty;
             SharePointWeb web = dy.OpenSession(siteUrl, ref relativeUrl);
             ec = web.FindList(listName);
-            ee = new b.SPServiceWrapper(web.Url, dy);
+            try
+            {
+                ee = new b.SPServiceWrapper(web.Url, dy);
+            }
+            catch (Exception exception)
+            {
+                // The engine works without the product's service (ee null): no approval,
+                // audiences or BDC values.
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "Run", web.Url, exception.Message);
+            }
             if (!__n5c1e09783da1c7be7dfb7583())
             {
                 return;
