@@ -8,7 +8,7 @@ using Pelvera.SPListM;
 using Pelvera.SPListM.Updating;
 using System.Data;
 using System.Data.OleDb;
-using Pelvera.SPListM.Services;
+using Pelvera.SPListM.Updating.SPListMListManagement;
 
 namespace Pelvera.SPListM.Updating.Model
 {
@@ -95,6 +95,26 @@ namespace Pelvera.SPListM.Updating.Model
         [XmlArray("ErrorNumbers")]
         [XmlArrayItem("ErrorCode")]
         public List<int> ErrorNumbers = new List<int>();
+        /// <summary>
+        /// Where the items to update come from: "BatchFile" (the batch file), "MetadataData" or
+        /// "Spreadsheet" (the task's own item list, kept in TaskSettingsCSVFile).
+        /// </summary>
+        [XmlAttribute]
+        public string TargetCategory = "BatchFile";
+        /// <summary>
+        /// The file the task's own item list was taken from; empty when it has none.
+        /// </summary>
+        [XmlAttribute]
+        public string FilePath = "";
+
+        /// <summary>
+        /// GlobalConstants.SelectedMetadata when the task has no metadata file and its documents
+        /// take the values of FileMetadataColumns and FolderMetadataColumns; else the metadata file.
+        /// </summary>
+        public string DocumentMetadata()
+        {
+            return Lookup.MetadataFile == "" ? GlobalConstants.SelectedMetadata : Lookup.MetadataFile;
+        }
 
         /// <summary>
         /// Default constructor.
@@ -183,14 +203,14 @@ namespace Pelvera.SPListM.Updating.Model
             {
                 return false;
             }
-            Utilities.SerializeMetadata(this, this.FullName);
+            Utilities.SerializeMetadata(this, this.TaskSettingsFile);
             // Only spreadsheet and CSV targets write the item list. That list always goes out
             // through CSVSave, even for spreadsheet targets.
             if ((this.TargetCategory == Utils.ExcelDataTarget()) || (this.TargetCategory == Utils.CSVDataTarget()))
             {
                 // Reading UpdateItems here may load the saved items first if they have not been
                 // loaded yet.
-                UpdateItems.FileName = this.BuildModelFullPath();
+                UpdateItems.FileName = this.TaskSettingsCSVFile;
                 UpdateItems.CSVSave();
             }
             return true;
@@ -213,7 +233,7 @@ namespace Pelvera.SPListM.Updating.Model
                     {
                         return;
                     }
-                    _updateItems.FileName = this.BuildModelFullPath();
+                    _updateItems.FileName = this.TaskSettingsCSVFile;
                     break;
                 case "BatchFile":
                     _updateItems = new UpdateItems(this.TargetCategory);
@@ -222,7 +242,7 @@ namespace Pelvera.SPListM.Updating.Model
                     {
                         return;
                     }
-                    Utils.ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilename(), this.BatchOptions.BatchFileName);
+                    Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilename(), this.BatchOptions.BatchFileName);
                     // A batch file is read from its own path and sheet, not from the model path.
                     _updateItems.FileName = this.BatchOptions.BatchFileName;
                     _updateItems.SheetName = this.BatchOptions.BatchSheetName;
@@ -292,7 +312,7 @@ namespace Pelvera.SPListM.Updating.Model
                 }
                 catch (Exception ex)
                 {
-                    Utils.ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodCompareBatch(), ex.Message);
+                    Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodCompareBatch(), ex.Message);
                 }
                 return isBatchFileUsedAsLooup;
             }
@@ -318,7 +338,7 @@ namespace Pelvera.SPListM.Updating.Model
         /// Indicates the user ID query mode used for fetching the user information.
         /// </summary>
         [XmlAttribute]
-        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType MetadataUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.AppendValuesUsingInAdditionToDefaultQuery;
+        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType MetadataUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.Automatic;
         /// <summary>
         /// Specifies date format of the import items.
         /// </summary>
@@ -427,7 +447,7 @@ namespace Pelvera.SPListM.Updating.Model
             {
                 EXCEPTION = true;
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
             }
             finally
             {
@@ -490,7 +510,7 @@ namespace Pelvera.SPListM.Updating.Model
             {
                 EXCEPTION = true;
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodFilenameExceptionSource(), ex.Message);
             }
             if (EXCEPTION == true)
             {
@@ -618,7 +638,7 @@ namespace Pelvera.SPListM.Updating.Model
             }
             catch (Exception ex)
             {
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodDataTableSource(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodDataTableSource(), ex.Message);
             }
         }
 
@@ -657,7 +677,7 @@ namespace Pelvera.SPListM.Updating.Model
             catch (Exception ex)
             {
                 errorMessage = ex.Message;
-                ListHelper.WriteToLog(Utils.ModuleName(), Utils.LoggerMethodGetRowCount(), ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Utils.ModuleName(), Utils.LoggerMethodGetRowCount(), ex.Message);
                 // -1 means the count failed, and errorMessage then holds the reason.
                 return -1;
             }
@@ -958,7 +978,7 @@ namespace Pelvera.SPListM.Updating.Model
         /// </summary>
         /// <see cref="Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType"/>
         [XmlAttribute]
-        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType SystemUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.AppendValuesUsingInAdditionToDefaultQuery;
+        public Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType SystemUserIDQueryType = Pelvera.Office.SharePoint.Remoting.RequestManagement.UserIDQueryType.Automatic;
         /// <summary>
         /// Indicates actions to be performed when there is a mismatch is authentication mode between <see cref="MetadataImporter"/> and <seealso cref="TaskSettings.TargetWeb"/>.
         /// </summary>
