@@ -11,7 +11,7 @@ Public Class BdcSearchForm
     Private WithEvents ProgressIndicator As Wizard.BusyIndicator = Nothing
 
     Dim bdcSource As RecordSource = Nothing
-    Dim lobSystemField As MetadataItem = Nothing
+    Dim lobSystemField As App.VersionHistory.SharePointField = Nothing
     Dim currentValueKey As String = String.Empty
     Dim recordCount As Integer = 0
     Dim searchFieldName As String = String.Empty
@@ -26,7 +26,7 @@ Public Class BdcSearchForm
     ''' <param name="credentials">The credentials.</param>
     ''' <param name="objLobSystemFieldValue">The obj lob system field value.</param>
     ''' <remarks></remarks>
-    Public Sub New(ByVal siteUrl As String, ByVal credentials As System.Net.ICredentials, ByVal objLobSystemFieldValue As MetadataItem)
+    Public Sub New(ByVal siteUrl As String, ByVal credentials As System.Net.ICredentials, ByVal objLobSystemFieldValue As App.VersionHistory.SharePointField)
         MyBase.New()
 
         ' This call is required by the Windows Form Designer.
@@ -94,7 +94,7 @@ Public Class BdcSearchForm
             'Retrieving the Strings(Field Names) to be filled in the Filter dropdown
 
             'Field names are retrieved from Lob system and filled in to the dropdown(For Registering)
-            SearchDropDowns = bdcSource.__n86edbaa8ecb01ddecc6247f0(lobSystemField, lobSystemName)
+            SearchDropDowns = bdcSource.GetFilters(lobSystemField, lobSystemName)
 
             ' If no field names come back, For Each on Nothing throws; the exception is logged and
             ' the dropdown stays empty.
@@ -170,9 +170,9 @@ Public Class BdcSearchForm
         Dim FieldKey As String = String.Empty
         FieldKey = UserField
         ' The first display name that matches wins; the comparison is ordinal and case-sensitive.
-        For Each objUserField As MetadataItem In lobSystemField.__ne076367b87d8001260849ec1().__nec6e1c77fb34b500939e1aa0()
-            If UserField.Equals(objUserField.d6vDpZ()) Then
-                FieldKey = objUserField.ytPx1Z()
+        For Each objUserField As App.VersionHistory.SharePointField In lobSystemField.ParentContext.Fields
+            If UserField.Equals(objUserField.InternalName) Then
+                FieldKey = objUserField.DisplayName
                 Exit For
             End If
         Next
@@ -308,13 +308,13 @@ Public Class BdcSearchForm
 
                 ' Mapping keys are stored URL-encoded, so the key is encoded the same way as in
                 ' LoadRecords; "Customer Name" becomes "Customer+Name".
-                Dim strActualKeyPF As String = HttpUtility.UrlEncode(lobSystemField.__nfe992a2d57fd59caf07fdf47())
+                Dim strActualKeyPF As String = HttpUtility.UrlEncode(lobSystemField.Reference)
 
-                If lobSystemField.__nc312caf21eec4c970d231878().ContainsKey(strActualKeyPF) Then
+                If lobSystemField.Mappings.ContainsKey(strActualKeyPF) Then
 
-                    currentValueKey = lobSystemField.ytPx1Z()
+                    currentValueKey = lobSystemField.DisplayName
 
-                    Dim strActualKeySPF As String = lobSystemField.__nc312caf21eec4c970d231878()(strActualKeyPF)
+                    Dim strActualKeySPF As String = lobSystemField.Mappings(strActualKeyPF)
 
                     'This variable hold the actual field key(Source Site Property Field Key) of the secondary field
                     'which we are going to populate based on the fetched primary field key.
@@ -374,7 +374,7 @@ Public Class BdcSearchForm
 
             searchFieldName = varSearchTitle
 
-            objLOB = bdcSource.IJXup(lobSystemField, varSearchTitle, varSearchValue, varSearchKey)
+            objLOB = bdcSource.FindRecords(lobSystemField, varSearchTitle, varSearchValue, varSearchKey)
             If Not objLOB Is Nothing Then
 
                 ' recordCount and the grid are updated only when records come back; when Nothing
@@ -391,12 +391,12 @@ Public Class BdcSearchForm
                     For Each ObjSecBdcDets As Pelvera.SPListM.Updating.SPListMListManagement.SecondaryBdcDetails In aLobSystem.SecondaryBdcValues
                         strLastAProp = HttpUtility.UrlEncode(ObjSecBdcDets.SecondaryBdcFieldName)
 
-                        If lobSystemField.__nc312caf21eec4c970d231878().ContainsKey(strLastAProp) Then
+                        If lobSystemField.Mappings.ContainsKey(strLastAProp) Then
 
-                            currentValueKey = lobSystemField.ytPx1Z()
+                            currentValueKey = lobSystemField.DisplayName
 
                             'This variable will hold the parentPF key (which is actually the look up field)
-                            SecondaryFieldKeyStr = lobSystemField.__nc312caf21eec4c970d231878()(strLastAProp)
+                            SecondaryFieldKeyStr = lobSystemField.Mappings(strLastAProp)
 
                             'This variable hold the actual field key(Source Site Property Field Key) of the secondary field
                             'which we are going to populate based on the fetched primary field key.
@@ -435,9 +435,9 @@ Public Class BdcSearchForm
                     For Each ObjSecBdcDets As Pelvera.SPListM.Updating.SPListMListManagement.SecondaryBdcDetails In aLobSystem.SecondaryBdcValues
                         strLastAProp = HttpUtility.UrlEncode(ObjSecBdcDets.SecondaryBdcFieldName)
 
-                        If lobSystemField.__nc312caf21eec4c970d231878().ContainsKey(strLastAProp) Then
+                        If lobSystemField.Mappings.ContainsKey(strLastAProp) Then
 
-                            SecondaryFieldKeyStr = lobSystemField.__nc312caf21eec4c970d231878()(strLastAProp)
+                            SecondaryFieldKeyStr = lobSystemField.Mappings(strLastAProp)
 
                             cellValues.Add(ObjSecBdcDets.SecondaryBdcFieldValue)
                         End If

@@ -2,12 +2,11 @@ Imports App.Localization
 
 Namespace BdcSearch
 
-    <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
     Partial Friend Class FieldValuePickerForm
         Inherits System.Windows.Forms.Form
 
         Partial Private Class FieldValuesRequest
-            Implements IListCollector
+            Implements App.SharePoint.Sync.IPrepareCollectable
 
             Public ReadOnly Property CollectedItems() As Dictionary(Of String, String)
                 Get
@@ -21,15 +20,15 @@ Namespace BdcSearch
                 End Get
             End Property
 
-            Public Sub OnCollect(ByVal result As CollectionResult) Implements IListCollector.OnCollect
-                Dim source As ListItemSource
+            Public Sub OnCollect(ByVal result As App.SharePoint.Sync.CollectResult) Implements App.SharePoint.Sync.IPrepareCollectable.OnCollect
+                Dim source As App.SharePoint.Sync.FolderResult
                 Dim table As DataTable
                 Dim isSuccess As Boolean = False
                 Try
                     ' A result that is not a ListItemSource throws here and is logged like any
                     ' other failure.
-                    source = DirectCast(result, ListItemSource)
-                    table = source.GetDataTable()
+                    source = DirectCast(result, App.SharePoint.Sync.FolderResult)
+                    table = source.ItemsTable
                     ' An empty result adds nothing and logs nothing.
                     If table.Rows.Count > 0 Then
                         Dim row As DataRow = table.Rows(0)
@@ -39,7 +38,7 @@ Namespace BdcSearch
                     End If
                 Catch ex As Exception
                     isSuccess = False
-                    LogManager.GetInstance().WriteToLog(StringTable.EncodedText317(), StringTable.ReadText49024Of28(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText317(), StringTable.ReadText49024Of28(), ex.Message)
                 Finally
                 End Try
             End Sub
@@ -47,24 +46,24 @@ Namespace BdcSearch
             ''' <summary>
             ''' Items are collected, not only folders.
             ''' </summary>
-            Public ReadOnly Property CollectFolderOnly() As Boolean Implements IListCollector.CollectFolderOnly
+            Public ReadOnly Property CollectFolderOnly() As Boolean Implements App.SharePoint.Sync.IPrepareCollectable.CollectFolderOnly
                 Get
                     Return False
                 End Get
             End Property
 
-            Public Sub OnPrepareCollect() Implements IListCollector.OnPrepareCollect
+            Public Sub OnPrepareCollect() Implements App.SharePoint.Sync.IPrepareCollectable.OnPrepareCollect
                 ' The count is reset before each collection run.
                 mCollectedCount = 0
             End Sub
 
-            Public ReadOnly Property RelativeUrl() As String Implements IListCollector.RelativeUrl
+            Public ReadOnly Property RelativeUrl() As String Implements App.SharePoint.Sync.IPrepareCollectable.RelativeUrl
                 Get
                     Return String.Empty
                 End Get
             End Property
 
-            Public ReadOnly Property ViewGuid() As Guid Implements IListCollector.ViewGuid
+            Public ReadOnly Property ViewGuid() As Guid Implements App.SharePoint.Sync.IPrepareCollectable.ViewGuid
                 Get
                     Dim emptyGuid As Guid
                     ' A default Guid, that is Guid.Empty, is returned on every call.
@@ -72,19 +71,19 @@ Namespace BdcSearch
                 End Get
             End Property
 
-            Public ReadOnly Property ViewQuery() As SiteSelectionArgs Implements IListCollector.ViewQuery
+            Public ReadOnly Property ViewQuery() As App.VersionHistory.HistoryOptions Implements App.SharePoint.Sync.IPrepareCollectable.ViewQuery
                 Get
                     Return mViewQuery
                 End Get
             End Property
 
-            Public ReadOnly Property ListGuid() As Guid Implements IListCollector.ListGuid
+            Public ReadOnly Property ListGuid() As Guid Implements App.SharePoint.Sync.IPrepareCollectable.ListGuid
                 Get
                     Return mListGuid
                 End Get
             End Property
 
-            Public ReadOnly Property Url() As String Implements IListCollector.Url
+            Public ReadOnly Property Url() As String Implements App.SharePoint.Sync.IPrepareCollectable.Url
                 Get
                     Return mUrl
                 End Get

@@ -20,7 +20,7 @@ Partial Friend Class FieldValuePickerForm
     ''' State for one picker session. MultiSelect and AlternateTitle must be set before the form is
     ''' shown, because OnFormShown and the load methods read them.
     ''' </summary>
-    Private _metadataItem As MetadataItem = Nothing
+    Private _metadataItem As App.VersionHistory.SharePointField = Nothing
     Private _selectedFieldNames As String = String.Empty
     Private _fieldValueMap As Dictionary(Of String, String) = Nothing
     Private _selectedValues As String
@@ -39,7 +39,7 @@ Partial Friend Class FieldValuePickerForm
     ''' Pass String.Empty rather than Nothing, or SelectInitialItems throws, logs the error and
     ''' checks nothing.
     ''' </summary>
-    Public Sub New(ByVal item As MetadataItem, _
+    Public Sub New(ByVal item As App.VersionHistory.SharePointField, _
                    ByVal selectedFieldNames As String)
 
         ' This call is required by the Windows Form Designer.
@@ -97,7 +97,7 @@ Partial Friend Class FieldValuePickerForm
         If _allowMultiple Then
             FieldValuesCheckedListBox.Visible = True
             FieldValuesListBox.Visible = False
-            ProgressIndicator.Start(Me, _metadataItem.GetUIContext(), Nothing)
+            ProgressIndicator.Start(Me, _metadataItem.DisplayName, Nothing)
             ' This runs after the load call, so earlier values can only be checked once the list
             ' is filled.
             SelectInitialItems()
@@ -106,7 +106,7 @@ Partial Friend Class FieldValuePickerForm
             'To show the values of metadata column
             FieldValuesListBox.Visible = True
             FieldValuesCheckedListBox.Visible = False
-            ProgressIndicator.Start(Me, _metadataItem.GetUIContext(), Nothing)
+            ProgressIndicator.Start(Me, _metadataItem.DisplayName, Nothing)
             SelectInitialItems()
 
         End If
@@ -161,11 +161,11 @@ Partial Friend Class FieldValuePickerForm
     Private Sub LoadFieldNames()
         Try
             If _allowMultiple Then
-                For Each componentValue As String In _metadataItem.GetFieldChoiceValues()
+                For Each componentValue As String In _metadataItem.Choices
                     FieldValuesCheckedListBox.Items.Add(componentValue)
                 Next
             Else
-                For Each componentValue As String In _metadataItem.GetFieldChoiceValues()
+                For Each componentValue As String In _metadataItem.Choices
                     FieldValuesListBox.Items.Add(componentValue)
                 Next
             End If
@@ -206,12 +206,12 @@ Partial Friend Class FieldValuePickerForm
 
                 ' Column 1 of each row is the shown value. A table with fewer columns throws, and
                 ' the rows added before that stay listed.
-                For Each dr As DataRow In CType(_metadataItem.GetListManager().GetConnection().GetFieldMetadataAllValues(), DataTable).Rows
+                For Each dr As DataRow In CType(_metadataItem.ParentContext.Context.UserGroupTable, DataTable).Rows
                     FieldValuesCheckedListBox.Items.Add(dr(1).ToString, False)
                 Next
             Else
 
-                For Each dr As DataRow In CType(_metadataItem.GetListManager().GetConnection().GetFieldMetadataAllValues(), DataTable).Rows
+                For Each dr As DataRow In CType(_metadataItem.ParentContext.Context.UserGroupTable, DataTable).Rows
                     FieldValuesListBox.Items.Add(dr(1).ToString)
                 Next
 
@@ -229,15 +229,15 @@ Partial Friend Class FieldValuePickerForm
         Try
             Try
                 ThreadFunction = New FieldValuesRequest(_metadataItem, requestTimeout)
-                _metadataItem.GetListManager().GetConnection().RequestManager.InvokeRequest(RequestManagement.RequestType.GetMetadataNameMetadataValue, ThreadFunction, False)
+                _metadataItem.ParentContext.Context.RequestManager.ExecuteRequest(RequestManagement.RequestType.CollectListItemWithXmlResult, ThreadFunction, False)
                 ' The map is replaced only on success. On failure it keeps its previous contents,
                 ' the empty dictionary from the constructor.
                 _fieldValueMap = ThreadFunction.CollectedItems
             Catch ex As System.Web.Services.Protocols.SoapException
-                LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Detail.Value, _metadataItem.GetListManager().TaskName)
+                LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Detail.Value, _metadataItem.ParentContext.Title)
                 Return
             Catch ex As Exception
-                LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Message, _metadataItem.GetListManager().TaskName)
+                LogManager.GetInstance().WriteToLog(Global.My.Resources.MetadataFieldValuesChoiceFormControlTexts.Form_ControlName, My.Resources.ERRORINFO_FAILURE_GETMETADATANAME_METADATAVALUE, ex.Message, _metadataItem.ParentContext.Title)
                 Return
             End Try
         Finally

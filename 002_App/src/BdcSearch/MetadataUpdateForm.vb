@@ -24,18 +24,18 @@ Partial Public Class MetadataUpdateForm
     Private settings As TaskSettings
     Private fileMetadataList As List(Of FileMetadata)
     Private folderMetadataList As List(Of FolderMetadata)
-    Private currentField As r61hVZ.MetadataItem = Nothing
+    Private currentField As App.VersionHistory.SharePointField = Nothing
     Private valueList As List(Of String) = Nothing
     Private connection As Wizard.ConnectionInfo = Nothing
     Private WithEvents progressIndicator As Wizard.BusyIndicator = New Wizard.BusyIndicator(False)
     Private networkCredentials As ICredentials = Nothing
     Private siteUrl As String = Nothing
-    Private clientFactory As __n83f100b874dda354e66bd637.RemoteClientFactory = Nothing
+    Private clientFactory As App.SharePoint.Sync.SharePointRequestClient = Nothing
     Private browseObjectType As RemoteObjectType = Nothing
     Private remoteObject As Object = Nothing
     Private isWebServiceEnabled As Boolean = False
-    Private Shared remoteContext As r61hVZ.ProviderContext = Nothing
-    Private journal As r61hVZ.JournalLog
+    Private Shared remoteContext As App.VersionHistory.SharePointWeb = Nothing
+    Private journal As App.VersionHistory.SharePointList
 
     ''' <summary>
     ''' One entry in FieldNameComboBox. ToString returns DisplayName because the combo box shows and
@@ -70,7 +70,7 @@ Partial Public Class MetadataUpdateForm
     ''' context goes into the Shared remoteContext, so a new instance replaces it for all instances.
     ''' Nothing is loaded here; RefreshState does that when the form is shown.
     ''' </summary>
-    Public Sub New(ByVal context As r61hVZ.ProviderContext, ByVal listJournal As r61hVZ.JournalLog, ByVal taskOptions As TaskSettings, ByVal connectionDetails As Wizard.ConnectionInfo, ByVal userCredentials As ICredentials)
+    Public Sub New(ByVal context As App.VersionHistory.SharePointWeb, ByVal listJournal As App.VersionHistory.SharePointList, ByVal taskOptions As TaskSettings, ByVal connectionDetails As Wizard.ConnectionInfo, ByVal userCredentials As ICredentials)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
@@ -228,22 +228,22 @@ Partial Public Class MetadataUpdateForm
                 StatusToolTip.SetToolTip(WebServiceStatusBox, StringTable.EncodedText241())
             End If
             If journal IsNot Nothing Then
-                For Each field As r61hVZ.MetadataItem In journal.__nec6e1c77fb34b500939e1aa0()
+                For Each field As App.VersionHistory.SharePointField In journal.Fields
                     ' Fields passing q4CKF() are listed, except TextAt9480Len22, which goes
                     ' through the second branch. The system columns in the ElseIf list are offered
                     ' only when the provider is enabled. Without it, only TextAt9480Len22 and
                     ' ReadText4994Of10 are offered.
-                    If field.q4CKF() And Not field.d6vDpZ() = StringTable.TextAt9480Len22() Then
-                        FieldNameComboBox.Items.Add(New MetadataChoice(field.ytPx1Z(), field.d6vDpZ(), field.__nb0abfb095c5eae6afe17cf63(), field.__nebf296fcac8fda7c76028b0c()))
-                    ElseIf field.d6vDpZ() = StringTable.EncodedText229() Or field.d6vDpZ() = StringTable.EncodedText230() Or _
-                    field.d6vDpZ() = StringTable.EncodedText212() Or field.d6vDpZ() = StringTable.EncodedText231() Or field.d6vDpZ() = StringTable.TextAt9480Len22() Or _
-                    field.d6vDpZ() = StringTable.EncodedText232() Or field.d6vDpZ() = StringTable.EncodedText233() Or field.d6vDpZ() = StringTable.EncodedText226() Or _
-                    field.d6vDpZ() = StringTable.ReadText4994Of10() Then
+                    If field.IsEditable And Not field.InternalName = StringTable.TextAt9480Len22() Then
+                        FieldNameComboBox.Items.Add(New MetadataChoice(field.DisplayName, field.InternalName, field.Type, field.Required))
+                    ElseIf field.InternalName = StringTable.EncodedText229() Or field.InternalName = StringTable.EncodedText230() Or _
+                    field.InternalName = StringTable.EncodedText212() Or field.InternalName = StringTable.EncodedText231() Or field.InternalName = StringTable.TextAt9480Len22() Or _
+                    field.InternalName = StringTable.EncodedText232() Or field.InternalName = StringTable.EncodedText233() Or field.InternalName = StringTable.EncodedText226() Or _
+                    field.InternalName = StringTable.ReadText4994Of10() Then
                         If settingsProvider.IsEnabled Then
-                            FieldNameComboBox.Items.Add(New MetadataChoice(field.ytPx1Z(), field.d6vDpZ(), field.__nb0abfb095c5eae6afe17cf63(), field.__nebf296fcac8fda7c76028b0c()))
+                            FieldNameComboBox.Items.Add(New MetadataChoice(field.DisplayName, field.InternalName, field.Type, field.Required))
                         Else
-                            If field.d6vDpZ() = StringTable.TextAt9480Len22() Or field.d6vDpZ() = StringTable.ReadText4994Of10() Then
-                                FieldNameComboBox.Items.Add(New MetadataChoice(field.ytPx1Z(), field.d6vDpZ(), field.__nb0abfb095c5eae6afe17cf63(), field.__nebf296fcac8fda7c76028b0c()))
+                            If field.InternalName = StringTable.TextAt9480Len22() Or field.InternalName = StringTable.ReadText4994Of10() Then
+                                FieldNameComboBox.Items.Add(New MetadataChoice(field.DisplayName, field.InternalName, field.Type, field.Required))
                             End If
                         End If
                     End If
@@ -294,8 +294,8 @@ Partial Public Class MetadataUpdateForm
     Private Sub SelectField(ByVal internalName As String)
         Try
             Dim unusedText As String = String.Empty
-            For Each field As r61hVZ.MetadataItem In journal.__nec6e1c77fb34b500939e1aa0()
-                If internalName = field.d6vDpZ() Then
+            For Each field As App.VersionHistory.SharePointField In journal.Fields
+                If internalName = field.InternalName Then
                     currentField = field
                     Exit For
                 End If
@@ -315,13 +315,13 @@ Partial Public Class MetadataUpdateForm
         Dim defaultText As String = String.Empty
 
         Try
-            For Each field As r61hVZ.MetadataItem In journal.__nec6e1c77fb34b500939e1aa0()
-                If internalName = field.d6vDpZ() Then
+            For Each field As App.VersionHistory.SharePointField In journal.Fields
+                If internalName = field.InternalName Then
                     currentField = field
 
                     ' Each type shows exactly one of the four value editors. The assign handlers
                     ' rely on that to know which control holds the value.
-                    Select Case field.__nb0abfb095c5eae6afe17cf63()
+                    Select Case field.Type
                         Case StringTable.TextAt600Len16()
                             FieldValueDatePicker.Visible = True
                             ValueTextBox.Visible = False
@@ -331,11 +331,11 @@ Partial Public Class MetadataUpdateForm
                             ' An empty default or EncodedText236 starts the picker at today,
                             ' formatted by CStr with the current culture. Any other default text
                             ' is given to the picker as is.
-                            If String.IsNullOrEmpty(field.rtMrnZ()) = False Then
-                                If field.rtMrnZ() = StringTable.EncodedText236() Then
+                            If String.IsNullOrEmpty(field.DefaultValue) = False Then
+                                If field.DefaultValue = StringTable.EncodedText236() Then
                                     FieldValueDatePicker.Text = CStr(DateTime.Today)
                                 Else
-                                    FieldValueDatePicker.Text = field.rtMrnZ()
+                                    FieldValueDatePicker.Text = field.DefaultValue
                                 End If
                             Else
                                 FieldValueDatePicker.Text = CStr(DateTime.Today)
@@ -345,25 +345,25 @@ Partial Public Class MetadataUpdateForm
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            choices = field.__nc7f9c0771b0438e0da885fae()
+                            choices = field.Choices
                         Case StringTable.EncodedText220(), StringTable.TextAt38620Len22()
                             ValueTextBox.Visible = True
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            lookupName = field.QMUSnZ()
+                            lookupName = field.ListGuid
                         Case StringTable.EncodedText222(), StringTable.EncodedText223()
                             ValueTextBox.Visible = True
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            defaultText = field.rtMrnZ()
+                            defaultText = field.DefaultValue
                         Case StringTable.EncodedText237()
                             FieldValueComboBox.Visible = True
                             MetadataOptionsComboBox.Visible = False
@@ -375,15 +375,15 @@ Partial Public Class MetadataUpdateForm
                             ' field default as its text.
                             FieldValueComboBox.Items.Add(StringTable.TextAt7268Len6())
                             FieldValueComboBox.Items.Add(StringTable.ReadText406Of4())
-                            FieldValueComboBox.Text = field.rtMrnZ()
+                            FieldValueComboBox.Text = field.DefaultValue
                         Case StringTable.EncodedText214()
                             ValueTextBox.Visible = True
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            defaultText = field.rtMrnZ()
+                            defaultText = field.DefaultValue
                         Case Else
                             ValueTextBox.Visible = True
                             ValueTextBox.Text = ""
@@ -391,7 +391,7 @@ Partial Public Class MetadataUpdateForm
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
                             SelectValuesButton.Enabled = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                     End Select
                     Exit For
                 End If
@@ -785,12 +785,12 @@ Partial Public Class MetadataUpdateForm
     Private Sub SelectValuesButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectValuesButton.Click
         Dim searchForm As BdcSearchForm
         Dim pickerForm As FieldValuePickerForm = Nothing
-        Dim selectedField As r61hVZ.MetadataItem = Nothing
+        Dim selectedField As App.VersionHistory.SharePointField = Nothing
         Dim valueNames As New List(Of String)
         Dim appendValues As Boolean
-        Dim multiPicker As TlkZxZ.MultiValuePicker = Nothing
+        Dim multiPicker As App.Menus.PeoplePickerForm = Nothing
         Dim selectedText As String
-        Dim entries As List(Of TlkZxZ.ValueEntry) = Nothing
+        Dim entries As List(Of App.Menus.NamePair) = Nothing
         selectedText = Nothing
         appendValues = False
         searchForm = Nothing
@@ -801,7 +801,7 @@ Partial Public Class MetadataUpdateForm
             ' disposed in Finally.
             pickerForm = New FieldValuePickerForm(selectedField, ValueTextBox.Text)
             Try
-                Select Case selectedField.__nb0abfb095c5eae6afe17cf63()
+                Select Case selectedField.Type
                     Case StringTable.EncodedText220()
                         pickerForm.MultiSelect = False
                         pickerForm.AlternateTitle = False
@@ -816,14 +816,14 @@ Partial Public Class MetadataUpdateForm
                         pickerForm.AlternateTitle = True
                     Case StringTable.EncodedText222()
                         pickerForm.MultiSelect = False
-                        multiPicker = New TlkZxZ.MultiValuePicker(remoteContext, True)
+                        multiPicker = New App.Menus.PeoplePickerForm(remoteContext, True)
                         appendValues = False
                     Case StringTable.EncodedText223()
                         pickerForm.MultiSelect = True
-                        multiPicker = New TlkZxZ.MultiValuePicker(remoteContext, False)
+                        multiPicker = New App.Menus.PeoplePickerForm(remoteContext, False)
                         appendValues = True
                     Case StringTable.EncodedText214()
-                        searchForm = New BdcSearchForm(remoteContext.__n35486bd99d56c30be7b46863(), networkCredentials, selectedField)
+                        searchForm = New BdcSearchForm(remoteContext.Url, networkCredentials, selectedField)
                 End Select
             Catch selectEx As Exception
                 Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText224(), selectEx.Message)
@@ -831,12 +831,12 @@ Partial Public Class MetadataUpdateForm
             End Try
 
             ' The EncodedText226 column opens the comment editor instead of any picker.
-            If selectedField.d6vDpZ() <> StringTable.EncodedText226() Then
-                If Not (selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText222()) And Not (selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText223()) And Not (selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText214()) Then
+            If selectedField.InternalName <> StringTable.EncodedText226() Then
+                If Not (selectedField.Type = StringTable.EncodedText222()) And Not (selectedField.Type = StringTable.EncodedText223()) And Not (selectedField.Type = StringTable.EncodedText214()) Then
                     If pickerForm.ShowDialog() = DialogResult.OK Then
                         ValueTextBox.Text = pickerForm.SelectedValues
                     End If
-                ElseIf selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText214() Then
+                ElseIf selectedField.Type = StringTable.EncodedText214() Then
                     If searchForm.ShowDialog() = DialogResult.OK Then
                         ' Text is set before Tag on purpose. Assigning Text raises TextChanged,
                         ' which empties Tag, so the reverse order would lose the key the search
@@ -846,16 +846,16 @@ Partial Public Class MetadataUpdateForm
                     End If
                 ElseIf multiPicker IsNot Nothing Then
                     If multiPicker.ShowDialog() = DialogResult.OK Then
-                        entries = multiPicker.vlScMZ()
-                        For Each entry As TlkZxZ.ValueEntry In entries
+                        entries = multiPicker.CachedItems
+                        For Each entry As App.Menus.NamePair In entries
                             ' In append mode each entry is followed by EncodedText227, so entries
                             ' A and B give A, separator, B, separator. In single mode the last
                             ' entry wins. selectedText starts as Nothing, which & treats as an
                             ' empty string.
                             If appendValues Then
-                                selectedText = selectedText & entry.__n8ce5b0e1ad08923e462bdd0f & StringTable.EncodedText227()
+                                selectedText = selectedText & entry.Key & StringTable.EncodedText227()
                             Else
-                                selectedText = entry.__n8ce5b0e1ad08923e462bdd0f
+                                selectedText = entry.Key
                             End If
                         Next
                         ' SpecifyValueTextBox is enabled only while an option with a specify value
@@ -897,7 +897,7 @@ Partial Public Class MetadataUpdateForm
             If String.IsNullOrEmpty(settings.DestinationSite.UserContextName) = False Then
                 macroValues.Add(StringTable.ReadText5490Of18(), settings.DestinationSite.UserContextName)
             Else
-                macroValues.Add(StringTable.ReadText5490Of18(), My.User.Name)
+                macroValues.Add(StringTable.ReadText5490Of18(), Global.My.User.Name)
             End If
 
             ' Without a PF7lmZ value the second macro falls back to ReadText33074Of16. The
@@ -1009,9 +1009,9 @@ Partial Public Class MetadataUpdateForm
 
                 If Not String.IsNullOrEmpty(columnName) Then
                     ' EncodedText212 cannot be assigned to files when
-                    ' journal.__n44743630dc4ac83e8f128480() returns 1. The folder handler has no
+                    ' journal.BaseType returns 1. The folder handler has no
                     ' such check.
-                    If journal IsNot Nothing AndAlso internalName = StringTable.EncodedText212() AndAlso journal.__n44743630dc4ac83e8f128480() = 1 Then
+                    If journal IsNot Nothing AndAlso internalName = StringTable.EncodedText212() AndAlso journal.BaseType = 1 Then
                         System.Windows.Forms.MessageBox.Show(StringTable.EncodedText213(), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
                         alreadyAdded = HasRowWithInternalName(internalName, FileMetadataView)
@@ -1459,28 +1459,28 @@ Partial Public Class MetadataUpdateForm
             If journal IsNot Nothing Then
                 ' The site URL is read from the journal before the journal is disposed. It is the
                 ' only source of siteUrl for the new context built below.
-                siteUrl = journal.__na125081a0ea7a5c88b26f709()
+                siteUrl = journal.Context.Url
                 journal.Dispose()
                 journal = Nothing
             End If
-            clientFactory = New __n83f100b874dda354e66bd637.RemoteClientFactory(networkCredentials, AppSettings.up())
-            remoteContext = clientFactory.__nf0aee4889e3db025d72c081c(siteUrl, "")
+            clientFactory = New App.SharePoint.Sync.SharePointRequestClient(networkCredentials, AppSettings.GetConnectionOptions())
+            remoteContext = clientFactory.OpenSession(siteUrl, "")
             If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).TaskName) Then
-                remoteObject = remoteContext.__n86160922911807d518cf89cb(siteUrl, browseObjectType)
+                remoteObject = remoteContext.FindObject(siteUrl, browseObjectType)
             Else
-                remoteObject = remoteContext.__n86160922911807d518cf89cb(settings.DestinationSite.TargetLibraryUrl, browseObjectType)
+                remoteObject = remoteContext.FindObject(settings.DestinationSite.TargetLibraryUrl, browseObjectType)
             End If
 
             ' journal is replaced only when the browsed object is a list. Otherwise it stays
             ' Nothing after the disposal above, and LoadFieldChoices then adds no columns.
             If browseObjectType = RemoteObjectType.List Then
-                journal = CType(remoteObject, r61hVZ.JournalLog)
+                journal = CType(remoteObject, App.VersionHistory.SharePointList)
             End If
 
             ' The web service check runs only when the version family is not SP1e11. For SP1e11,
             ' isWebServiceEnabled and the provider's IsEnabled flag keep their earlier values.
-            If remoteContext.__nb51a80b70327edd44be69cbd().__n1c94c7bc37d47bde89cffede() <> SPVersionFamily.SP1e11 Then
-                isWebServiceEnabled = __nd1297cca971184273d7db585.__nc9da59e6f92725ceed51187c.__n2f1205d551d94b4fb6c9a09a(remoteContext.__n35486bd99d56c30be7b46863(), CType(CObj(networkCredentials), __n83f100b874dda354e66bd637.RemoteClientFactory))
+            If remoteContext.SiteContext.Family <> SPVersionFamily.SharePoint2003 Then
+                isWebServiceEnabled = RecordSource.IsServiceAvailable(remoteContext.Url, clientFactory)
                 CType(CObj(connection), ITaskSettingsProvider).IsEnabled = isWebServiceEnabled
             End If
         Catch ex As Exception

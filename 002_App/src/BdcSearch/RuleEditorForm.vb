@@ -16,7 +16,7 @@ Public Class RuleEditorForm
     ''' whether metadata or delete rules are edited. InitializeComponent must run first because the
     ''' captions below are set on its controls.
     ''' </summary>
-    Public Sub New(ByVal m_TaskSettings As TaskSettings, ByVal s1 As JournalLog, ByVal obj_SitelistPath As String, ByVal credentials As ICredentials)
+    Public Sub New(ByVal m_TaskSettings As TaskSettings, ByVal s1 As App.VersionHistory.SharePointList, ByVal obj_SitelistPath As String, ByVal credentials As ICredentials)
         InitializeComponent()
         myTaskSettings = m_TaskSettings
         SharepointList5Browser = s1
@@ -119,7 +119,7 @@ Public Class RuleEditorForm
 
             ' GetBaseType() = 1 adds two entries and any other base type adds one. The
             ' TextAt64302Len18 entry requires an integer value.
-            If SharepointList5Browser IsNot Nothing AndAlso SharepointList5Browser.GetBaseType() = 1 Then
+            If SharepointList5Browser IsNot Nothing AndAlso SharepointList5Browser.BaseType = 1 Then
                 FieldComboBox.Items.Add(New FilterChoice(StringTable.TextAt64302Len18(), StringTable.TextAt1018Len20(), StringTable.TextAt64302Len18(), StringTable.TextAt38030Len12(), True, False))
                 FieldComboBox.Items.Add(New FilterChoice(StringTable.TextAt64076Len28(), StringTable.TextAt1018Len20(), StringTable.TextAt64076Len28(), StringTable.TextAt2634Len8(), False, False))
             Else
@@ -132,24 +132,24 @@ Public Class RuleEditorForm
             FieldComboBox.Items.Add(New FilterChoice(StringTable.TextAt4718Len30(), StringTable.TextAt1018Len20(), StringTable.TextAt4718Len30(), StringTable.TextAt2634Len8(), False, False))
 
             If SharepointList5Browser IsNot Nothing Then
-                For Each column As MetadataItem In SharepointList5Browser.GetFields()
+                For Each column As App.VersionHistory.SharePointField In SharepointList5Browser.Fields
                     ' This skips non-editable columns, the TextAt9480Len22 column and three field
                     ' types.
-                    If column.IsEditable() And Not (column.GetInternalName() = StringTable.TextAt9480Len22()) And Not (column.GetFieldType() = StringTable.TextAt39250Len8()) And Not (column.GetFieldType() = StringTable.TextAt304Len10()) And Not (column.GetFieldType() = StringTable.TextAt458Len6()) Then
+                    If column.IsEditable() And Not (column.InternalName = StringTable.TextAt9480Len22()) And Not (column.Type = StringTable.TextAt39250Len8()) And Not (column.Type = StringTable.TextAt304Len10()) And Not (column.Type = StringTable.TextAt458Len6()) Then
                         ' Each pair of types is stored under its first name, so list columns never
                         ' carry TextAt39364Len16 or TextAt38620Len22 in _fieldType. Integer types
                         ' set requiresIntegerValue, and multi-valued columns set
                         ' usesOperatorSubset.
-                        If column.GetFieldType() = StringTable.TextAt38030Len12() Or column.GetFieldType() = StringTable.TextAt39364Len16() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), StringTable.TextAt38030Len12(), True, False))
-                        ElseIf column.GetFieldType() = StringTable.TextAt600Len16() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), StringTable.TextAt600Len16(), False, False))
-                        ElseIf column.GetFieldType() = StringTable.TextAt38232Len22() Or column.GetFieldType() = StringTable.TextAt38620Len22() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), StringTable.TextAt38232Len22(), False, False))
-                        ElseIf column.IsMultiValued() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), column.GetFieldType(), False, True))
+                        If column.Type = StringTable.TextAt38030Len12() Or column.Type = StringTable.TextAt39364Len16() Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, StringTable.TextAt38030Len12(), True, False))
+                        ElseIf column.Type = StringTable.TextAt600Len16() Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, StringTable.TextAt600Len16(), False, False))
+                        ElseIf column.Type = StringTable.TextAt38232Len22() Or column.Type = StringTable.TextAt38620Len22() Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, StringTable.TextAt38232Len22(), False, False))
+                        ElseIf column.AllowMultiple Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, column.Type, False, True))
                         Else
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), column.GetFieldType(), False, False))
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, column.Type, False, False))
                         End If
                     End If
                 Next
@@ -849,21 +849,21 @@ Public Class RuleEditorForm
             ' The site URL is read before the old browser is disposed. Without a browser the
             ' previous _SiteUrl is reused, which is Nothing at first.
             If Not SharepointList5Browser Is Nothing Then
-                _SiteUrl = SharepointList5Browser.GetSiteUrl()
+                _SiteUrl = SharepointList5Browser.Context.Url
                 SharepointList5Browser.Dispose()
                 SharepointList5Browser = Nothing
             End If
-            _ClientContext = New RemoteClientFactory(_credentials, AppSettings.GetConnectionOptions())
+            _ClientContext = New App.SharePoint.Sync.SharePointRequestClient(_credentials, AppSettings.GetConnectionOptions())
 
-            _ListDataRemoting = _ClientContext.OpenSite(_SiteUrl, "")
+            _ListDataRemoting = _ClientContext.OpenSession(_SiteUrl, "")
 
             If Not _ListDataRemoting Is Nothing Then
                 ' A task without an id resolves the site URL; a saved task resolves its
                 ' destination TargetLibraryUrl instead.
                 If String.IsNullOrEmpty(myTaskSettings.TaskName) Then
-                    _objectToCall = _ListDataRemoting.ResolveObject(_SiteUrl, _RemoteObjectType)
+                    _objectToCall = _ListDataRemoting.FindObject(_SiteUrl, _RemoteObjectType)
                 Else
-                    _objectToCall = _ListDataRemoting.ResolveObject(myTaskSettings.DestinationSite.TargetLibraryUrl, _RemoteObjectType)
+                    _objectToCall = _ListDataRemoting.FindObject(myTaskSettings.DestinationSite.TargetLibraryUrl, _RemoteObjectType)
                 End If
             End If
 
@@ -871,7 +871,7 @@ Public Class RuleEditorForm
             ' Nothing and BindFieldValues offers only the fixed entries.
             If _RemoteObjectType = RemoteObjectType.List Then
 
-                SharepointList5Browser = CType(_objectToCall, JournalLog)
+                SharepointList5Browser = CType(_objectToCall, App.VersionHistory.SharePointList)
             End If
 
         Catch ex As Exception

@@ -7,21 +7,21 @@ Imports Pelvera.SPListM.Updating.Model
 Namespace BdcSearch
 
     Public Class TaskCopier
-        Inherits TaskCopierBase
+        Implements App.Core.ITaskCopier
 
 
         ''' <summary>
         ''' Returns True on every path, because exceptions are logged and not rethrown. An unknown
         ''' source name also does nothing and still returns True.
         ''' </summary>
-        Public Function CopyTask(ByVal sourceTaskName As String, ByVal destinationTaskName As String, ByVal userName As String, ByVal password As String) As Boolean
-            Dim objTaskService As CredentialResolver = Nothing
+        Public Function CopyTask(ByVal sourceTaskName As String, ByVal destinationTaskName As String, ByVal userName As String, ByVal password As String) As Boolean Implements App.Core.ITaskCopier.CopyTask
+            Dim objTaskService As Application2.CredentialResolver = Nothing
             Dim objTaskSettings As TaskSettings = Nothing
             Dim objTasks As DataTable = Nothing
             Dim dataRow As DataRow = Nothing
             Try
-                objTaskService = New CredentialResolver
-                objTasks = objTaskService.GetTaskList.Tables(StringTable.TextAt274Len8())
+                objTaskService = New Application2.CredentialResolver
+                objTasks = objTaskService.GetDataSet().Tables(StringTable.TextAt274Len8())
                 dataRow = objTasks.Rows.Find(sourceTaskName)
 
                 If Not dataRow Is Nothing Then
@@ -40,7 +40,7 @@ Namespace BdcSearch
                         ' later copy failure therefore leaves the saved settings without their
                         ' files.
                         objTaskSettings = TaskSettings.ReadTaskSettings(sourceTaskName, tasksFilesDirectory)
-                        objTaskSettings.Name = destinationTaskName
+                        objTaskSettings.TaskName = destinationTaskName
                         objTaskSettings.ScheduleSettings.UserName = userName
                         objTaskSettings.ScheduleSettings.Password = password
                         objTaskSettings.ScheduleSettings.HasPasswordChanged = True
@@ -74,14 +74,14 @@ Namespace BdcSearch
 
 
             Catch ex As Exception
-                LogManager.GetInstance().WriteToLog(StringTable.TextAt37098Len52(), StringTable.TextAt36462Len16(), sourceTaskName, destinationTaskName, userName, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt37098Len52(), StringTable.TextAt36462Len16(), sourceTaskName, destinationTaskName, userName, ex.Message)
             Finally
                 If objTasks IsNot Nothing Then
                     objTasks.Dispose()
                     objTasks = Nothing
                 End If
                 If Not objTaskService Is Nothing Then
-                    objTaskService.GetTaskList.Dispose()
+                    objTaskService.GetDataSet().Dispose()
                     objTaskService = Nothing
                 End If
             End Try

@@ -120,7 +120,7 @@ Partial Public Class ScheduleTaskPage
                 MessageBox.Show(StringTable.ReadText69610Of78(), caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
-            If resolver.RQ2tB(TaskNameBox.Text.Trim) = True Then
+            If resolver.TaskNameExists(TaskNameBox.Text.Trim) = True Then
                 MessageBox.Show(StringTable.TextAt68362Len36() + TaskNameBox.Text.Trim() + StringTable.TextAt67736Len98(), caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 TaskNameBox.Select()
                 Return False
@@ -174,7 +174,7 @@ Partial Public Class ScheduleTaskPage
                 taskSettings.ScheduleSettings.HasPasswordChanged) AndAlso _
                 ((taskSettings.ScheduleSettings.Password = StringTable.TextAt302Len2()) Or _
                 (taskSettings.ScheduleSettings.Password.Trim.Length = 0)) Then
-                Dim dialog = New sxBEZZ.CredentialsDialog(CType(taskSettings.ScheduleSettings, sxBEZZ.ScheduleSettingsView))
+                Dim dialog = New Scheduling.CredentialsDialog(CType(taskSettings.ScheduleSettings, ScheduleTaskSettings))
                 ' OK saves the settings and passes validation. Cancel leaves the page with
                 ' validation failed.
                 If dialog.ShowDialog(Me.FindForm()) = DialogResult.OK Then
@@ -290,7 +290,7 @@ Partial Public Class ScheduleTaskPage
     End Sub
 
     Private Sub PasswordButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PasswordButton.Click
-        Dim dialog = New sxBEZZ.CredentialsDialog(CType(taskSettings.ScheduleSettings, sxBEZZ.ScheduleSettingsView))
+        Dim dialog = New Scheduling.CredentialsDialog(CType(taskSettings.ScheduleSettings, ScheduleTaskSettings))
         If dialog.ShowDialog(Me.FindForm()) = DialogResult.OK Then
             Me.Refresh()
             Me.IsDirty = True
@@ -301,7 +301,7 @@ Partial Public Class ScheduleTaskPage
     End Sub
 
     Private Sub AdvancedButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AdvancedButton.Click
-        Dim dialog = New sxBEZZ.SsmaA(CType(taskSettings.ScheduleSettings, sxBEZZ.IAdvancedScheduleSettings))
+        Dim dialog = New Scheduling.AdvancedScheduleDialog(CType(taskSettings.ScheduleSettings, ScheduleTaskSettings))
         dialog.DoDataExchange(True)
         If dialog.ShowDialog(Me.FindForm()) = System.Windows.Forms.DialogResult.OK Then
             Me.Refresh()
@@ -313,7 +313,7 @@ Partial Public Class ScheduleTaskPage
     End Sub
 
     Private Sub SelectMonthsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectMonthsButton.Click
-        Dim dialog = New sxBEZZ.MonthSelectionDialog(CType(taskSettings.ScheduleSettings, sxBEZZ.IMonthSelectionSettings))
+        Dim dialog = New Scheduling.MonthSelectionDialog(CType(taskSettings.ScheduleSettings, ScheduleTaskSettings))
         dialog.DoDataExchange(True)
         If dialog.ShowDialog(Me.FindForm()) = DialogResult.OK Then
             Me.IsDirty = True

@@ -1,4 +1,3 @@
-Imports r61hVZ
 Imports Wizard
 Imports Pelvera.SPListM.Updating.Model
 Imports Logging
@@ -17,9 +16,9 @@ Public Class TaskNavigator
     Private _taskSettings As TaskSettings
     Private _credentials As System.Net.ICredentials
     Private _hasPendingChanges As Boolean
-    Private _connection As ProviderContext
-    Private _parentConnection As ProviderContext
-    Private _session As JournalLog
+    Private _connection As App.VersionHistory.SharePointWeb
+    Private _parentConnection As App.VersionHistory.SharePointWeb
+    Private _session As App.VersionHistory.SharePointList
 
     Public Sub New(ByVal ContainerPanel As Panel, ByVal task As TaskSettings)
         MyBase.New(ContainerPanel)
@@ -35,30 +34,30 @@ Public Class TaskNavigator
         _taskSettings = value
     End Sub
 
-    Public Function GetConnection() As ProviderContext
+    Public Function GetConnection() As App.VersionHistory.SharePointWeb
         Return _connection
     End Function
 
-    Public Sub SetConnection(ByVal value As ProviderContext)
+    Public Sub SetConnection(ByVal value As App.VersionHistory.SharePointWeb)
         _connection = value
     End Sub
 
-    Public Function GetParentConnection() As ProviderContext
+    Public Function GetParentConnection() As App.VersionHistory.SharePointWeb
         Return _parentConnection
     End Function
 
-    Public Sub SetParentConnection(ByVal value As ProviderContext)
+    Public Sub SetParentConnection(ByVal value As App.VersionHistory.SharePointWeb)
         _parentConnection = value
     End Sub
 
     Public Function GetCredentials() As System.Net.ICredentials
         ' Throws NullReferenceException if SetConnection has not been called yet.
-        Return _connection.RequestManager.eCA40Z()
+        Return _connection.RequestManager.Credentials
     End Function
 
     Public Function GetParentCredentials() As System.Net.ICredentials
         ' Throws NullReferenceException if SetParentConnection has not been called yet.
-        Return _parentConnection.RequestManager.eCA40Z()
+        Return _parentConnection.RequestManager.Credentials
     End Function
 
     Public Function GetHasPendingChanges() As Boolean
@@ -69,11 +68,11 @@ Public Class TaskNavigator
         _hasPendingChanges = value
     End Sub
 
-    Public Function GetSession() As JournalLog
+    Public Function GetSession() As App.VersionHistory.SharePointList
         Return _session
     End Function
 
-    Public Sub SetSession(ByVal value As JournalLog)
+    Public Sub SetSession(ByVal value As App.VersionHistory.SharePointList)
         _session = value
     End Sub
 

@@ -21,9 +21,9 @@ Namespace TaskWizard
         Private _taskSettings As TaskSettings
         Private _sourceCredential As ICredentials
         Private _linkedSequence As Boolean
-        Private _sourceContext As r61hVZ.ProviderContext
-        Private _targetContext As r61hVZ.ProviderContext
-        Private _journal As r61hVZ.JournalLog
+        Private _sourceContext As App.VersionHistory.SharePointWeb
+        Private _targetContext As App.VersionHistory.SharePointWeb
+        Private _journal As App.VersionHistory.SharePointList
 #End Region
 
 #Region "Initialize"
@@ -52,20 +52,20 @@ Namespace TaskWizard
             End Set
         End Property
 
-        Public Property SourceContext() As r61hVZ.ProviderContext
+        Public Property SourceContext() As App.VersionHistory.SharePointWeb
             Get
                 Return _sourceContext
             End Get
-            Set(ByVal value As r61hVZ.ProviderContext)
+            Set(ByVal value As App.VersionHistory.SharePointWeb)
                 _sourceContext = value
             End Set
         End Property
 
-        Public Property TargetContext() As r61hVZ.ProviderContext
+        Public Property TargetContext() As App.VersionHistory.SharePointWeb
             Get
                 Return _targetContext
             End Get
-            Set(ByVal value As r61hVZ.ProviderContext)
+            Set(ByVal value As App.VersionHistory.SharePointWeb)
                 _targetContext = value
             End Set
         End Property
@@ -74,14 +74,14 @@ Namespace TaskWizard
             Get
                 ' Reads through SourceContext, which must be set first; while it is Nothing this
                 ' getter throws NullReferenceException.
-                Return _sourceContext.RequestManager.eCA40Z()
+                Return _sourceContext.RequestManager.Credentials
             End Get
         End Property
 
         Public ReadOnly Property GetTargetCredentials() As ICredentials Implements BdcSearch.ITaskSettingsProvider.DestinationCredentials
             Get
                 ' Same precondition as above, for TargetContext.
-                Return _targetContext.RequestManager.eCA40Z()
+                Return _targetContext.RequestManager.Credentials
             End Get
         End Property
 
@@ -94,11 +94,11 @@ Namespace TaskWizard
             End Set
         End Property
 
-        Public Property Journal() As r61hVZ.JournalLog
+        Public Property Journal() As App.VersionHistory.SharePointList
             Get
                 Return _journal
             End Get
-            Set(ByVal value As r61hVZ.JournalLog)
+            Set(ByVal value As App.VersionHistory.SharePointList)
                 _journal = value
             End Set
         End Property
@@ -141,9 +141,9 @@ Namespace TaskWizard
             Select Case viewName
 
                 Case StringTable.ReadText5914Of14()
-                    returnFormView = New d.ConfigurationPage(viewName, _taskSettings)
+                    returnFormView = New ConfigurationPage(viewName, _taskSettings)
                 Case StringTable.ReadText43540Of20()
-                    returnFormView = New d.ExecutionPage(viewName, _taskSettings)
+                    returnFormView = New ExecutionPage(viewName, _taskSettings)
                 Case StringTable.TextAt8004Len26()
                     returnFormView = New ScheduleWizardPage(viewName, _taskSettings)
 
@@ -176,7 +176,7 @@ Namespace TaskWizard
                                 CType(CreatedViews(StringTable.TextAt8004Len26()), Wizard.WizardPageBase).SetLoaded(False)
                             End If
                             If CreatedViews.ContainsKey(StringTable.ReadText43256Of30()) Then
-                                CType(CreatedViews(StringTable.ReadText43256Of30()), BdcSearch.IRefreshablePage).__nb7d1347ff64aca39891be5ff()
+                                CType(CreatedViews(StringTable.ReadText43256Of30()), BdcSearch.IRefreshablePage).RefreshView()
                             End If
                             UpdateView(StringTable.ReadText42852Of30(), False)
 

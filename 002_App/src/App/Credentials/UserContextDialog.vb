@@ -1,14 +1,14 @@
 Imports App.Localization
 
 Namespace App.Credentials
-Partial Public Class UserContextDialog : Implements x038RZ.IContextDialog
+Partial Public Class UserContextDialog : Implements IContextDialog
 #Region " Property Implementations for IContextDialog "
 
     ''' <summary>
     ''' This property gets or sets the use current user context
     ''' </summary>
     ''' <exclude />
-    Public Property UseCurrentUserContext() As Boolean Implements x038RZ.IContextDialog.UseCurrentUserContext
+    Public Property UseCurrentUserContext() As Boolean Implements IContextDialog.UseCurrentUserContext
         Get
             Return CurrentUserContextRadio.Checked
         End Get
@@ -21,7 +21,7 @@ Partial Public Class UserContextDialog : Implements x038RZ.IContextDialog
     ''' This property gets or sets the user name
     ''' </summary>
     ''' <exclude />
-    Public Property UserName() As String Implements x038RZ.IContextDialog.UserName
+    Public Property UserName() As String Implements IContextDialog.UserName
         Get
             ' This is the combo text, so it may be a typed name that is not in the list.
             Return ProfileListCombo.Text
@@ -35,7 +35,7 @@ Partial Public Class UserContextDialog : Implements x038RZ.IContextDialog
     ''' This property gets or sets the StoreCurrentUserCredential property
     ''' </summary>
     ''' <exclude />
-    Public Property StoreCurrentUserCredential() As Boolean Implements x038RZ.IContextDialog.StoreCurrentUserCredential
+    Public Property StoreCurrentUserCredential() As Boolean Implements IContextDialog.StoreCurrentUserCredential
         Get
             Return RememberMeCheck.Checked
         End Get

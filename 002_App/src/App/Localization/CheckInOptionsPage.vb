@@ -278,7 +278,7 @@ Namespace App.Localization
                 If Not String.IsNullOrEmpty(m_Task.DestinationSite.UserContextName) Then
                     metadataTokens.Add(StringTable.ReadText5490Of18(), m_Task.DestinationSite.UserContextName)
                 Else
-                    metadataTokens.Add(StringTable.ReadText5490Of18(), My.User.Name)
+                    metadataTokens.Add(StringTable.ReadText5490Of18(), Global.My.User.Name)
                 End If
                 ' The URL token falls back to fixed text when the task has no URL.
                 If Not String.IsNullOrEmpty(m_Task.TaskName) Then

@@ -637,10 +637,10 @@ Namespace App.Localization
                 ' A missing resource returns Nothing, and then nothing is written or opened.
                 ReadStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(StringTable.TextAt68036Len92())
                 If ReadStream IsNot Nothing Then
-                    If Not Directory.Exists(CredentialResolver.GetSettingsPath()) Then
-                        Directory.CreateDirectory(CredentialResolver.GetSettingsPath())
+                    If Not Directory.Exists(App.Core.ActivityLogStore.GetDataPath()) Then
+                        Directory.CreateDirectory(App.Core.ActivityLogStore.GetDataPath())
                     End If
-                    WriteStream = New FileStream(CredentialResolver.GetSettingsPath() & StringTable.TextAt65792Len54(), FileMode.OpenOrCreate, FileAccess.ReadWrite)
+                    WriteStream = New FileStream(App.Core.ActivityLogStore.GetDataPath() & StringTable.TextAt65792Len54(), FileMode.OpenOrCreate, FileAccess.ReadWrite)
                     InputStream = New StreamReader(ReadStream)
                     InputStreamString = InputStream.ReadToEnd()
                     SW = New StreamWriter(WriteStream)
@@ -650,7 +650,7 @@ Namespace App.Localization
                     End If
                     ' The template is opened with the program associated with its file type, after
                     ' the writer has been flushed.
-                    Process.Start(CredentialResolver.GetSettingsPath() & StringTable.TextAt65792Len54())
+                    Process.Start(App.Core.ActivityLogStore.GetDataPath() & StringTable.TextAt65792Len54())
                 End If
 
             Catch ex As Exception
@@ -678,10 +678,10 @@ Namespace App.Localization
             Try
                 ReadStream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(StringTable.TextAt65236Len122())
                 If ReadStream IsNot Nothing Then
-                    If Not Directory.Exists(CredentialResolver.GetSettingsPath()) Then
-                        Directory.CreateDirectory(CredentialResolver.GetSettingsPath())
+                    If Not Directory.Exists(App.Core.ActivityLogStore.GetDataPath()) Then
+                        Directory.CreateDirectory(App.Core.ActivityLogStore.GetDataPath())
                     End If
-                    WriteStream = New FileStream(CredentialResolver.GetSettingsPath() & StringTable.TextAt63930Len56(), FileMode.OpenOrCreate, FileAccess.ReadWrite)
+                    WriteStream = New FileStream(App.Core.ActivityLogStore.GetDataPath() & StringTable.TextAt63930Len56(), FileMode.OpenOrCreate, FileAccess.ReadWrite)
                     OutputStream = New BinaryWriter(WriteStream)
                     If OutputStream IsNot Nothing Then
                         ' VB array bounds are inclusive, so New Byte(4096) gives 4097 bytes. Each
@@ -697,7 +697,7 @@ Namespace App.Localization
                     If OutputStream IsNot Nothing Then
                         OutputStream.Flush()
                     End If
-                    Process.Start(CredentialResolver.GetSettingsPath() & StringTable.TextAt63930Len56())
+                    Process.Start(App.Core.ActivityLogStore.GetDataPath() & StringTable.TextAt63930Len56())
                 End If
 
             Catch ex As Exception

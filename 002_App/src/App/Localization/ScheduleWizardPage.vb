@@ -184,7 +184,7 @@ Namespace App.Localization
             ' password is flagged as changed. Second, the stored password is blank or equals the
             ' fixed string.
             If (UserNameBox.Text.Trim() <> dupUsername Or scheduleSettings.ScheduleSettings.UserName <> dupUsername Or scheduleSettings.ScheduleSettings.HasPasswordChanged) AndAlso (scheduleSettings.ScheduleSettings.Password = StringTable.TextAt302Len2() Or scheduleSettings.ScheduleSettings.Password.Trim().Length = 0) Then
-                Dim objFrmPassword As New Scheduling.CredentialsDialog(CType(scheduleSettings.ScheduleSettings, Scheduling.ScheduleSettingsView))
+                Dim objFrmPassword As New Scheduling.CredentialsDialog(CType(scheduleSettings.ScheduleSettings, ScheduleTaskSettings))
                 ' On OK the dialog writes back into ScheduleSettings before saving. On Cancel the
                 ' page stays invalid and nothing is saved.
                 If objFrmPassword.ShowDialog(Me.FindForm()) = DialogResult.OK Then
@@ -715,7 +715,7 @@ Namespace App.Localization
         End If
     End Sub
     Private Sub ChangePasswordButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangePasswordButton.Click
-        Dim objFrmPassword As New Scheduling.CredentialsDialog(CType(scheduleSettings.ScheduleSettings, Scheduling.ScheduleSettingsView))
+        Dim objFrmPassword As New Scheduling.CredentialsDialog(CType(scheduleSettings.ScheduleSettings, ScheduleTaskSettings))
 
         If objFrmPassword.ShowDialog(Me.FindForm()) = DialogResult.OK Then
             Me.Refresh()
@@ -727,7 +727,7 @@ Namespace App.Localization
     End Sub
     Private Sub AdvancedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdvancedButton.Click
         ' The dialog is loaded from settings before showing and written back only on OK.
-        Dim objFrmAdvanced As New Scheduling.AdvancedScheduleDialog(CType(scheduleSettings.ScheduleSettings, Scheduling.IAdvancedScheduleSettings))
+        Dim objFrmAdvanced As New Scheduling.AdvancedScheduleDialog(CType(scheduleSettings.ScheduleSettings, ScheduleTaskSettings))
         objFrmAdvanced.DoDataExchange(True)
         If objFrmAdvanced.ShowDialog(Me.FindForm()) = DialogResult.OK Then
             Me.Refresh()
@@ -738,7 +738,7 @@ Namespace App.Localization
         objFrmAdvanced = Nothing
     End Sub
     Private Sub SelectMonthsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectMonthsButton.Click
-        Dim objFrmMonths As New Scheduling.MonthSelectionDialog(CType(scheduleSettings.ScheduleSettings, Scheduling.IMonthSelectionSettings))
+        Dim objFrmMonths As New Scheduling.MonthSelectionDialog(CType(scheduleSettings.ScheduleSettings, ScheduleTaskSettings))
         objFrmMonths.DoDataExchange(True)
         If objFrmMonths.ShowDialog(Me.FindForm()) = DialogResult.OK Then
             Me.IsDirty = True
