@@ -18,9 +18,8 @@ Namespace BdcSearch
             Private ReadOnly mUrl As String
 
             ''' <summary>
-            ''' Reads the items of the list that the lookup column looks up, in the column's web;
-            ''' the request waits for them (timeout is the caller's wait in seconds, which the
-            ''' synchronous request doesn't need).
+            ''' Reads the items of the list that the lookup column looks up, in the column's web.
+            ''' The request runs synchronously, so the timeout isn't used.
             ''' </summary>
             Public Sub New(ByVal field As App.VersionHistory.SharePointField, ByVal timeout As Double)
                 If Not String.IsNullOrEmpty(field.ListGuid) Then mListGuid = New Guid(field.ListGuid)

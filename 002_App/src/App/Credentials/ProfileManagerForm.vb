@@ -90,7 +90,7 @@ Public Class ProfileManagerForm
                 Try
 
                     'Delete the selected Profile from the Credential store
-                    StoredCredential.Delete(profileName, StoredCredentialType.Generic)
+                    StoredCredential.Delete(profileName, StoredCredentialType.Win32Password)
 
                     ' Removed from the list only after the store delete succeeds, so a failed
                     ' delete leaves its name visible.
