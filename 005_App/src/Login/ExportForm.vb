@@ -25,7 +25,7 @@ Public Class ExportForm
     Private fieldLoadCount As Integer = 0
     Private stateFlag As Boolean = False
     Private lastMessage As String = String.Empty
-    Friend WithEvents CurrentSession As ExportSession = New ExportSession(True, CType(1, Pelvera.Office.Application.UI.ProcessStartThreadUsage))
+    Friend WithEvents CurrentSession As Wizard.BusyIndicator = New Wizard.BusyIndicator(True, CType(1, Pelvera.Office.Application.UI.ProcessStartThreadUsage))
     Private settings As ExportSettings = Nothing
     Private maxRowCount As Integer = -1
     Private silentMode As Boolean
@@ -101,11 +101,11 @@ Public Class ExportForm
         ' Comparing a string with Nothing treats Nothing as "", so this catches empty or
         ' whitespace-only input.
         If Me.SourceUrlTextBox.Text.Trim = Nothing Then
-            System.Windows.Forms.MessageBox.Show("Please enter the source URL.", LoggerHost.AppHost.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            System.Windows.Forms.MessageBox.Show("Please enter the source URL.", Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         ElseIf Me.ExportAsTextBox.Text.Trim = Nothing Then
-            System.Windows.Forms.MessageBox.Show(Strings.ExportPathRequiredMessage(), LoggerHost.AppHost.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            System.Windows.Forms.MessageBox.Show(Strings.ExportPathRequiredMessage(), Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         ElseIf ((Me.AbsoluteUrlRadioButton.Checked = False) And (Me.BaseUrlRadioButton.Checked = False)) Then
-            System.Windows.Forms.MessageBox.Show(Strings.UrlOptionRequiredMessage(), LoggerHost.AppHost.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            System.Windows.Forms.MessageBox.Show(Strings.UrlOptionRequiredMessage(), Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Try
                 ' GetFullPath resolves relative paths and throws on a malformed one; the catch
@@ -115,7 +115,7 @@ Public Class ExportForm
             Catch ex As Exception
                 inputValid = False
                 System.Windows.Forms.MessageBox.Show(ex.Message, Strings.InvalidPathTitle(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                LoggerHost.AppHost.GetInstance().WriteToLog("ExportSettings", Strings.SanityCheckLogCategory(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog("ExportSettings", Strings.SanityCheckLogCategory(), ex.Message)
             End Try
         End If
 
@@ -164,7 +164,7 @@ Public Class ExportForm
         settings.Traversal = Me.traversalStatus
         settings.UrlOption = Me.urlOption
 
-        settings.SourceUrl = PathHelper.NormalizeUrl(Me.SourceUrlTextBox.Text.TrimEnd("/ \".ToCharArray))
+        settings.SourceUrl = SharePointRequestClient.NormalizeUrl(Me.SourceUrlTextBox.Text.TrimEnd("/ \".ToCharArray))
         settings.ExportPath = Me.ExportAsTextBox.Text
         settings.FieldName = Me.FieldNameComboBox.Text
 
@@ -189,8 +189,8 @@ Public Class ExportForm
             If listFactory.ColumnList IsNot Nothing Then
                 isLoaded = True
 
-                For Each field As FieldEntry In listFactory.ColumnList
-                    Me.FieldNameComboBox.Items.Add(field.GetName())
+                For Each field As App.VersionHistory.SharePointField In listFactory.ColumnList
+                    Me.FieldNameComboBox.Items.Add(field.DisplayName)
                 Next
 
                 Me.FieldNameComboBox.Enabled = True
@@ -219,13 +219,13 @@ Public Class ExportForm
 
 
         If Me.AbsoluteUrlRadioButton.Checked = True Then
-            exportableUrls = HashUtility.EscapeCsv("Option") & listSeparator & HashUtility.EscapeCsv(Me.FieldNameComboBox.Text.Trim) & vbNewLine
+            exportableUrls = App.Text.TextEncoder.EscapeCsv("Option") & listSeparator & App.Text.TextEncoder.EscapeCsv(Me.FieldNameComboBox.Text.Trim) & vbNewLine
 
             ' WriteAllText replaces any existing file, so each export starts with just the header
             ' row; the first header column depends on the URL option.
             System.IO.File.WriteAllText(Me.ExportAsTextBox.Text.Trim, exportableUrls, System.Text.Encoding.Unicode)
         Else
-            exportableUrls = HashUtility.EscapeCsv("Uri") & listSeparator & HashUtility.EscapeCsv(Me.FieldNameComboBox.Text.Trim) & vbNewLine
+            exportableUrls = App.Text.TextEncoder.EscapeCsv("Uri") & listSeparator & App.Text.TextEncoder.EscapeCsv(Me.FieldNameComboBox.Text.Trim) & vbNewLine
 
             System.IO.File.WriteAllText(Me.ExportAsTextBox.Text.Trim, exportableUrls, System.Text.Encoding.Unicode)
         End If
@@ -320,15 +320,15 @@ Public Class ExportForm
         Me.ExportProgressBar.Value = progressPercent
 
         Try
-            exportWriter.WriteLine(HashUtility.EscapeCsv(itemUrl) & listSeparator & HashUtility.EscapeCsv(itemValue))
+            exportWriter.WriteLine(App.Text.TextEncoder.EscapeCsv(itemUrl) & listSeparator & App.Text.TextEncoder.EscapeCsv(itemValue))
             ' Each row is flushed at once, so rows written before a stop or failure remain in the
             ' file.
             exportWriter.Flush()
         Catch ex As Exception
             ' A write failure stops further rows the same way the Stop button does.
             listFactory.ShowErrors = False
-            LoggerHost.AppHost.GetInstance().WriteToLog(Strings.ExportLogSource(), "Pelvera Browser", ex.Message)
-            LoggerHost.AppHost.GetInstance().WriteToLog(Strings.ExportLogSource(), "Pelvera Browser", Strings.WriteFailedMessage())
+            Global.Logging.LogManager.GetInstance().WriteToLog(Strings.ExportLogSource(), "Pelvera Browser", ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Strings.ExportLogSource(), "Pelvera Browser", Strings.WriteFailedMessage())
         End Try
 
     End Sub
@@ -356,14 +356,14 @@ Public Class ExportForm
     ''' <summary>
     ''' The request is sent again to the same source URL with cancel allowed.
     ''' </summary>
-    Private Sub CurrentSession_NodeRequested(ByVal sender As Object, ByVal e As NodeEventArgs) Handles CurrentSession.NodeRequested
+    Private Sub CurrentSession_NodeRequested(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) Handles CurrentSession.DoWork
         CurrentSession.SetCancelEnabled(True)
-        CurrentSession.SetMessage(Strings.RetryMessage())
+        CurrentSession.UpdateStatus(Strings.RetryMessage())
         listFactory.SendRequest(settings.SourceUrl)
     End Sub
 
     Private Sub ExportWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles ExportWorker.DoWork
-        CurrentSession.SetMessage(Strings.ExportingMessage())
+        CurrentSession.UpdateStatus(Strings.ExportingMessage())
         listFactory.SendRequest(settings.SourceUrl)
     End Sub
 
@@ -395,17 +395,17 @@ Public Class ExportForm
                         If System.IO.File.Exists(Me.ExportAsTextBox.Text) Then
                             System.Diagnostics.Process.Start(Me.ExportAsTextBox.Text)
                         Else
-                            System.Windows.Forms.MessageBox.Show(Strings.FileMissingPrefix() & HashUtility.FormatPath(Me.ExportAsTextBox.Text) & Strings.FileMissingSuffix(), "Pelvera Browser", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            System.Windows.Forms.MessageBox.Show(Strings.FileMissingPrefix() & App.Text.TextEncoder.FormatValue(Me.ExportAsTextBox.Text) & Strings.FileMissingSuffix(), "Pelvera Browser", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
 
                     Catch ex As Exception
-                        LoggerHost.AppHost.GetInstance().WriteToLog(Strings.CompletedLogSource(), Strings.CompletedLogCategory(), Strings.OpenFailedLogText(), ex.Message)
-                        System.Windows.Forms.MessageBox.Show(Strings.OpenFailedPrefix() & HashUtility.FormatPath(Me.ExportAsTextBox.Text) & Strings.OpenFailedSeparator() & ex.Message, "Pelvera Browser", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(Strings.CompletedLogSource(), Strings.CompletedLogCategory(), Strings.OpenFailedLogText(), ex.Message)
+                        System.Windows.Forms.MessageBox.Show(Strings.OpenFailedPrefix() & App.Text.TextEncoder.FormatValue(Me.ExportAsTextBox.Text) & Strings.OpenFailedSeparator() & ex.Message, "Pelvera Browser", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End Try
                 End If
 
                 If Me.FileOpenCheckBox.Checked = False Then
-                    System.Windows.Forms.MessageBox.Show(Strings.ExportSavedMessage() & HashUtility.FormatPath(Me.ExportAsTextBox.Text), "Pelvera Browser", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    System.Windows.Forms.MessageBox.Show(Strings.ExportSavedMessage() & App.Text.TextEncoder.FormatValue(Me.ExportAsTextBox.Text), "Pelvera Browser", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
                     ' This reads (LastError = "") = False, so the partial file is deleted only
                     ' when an error was recorded and auto-launch is checked; with auto-launch off
@@ -414,7 +414,7 @@ Public Class ExportForm
                         Try
                             System.IO.File.Delete(Me.ExportAsTextBox.Text.Trim)
                         Catch ex As Exception
-                            LoggerHost.AppHost.GetInstance().WriteToLog(Strings.CompletedLogSource(), Strings.CompletedLogCategory(), Strings.DeleteFailedLogText(), ex.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(Strings.CompletedLogSource(), Strings.CompletedLogCategory(), Strings.DeleteFailedLogText(), ex.Message)
                         End Try
                     End If
                 End If
@@ -425,7 +425,7 @@ Public Class ExportForm
             Me.ViewExportFileMenuItem.Enabled = True
             Me.ExportProcessLabel.Text = Strings.ExportedPrefix() & exportedCount & Strings.ExportedSuffix()
         Catch ex As Exception
-            LoggerHost.AppHost.GetInstance().WriteToLog(Strings.CompletedLogSource(), Strings.CompletedLogCategory(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Strings.CompletedLogSource(), Strings.CompletedLogCategory(), ex.Message)
         End Try
     End Sub
 

@@ -14,10 +14,10 @@ Namespace Login
         Public EnabledChanged As EnabledChangedHandler
         Public ColumnValueChanged As ColumnValueChangedHandler
 
-        Dim _pathHelper As __n83f100b874dda354e66bd637.PathHelper = Nothing
-        Dim _collector As __n83f100b874dda354e66bd637.ListCollectorBase = Nothing
-        Dim _siteItem As r61hVZ.SiteItem = Nothing
-        Dim _folderLink As r61hVZ.FolderLink = Nothing
+        Dim _pathHelper As SharePointRequestClient = Nothing
+        Dim _collector As App.VersionHistory.SharePointWeb = Nothing
+        Dim _siteItem As App.VersionHistory.SharePointList = Nothing
+        Dim _folderLink As App.VersionHistory.RemoteObject = Nothing
         Dim _itemCount As Integer
         ''-- retrieves the current network credentials.
         Dim _credentials As NetworkCredential = CredentialCache.DefaultCredentials
@@ -33,10 +33,10 @@ Namespace Login
 
             ' This helper gets the default credentials, because _credentials is replaced only on
             ' the next line. SendRequest rebuilds the helper with the settings credentials.
-            _pathHelper = New __n83f100b874dda354e66bd637.PathHelper(_credentials, au.oz())
+            _pathHelper = New SharePointRequestClient(_credentials, au.oz())
 
             'Stores the network credentials information
-            _credentials = settings.Kvmqi
+            _credentials = settings.Credential
         End Sub
 
         ''' <summary>
@@ -46,25 +46,25 @@ Namespace Login
         ''' </summary>
         Public Function SendRequest(ByVal url As String) As Boolean
             Dim result As Boolean = False
-            Dim remoteObject As __n83f100b874dda354e66bd637.__n9d3725be7786878e408922eb = Nothing
+            Dim remoteObject As Object = Nothing
             Dim objectType As RemoteObjectType
 
             Try
                 '-- Retrieve the object.
-                _pathHelper = New __n83f100b874dda354e66bd637.PathHelper(_credentials, au.oz())
-                _collector = _pathHelper.__nf0aee4889e3db025d72c081c(url, "")
-                remoteObject = _collector.__n86160922911807d518cf89cb(url, objectType)
+                _pathHelper = New SharePointRequestClient(_credentials, au.oz())
+                _collector = _pathHelper.OpenSession(url, "")
+                remoteObject = _collector.FindObject(url, objectType)
 
                 '-- Create the object reference
                 Select Case objectType
                     ' A list item yields its folder link, and a list yields its parent site item.
                     ' Any other type clears both, so the warning branch below runs.
-                    Case RemoteObjectType.CMsListItemType
+                    Case RemoteObjectType.List
                         _siteItem = remoteObject
-                        _folderLink = _siteItem.__n146b601a6eddf6b8feebfbba
-                    Case RemoteObjectType.CMsListType
+                        _folderLink = _siteItem.RootFolder
+                    Case RemoteObjectType.Folder
                         _folderLink = remoteObject
-                        _siteItem = _folderLink.xmaZdZ
+                        _siteItem = _folderLink.Context
                     Case Else
                         _folderLink = Nothing
                         _siteItem = Nothing
@@ -73,32 +73,32 @@ Namespace Login
 
                 ' And evaluates both operands, so ou is compared even when no folder link was
                 ' found. A non-empty ou is treated as a column title to map.
-                If Not _folderLink Is Nothing And Not _settings.ou = String.Empty Then
-                    _columnList = _siteItem.__nec6e1c77fb34b500939e1aa0
+                If Not _folderLink Is Nothing And Not _settings.FieldName = String.Empty Then
+                    _columnList = _siteItem.Fields
 
                     ' If no column title matches, ou keeps its previous value.
-                    _settings.ou = ResolveColumnValue(_columnList)
+                    _settings.FieldName = ResolveColumnValue(_columnList)
 
                     ''-- Request parent to report success
                     EnabledChanged.Invoke(True)
                     ' Listeners are told the target is enabled before the follow-up requests are
                     ' queued.
-                    SendNotifications(_folderLink.__n67ac09b0dd1dbc46bcbe3dee)
+                    SendNotifications(_folderLink.RelativeUrl)
                     Return True
 
-                ElseIf Not _folderLink Is Nothing And _settings.ou = String.Empty Then
+                ElseIf Not _folderLink Is Nothing And _settings.FieldName = String.Empty Then
                     ' With no configured column, only the column list and item count are exposed,
                     ' and no requests are sent.
-                    ColumnList = _siteItem.__nec6e1c77fb34b500939e1aa0
-                    ItemCount = _siteItem.__nc70b9b68fafe49b265fd7b7b
+                    ColumnList = _siteItem.Fields
+                    ItemCount = _siteItem.ListTemplate
                     Return True
                 Else
                     '-- Display the message
-                    MessageBox.Show(Strings.uc(), LoggerHost.AppHost.eWkNW().ProductName, _
+                    MessageBox.Show(Strings.uc(), Global.Logging.LogManager.GetInstance().ProductName, _
                         MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Function
                 End If
-            Catch ex As r61hVZ.ServiceException
+            Catch ex As App.VersionHistory.AreaException
                 ' The SOAP fault detail is preferred, then the inner message, then the service
                 ' exception's own message.
                 If Not ex.InnerException Is Nothing Then
@@ -112,21 +112,21 @@ Namespace Login
                 End If
             Catch ex As WebException
                 _errorMessage = ex.Message
-                MessageBox.Show(ex.Message, LoggerHost.AppHost.eWkNW().ProductName, _
+                MessageBox.Show(ex.Message, Global.Logging.LogManager.GetInstance().ProductName, _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
-                LoggerHost.AppHost.eWkNW().WriteToLog(Strings.aka(), Strings.ud(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Strings.aka(), Strings.ud(), ex.Message)
             Catch ex As Exception
                 _errorMessage = ex.Message()
-                MessageBox.Show(ex.Message, LoggerHost.AppHost.eWkNW().ProductName, _
+                MessageBox.Show(ex.Message, Global.Logging.LogManager.GetInstance().ProductName, _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
-                LoggerHost.AppHost.eWkNW().WriteToLog(Strings.aka(), Strings.ud(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Strings.aka(), Strings.ud(), ex.Message)
             Finally
                 '-- Make a clean exit.
                 If Not _collector Is Nothing Then
                     ' This runs on every path, including the Return statements above, so each call
                     ' starts without a leftover collector.
                     _collector.Dispose()
-                    _collector.wxWqTZ()
+                    _collector.Dispose()
                     _collector = Nothing
                 End If
             End Try
@@ -143,13 +143,13 @@ Namespace Login
             End Set
         End Property
 
-        Dim _columnList As r61hVZ.__n456d25e4a4fa10c95adecd8b = Nothing
-        Public Property ColumnList() As r61hVZ.__n456d25e4a4fa10c95adecd8b
+        Dim _columnList As App.VersionHistory.FieldCollection = Nothing
+        Public Property ColumnList() As App.VersionHistory.FieldCollection
             Get
                 Return _columnList
             End Get
 
-            Set(ByVal value As r61hVZ.__n456d25e4a4fa10c95adecd8b)
+            Set(ByVal value As App.VersionHistory.FieldCollection)
                 _columnList = value
             End Set
         End Property
@@ -159,24 +159,24 @@ Namespace Login
         ''' Folder" matches the title "project folder", and ou becomes that field's d6vDpZ. On an
         ''' exception the error is logged and ou is returned unchanged.
         ''' </summary>
-        Private Function ResolveColumnValue(ByVal columns As r61hVZ.__n456d25e4a4fa10c95adecd8b) As String
+        Private Function ResolveColumnValue(ByVal columns As App.VersionHistory.FieldCollection) As String
 
-            Dim field As r61hVZ.FieldEntry
+            Dim field As App.VersionHistory.SharePointField
 
             Try
                 '-- Try to search based on title and return the folder path.
                 For Each field In columns
-                    If String.Equals(_settings.ou, field.ytPx1Z() _
+                    If String.Equals(_settings.FieldName, field.DisplayName _
                       , StringComparison.InvariantCultureIgnoreCase) Then
-                        _settings.ou = field.d6vDpZ
+                        _settings.FieldName = field.InternalName
                         Exit For
                     End If
                 Next
             Catch ex As Exception
-                LoggerHost.AppHost.eWkNW().WriteToLog(Strings.ua(), Strings.ub(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Strings.ua(), Strings.ub(), ex.Message)
             End Try
 
-            Return _settings.ou
+            Return _settings.FieldName
         End Function
 
         '********************************************************************************************************
@@ -189,14 +189,14 @@ Namespace Login
             SendCreateRequest(listname)
         End Sub
         Private Sub SendCreateRequest(ByVal listname As String)
-            _pathHelper.__n0b962b8715ea7f0ad902a6ee(RequestType.AddFolderSecurityRequest, New FolderCollector(Me, _
-                _folderLink.KsvQaZ.__n35486bd99d56c30be7b46863, _
-                listname, New Guid(_siteItem.RpBinZ)), False)
+            _pathHelper.ExecuteRequest(RequestType.CollectListItemWithXmlResult, New FolderCollector(Me, _
+                _folderLink.Site.Url, _
+                listname, New Guid(_siteItem.Name)), False)
         End Sub
         Private Sub SendDeleteRequest(ByVal listname As String)
-            _pathHelper.__n0b962b8715ea7f0ad902a6ee(RequestType.AddFolderVersionControlRequest, New DocumentCollector(Me, _
-                                            _folderLink.KsvQaZ.__n35486bd99d56c30be7b46863, _
-                                            listname, New Guid(_siteItem.RpBinZ)), False)
+            _pathHelper.ExecuteRequest(RequestType.CollectListItemWithXmlResult, New DocumentCollector(Me, _
+                                            _folderLink.Site.Url, _
+                                            listname, New Guid(_siteItem.Name)), False)
         End Sub
 
         ''' <summary>

@@ -125,7 +125,7 @@ Namespace Login
             Catch ex As Exception
                 'in case of any exception inform main module as false.
                 succeeded = False
-                LoggerHost.AppHost.eWkNW().WriteToLog(Strings.ue(), Strings.uf(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Strings.ue(), Strings.uf(), ex.Message)
             End Try
             Return succeeded
 

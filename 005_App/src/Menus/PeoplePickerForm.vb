@@ -1,8 +1,7 @@
 Imports Pelvera.Office.SharePoint.Remoting.RequestManagement
 Imports Pelvera.Office.Application.UI
-Imports s9EI3Z
-Imports r61hVZ
-Imports __n83f100b874dda354e66bd637
+Imports Wizard
+Imports App.SharePoint.Sync
 
 Namespace Menus
 Partial Public Class PeoplePickerForm
@@ -15,9 +14,9 @@ Partial Public Class PeoplePickerForm
 
 #Region "Class Declaration"
 
-    Private WithEvents _processStatusUpdater As New ExportSession(False, ProcessStartThreadUsage.WorkWhileProcess)
+    Private WithEvents _processStatusUpdater As New BusyIndicator(False, ProcessStartThreadUsage.WorkWhileProcess)
     Private _allowMultiSelect As Boolean = True
-    Private _spObjectFactory As PickerContext = Nothing
+    Private _spObjectFactory As App.VersionHistory.SharePointWeb = Nothing
     Private _cachedItems As List(Of NamePair) = Nothing
     Private _resultLimit As Integer = 200
 #End Region
@@ -62,7 +61,7 @@ Partial Public Class PeoplePickerForm
 
 #Region " Class Constructors "
 
-    Public Sub New(ByVal spObjectFactory As PickerContext)
+    Public Sub New(ByVal spObjectFactory As App.VersionHistory.SharePointWeb)
         MyBase.New()
         Me.InitializeComponent()
         Me._spObjectFactory = spObjectFactory
@@ -72,7 +71,7 @@ Partial Public Class PeoplePickerForm
     ''' Opened from a profile, the dialog allows one pick only, hides the picker panel and adds on a
     ''' single click.
     ''' </summary>
-    Public Sub New(ByVal spObjectFactory As PickerContext, ByVal isOpenedByProfile As Boolean)
+    Public Sub New(ByVal spObjectFactory As App.VersionHistory.SharePointWeb, ByVal isOpenedByProfile As Boolean)
         Me.New(spObjectFactory)
         If isOpenedByProfile Then
             Me._allowMultiSelect = False
@@ -90,7 +89,7 @@ Partial Public Class PeoplePickerForm
     End Sub
 
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
-        Me._processStatusUpdater.ExecuteProcess(Me, Login.Strings.adv(), Nothing)
+        Me._processStatusUpdater.Start(Me, Login.Strings.adv(), Nothing)
     End Sub
 
     Private Sub PickerListView_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PickerListView.DragEnter
@@ -103,7 +102,7 @@ Partial Public Class PeoplePickerForm
 
     Private Sub PickerListView_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PickerListView.KeyUp
         If e.KeyCode = Keys.Delete Then
-            Me._processStatusUpdater.ExecuteProcess(Me, Login.Strings.adw(), Nothing)
+            Me._processStatusUpdater.Start(Me, Login.Strings.adw(), Nothing)
         End If
     End Sub
 
@@ -118,7 +117,7 @@ Partial Public Class PeoplePickerForm
             PeopleListView.ListViewItemSorter = New SubItemComparer(e.Column) 'sort the item
         Catch ex As System.Exception
             'write the error to log file
-            LoggerHost.AppHost.GetInstance().WriteToLog(Login.Strings.ady(), Login.Strings.aco(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Login.Strings.ady(), Login.Strings.aco(), ex.Message)
         End Try
 
     End Sub
@@ -136,7 +135,7 @@ Partial Public Class PeoplePickerForm
     End Sub
 
     Private Sub RemoveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RemoveToolStripMenuItem.Click
-        Me._processStatusUpdater.ExecuteProcess(Me, Login.Strings.adw(), Nothing)
+        Me._processStatusUpdater.Start(Me, Login.Strings.adw(), Nothing)
     End Sub
 
     Private Sub ListView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PickerListView.KeyDown, PeopleListView.KeyDown
@@ -152,7 +151,7 @@ Partial Public Class PeoplePickerForm
                 Next
             End If
         Catch ex As Exception
-            LoggerHost.AppHost.GetInstance().WriteToLog(Login.Strings.acn(), Login.Strings.adx(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Login.Strings.acn(), Login.Strings.adx(), ex.Message)
         End Try
     End Sub
 
@@ -170,7 +169,7 @@ Partial Public Class PeoplePickerForm
         Dim selectedCountFromPickerListView As Integer = Me.PeopleListView.SelectedItems.Count
         selectedCountFromPeopleListView = CInt(e.Data.GetData(GetType(Integer)))
         If selectedCountFromPickerListView = selectedCountFromPeopleListView Then
-            Me._processStatusUpdater.ExecuteProcess(Me, Login.Strings.adv(), Nothing)
+            Me._processStatusUpdater.Start(Me, Login.Strings.adv(), Nothing)
         End If
     End Sub
 
@@ -182,8 +181,8 @@ Partial Public Class PeoplePickerForm
     ''' The command strings passed to ExecuteProcess for search, add and remove arrive here and must
     ''' match these branches, or the request does nothing.
     ''' </summary>
-    Private Sub ProcessStatusUpdater_ExecutingProcess(ByVal sender As System.Object, ByVal e As NodeEventArgs) Handles _processStatusUpdater.ExecutingProcess
-        Dim currentCommand As String = e.GetProcessCommand()
+    Private Sub ProcessStatusUpdater_ExecutingProcess(ByVal sender As System.Object, ByVal e As ActionEventArgs) Handles _processStatusUpdater.DoWork
+        Dim currentCommand As String = e.ActionName
         'here separate process command are calling separate function based on the process command
         If currentCommand = Login.Strings.wk() Then
             Me.PerformDirectorySearch()
@@ -212,7 +211,7 @@ Partial Public Class PeoplePickerForm
                 Next
             Catch ex As System.Exception
                 'write the error to log file
-                LoggerHost.AppHost.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aek(), ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aek(), ex.Message)
             End Try
         End If
     End Sub
@@ -224,13 +223,13 @@ Partial Public Class PeoplePickerForm
             If Not String.IsNullOrEmpty(Me.FindPeopleTextBox.Text.Trim()) Then
                 Me.PeopleListView.Items.Clear()
                 Me.PeopleListView.BeginUpdate()
-                Me._processStatusUpdater.ExecuteProcess(Me, Login.Strings.wk(), Nothing)
+                Me._processStatusUpdater.Start(Me, Login.Strings.wk(), Nothing)
             Else
                 MessageBox.Show(Login.Strings.aeg(), Login.Strings.aeh(), MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As System.Exception
             'write the error to log file
-            LoggerHost.AppHost.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aei(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aei(), ex.Message)
         Finally
             Me.PeopleListView.EndUpdate()
             ' In single select mode the bottom panel is hidden, so the count goes to the label
@@ -248,7 +247,7 @@ Partial Public Class PeoplePickerForm
         Dim selectedCount As Integer = 0
         Dim count As Integer = 0
         Try
-            Me._processStatusUpdater.executePart3Commands(False)
+            Me._processStatusUpdater.ShowMarqueeProgress(False)
             selectedCount = Me.PeopleListView.SelectedItems.Count
             Me.PickerListView.BeginUpdate()
             If Not Me._allowMultiSelect Then
@@ -267,23 +266,23 @@ Partial Public Class PeoplePickerForm
                 count = count + 1
                 ' Progress is a rounded percentage, for example 2 of 3 items gives 66.67 and shows
                 ' 67; with no selected rows the loop never runs, so there is no division by zero.
-                Me._processStatusUpdater.updateWorkingStatus(Login.Strings.aee(), CInt((count / selectedCount) * 100))
+                Me._processStatusUpdater.UpdateStatus(Login.Strings.aee(), CInt((count / selectedCount) * 100))
             Next
         Catch ex As System.Exception
             'write the error to log file
-            LoggerHost.AppHost.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aef(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aef(), ex.Message)
         Finally
             Me.PickerListView.EndUpdate()
         End Try
     End Sub
 
     Private Sub PerformDirectorySearch()
-        Dim requestManager As PathHelper = Nothing
+        Dim requestManager As SharePointRequestClient = Nothing
         Dim requestCallback As DirectoryRequestCallback = Nothing
 
         Try
-            Me._processStatusUpdater.updateWorkingStatus(Login.Strings.aec())
-            Me._processStatusUpdater.executePart3Commands(True)
+            Me._processStatusUpdater.UpdateStatus(Login.Strings.aec())
+            Me._processStatusUpdater.ShowMarqueeProgress(True)
             ' Removing the sorter makes new rows stay in arrival order instead of being sorted as
             ' they are added.
             Me.PeopleListView.ListViewItemSorter = Nothing
@@ -291,10 +290,10 @@ Partial Public Class PeoplePickerForm
             requestCallback = New DirectoryRequestCallback(Me)
             ' This only registers the search request with the callback; nothing in this method
             ' fills the list.
-            requestManager.RegisterRequest(RequestType.SearchPrincipals, requestCallback, False)
+            requestManager.ExecuteRequest(RequestType.SearchPrincipals, requestCallback, False)
         Catch ex As System.Exception
             'write the error to log file
-            LoggerHost.AppHost.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aed(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aed(), ex.Message)
         Finally
             requestCallback = Nothing
         End Try
@@ -304,7 +303,7 @@ Partial Public Class PeoplePickerForm
         Dim selectedCount As Integer = 0
         Dim count As Integer = 0
         Try
-            Me._processStatusUpdater.executePart3Commands(False)
+            Me._processStatusUpdater.ShowMarqueeProgress(False)
             selectedCount = Me.PickerListView.SelectedItems.Count
             Me.PickerListView.BeginUpdate()
             For Each peopleItem As ListViewItem In Me.PickerListView.SelectedItems
@@ -312,11 +311,11 @@ Partial Public Class PeoplePickerForm
                 ' list.
                 Me.PickerListView.Invoke(New RemoveItemHandler(AddressOf Me.PickerListView.Items.Remove), New Object() {peopleItem})
                 count = count + 1
-                Me._processStatusUpdater.updateWorkingStatus(Login.Strings.adz(), CInt((count / selectedCount) * 100))
+                Me._processStatusUpdater.UpdateStatus(Login.Strings.adz(), CInt((count / selectedCount) * 100))
             Next
         Catch ex As System.Exception
             'write the error to log file
-            LoggerHost.AppHost.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aeb(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(Login.Strings.aea(), Login.Strings.aeb(), ex.Message)
         Finally
             Me.PickerListView.EndUpdate()
         End Try

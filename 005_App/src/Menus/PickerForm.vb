@@ -3,13 +3,13 @@ Imports LoginText = App.Login.Strings
 
 Namespace Menus
 Partial Public Class PickerForm
-    Implements IListItemCallback
+    Implements IFieldCollector
 
 #Region "Cconstructor"
     ''' <summary>
     ''' The second argument is stored as the list URL that Url returns.
     ''' </summary>
-    Public Sub New(ByVal settings As PathHelper, ByVal _strTitle As String, ByVal listGuid As Guid)
+    Public Sub New(ByVal settings As SharePointRequestClient, ByVal _strTitle As String, ByVal listGuid As Guid)
         Me.InitializeComponent()
         Me.ResultsGrid.Rows.Clear()
         'copy the settings object
@@ -35,7 +35,7 @@ Partial Public Class PickerForm
     ''' </summary>
     ''' <value></value>
     ''' <remarks></remarks>
-    Public ReadOnly Property ListGuid() As Guid Implements IListItemCallback.ListGuid
+    Public ReadOnly Property ListGuid() As Guid Implements IFieldCollector.ListGuid
         Get
             ListGuid = _listGuid
         End Get
@@ -45,7 +45,7 @@ Partial Public Class PickerForm
     ''' </summary>
     ''' <value></value>
     ''' <remarks></remarks>
-    Public ReadOnly Property Url() As String Implements IListItemCallback.Url
+    Public ReadOnly Property Url() As String Implements IFieldCollector.Url
         Get
             Url = listUrl
         End Get
@@ -64,7 +64,7 @@ Partial Public Class PickerForm
                 If gridRow.Cells(LoginText.SelectColumnName()).Value = True Then
                     ' Rows are keyed by order number. Two ticked rows with the same number make
                     ' Add throw; Cell_ValueChanged keeps the numbers distinct.
-                    sortedText.Add(gridRow.Cells(LoginText.OrderColumnName()).Value, LoginText.SelectionPrefix() & HashUtility.GetHash(CallByName(gridRow.Tag, LoginText.TagMemberName(), CallType.Get, LoginText.TagArgument(), "")) & LoginText.SelectionSuffix())
+                    sortedText.Add(gridRow.Cells(LoginText.OrderColumnName()).Value, LoginText.SelectionPrefix() & App.Text.TextEncoder.GetHash(CallByName(gridRow.Tag, LoginText.TagMemberName(), CallType.Get, LoginText.TagArgument(), "")) & LoginText.SelectionSuffix())
                 End If
             Next
             ' Only order numbers 1 to the row count are emitted, each followed by a separator.
@@ -81,21 +81,21 @@ Partial Public Class PickerForm
     ''' Adds a collected item of the list to the grid
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub OnCollect(ByVal result As CollectResult) Implements IListItemCallback.OnCollect
+    Public Sub OnCollect(ByVal result As CollectResult) Implements IFieldCollector.OnCollect
         ' The combo choices are filled once, from the first callback's Count. For example, 4 gives
         ' "1" to "4".
         If nextRowNumber = 1 Then
-            Dim orderValues(result.Count() - 1) As String
-            For index As Integer = 0 To result.Count() - 1
+            Dim orderValues(result.ResultKind - 1) As String
+            For index As Integer = 0 To result.ResultKind - 1
                 orderValues(index) = index + 1
             Next
             Me.OrderColumn.Items.AddRange(orderValues)
-            Array.Clear(orderValues, 0, CInt(result.Count()))
+            Array.Clear(orderValues, 0, CInt(result.ResultKind))
         End If
-        Dim item As ListItemResult = CType(result, ListItemResult)
+        Dim item As ListItemInfo = CType(result, ListItemInfo)
         ' Each row starts unticked, with its arrival position as its order.
-        Dim newRow As DataGridViewRow = Me.ResultsGrid.Rows(Me.ResultsGrid.Rows.Add(New Object() {False, item.GetTitle(), nextRowNumber.ToString()}))
-        newRow.Tag = item.GetItem()
+        Dim newRow As DataGridViewRow = Me.ResultsGrid.Rows(Me.ResultsGrid.Rows.Add(New Object() {False, item.Name, nextRowNumber.ToString()}))
+        newRow.Tag = item.ItemId
         ' rowOrder(i) mirrors the order number shown in grid row i.
         rowOrder.Add(nextRowNumber)
         nextRowNumber += 1
@@ -111,7 +111,7 @@ Partial Public Class PickerForm
         If Not isLoaded Then
             isLoaded = True
             Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
-            Me.pickerService.SubmitRequest(RequestType.ListItems, Me, False)
+            Me.pickerService.ExecuteRequest(RequestType.CollectListItems, Me, False)
             ' Set only after the request returns, so grid changes made while loading do not
             ' trigger reordering.
             isReady = True
@@ -167,7 +167,7 @@ Partial Public Class PickerForm
     ''' <summary>
     ''' Default Processer settings required to perform server object operations
     ''' </summary>
-    Private pickerService As PathHelper = Nothing
+    Private pickerService As SharePointRequestClient = Nothing
 
 #End Region
 

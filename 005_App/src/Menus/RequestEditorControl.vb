@@ -3,12 +3,12 @@ Imports System.Xml
 Namespace Menus
 ''' <summary>
 ''' Filter editor whose RuleTree holds one root, operator nodes and condition leaves. As the
-''' IRequestCallback it receives the list's fields through OnCollect.
+''' IFieldCollector it receives the list's fields through OnCollect.
 ''' </summary>
 Public Class RequestEditorControl
-    Implements IRequestCallback
+    Implements IFieldCollector
 
-    Private m_manager As PathHelper
+    Private m_manager As SharePointRequestClient
     Private m_listUrl As String
     Private m_listGuid As Guid
 
@@ -25,7 +25,7 @@ Public Class RequestEditorControl
     ''' Call this before SendRequest or ExportXml. Each call adds the operator list and another root
     ''' node again, and only Nodes(0) is ever read as the root.
     ''' </summary>
-    Public Sub Initialize(ByVal manager As PathHelper, ByVal listUrl As String, ByVal listId As Guid)
+    Public Sub Initialize(ByVal manager As SharePointRequestClient, ByVal listUrl As String, ByVal listId As Guid)
         Me.m_manager = manager
         Me.m_listUrl = listUrl
         Me.m_listGuid = listId
@@ -48,7 +48,7 @@ Public Class RequestEditorControl
     Public Sub SendRequest()
         Me.IsBusy = True
         Cursor.Current = Cursors.WaitCursor
-        m_manager.ExecuteRequest(RequestType.GetListFieldForeignCollectionValues, Me, False)
+        m_manager.ExecuteRequest(RequestType.CollectListFields, Me, False)
         Cursor.Current = Cursors.Default
         Me.IsBusy = False
     End Sub
@@ -135,14 +135,14 @@ Public Class RequestEditorControl
         Dim value1 As String
         ' Only value-taking conditions show the value in the node label.
         If selectedCondition.Kind = Login.Strings.ConditionText() Then
-            value1 = Login.Strings.ConditionTextStart() & selectedColumn.DisplayText & Login.Strings.ConditionTextMiddle() & selectedCondition.DisplayText & Login.Strings.ConditionTextValue() & HashUtility.Encode(value)
+            value1 = Login.Strings.ConditionTextStart() & selectedColumn.DisplayText & Login.Strings.ConditionTextMiddle() & selectedCondition.DisplayText & Login.Strings.ConditionTextValue() & App.Text.TextEncoder.Encode(value)
         Else
             value1 = Login.Strings.ConditionTextStart() & selectedColumn.DisplayText & Login.Strings.ConditionTextMiddle() & selectedCondition.DisplayText
         End If
 
         ' displayValue goes into the XML as it is, so LoadXml at export parses whatever text the
         ' user typed.
-        Dim str As String = Login.Strings.FieldRefStart() & HashUtility.Encode(columnName) & Login.Strings.FieldRefEnd()
+        Dim str As String = Login.Strings.FieldRefStart() & App.Text.TextEncoder.Encode(columnName) & Login.Strings.FieldRefEnd()
         If selectedCondition.Kind = Login.Strings.ConditionText() Then
             str = str & Login.Strings.ValueStart() & displayValue & Login.Strings.ValueEnd()
         End If
@@ -278,21 +278,21 @@ Public Class RequestEditorControl
     End Sub
 
     ''' <summary>
-    ''' Called once per field. A result that is not a FieldResult throws InvalidCastException. The
+    ''' Called once per field. A result that is not a CollectedItem2 throws InvalidCastException. The
     ''' field type becomes Kind, which picks the value editor.
     ''' </summary>
-    Public Sub OnCollect(ByVal result As CollectResult) Implements IRequestCallback.OnCollect
-        Dim field As FieldResult = DirectCast(result, FieldResult)
+    Public Sub OnCollect(ByVal result As CollectResult) Implements IFieldCollector.OnCollect
+        Dim field As CollectedItem2 = DirectCast(result, CollectedItem2)
         SourceCombo.Items.Add(New ComboItem(field.GetDisplayName(), field.GetInternalName(), field.GetFieldType()))
     End Sub
 
-    Public ReadOnly Property ListGuid As Guid Implements IRequestCallback.ListGuid
+    Public ReadOnly Property ListGuid As Guid Implements IFieldCollector.ListGuid
         Get
             Return m_listGuid
         End Get
     End Property
 
-    Public ReadOnly Property Url As String Implements IRequestCallback.Url
+    Public ReadOnly Property Url As String Implements IFieldCollector.Url
         Get
             Return m_listUrl
         End Get

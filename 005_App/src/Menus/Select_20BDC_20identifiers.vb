@@ -20,6 +20,12 @@ Public Enum AccessFlags As Integer
     Option128 = 128
     Option256 = 256
     Option512 = 512
+    Hidden = 1024
+    TmpNode = Option1
+    Web = Option16
+    Site = Option64
+    Title = Option64
+    Folder = Option256
 End Enum
 
 Public Enum SortMode As Integer
@@ -33,42 +39,42 @@ Partial Public Class PeoplePickerForm
     Inherits System.Windows.Forms.Form
 #Region "Member Properties"
     Partial Private Class DirectoryRequestCallback
-        Implements IPeopleSearchCallback
+        Implements IPrincipalSearchCriteria
         ''' <summary>
         ''' The path helper and list view are taken once here, so later changes to the form's fields
         ''' are not seen by this callback.
         ''' </summary>
         Friend Sub New(ByVal owner As PeoplePickerForm)
             dialog = owner
-            urlSource = dialog._pathHelper
+            urlSource = dialog._spObjectFactory
             resultsView = dialog.PeopleListView
         End Sub
-        Public ReadOnly Property MaxSearchResult() As Integer Implements IPeopleSearchCallback.MaxSearchResult
+        Public ReadOnly Property MaxSearchResult() As Integer Implements IPrincipalSearchCriteria.MaxSearchResult
             Get
                 Return dialog._resultLimit
             End Get
         End Property
-        Public ReadOnly Property PrincipalType() As SPPrincipalType Implements IPeopleSearchCallback.PrincipalType
+        Public ReadOnly Property PrincipalType() As SPPrincipalType Implements IPrincipalSearchCriteria.PrincipalType
             Get
                 ' Requests every principal kind; the Select Case below picks the icon for each
                 ' kind.
                 Return SPPrincipalType.All
             End Get
         End Property
-        Public Sub OnCollect(ByVal result As CollectResult) Implements IPeopleSearchCallback.OnCollect
+        Public Sub OnCollect(ByVal result As CollectResult) Implements IPrincipalSearchCriteria.OnCollect
             Dim lvi As ListViewItem = Nothing
             Dim spPrincipal As PrincipalInfo = Nothing
             Dim kind As SPPrincipalType = SPPrincipalType.None
-            Dim maxResult As Integer = result.Count()
+            Dim maxResult As Integer = CType(result, PrincipalResult).TotalCount
             If Me.processedCount = 0 Then
-                dialog._processStatusUpdater.Status(False)
+                dialog._processStatusUpdater.ShowMarqueeProgress(False)
             End If
             If Not result Is Nothing Then
                 Try
                     ' If the item is not an SPPrincipalItem, the cast throws; the Catch logs it
                     ' and the item is still counted. A Nothing principal is skipped without
                     ' logging.
-                    spPrincipal = CType(result, SPPrincipalItem).GetPrincipal()
+                    spPrincipal = CType(result, PrincipalResult).Principal
                     If Not spPrincipal Is Nothing Then
                         kind = spPrincipal.PrincipalType
                         ' Image indices: user 2, SharePoint group 1, security group 0,
@@ -94,13 +100,13 @@ Partial Public Class PeoplePickerForm
                         End With
                         ' The percentage uses the count before this item, so the first item
                         ' reports 0. With 3 of 8 done, 37.5 rounds to 38.
-                        dialog._processStatusUpdater.ProgressStatus(LoginText.CollectingStatus(), CInt(processedCount / maxResult * 100))
+                        dialog._processStatusUpdater.UpdateStatus(LoginText.CollectingStatus(), CInt(processedCount / maxResult * 100))
                         ' Invoke runs Items.Add on the thread that owns the list view and waits
                         ' until it finishes.
                         resultsView.Invoke(New ListItemAdder(AddressOf resultsView.Items.Add), New Object() {lvi})
                     End If
                 Catch ex As Exception
-                    AppHost.GetInstance().WriteToLog(LoginText.LogSource(), LoginText.LogMessage(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(LoginText.LogSource(), LoginText.LogMessage(), ex.Message)
                 Finally
                     ' This runs whether the item was added or failed, so progress counts failed
                     ' items too.
@@ -108,17 +114,19 @@ Partial Public Class PeoplePickerForm
                 End Try
             End If
         End Sub
-        Public ReadOnly Property SearchText() As String Implements IPeopleSearchCallback.SearchText
+        Public ReadOnly Property SearchText() As String Implements IPrincipalSearchCriteria.SearchText
             Get
                 ' Leading and trailing spaces are not sent to the search.
                 Return dialog.FindPeopleTextBox.Text.Trim()
             End Get
         End Property
-        Public ReadOnly Property Url() As String Implements IPeopleSearchCallback.Url
+        Public ReadOnly Property Url() As String Implements IPrincipalSearchCriteria.Url
             Get
-                Return urlSource.GetUrl()
+                Return urlSource.Url
             End Get
         End Property
+
+        Private Delegate Function ListItemAdder(ByVal item As ListViewItem) As ListViewItem
 
 #Region "Member Variables"
         Dim processedCount As Integer = 0
@@ -126,7 +134,7 @@ Partial Public Class PeoplePickerForm
         ''' <summary>
         ''' Default Processer settings required to perform server object operations
         ''' </summary>
-        Dim urlSource As PathHelper = Nothing
+        Dim urlSource As App.VersionHistory.SharePointWeb = Nothing
 #End Region
 
 #Region "Member Controls"

@@ -11,7 +11,7 @@ Namespace Menus
         Private _batchLoad As Boolean = False
         Private _trackItemIds As Boolean = True
         Private _isRefreshEnabled As Boolean = False
-        Private _queryFilter As oSkvWZ.SearchQuery
+        Private _queryFilter As Global.SharePoint.Search.SearchQueryBase
         Private _serviceType As Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType
         Private _siteUrl As String
         Private _resultsAttached As Boolean = False
@@ -107,11 +107,11 @@ Namespace Menus
                 _showDisplayName = value
             End Set
         End Property
-        Public Property Remote() As __n83f100b874dda354e66bd637.PathHelper
+        Public Property Remote() As SharePointRequestClient
             Get
                 Return ic
             End Get
-            Set(ByVal value As __n83f100b874dda354e66bd637.PathHelper)
+            Set(ByVal value As SharePointRequestClient)
                 ic = value
             End Set
         End Property
@@ -131,11 +131,11 @@ Namespace Menus
                 LastResultId = value
             End Set
         End Property
-        Public Property Context() As r61hVZ.ContextInfo
+        Public Property Context() As App.VersionHistory.HistoryOptions
             Get
                 Return hy
             End Get
-            Set(ByVal value As r61hVZ.ContextInfo)
+            Set(ByVal value As App.VersionHistory.HistoryOptions)
                 hy = value
             End Set
         End Property
@@ -168,11 +168,11 @@ Namespace Menus
                 _isRefreshEnabled = value
             End Set
         End Property
-        Public Property QueryFilter() As oSkvWZ.SearchQuery
+        Public Property QueryFilter() As Global.SharePoint.Search.SearchQueryBase
             Get
                 Return _queryFilter
             End Get
-            Set(ByVal value As oSkvWZ.SearchQuery)
+            Set(ByVal value As Global.SharePoint.Search.SearchQueryBase)
                 _queryFilter = value
             End Set
         End Property
@@ -219,7 +219,7 @@ Namespace Menus
         Public Sub SetRootNode(ByVal rootNode As SiteNode)
             ' Only an Option128 node is accepted as root, and only while DisplayLevel is above
             ' Option128. Anything else throws ApplicationException.
-            If rootNode IsNot Nothing AndAlso rootNode.hc = AccessFlags.Option128 AndAlso rootNode.hc < Me.DisplayLevel Then
+            If rootNode IsNot Nothing AndAlso rootNode.Flags = AccessFlags.Option128 AndAlso rootNode.Flags < Me.DisplayLevel Then
                 ' The single Option1 child is the placeholder LoadNode looks for, so the first
                 ' expansion of the root fetches its children.
                 rootNode.Nodes.Clear()
@@ -252,22 +252,22 @@ Namespace Menus
                     Nodes.Clear()
                 End If
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yr(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yr(), exp.Message)
             End Try
         End Sub
         Private Sub RunSearch()
             Dim searchDataListAsyncState As SearchResultCollector
             Try
-                processStatusUpdater.__n31a2719482419b0b956ec4ca(True)
-                processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.yp())
+                processStatusUpdater.ShowMarqueeProgress(True)
+                processStatusUpdater.UpdateStatus(App.Login.Strings.yp())
                 searchDataListAsyncState = New SearchResultCollector(Me, SiteUrl, QueryFilter, ServiceType)
-                Remote.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CustomObjectQuery, searchDataListAsyncState, False)
+                Remote.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectSearchResults, searchDataListAsyncState, False)
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yq(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yq(), exp.Message)
             End Try
         End Sub
         Public Event ItemSelecting As NodeSelectingHandler
-        Private Sub HandleProcessRequest(ByVal ByReverse As Object, ByVal e As s9EI3Z.NodeEventArgs) Handles processStatusUpdater.JjPqHPkgQ4I
+        Private Sub HandleProcessRequest(ByVal ByReverse As Object, ByVal e As Wizard.ActionEventArgs) Handles processStatusUpdater.DoWork
             Try
 
                 ' BeginUpdate pairs with EndUpdate in Finally, so the tree repaints once after the
@@ -277,9 +277,9 @@ Namespace Menus
                 If Me.IsResultsActive Then
                     ResultsView.BeginUpdate()
                 End If
-                If e.nDYHUZ IsNot Nothing Then
-                    If TypeOf e.nDYHUZ Is SiteNode Then
-                        Dim rootNode As SiteNode = CType(e.nDYHUZ, SiteNode)
+                If e.Argument IsNot Nothing Then
+                    If TypeOf e.Argument Is SiteNode Then
+                        Dim rootNode As SiteNode = CType(e.Argument, SiteNode)
                         ' A never-loaded branch or a cancelled run goes through DispatchNodeLoad
                         ' to fetch children. Otherwise the children already exist, and
                         ' ExpandNodeContent lists them in the results view.
@@ -293,14 +293,14 @@ Namespace Menus
                     ' A value equal to Strings.yn(), the keyword ReloadTreeStatus passes to
                     ' RunWithStatus, starts a search. Any other value, such as ReloadTree's empty
                     ' string, loads the remote items.
-                    If e.jpY74 = App.Login.Strings.yn() Then
+                    If e.ActionName = App.Login.Strings.yn() Then
                         RunSearch()
                     Else
                         LoadRemoteItems()
                     End If
                 End If
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yo(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yo(), exp.Message)
             Finally
                 If Me.IsResultsActive Then
                     ResultsView.EndUpdate()
@@ -309,13 +309,13 @@ Namespace Menus
             End Try
 
         End Sub
-        Private Sub HandleProcessCancel(ByVal By_pass As Object, ByVal e As s9EI3Z.__ndfced7533a0044bcdb771667) Handles processStatusUpdater.InBKySs2ggJ
-            e.SNV4gZ(False)
+        Private Sub HandleProcessCancel(ByVal By_pass As Object, ByVal e As Wizard.ActionEventArgs) Handles processStatusUpdater.CancelRequested
+            e.SetCancel(False)
             ' The flag is passed to later requests and stops LoadNode from reloading the results
             ' view. It also sends the next HandleProcessRequest through DispatchNodeLoad.
             ' OnAfterSelect and ReloadNode clear it.
             Me._isCancelled = True
-            Me.Remote.ZYKeJ(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.GetListContent)
+            Me.Remote.ReleaseRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult)
         End Sub
 
         Private Sub LoadRemoteItems()
@@ -325,27 +325,27 @@ Namespace Menus
             Dim listType As Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType
             Try
 
-                processStatusUpdater.__n31a2719482419b0b956ec4ca(True)
+                processStatusUpdater.ShowMarqueeProgress(True)
                 ' The whole tree is cleared before the site's top-level item is added.
                 ClearChildNodes(Nothing)
-                Dim listWithTypes As Object = Me.Remote.__n54c1ce1ba6fc50634c15c081().__n86160922911807d518cf89cb(Me._siteUrl, listType)
+                Dim listWithTypes As Object = Me.Remote.Collector.FindRemoteObject(Me._siteUrl, listType)
                 Select Case listType
-                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.ListItem
-                        Dim doc As r61hVZ.PickerContext = CType(listWithTypes, r61hVZ.PickerContext)
-                        listName = doc.__n35486bd99d56c30be7b46863
-                        listURL = doc.BYp5WZ
+                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.Web
+                        Dim doc As App.VersionHistory.SharePointWeb = CType(listWithTypes, App.VersionHistory.SharePointWeb)
+                        listName = doc.Url
+                        listURL = doc.Title
                         Dim theFolderId As Guid = Guid.Empty
                         Dim theDocumentFolderId As Guid = Guid.Empty
                         Try
-                            If doc.__nb51a80b70327edd44be69cbd.__n1c94c7bc37d47bde89cffede = Pelvera.Office.SharePoint.Remoting.SPVersionFamily.ProSharePoint Then
-                                If r61hVZ.__nbfc8e2bed6ef051b9d77cff2.ZVtl7Z(doc.__n35486bd99d56c30be7b46863, Remote) Then
-                                    theFolderId = Remote.__n54c1ce1ba6fc50634c15c081().__nb54ca6976ee47ce8d4c5a79c(doc.__n35486bd99d56c30be7b46863)
-                                    theDocumentFolderId = Remote.__n54c1ce1ba6fc50634c15c081().fpwL7(doc.__n35486bd99d56c30be7b46863)
+                            If doc.SiteContext.Family = Pelvera.Office.SharePoint.Remoting.SPVersionFamily.SharePoint2003 Then
+                                If App.VersionHistory.SiteUrlHelper.IsHomeAreaSite(doc.Url, Remote) Then
+                                    theFolderId = Remote.Collector.GetHomeAreaId(doc.Url)
+                                    theDocumentFolderId = Remote.Collector.ResolveAreaId(doc.Url)
                                 End If
                             End If
                         Catch exp As Exception
                             theDocumentFolderId = Guid.Empty
-                            RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yj(), App.Login.Strings.yk(), doc.__n35486bd99d56c30be7b46863, exp.Message)
+                            Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yj(), App.Login.Strings.yk(), doc.Url, exp.Message)
                         End Try
                         ' When the folder-id lookup is skipped or fails, theDocumentFolderId stays
                         ' Empty and the list becomes the Option32 node below. Option16 needs both
@@ -359,39 +359,37 @@ Namespace Menus
                             ' Equal folder and document-folder ids select the Option8 variant; any
                             ' other pair keeps Option16.
                             If theDocumentFolderId = theFolderId Then
-                                currentNode.QX183(AccessFlags.Option8)
+                                currentNode.SetNodeType(AccessFlags.Option8)
                             Else
-                                currentNode.QX183(AccessFlags.Option16)
+                                currentNode.SetNodeType(AccessFlags.Option16)
                             End If
                         Else
                             currentNode = New SiteNode(AccessFlags.Option32, CType(IIf(UseDisplayName, listURL, listName), String), listName)
                             currentNode.Nodes.Add(New SiteNode(AccessFlags.Option1, App.Login.Strings.vp()))
                             currentNode.ToolTipText = String.Concat(App.Login.Strings.wz(), listName, App.Login.Strings.xa(), listURL, App.Login.Strings.xb(), listName)
-                            currentNode.QX183(AccessFlags.Option32)
+                            currentNode.SetNodeType(AccessFlags.Option32)
                         End If
-                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.ListCollection
-                        Dim tempSiteList As r61hVZ.SiteItem = CType(listWithTypes, r61hVZ.SiteItem)
-                        currentNode = New SiteNode(AccessFlags.Option128, tempSiteList.BYp5WZ, tempSiteList.__n75d6f53eed260574c386292f, tempSiteList.KsvQaZ.__n35486bd99d56c30be7b46863, tempSiteList.__n146b601a6eddf6b8feebfbba.RelativeUrl, tempSiteList.HUIL5Z)
-                        currentNode.ToolTipText = String.Concat(tempSiteList.KsvQaZ.__n35486bd99d56c30be7b46863, App.Login.Strings.tw(), tempSiteList.BYp5WZ)
+                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.List
+                        Dim tempSiteList As App.VersionHistory.SharePointList = CType(listWithTypes, App.VersionHistory.SharePointList)
+                        currentNode = New SiteNode(AccessFlags.Option128, tempSiteList.Title, tempSiteList.Id, tempSiteList.Context.Url, tempSiteList.RootFolder.RelativeUrl, tempSiteList.ServerPath)
+                        currentNode.ToolTipText = String.Concat(tempSiteList.Context.Url, App.Login.Strings.tw(), tempSiteList.Title)
                         currentNode.Nodes.Add(New SiteNode(AccessFlags.Option1, App.Login.Strings.vp()))
-                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.ListRoot
-                        Dim siteListDoc As r61hVZ.FolderLink = CType(listWithTypes, r61hVZ.FolderLink)
-                        CurrentUrl = siteListDoc.xmaZdZ.HUIL5Z()
-                        currentNode = New SiteNode(AccessFlags.Option256, siteListDoc.BYp5WZ, siteListDoc.xmaZdZ.__n75d6f53eed260574c386292f, siteListDoc.KsvQaZ.__n35486bd99d56c30be7b46863, siteListDoc.RelativeUrl, siteListDoc.xmaZdZ.HUIL5Z)
+                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.Folder
+                        Dim siteListDoc As App.VersionHistory.RemoteObject = CType(listWithTypes, App.VersionHistory.RemoteObject)
+                        CurrentUrl = siteListDoc.Context.ServerPath
+                        currentNode = New SiteNode(AccessFlags.Option256, siteListDoc.DisplayName, siteListDoc.Context.Id, siteListDoc.Site.Url, siteListDoc.RelativeUrl, siteListDoc.Context.ServerPath)
                         currentNode.Nodes.Add(New SiteNode(AccessFlags.Option1, App.Login.Strings.vp()))
-                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.CredsInvalid
-                        MessageBox.Show(processStatusUpdater.__n225c919d3a5af953c53f6bef(), App.Login.Strings.yl(), RG6vRZ.AppHost.eWkNW().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.Invalid
-                        MessageBox.Show(processStatusUpdater.__n225c919d3a5af953c53f6bef(), App.Login.Strings.ym(), RG6vRZ.AppHost.eWkNW().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Case Pelvera.Office.SharePoint.Remoting.RequestManagement.RemoteObjectType.Unknown
+                        MessageBox.Show(processStatusUpdater.GetStatusControl(), App.Login.Strings.ym(), Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End Select
                 ' Invoke runs the add on the UI thread and waits for it to finish.
                 Me.Invoke(New AddNodeHandler(AddressOf Nodes.Add), New Object() {currentNode})
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yj(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yj(), exp.Message)
             Finally
                 EndUpdate()
                 Refresh()
-                processStatusUpdater.__n31a2719482419b0b956ec4ca(False)
+                processStatusUpdater.ShowMarqueeProgress(False)
             End Try
         End Sub
 
@@ -405,76 +403,76 @@ Namespace Menus
             ' This queues a ChoiceList request with a PageCollector bound to this tree and
             ' rootNode.
             Dim cacheSubSiteAsyncState As New PageCollector(Me, rootNode)
-            Remote.__n0b962b8715ea7f0ad902a6ee((Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.ChoiceList), cacheSubSiteAsyncState, False)
+            Remote.ExecuteRequest((Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectSubArea), cacheSubSiteAsyncState, False)
         End Sub
         Private Sub HandleRootNode(ByVal rootNode As SiteNode)
 
         End Sub
-        Private Sub LoadFolders(ByVal rootNode As SiteNode, ByVal docLibrary As r61hVZ.PickerContext)
+        Private Sub LoadFolders(ByVal rootNode As SiteNode, ByVal docLibrary As App.VersionHistory.SharePointWeb)
             Dim folderLoader As FolderLoader = Nothing
             Try
                 folderLoader = New FolderLoader(Me, rootNode)
-                Remote.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.ListItemFolderCollection, folderLoader, False)
-            Catch ex As r61hVZ.ServiceException
+                Remote.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectSubWeb, folderLoader, False)
+            Catch ex As App.VersionHistory.AreaException
                 ' A ServiceException is shown to the user with the current user name before it is
                 ' logged.
-                MessageBox.Show(processStatusUpdater.__n225c919d3a5af953c53f6bef(), App.Login.Strings.xr() & Me.GetCurrentUserName() & App.Login.Strings.yh(), RG6vRZ.AppHost.eWkNW().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yi(), ex.Message, ex.InnerException.Message)
+                MessageBox.Show(processStatusUpdater.GetStatusControl(), App.Login.Strings.xr() & Me.GetCurrentUserName() & App.Login.Strings.yh(), Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yi(), ex.Message, ex.InnerException.Message)
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yi(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yi(), exp.Message)
             Finally
                 folderLoader = Nothing
             End Try
         End Sub
-        Private Sub LoadDocuments(ByVal rootNode As SiteNode, ByVal docLibrary As r61hVZ.PickerContext)
+        Private Sub LoadDocuments(ByVal rootNode As SiteNode, ByVal docLibrary As App.VersionHistory.SharePointWeb)
             Dim documentLoader As DocumentLoader = Nothing
             Try
                 documentLoader = New DocumentLoader(Me, rootNode)
-                Remote.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.ListProperties, documentLoader, False)
-            Catch ex As r61hVZ.ServiceException
+                Remote.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectList, documentLoader, False)
+            Catch ex As App.VersionHistory.AreaException
                 ' A ServiceException is shown to the user with the current user name before it is
                 ' logged.
-                MessageBox.Show(processStatusUpdater.__n225c919d3a5af953c53f6bef(), App.Login.Strings.ye() & Me.GetCurrentUserName() & App.Login.Strings.yf(), RG6vRZ.AppHost.eWkNW().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yg(), ex.Message, ex.InnerException.Message)
+                MessageBox.Show(processStatusUpdater.GetStatusControl(), App.Login.Strings.ye() & Me.GetCurrentUserName() & App.Login.Strings.yf(), Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yg(), ex.Message, ex.InnerException.Message)
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yg(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yg(), exp.Message)
             Finally
                 documentLoader = Nothing
             End Try
         End Sub
-        Private Sub AddListNodes(ByVal rootNode As SiteNode, ByVal docLibrary As r61hVZ.PickerContext, ByVal listRoot As r61hVZ.FolderLink)
+        Private Sub AddListNodes(ByVal rootNode As SiteNode, ByVal docLibrary As App.VersionHistory.SharePointWeb, ByVal listRoot As App.VersionHistory.RemoteObject)
             Dim progressIndex As Integer
             Dim list As SiteNode
             Dim listUrl As String
-            Dim doclist As r61hVZ.FolderLink
+            Dim doclist As App.VersionHistory.RemoteObject
             If listRoot IsNot Nothing Then
                 Try
-                    Dim childLists As r61hVZ.ChildCollection = listRoot.__n599eb73049ecc196fe421b37
+                    Dim childLists As App.VersionHistory.FolderCollection = listRoot.ChildObjects
                     If childLists IsNot Nothing Then
                         progressIndex = _progressCount
                         For Each doclist In childLists
                             progressIndex += 1
-                            ' Children whose RpBinZ matches any of three fixed names, compared
+                            ' Children whose LeafName matches any of three fixed names, compared
                             ' case-insensitively, are skipped. Every child, skipped or not, still
                             ' advances progressIndex.
-                            Select Case String.Compare(doclist.RpBinZ, App.Login.Strings.xz(), True)
+                            Select Case String.Compare(doclist.LeafName, App.Login.Strings.xz(), True)
                                 Case 0
                                 Case Is <> 0
-                                    Select Case String.Compare(doclist.RpBinZ, App.Login.Strings.ya(), True)
+                                    Select Case String.Compare(doclist.LeafName, App.Login.Strings.ya(), True)
                                         Case 0
                                         Case Is <> 0
-                                            Select Case String.Compare(doclist.RpBinZ, App.Login.Strings.yb(), True)
+                                            Select Case String.Compare(doclist.LeafName, App.Login.Strings.yb(), True)
                                                 Case 0
                                                 Case Is <> 0
-                                                    listUrl = docLibrary.__n35486bd99d56c30be7b46863 & App.Login.Strings.tw() & doclist.Url
-                                                    list = New SiteNode(AccessFlags.Option256, doclist.RpBinZ, listUrl)
+                                                    listUrl = docLibrary.Url & App.Login.Strings.tw() & doclist.Url
+                                                    list = New SiteNode(AccessFlags.Option256, doclist.LeafName, listUrl)
                                                     list.Nodes.Add(New SiteNode(AccessFlags.Option1, App.Login.Strings.vp()))
                                                     ' progressIndex starts at _progressCount. With
                                                     ' _progressCount 10 and _progressTotal 100, the 15th
                                                     ' child reports CInt(25 / 100 * 100) = 25. A
                                                     ' _progressTotal of 0 gives an infinite quotient;
                                                     ' CInt then throws, and the catch below logs it.
-                                                    processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.yc() & listUrl & App.Login.Strings.wo(), CInt(progressIndex / _progressTotal * 100))
+                                                    processStatusUpdater.UpdateStatus(App.Login.Strings.yc() & listUrl & App.Login.Strings.wo(), CInt(progressIndex / _progressTotal * 100))
                                                     Me.Invoke(New AddNodeHandler(AddressOf rootNode.Nodes.Add), New Object() {list})
                                                     If IsResultsActive Then
                                                         ResultsView.AddSite(list)
@@ -485,11 +483,11 @@ Namespace Menus
                         Next
                     End If
                 Catch exp As Exception
-                    RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yd(), exp.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.yd(), exp.Message)
                 End Try
             End If
         End Sub
-        Private Sub AddDocumentNodes(ByVal doclibrary As r61hVZ.PickerContext, ByVal siteList As r61hVZ.SiteItem, ByVal listRoot As r61hVZ.FolderLink)
+        Private Sub AddDocumentNodes(ByVal doclibrary As App.VersionHistory.SharePointWeb, ByVal siteList As App.VersionHistory.SharePointList, ByVal listRoot As App.VersionHistory.RemoteObject)
             If IsResultsActive Then
                 ' Both inputs are checked before any column or row is added. If either is Nothing,
                 ' the user sees a message instead.
@@ -506,52 +504,52 @@ Namespace Menus
                                 ResultsView.AddColumn(CType(liste, SortableColumnHeader))
                             End If
                         Next
-                        Dim documents As r61hVZ.DocumentCollection = listRoot.__n6c1a4fba56a15cfa724cfd8f
+                        Dim documents As App.VersionHistory.PackageList = listRoot.ItemCollector
                         progressIndex = _progressCount
-                        For Each document As r61hVZ.DocumentItem In documents
+                        For Each document As App.VersionHistory.RemoteDocument In documents
                             progressIndex += 1
-                            processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xw() & document.__n35486bd99d56c30be7b46863 & App.Login.Strings.wo(), CInt(progressIndex / _progressTotal * 100))
-                            currentNode = New SiteNode(AccessFlags.Option512, document.RpBinZ, doclibrary.__n35486bd99d56c30be7b46863 & App.Login.Strings.tw() & document.__n35486bd99d56c30be7b46863)
+                            processStatusUpdater.UpdateStatus(App.Login.Strings.xw() & document.Path & App.Login.Strings.wo(), CInt(progressIndex / _progressTotal * 100))
+                            currentNode = New SiteNode(AccessFlags.Option512, document.FileName, doclibrary.Url & App.Login.Strings.tw() & document.Path)
                             Dim details As New ItemDetails(document)
-                            ' ItemActivated is raised before AddSite reads details.i1asq.
+                            ' ItemActivated is raised before AddSite reads details.Values.
                             ResultsView.RaiseItemActivated(details)
-                            ResultsView.AddSite(currentNode, details.i1asq)
+                            ResultsView.AddSite(currentNode, details.Values)
                         Next
                     Catch exp As Exception
-                        RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xx(), exp.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xx(), exp.Message)
                     End Try
                 Else
-                    MessageBox.Show(processStatusUpdater.__n225c919d3a5af953c53f6bef(), App.Login.Strings.xy(), RG6vRZ.AppHost.eWkNW().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(processStatusUpdater.GetStatusControl(), App.Login.Strings.xy(), Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If
         End Sub
         Private Sub LoadListNodes(ByVal rootNode As SiteNode)
             If rootNode IsNot Nothing Then
-                If rootNode.hc = AccessFlags.Option16 Then
-                    Dim doc As r61hVZ.PickerContext = Nothing
-                    processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xl() & rootNode.hd & App.Login.Strings.wo())
+                If rootNode.Flags = AccessFlags.Option16 Then
+                    Dim doc As App.VersionHistory.SharePointWeb = Nothing
+                    processStatusUpdater.UpdateStatus(App.Login.Strings.xl() & rootNode.Url & App.Login.Strings.wo())
                     Try
-                        doc = Remote.__n54c1ce1ba6fc50634c15c081().HHoYt(rootNode.hd, Nothing)
+                        doc = Remote.Collector.GetWebInfo(rootNode.Url, Nothing)
                         ' A list's progress runs on a 0 to 100 scale. The count is 0 while
                         ' sub-items are queued and 10 once documents start.
                         _progressTotal = 100
-                        processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xu() & rootNode.hd & App.Login.Strings.wo())
+                        processStatusUpdater.UpdateStatus(App.Login.Strings.xu() & rootNode.Url & App.Login.Strings.wo())
                         _progressCount = 0
                         Me.QueueRootLoad(rootNode)
-                        processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xq() & rootNode.hd & App.Login.Strings.wo(), -1)
+                        processStatusUpdater.UpdateStatus(App.Login.Strings.xq() & rootNode.Url & App.Login.Strings.wo(), -1)
                         _progressCount = 10
                         ' Documents are requested only when DisplayLevel is Option128 or above.
                         If Me.DisplayLevel >= AccessFlags.Option128 Then
                             Me.LoadDocuments(rootNode, doc)
                         End If
-                        processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xq() & rootNode.hd & App.Login.Strings.wo(), 100)
+                        processStatusUpdater.UpdateStatus(App.Login.Strings.xq() & rootNode.Url & App.Login.Strings.wo(), 100)
                     Catch exp As Exception
-                        RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xv(), exp.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xv(), exp.Message)
                     Finally
                         ' wxWqTZ runs in Finally, so it is called even when a request throws. doc
                         ' is Nothing only when HHoYt threw or returned Nothing.
                         If doc IsNot Nothing Then
-                            doc.wxWqTZ()
+                            doc.Dispose()
                             doc = Nothing
                         End If
                     End Try
@@ -560,33 +558,33 @@ Namespace Menus
         End Sub
         Private Sub LoadFolderNodes(ByVal rootNode As SiteNode)
             If rootNode IsNot Nothing Then
-                If rootNode.hc = AccessFlags.Option32 Or rootNode.hc = AccessFlags.Option64 Then
-                    Dim doc As r61hVZ.PickerContext = Nothing
-                    processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xl() & rootNode.hd & App.Login.Strings.wo())
+                If rootNode.Flags = AccessFlags.Option32 Or rootNode.Flags = AccessFlags.Option64 Then
+                    Dim doc As App.VersionHistory.SharePointWeb = Nothing
+                    processStatusUpdater.UpdateStatus(App.Login.Strings.xl() & rootNode.Url & App.Login.Strings.wo())
                     Try
-                        doc = Remote.__n54c1ce1ba6fc50634c15c081().HHoYt(rootNode.hd, Nothing)
+                        doc = Remote.Collector.GetWebInfo(rootNode.Url, Nothing)
                         If doc IsNot Nothing Then
                             _progressTotal = 100
                             _progressCount = 0
                             If Me.DisplayLevel >= AccessFlags.Option64 Then
                                 Me.LoadFolders(rootNode, doc)
                             End If
-                            processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xq() & rootNode.hd & App.Login.Strings.wo(), -1)
+                            processStatusUpdater.UpdateStatus(App.Login.Strings.xq() & rootNode.Url & App.Login.Strings.wo(), -1)
                             _progressCount = 10
                             If Me.DisplayLevel >= AccessFlags.Option128 Then
                                 Me.LoadDocuments(rootNode, doc)
                             End If
-                            processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xq() & rootNode.hd & App.Login.Strings.wo(), 100)
+                            processStatusUpdater.UpdateStatus(App.Login.Strings.xq() & rootNode.Url & App.Login.Strings.wo(), 100)
                         End If
                     Catch exp As Exception
                         ' Any failure here is shown to the user with the current user name and is
                         ' logged with that name too.
                         Dim userName As String = Me.GetCurrentUserName()
-                        MessageBox.Show(processStatusUpdater.__n225c919d3a5af953c53f6bef(), App.Login.Strings.xr() & userName & App.Login.Strings.xs(), RG6vRZ.AppHost.eWkNW().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xt(), userName, exp.Message)
+                        MessageBox.Show(processStatusUpdater.GetStatusControl(), App.Login.Strings.xr() & userName & App.Login.Strings.xs(), Global.Logging.LogManager.GetInstance().ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xt(), userName, exp.Message)
                     Finally
                         If doc IsNot Nothing Then
-                            doc.wxWqTZ()
+                            doc.Dispose()
                         End If
                         doc = Nothing
                     End Try
@@ -598,12 +596,12 @@ Namespace Menus
                 ' VB's And binds tighter than Or, so this reads Option128 Or (Option256 And Not
                 ' ResultHandled). Option128 nodes always load, while Option256 nodes are skipped
                 ' once an ItemSelecting handler has set ResultHandled.
-                If rootNode.hc = AccessFlags.Option128 Or rootNode.hc = AccessFlags.Option256 And Not Me.ResultHandled Then
-                    Dim doc As r61hVZ.PickerContext = Nothing
-                    Dim siteList As r61hVZ.SiteItem = Nothing
+                If rootNode.Flags = AccessFlags.Option128 Or rootNode.Flags = AccessFlags.Option256 And Not Me.ResultHandled Then
+                    Dim doc As App.VersionHistory.SharePointWeb = Nothing
+                    Dim siteList As App.VersionHistory.SharePointList = Nothing
 
-                    processStatusUpdater.__nf0af8cc65dc0498c2851cd99(True)
-                    processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xl() & rootNode.hd & App.Login.Strings.wo())
+                    processStatusUpdater.SetCancelEnabled(True)
+                    processStatusUpdater.UpdateStatus(App.Login.Strings.xl() & rootNode.Url & App.Login.Strings.wo())
                     Try
                         _progressTotal = 1000
                         _progressCount = 0
@@ -614,36 +612,36 @@ Namespace Menus
                         ' run only when the node's item id differs from the last one.
                         ' _currentItemId is set first, so if any of these throw, the next load of
                         ' the same node skips them.
-                        If Not _currentItemId.Equals(rootNode.he) Then
-                            _currentItemId = rootNode.he
-                            doc = Remote.__n54c1ce1ba6fc50634c15c081().HHoYt(rootNode.hd, Nothing)
-                            siteList = doc.Fi3xsZ.__ne4c57ab5376b93f4b1464415(_currentItemId)
-                            CurrentUrl = siteList.HUIL5Z
-                            _currentItemKind = siteList.__nc70b9b68fafe49b265fd7b7b
-                            im = New r61hVZ.SelectionRequest(rootNode.hd, _currentItemId)
-                            Remote.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.ListFields, CType(im, __n83f100b874dda354e66bd637.RequestBase), False)
+                        If Not _currentItemId.Equals(rootNode.ObjectGuid) Then
+                            _currentItemId = rootNode.ObjectGuid
+                            doc = Remote.Collector.GetWebInfo(rootNode.Url, Nothing)
+                            siteList = doc.ListCollector(_currentItemId)
+                            CurrentUrl = siteList.ServerPath
+                            _currentItemKind = siteList.ListTemplate
+                            im = New App.VersionHistory.SelectionRequest(rootNode.Url, _currentItemId)
+                            Remote.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListFields, CType(im, IRequestBase), False)
                             ' These are cleared before raising, so a throwing handler leaves Empty
                             ' and False rather than the previous item's values.
                             LastResultId = Guid.Empty
                             ResultHandled = False
                             Dim selectingArgs As New SelectingEventArgs(im)
-                            selectingArgs.bb = ResultsView
+                            selectingArgs.viewType = ResultsView
                             RaiseEvent ItemSelecting(Me, selectingArgs)
-                            LastResultId = selectingArgs.QADPJZ
-                            ResultHandled = selectingArgs.ba
+                            LastResultId = selectingArgs.listGuid
+                            ResultHandled = selectingArgs.userView
                         End If
                         Dim searchDataListAsyncState As New ListViewCollector(Me, rootNode)
                         If bGetAllContent Then
                             ' The cancel flag goes with each request. GetAllContent is used only
                             ' by the batch path in ExpandNodeContent.
-                            Remote.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.GetAllContent, searchDataListAsyncState, _isCancelled)
+                            Remote.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, searchDataListAsyncState, _isCancelled)
                         Else
-                            Remote.__n0b962b8715ea7f0ad902a6ee(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.GetListContent, searchDataListAsyncState, _isCancelled)
+                            Remote.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, searchDataListAsyncState, _isCancelled)
                         End If
                     Catch exp As Exception
-                        RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xp(), exp.Message)
+                        Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xp(), exp.Message)
                     Finally
-                        processStatusUpdater.__nf0af8cc65dc0498c2851cd99(False)
+                        processStatusUpdater.SetCancelEnabled(False)
                     End Try
                 End If
             End If
@@ -652,23 +650,23 @@ Namespace Menus
             If rootNode IsNot Nothing AndAlso Me.IsResultsActive Then
                 Try
                     ' Node kinds above DisplayLevel are ignored.
-                    If rootNode.hc <= Me.DisplayLevel Then
+                    If rootNode.Flags <= Me.DisplayLevel Then
                         ' n restarts at 0 on every call, so the k-th child reports k out of
                         ' _progressTotal.
                         _progressCount = 0
                         Dim n As Integer = _progressCount
-                        If rootNode.hc = AccessFlags.Option128 Or rootNode.hc = AccessFlags.Option256 Then
+                        If rootNode.Flags = AccessFlags.Option128 Or rootNode.Flags = AccessFlags.Option256 Then
                             If Me.BatchLoad Then
                                 ' A node whose Tag was never set gives CInt(Nothing) = 0, and no
                                 ' progress is reported. With Tag 1000, the 25th child reports
                                 ' CInt(2.5), which banker's rounding makes 2 percent.
                                 _progressTotal = CInt(rootNode.Tag)
-                                If rootNode.hc <= Me.DisplayLevel Then
+                                If rootNode.Flags <= Me.DisplayLevel Then
                                     Dim subNode As SiteNode = CType(rootNode.FirstNode, SiteNode)
                                     While subNode IsNot Nothing
                                         n += 1
                                         If _progressTotal > 0 Then
-                                            processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xl() & subNode.hd & App.Login.Strings.wo(), CInt(n / _progressTotal * 100))
+                                            processStatusUpdater.UpdateStatus(App.Login.Strings.xl() & subNode.Url & App.Login.Strings.wo(), CInt(n / _progressTotal * 100))
                                         End If
                                         ResultsView.AddSite(subNode)
                                         subNode = CType(subNode.NextNode, SiteNode)
@@ -683,7 +681,7 @@ Namespace Menus
                                     Me.ClearChildNodes(rootNode)
                                     Me.LoadItemNodes(rootNode)
                                 Catch exp As Exception
-                                    RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xm(), App.Login.Strings.xn(), exp.Message)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xm(), App.Login.Strings.xn(), exp.Message)
                                 End Try
                             End If
                         Else
@@ -694,19 +692,19 @@ Namespace Menus
                                     Me.ClearChildNodes(rootNode)
                                     Me.DispatchNodeLoad(rootNode)
                                 Catch exp As Exception
-                                    RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xm(), App.Login.Strings.xo(), exp.Message)
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xm(), App.Login.Strings.xo(), exp.Message)
                                 End Try
                             Else
                                 ' GetNodeCount(False) counts direct children only. With 4 children
                                 ' the bar reports 25, 50, 75 and 100; with 3 children it reports
                                 ' 33, 67 and 100.
                                 _progressTotal = rootNode.GetNodeCount(False)
-                                If rootNode.hc <= Me.DisplayLevel Then
+                                If rootNode.Flags <= Me.DisplayLevel Then
                                     Dim subNode As SiteNode = CType(rootNode.FirstNode, SiteNode)
                                     While subNode IsNot Nothing
                                         n += 1
                                         If _progressTotal > 0 Then
-                                            processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.xl() & subNode.hd & App.Login.Strings.wo(), CInt(n / _progressTotal * 100))
+                                            processStatusUpdater.UpdateStatus(App.Login.Strings.xl() & subNode.Url & App.Login.Strings.wo(), CInt(n / _progressTotal * 100))
                                         End If
                                         ResultsView.AddSite(subNode)
                                         subNode = CType(subNode.NextNode, SiteNode)
@@ -714,10 +712,10 @@ Namespace Menus
                                 End If
                             End If
                         End If
-                        processStatusUpdater.__na8681e1addc28b345904a4d2("", 100)
+                        processStatusUpdater.UpdateStatus("", 100)
                     End If
                 Catch ex As Exception
-                    RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xm(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xm(), ex.Message)
 
                 End Try
             End If
@@ -726,8 +724,8 @@ Namespace Menus
             If rootNode IsNot Nothing Then
                 ' Option2, Option4 and Option8 map to handlers with empty bodies. Option1 and
                 ' Option512 match no case, so those kinds load nothing.
-                If rootNode.hc <= Me.DisplayLevel Then
-                    Dim nextValue As AccessFlags = rootNode.hc
+                If rootNode.Flags <= Me.DisplayLevel Then
+                    Dim nextValue As AccessFlags = rootNode.Flags
                     Select Case nextValue
                         Case AccessFlags.Option2
                             Me.HandleSiteNode(rootNode)
@@ -769,7 +767,7 @@ Namespace Menus
                     End If
                 End If
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xk(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xk(), exp.Message)
             Finally
                 MyBase.OnAfterExpand(e)
             End Try
@@ -802,7 +800,7 @@ Namespace Menus
                         End If
                 End Select
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xj(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xj(), exp.Message)
             Finally
                 MyBase.OnAfterSelect(e)
             End Try
@@ -817,7 +815,7 @@ Namespace Menus
                     ToolTipProvider.SetToolTip(Me, currentNode.ToolTipText)
                 End If
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xi(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xi(), exp.Message)
             Finally
                 MyBase.OnMouseMove(e)
             End Try
@@ -826,7 +824,7 @@ Namespace Menus
             Try
 
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xh(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xh(), exp.Message)
             Finally
                 MyBase.OnMouseLeave(e)
             End Try
@@ -839,7 +837,7 @@ Namespace Menus
                         Me.ReloadNode(CType(SelectedNode, SiteNode))
                 End Select
             Catch exp As Exception
-                RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xg(), exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xg(), exp.Message)
             Finally
                 MyBase.OnKeyUp(e)
             End Try
@@ -853,7 +851,7 @@ Namespace Menus
                 Try
                     Dim firstChild As SiteNode = CType(rootNode.FirstNode, SiteNode)
                     If firstChild IsNot Nothing Then
-                        If firstChild.hc = AccessFlags.Option1 Then
+                        If firstChild.Flags = AccessFlags.Option1 Then
                             ' _loadPending True makes HandleProcessRequest fetch by node kind
                             ' through DispatchNodeLoad instead of listing existing children
                             ' through ExpandNodeContent.
@@ -876,7 +874,7 @@ Namespace Menus
                         End If
                     End If
                 Catch exp As Exception
-                    RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xf(), exp.Message, rootNode.hd, rootNode.hc)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.xf(), exp.Message, rootNode.Url, rootNode.Flags)
                 Finally
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 End Try
@@ -887,17 +885,17 @@ Namespace Menus
             ' would then throw. The tree must be hosted on a form before any load.
             Dim currentForm As Form = FindForm()
             ' A new session is created for every run, so each load gets fresh handler wiring.
-            processStatusUpdater = New s9EI3Z.ExportSession(True, CType(1, Pelvera.Office.Application.UI.ProcessStartThreadUsage))
+            processStatusUpdater = New Wizard.BusyIndicator(True, CType(1, Pelvera.Office.Application.UI.ProcessStartThreadUsage))
             currentForm.Refresh()
-            processStatusUpdater.__n8ac99317c1eaf9a81127e756(currentForm, Keyword, rootNode)
+            processStatusUpdater.Start(currentForm, Keyword, rootNode)
             processStatusUpdater = Nothing
         End Sub
         Private Function GetCurrentUserName() As String
             Dim loggedOnUserName As String = App.Login.Strings.xd()
             Dim credObject As Net.NetworkCredential = Nothing
             Try
-                credObject = CType(Remote.eCA40Z(), Net.NetworkCredential)
-                loggedOnUserName = __n5115890d8f19ba919e69eddd.HashUtility.__n96f397fa6b31703baea07a75(credObject.Domain & App.Login.Strings.qn() & credObject.UserName)
+                credObject = CType(Remote.Credentials, Net.NetworkCredential)
+                loggedOnUserName = App.Text.TextEncoder.FormatValue(credObject.Domain & App.Login.Strings.qn() & credObject.UserName)
                 ' A name matching Strings.xe(), ignoring case, falls back to Strings.xd(), just as
                 ' any failure to read the credential does.
                 If String.Compare(loggedOnUserName, App.Login.Strings.xe(), True, Globalization.CultureInfo.InvariantCulture) = 0 Then
@@ -923,33 +921,33 @@ Namespace Menus
         ''' Nothing detaches them. Every method that touches this field therefore needs a session to
         ''' be running.
         ''' </summary>
-        Private WithEvents processStatusUpdater As s9EI3Z.ExportSession
+        Private WithEvents processStatusUpdater As Wizard.BusyIndicator
 
         ''' <summary>
         ''' This class receives search results one at a time through OnCollect. It turns each result
         ''' into a SiteNode and, when a results view is attached, into a list row.
         ''' </summary>
         Private Class SearchResultCollector
-            Implements oSkvWZ.ISearchCollector
-            Private _searchQuery As oSkvWZ.SearchQuery
+            Implements ISearchService
+            Private _searchQuery As Global.SharePoint.Search.SearchQueryBase
             Private _url As String = String.Empty
             Private _owner As SharePointTreeView
             Private _firstBatch As Boolean = True
             Private _rootNode As SiteNode
             Private _rowIndex As Integer = 1
             Private _serviceType As Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType
-            Public Sub New(ByVal theTreeViewObject As SharePointTreeView, ByVal theKeyWord As String, ByVal Stree As oSkvWZ.SearchQuery, ByVal stype As Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType)
+            Public Sub New(ByVal theTreeViewObject As SharePointTreeView, ByVal theKeyWord As String, ByVal Stree As Global.SharePoint.Search.SearchQueryBase, ByVal stype As Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType)
                 _url = theKeyWord
                 Me._searchQuery = Stree
                 _owner = theTreeViewObject
                 _serviceType = stype
-                _owner.processStatusUpdater.__n31a2719482419b0b956ec4ca(False)
-                _owner.processStatusUpdater.__nf0af8cc65dc0498c2851cd99(True)
+                _owner.processStatusUpdater.ShowMarqueeProgress(False)
+                _owner.processStatusUpdater.SetCancelEnabled(True)
                 _rootNode = New SiteNode(AccessFlags.Option1, App.Login.Strings.wk())
             End Sub
-            Public Sub OnCollect(ByVal result As __n83f100b874dda354e66bd637.CollectResult) Implements oSkvWZ.ISearchCollector.OnCollect
-                Dim searchItem As oSkvWZ.SearchResultItem = CType(result, oSkvWZ.SearchResultItem)
-                Dim totalRowCount As Long = searchItem.__nca6afaa0bee23aa7b51b4e07
+            Public Sub OnCollect(ByVal result As CollectResult) Implements ISearchService.OnCollect
+                Dim searchItem As Global.SharePoint.Search.DatedSearchResult = CType(result, Global.SharePoint.Search.DatedSearchResult)
+                Dim totalRowCount As Long = searchItem.Rank
                 ' The four columns are set up once, on the first result that arrives while results
                 ' are active. _firstBatch stays True until then.
                 If _owner.IsResultsActive And _firstBatch Then
@@ -967,82 +965,82 @@ Namespace Menus
                     If totalRowCount > 0 Then
                         ' The first matching prefix wins. The vr branch excludes the vs prefix, so
                         ' those results reach the Option512 branch below.
-                        If searchItem.FqThw.StartsWith(App.Login.Strings.vo()) Then
-                            resultNode = New SiteNode(AccessFlags.Option32, searchItem.BYp5WZ)
-                            resultNode.QX183(AccessFlags.Option32)
+                        If searchItem.Description.StartsWith(App.Login.Strings.vo()) Then
+                            resultNode = New SiteNode(AccessFlags.Option32, searchItem.Title)
+                            resultNode.SetNodeType(AccessFlags.Option32)
                             _rootNode.Nodes.Add(New SiteNode(AccessFlags.Option1, App.Login.Strings.vp()))
-                        ElseIf searchItem.FqThw.StartsWith(App.Login.Strings.vq()) Then
-                            resultNode = New SiteNode(AccessFlags.Option64, searchItem.BYp5WZ)
-                            resultNode.QX183(AccessFlags.Option64)
+                        ElseIf searchItem.Description.StartsWith(App.Login.Strings.vq()) Then
+                            resultNode = New SiteNode(AccessFlags.Option64, searchItem.Title)
+                            resultNode.SetNodeType(AccessFlags.Option64)
                             _rootNode.Nodes.Add(New SiteNode(AccessFlags.Option1, App.Login.Strings.vp()))
-                        ElseIf searchItem.FqThw.StartsWith(App.Login.Strings.vr()) And Not searchItem.FqThw.StartsWith(App.Login.Strings.vs()) Then
-                            resultNode = New SiteNode(AccessFlags.Option128, searchItem.BYp5WZ)
+                        ElseIf searchItem.Description.StartsWith(App.Login.Strings.vr()) And Not searchItem.Description.StartsWith(App.Login.Strings.vs()) Then
+                            resultNode = New SiteNode(AccessFlags.Option128, searchItem.Title)
                             ' A suffix matching none of these leaves QX183 uncalled for the node.
-                            If searchItem.FqThw.EndsWith(App.Login.Strings.vt()) Then
-                                resultNode.QX183(100, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.vu()) Then
-                                resultNode.QX183(105, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.vv()) Then
-                                resultNode.QX183(104, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.vw()) Then
-                                resultNode.QX183(107, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.vx()) Then
-                                resultNode.QX183(106, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.vy()) Then
-                                resultNode.QX183(119, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.vz()) Then
-                                resultNode.QX183(103, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.wa()) Then
-                                resultNode.QX183(102, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.wb()) Then
-                                resultNode.QX183(100, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.wc()) Then
-                                resultNode.QX183(100, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.wd()) Then
-                                resultNode.QX183(108, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.we()) Then
-                                resultNode.QX183(109, -1)
-                            ElseIf searchItem.FqThw.EndsWith(App.Login.Strings.wf()) Then
-                                resultNode.QX183(301, -1)
+                            If searchItem.Description.EndsWith(App.Login.Strings.vt()) Then
+                                resultNode.SetNodeType(100, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.vu()) Then
+                                resultNode.SetNodeType(105, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.vv()) Then
+                                resultNode.SetNodeType(104, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.vw()) Then
+                                resultNode.SetNodeType(107, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.vx()) Then
+                                resultNode.SetNodeType(106, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.vy()) Then
+                                resultNode.SetNodeType(119, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.vz()) Then
+                                resultNode.SetNodeType(103, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.wa()) Then
+                                resultNode.SetNodeType(102, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.wb()) Then
+                                resultNode.SetNodeType(100, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.wc()) Then
+                                resultNode.SetNodeType(100, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.wd()) Then
+                                resultNode.SetNodeType(108, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.we()) Then
+                                resultNode.SetNodeType(109, -1)
+                            ElseIf searchItem.Description.EndsWith(App.Login.Strings.wf()) Then
+                                resultNode.SetNodeType(301, -1)
                             End If
                             _rootNode.Nodes.Add(New SiteNode(AccessFlags.Option1, App.Login.Strings.vp()))
-                        ElseIf searchItem.FqThw.StartsWith(App.Login.Strings.vs()) Then
-                            resultNode = New SiteNode(AccessFlags.Option512, searchItem.BYp5WZ)
-                            resultNode.QX183(AccessFlags.Option512)
+                        ElseIf searchItem.Description.StartsWith(App.Login.Strings.vs()) Then
+                            resultNode = New SiteNode(AccessFlags.Option512, searchItem.Title)
+                            resultNode.SetNodeType(AccessFlags.Option512)
                         End If
                         If resultNode IsNot Nothing Then
-                            resultNode.hf = ""
-                            resultNode.hd = searchItem.__n96721c4975aac70a023ed9e8
+                            resultNode.ItemName = ""
+                            resultNode.Url = searchItem.Url
                             ' _rowIndex / 100 * 100 equals _rowIndex. The 37th result reports 37,
                             ' and results past the 100th report more than 100.
-                            _owner.processStatusUpdater.__na8681e1addc28b345904a4d2(App.Login.Strings.wg(), CInt(_rowIndex / 100 * 100))
+                            _owner.processStatusUpdater.UpdateStatus(App.Login.Strings.wg(), CInt(_rowIndex / 100 * 100))
                             resultNode.Nodes.Add(1, App.Login.Strings.wh())
                             ' Rows are added whenever a view is attached, even when
                             ' IsResultsActive is False.
                             If _owner._resultsAttached Then
-                                _owner.ResultsView.AddSite(resultNode, New String() {searchItem.__n96721c4975aac70a023ed9e8, CStr(searchItem.__nc946250ae964604b0d3a5acf), CStr(searchItem.evyBUZ)})
+                                _owner.ResultsView.AddSite(resultNode, New String() {searchItem.Url, CStr(searchItem.Created), CStr(searchItem.Modified)})
                             End If
-                            If _owner.processStatusUpdater.__n63503696df3665f66c9c53e2 Then
-                                _owner.processStatusUpdater.aJdohZ()
+                            If _owner.processStatusUpdater.NeedUpdateProgress Then
+                                _owner.processStatusUpdater.VisualizeProcessStatus()
                             End If
                             _rowIndex += 1
                         End If
                     End If
                 Catch ex As Exception
-                    RG6vRZ.AppHost.eWkNW().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.wj(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.wi(), App.Login.Strings.wj(), ex.Message)
                 End Try
             End Sub
-            Public ReadOnly Property SearchQuery() As oSkvWZ.SearchQuery Implements oSkvWZ.ISearchCollector.SearchQuery
+            Public ReadOnly Property SearchQuery() As Global.SharePoint.Search.SearchQueryBase Implements ISearchService.SearchQuery
                 Get
                     Return Me._searchQuery
                 End Get
             End Property
-            Public ReadOnly Property SearchServiceType() As Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType Implements oSkvWZ.ISearchCollector.SearchServiceType
+            Public ReadOnly Property SearchServiceType() As Pelvera.Office.SharePoint.Remoting.Search.SearchServiceType Implements ISearchService.SearchServiceType
                 Get
                     Return _serviceType
                 End Get
             End Property
-            Public ReadOnly Property Url() As String
+            Public ReadOnly Property Url() As String Implements ISearchService.Url
                 Get
                     Return _url
                 End Get

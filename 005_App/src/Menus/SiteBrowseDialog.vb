@@ -19,7 +19,7 @@ Public Class SiteBrowseDialog : Inherits System.Windows.Forms.Form
     ''' CurrentSiteFilter are passed through to the tree before ReloadTree, so the tree loads with
     ''' both values.
     ''' </summary>
-    Public Sub New(ByVal siteName As String, ByVal service As PathHelper)
+    Public Sub New(ByVal siteName As String, ByVal service As SharePointRequestClient)
         MyBase.new()
 
         'This call is required by the Windows Form Designer.
@@ -112,7 +112,7 @@ Public Class SiteBrowseDialog : Inherits System.Windows.Forms.Form
         Get
             Dim site As SiteNode = Me.GetSelectedSite()
             If Not site Is Nothing Then
-                Return site.Id
+                Return site.ObjectGuid
             End If
             ' Nothing for a Guid gives Guid.Empty, which the caller gets when nothing is selected.
             Return Nothing
@@ -231,11 +231,11 @@ Public Class SiteBrowseDialog : Inherits System.Windows.Forms.Form
     ''' This delegates to ExplorerView, so setting it after construction takes effect only on the
     ''' tree's next reload.
     ''' </summary>
-    Public Property CurrentSiteFilter() As PathHelper
+    Public Property CurrentSiteFilter() As SharePointRequestClient
         Get
             Return Me.ExplorerView.Remote
         End Get
-        Set(ByVal value As PathHelper)
+        Set(ByVal value As SharePointRequestClient)
             Me.ExplorerView.Remote = value
         End Set
     End Property

@@ -174,7 +174,7 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
         Try
             Me.ActivateFocusedItem()
         Catch ex As System.Exception
-            LoggerHost.AppHost.GetLogger().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.DoubleClickError(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.DoubleClickError(), ex.Message)
         Finally
             MyBase.OnDoubleClick(e)
         End Try
@@ -190,7 +190,7 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
                 Next
             End If
         Catch ex As System.Exception
-            LoggerHost.AppHost.GetLogger().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.KeyDownError(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.KeyDownError(), ex.Message)
         Finally
             MyBase.OnKeyDown(e)
         End Try
@@ -211,7 +211,7 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
                     Me.SourceTree.ReloadNode(CType(Me.SourceTree.SelectedNode, SiteNode))
             End Select
         Catch ex As System.Exception
-            LoggerHost.AppHost.GetLogger().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.KeyUpError(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.KeyUpError(), ex.Message)
         Finally
             MyBase.OnKeyUp(e)
         End Try
@@ -223,7 +223,7 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
             ' resorted. Setting ListViewItemSorter starts the sort.
             Me.ListViewItemSorter = New ColumnSorter(e.Column, CType(Me.Columns(e.Column), SortableColumnHeader).SortMode)
         Catch ex As System.Exception
-            LoggerHost.AppHost.GetLogger().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.ColumnClickError(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.ColumnClickError(), ex.Message)
         Finally
             MyBase.OnColumnClick(e)
         End Try

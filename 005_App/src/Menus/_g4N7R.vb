@@ -11,7 +11,7 @@ Namespace Menus
         ''' <summary>
         ''' Returns the request given to the constructor.
         ''' </summary>
-        Public ReadOnly Property ChildListId() As r61hVZ.SelectionRequest
+        Public ReadOnly Property ChildListId() As App.VersionHistory.SelectionRequest
             Get
                 Return yvJkO
             End Get
@@ -31,7 +31,7 @@ Namespace Menus
             End Set
         End Property
         ''' <summary>
-        ''' Holds the enum's zero value until ListVType is set.
+        ''' Holds Nothing until ListVType is set.
         ''' </summary>
         Friend viewType As SiteListView
         Public WriteOnly Property ListVType() As SiteListView
@@ -42,7 +42,7 @@ Namespace Menus
         ''' <summary>
         ''' Friend, so only this assembly can create these arguments.
         ''' </summary>
-        Friend Sub New(ByVal listId As r61hVZ.SelectionRequest)
+        Friend Sub New(ByVal listId As App.VersionHistory.SelectionRequest)
             yvJkO = listId
         End Sub
     End Class

@@ -170,6 +170,8 @@ Namespace App.SharePoint.Sync
                     m_collector.CollectAreas(CType(request, ICollectTarget))
                 Case RequestType.CollectListWithXmlResult
                     m_collector.CollectLists(CType(request, ICollectHandler), True)
+                Case RequestType.CollectList
+                    m_collector.CollectLists(CType(request, ICollectHandler))
                 Case RequestType.CollectViewWithXmlResult
                     m_collector.CollectViews(CType(request, ICollectBase), True)
                 Case RequestType.CollectListItemWithXmlResult

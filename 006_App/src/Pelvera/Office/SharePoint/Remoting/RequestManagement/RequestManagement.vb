@@ -20,6 +20,7 @@ Namespace Pelvera.Office.SharePoint.Remoting.RequestManagement
         CollectGroupUsers
         CollectRolesAndPermissions
         CollectSearchResults
+        CollectList
     End Enum
 
     ''' <summary>
