@@ -178,7 +178,7 @@ Partial Public Class PeoplePickerForm
 #Region " Abstract Function Handlers "
 
     ''' <summary>
-    ''' The command strings passed to ExecuteProcess for search, add and remove arrive here and must
+    ''' The command strings passed to Start for search, add and remove arrive here and must
     ''' match these branches, or the request does nothing.
     ''' </summary>
     Private Sub ProcessStatusUpdater_ExecutingProcess(ByVal sender As System.Object, ByVal e As ActionEventArgs) Handles _processStatusUpdater.DoWork
