@@ -30,6 +30,12 @@ public abstract class d
     private string listName;
     private bool cancelled;
 
+    /// <summary>
+    /// True once a run has gone through to its end (__nbb30…); false when the site, the list or
+    /// the files could not be opened.
+    /// </summary>
+    internal bool completed;
+
     protected d(string siteUrl, string listName, ICredentials credentials)
     {
         this.siteUrl = siteUrl;
@@ -119,6 +125,7 @@ public abstract class d
                 UpdateFolder(ec.RootFolder);
             }
             __nbb30a77463b4d9f9b2dba59f();
+            completed = true;
         }
         catch (Exception exception)
         {

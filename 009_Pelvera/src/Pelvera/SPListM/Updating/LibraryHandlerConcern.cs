@@ -4,16 +4,19 @@ using System.IO;
 using System.Text;
 using System.Xml;
 using System.Web;
+using App.Core;
+using App.SharePoint.Sync;
+using Logging;
 using Pelvera.Office.SharePoint.Remoting;
 using Pelvera.Office.SharePoint.Remoting.ListManagement;
 using Pelvera.SPListM.Updating.Schema;
-using Pelvera.SPListM.Updating.Content;
+using App.VersionHistory;
 
 namespace Pelvera.SPListM.Updating
 {
-    public partial class LibraryHandlerConcern : AbstractTask, ISPListM
+    public partial class Updater
     {
-        public RunnerEventSource TaskRunnerEventSource
+        public TaskRunner TaskRunnerEventSource
         {
             get { return currentTaskRunnerEventSource; }
         }
@@ -38,6 +41,7 @@ namespace Pelvera.SPListM.Updating
                 // writes under it rely on it already existing.
                 detailedActivityPath = activityLogPath + StringTable.TasksFolderSuffix();
                 summaryActivityPath = activityLogPath + StringTable.LibraryFolderSuffix();
+                logsFolder = activityLogPath;
 
                 if (!Directory.Exists(detailedActivityPath))
                 {
@@ -85,7 +89,7 @@ namespace Pelvera.SPListM.Updating
             catch (Exception ex)
             {
                 RetVal = false;
-                MCommon.MLoggerGroup.WriteToLog(StringTable.TaskLogSource(), StringTable.CreateTaskActivityLocation(), ex.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.TaskLogSource(), StringTable.CreateTaskActivityLocation(), ex.Message);
             }
 
             return RetVal;
@@ -140,9 +144,9 @@ namespace Pelvera.SPListM.Updating
         {
             try
             {
-                if (parameterSettings.ErrorNumbers.Contains(sourceModifiedStatusId))
+                if (settings.ErrorNumbers.Contains(sourceModifiedStatusId))
                 {
-                    if (destinationModifiedStatusId == sourceModifiedStatusId && parameterSettings.Metadata.CountAsError)
+                    if (destinationModifiedStatusId == sourceModifiedStatusId && settings.Metadata.CountAsError)
                         thresholdSkipAfterFailedAttempts++;
                     else
                     {
@@ -160,7 +164,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.TaskLogSource(), StringTable.FailedAttemptLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.TaskLogSource(), StringTable.FailedAttemptLocation(), e.Message);
             }
         }
         
@@ -247,7 +251,7 @@ namespace Pelvera.SPListM.Updating
                     
                     // The statistics row is saved with the completed remark and the incomplete
                     // status. The remark is then reset to empty once the row has been written.
-                    sourceProcessingStatus = LibraryHandlerConcern.UpdateResult.Incomplete;
+                    sourceProcessingStatus = UpdateResult.Incomplete;
                     currentRemarks = StringTable.CompletedRemarks();
 
                     ProcessDestinationinformation(); currentRemarks = string.Empty;
@@ -256,7 +260,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.TaskLogSource(), StringTable.LogTaskResultLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.TaskLogSource(), StringTable.LogTaskResultLocation(), e.Message);
             }
             
         }
@@ -278,7 +282,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.TaskLogSource(), StringTable.LogFailureResultLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.TaskLogSource(), StringTable.LogFailureResultLocation(), e.Message);
             }
         }
         
@@ -317,7 +321,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.TaskLogSource(), StringTable.LogFailureDetailsLocation(), e.Message);                
+                LogManager.GetInstance().WriteToLog(StringTable.TaskLogSource(), StringTable.LogFailureDetailsLocation(), e.Message);                
             }
         }
         
@@ -341,7 +345,7 @@ namespace Pelvera.SPListM.Updating
             ctypeFailures = 0;
             externalContentTypeAdded = 0;
             libraryFailureCount = 0;
-            sourceProcessingStatus = LibraryHandlerConcern.UpdateResult.Incomplete;
+            sourceProcessingStatus = UpdateResult.Incomplete;
             taskAbondonedReasonForCurrentItem = "";
             currentRemarks = "";
             processedTime = System.DateTime.Now;
@@ -362,11 +366,11 @@ namespace Pelvera.SPListM.Updating
                 }
                 itemPath = sharePointPath;
                 
-                currentTaskRunnerEventSource.UpdateProgress(operationName, itemPath, sourceFileName, currentProcessingCompletion, (int)overallProcessingCompletion);
+                currentTaskRunnerEventSource.RaiseActivityLoggedWithFullDetails(operationName, itemPath, sourceFileName, currentProcessingCompletion, (int)overallProcessingCompletion);
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.TaskLogSource(), StringTable.ProgressLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.TaskLogSource(), StringTable.ProgressLocation(), e.Message);
             }
         }
         
@@ -375,7 +379,7 @@ namespace Pelvera.SPListM.Updating
         /// site URL, owner and version. Other items use the configured metadata field if it has a
         /// value and fall back to the item's creator otherwise.
         /// </summary>
-        private void GetLibraryProcessDetails(IContentItem meta)
+        private void GetLibraryProcessDetails(IRemoteObject meta)
         {
             if (meta != null)
             {
@@ -383,57 +387,57 @@ namespace Pelvera.SPListM.Updating
                 {
                     containerName = System.String.Empty; createdBy = System.String.Empty;
 
-                    // The check matches the exact type, so subclasses of FolderItem, DocumentItem
-                    // or ListItem match no branch and leave both values empty.
-                    if (typeof(FolderItem).Equals(meta.GetType()))
+                    // The check matches the exact type, so subclasses of RemoteObject, RemoteDocument
+                    // or RemoteObject2 match no branch and leave both values empty.
+                    if (typeof(RemoteObject).Equals(meta.GetType()))
                     {
-                        FolderItem folder = meta as FolderItem;
-                        if (folder.Equals(coInformation.GetRootFolder()))
+                        RemoteObject folder = meta as RemoteObject;
+                        if (folder.Equals(coInformation.RootFolder))
                         {
-                            containerName = coInformation.GetSite().GetUrl();
-                            createdBy = coInformation.GetOwnerName();
+                            containerName = coInformation.Context.Url;
+                            createdBy = coInformation.Owner;
                             // Only the root folder overwrites sourceReference; for other items it
                             // keeps whatever value was set before.
-                            sourceReference = coInformation.GetVersion().ToString();
+                            sourceReference = coInformation.Version.ToString();
                         }
                         else
                         {
-                            containerName = folder.GetContainer().GetName();
+                            containerName = folder.Context.Name;
                             // fieldTrimed.Trim() throws if fieldTrimed is null. The catch below
                             // then logs the error and leaves createdBy empty.
                             if (!string.IsNullOrEmpty(fieldTrimed.Trim()))
-                                createdBy = folder.GetMetadata() != null && folder.GetMetadata()[fieldTrimed] != null ? folder.GetMetadata()[fieldTrimed].ToString() : System.String.Empty;
+                                createdBy = folder.Values != null && folder.Values[fieldTrimed] != null ? folder.Values[fieldTrimed].ToString() : System.String.Empty;
                             if (string.IsNullOrEmpty(createdBy))
-                                createdBy = folder.GetCreatedBy();
+                                createdBy = folder.AuthorName;
                         }
                     }
-                    else if (typeof(DocumentItem).Equals(meta.GetType()))
+                    else if (typeof(RemoteDocument).Equals(meta.GetType()))
                     {
-                        DocumentItem document = meta as DocumentItem;
-                        containerName = document.GetContainer().GetName();
+                        RemoteDocument document = meta as RemoteDocument;
+                        containerName = document.List.Name;
                         if (!string.IsNullOrEmpty(fieldTrimed.Trim()))
-                            createdBy = document.GetMetadata() != null && document.GetMetadata()[fieldTrimed] != null ? document.GetMetadata()[fieldTrimed].ToString() : System.String.Empty;
+                            createdBy = document.Metadata != null && document.Metadata[fieldTrimed] != null ? document.Metadata[fieldTrimed].ToString() : System.String.Empty;
                         if (string.IsNullOrEmpty(createdBy))
-                            createdBy = document.GetCreatedBy();
+                            createdBy = document.Author;
                     }
-                    else if (typeof(ListItem).Equals(meta.GetType()))
+                    else if (typeof(RemoteObject2).Equals(meta.GetType()))
                     {
-                        ListItem listItem = meta as ListItem;
-                        containerName = listItem.GetContainer().GetName();
+                        RemoteObject2 listItem = meta as RemoteObject2;
+                        containerName = listItem.ParentList.Name;
                         if (!string.IsNullOrEmpty(fieldTrimed.Trim()))
-                            createdBy = listItem.GetMetadata() != null && listItem.GetMetadata()[fieldTrimed] != null ? listItem.GetMetadata()[fieldTrimed].ToString() : System.String.Empty;
+                            createdBy = listItem.Fields != null && listItem.Fields[fieldTrimed] != null ? listItem.Fields[fieldTrimed].ToString() : System.String.Empty;
                         if (string.IsNullOrEmpty(createdBy))
-                            createdBy = listItem.GetCreatedBy();
+                            createdBy = System.Convert.ToString(listItem[StringTable.CreatedByColumn()]);
                     }
                 }
                 catch (Exception e)
                 {
-                    MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.ItemDetailsLocation(), e.Message, fieldTrimed);
+                    LogManager.GetInstance().WriteToLog(StringTable.ProcessLogSource(), StringTable.ItemDetailsLocation(), e.Message, fieldTrimed);
                 }
             } 
             else
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.ItemDetailsLocation(), StringTable.NoItemMessage());
+                LogManager.GetInstance().WriteToLog(StringTable.ProcessLogSource(), StringTable.ItemDetailsLocation(), StringTable.NoItemMessage());
                 containerName = System.String.Empty; createdBy = System.String.Empty;
             }
         }
@@ -462,85 +466,6 @@ namespace Pelvera.SPListM.Updating
         }
         
         /// <summary>
-        /// Sends a single UpdateList batch to the Lists web service. It holds one Update method per
-        /// key column, each listing the column's attachment file names and, when present, the
-        /// original file name. Nothing is sent when there are no keys or the batch text is empty.
-        /// </summary>
-        private void TryResolveWithXmlRPC(Source source, System.Net.ICredentials credentials)
-        {
-            Lists lists = null;
-            XmlDocument xd = null;
-            XmlNode batch = null;
-            try
-            {
-                if (source != null && source.keyColumnsAttachments.Keys.Count > 0)
-                {
-                    lists = new Lists();
-                    lists.Url = source.library.GetSite().GetUrl() + StringTable.ListsServicePath();
-                    lists.Credentials = credentials;
-
-                    xd = new XmlDocument();
-                    batch = xd.CreateNode(XmlNodeType.Element, StringTable.BatchElementName(), "");
-                    StringBuilder xml = new StringBuilder();
-                    // Method IDs start at 1 and rise by one per column, so each method in the
-                    // batch is unique and the service can report results per method.
-                    int id = 1;
-                    System.Collections.Specialized.StringCollection fileNames;
-                    XmlElement element;
-                    foreach (ISPLColumn column in source.keyColumnsAttachments.Keys)
-                    {
-                        fileNames = source.keyColumnsAttachments[column];
-                        xml.Append(StringTable.MethodStart() + (id++) + StringTable.MethodStartEnd());
-                        element = column.ElementOfCurrentRow();
-                        xml.Append(StringTable.UpdateCommandStart());
-                        foreach (XmlAttribute attribute in element.Attributes)
-                            xml.Append(attribute.Name + StringTable.AttributeAssignment() + TextFormatter.ToAttributeValue(attribute.Value) + StringTable.Space());
-                        
-                        xml.Append(StringTable.TagClose());
-                        xml.Append(StringTable.AttachmentsFieldStart());
-                        foreach (string fn in fileNames)
-                            xml.Append(StringTable.AttachmentStart() + HttpUtility.HtmlEncode(fn) + StringTable.AttachmentEnd());
-                        
-                        xml.Append(StringTable.FieldEnd());
-                        XmlElement origNameElement = element[StringTable.OriginalNameElement()];
-                        if (origNameElement != null)
-                            xml.Append(StringTable.FileNameFieldStart() + HttpUtility.HtmlEncode(origNameElement.InnerText) + StringTable.FileNameFieldEnd());
-                                    
-                        xml.Append(StringTable.UpdateCommandEnd());
-                        xml.Append(StringTable.MethodEnd());
-                    }
-                    if (xml.Length > 0)
-                    {
-                        // Assigning InnerXml parses the text, so badly formed batch XML throws
-                        // here, before any request is sent, and lands in the general catch.
-                        batch.InnerXml = xml.ToString(); 
-                        lists.UpdateList(source.library.GetListId().ToString(), null, null, batch, null, source.library.GetVersion().ToString());
-                    }
-                }
-            }
-            catch (System.Web.Services.Protocols.SoapException SE)
-            {
-                // For SOAP faults, the detail node holds the server's error text, which is more
-                // specific than the exception message.
-                MCommon.MLoggerGroup.WriteToLog(StringTable.LibraryLogSource(), StringTable.AttachmentUpdateLocation(), SE.Detail.Value);
-            }
-            catch (Exception e)
-            {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.LibraryLogSource(), StringTable.AttachmentUpdateLocation(), e.Message);                         
-            }
-            finally
-            {
-                if (lists != null)
-                {
-                    lists.Dispose();
-                    lists = null;
-                }
-                xd = null; batch = null;
-            }
-        }
-        
-        
-        /// <summary>
         /// Records an export problem for one column as a failed task item. Status id -5 is
         /// negative, which makes LogTaskProcessResultActivity count it as a failure and write it to
         /// the failure file as well.
@@ -566,33 +491,33 @@ namespace Pelvera.SPListM.Updating
         /// library, content-type and column rows and one associated-field row per source column. On
         /// later calls only the remarks and the external content types are updated.
         /// </summary>
-        private void UpdateExportLibraryRelation(ConcernInformation coInformation)
+        private void UpdateExportLibraryRelation(SharePointList coInformation)
         {
             LibrarySettings.ExportLibraryPairRow expRow = null;
             try
             {
-                object[] id = {coInformation.GetName()};
+                object[] id = {coInformation.Name};
                 expRow = exportLibraryRow.Rows.Find(id) as LibrarySettings.ExportLibraryPairRow; 
                 
                 if (expRow == null)
                 {
-                    expRow = exportLibraryRow.AddExportLibraryPairRow(coInformation.GetName(), currentRemarks);
+                    expRow = exportLibraryRow.AddExportLibraryPairRow(coInformation.Name, currentRemarks);
 
                     //add library relation
                     AddLibraryRelation(coInformation);
                     
                     if (associatedFieldSourceList != null)
                     {
-                        ISPLColumn newColumn = null;
-                        foreach (DataColumn col in associatedFieldSourceList.associatedFieldSources.Keys)
+                        SharePointField newColumn = null;
+                        foreach (DataColumn col in associatedFieldSourceList.lzLcFZ.Keys)
                         {
                             newColumn = null;
                             try
                             {
-                                newColumn = associatedFieldSourceList.associatedFieldSources[col];
+                                newColumn = associatedFieldSourceList.lzLcFZ[col];
                                 if (newColumn != null)
-                                    associatedFieldRow.AddAssociatedFieldRow(expRow, col.ColumnName, StringTable.AssociatedFieldFlag(), newColumn.GetName(),
-                                                                             newColumn.IsRequiredColumn(), true, newColumn.IsSupportedSystemColumn(), 1);
+                                    associatedFieldRow.AddAssociatedFieldRow(expRow, col.ColumnName, StringTable.AssociatedFieldFlag(), newColumn.InternalName,
+                                                                             newColumn.Required.ToString(), true, newColumn.FromBaseType, 1);
                                 else
                                 {
                                     // Unmatched content type, content type id and created-by
@@ -603,7 +528,7 @@ namespace Pelvera.SPListM.Updating
                                         string.Compare(StringTable.CreatedByColumn(), col.ColumnName, true, System.Globalization.CultureInfo.InvariantCulture) == 0)
                                         continue;
                                     
-                                    ReportOfExportResult(coInformation.GetName(), col.ColumnName, String.Empty);
+                                    ReportOfExportResult(coInformation.Name, col.ColumnName, String.Empty);
                                     
                                     // The unmatched column is still recorded with an empty target
                                     // name, so the settings file lists every source column.
@@ -613,7 +538,7 @@ namespace Pelvera.SPListM.Updating
                             }
                             catch (Exception e)
                             {
-                                MCommon.MLoggerGroup.WriteToLog(StringTable.LibraryLogSource(), StringTable.LibraryRelationLocation(), e.Message);
+                                LogManager.GetInstance().WriteToLog(StringTable.LibraryLogSource(), StringTable.LibraryRelationLocation(), e.Message);
                             }
                             finally
                             {
@@ -636,7 +561,7 @@ namespace Pelvera.SPListM.Updating
                       // External content types are added on every call. Calling this twice for the
                       // same library adds duplicate rows unless the table's constraints reject
                       // them.
-                      foreach (System.Collections.Generic.KeyValuePair<string, ProcessManagement.ContentTypeSource> pair in associatedFieldSourceList.contentTypeNewSources)
+                      foreach (System.Collections.Generic.KeyValuePair<string, ProcessManagement.ContentTypeSource> pair in associatedFieldSourceList.zDm7vZ)
                           externalContentTypeRow.AddExternalContentTypeRow(expRow, pair.Key, (int)pair.Value);
                     }
                     
@@ -645,7 +570,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.LibraryLogSource(), StringTable.LibraryRelationLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.LibraryLogSource(), StringTable.LibraryRelationLocation(), e.Message);
             }
             finally
             {
@@ -658,36 +583,36 @@ namespace Pelvera.SPListM.Updating
         /// Adds the library row and its children only if no row with this name exists. The first
         /// content type returned is flagged as the default.
         /// </summary>
-        private void AddLibraryRelation(ConcernInformation coInformation)
+        private void AddLibraryRelation(SharePointList coInformation)
         {
             LibrarySettings.LibraryRow libraryRow = null;
             try
             {
-                object[] id = {coInformation.GetName()};
+                object[] id = {coInformation.Name};
                 libraryRow = this.libraryRow.Rows.Find(id) as LibrarySettings.LibraryRow;
                 if (libraryRow == null)
                 {
-                    libraryRow = this.libraryRow.AddLibraryRow(coInformation.GetName(), coInformation.GetTitle(),
-                                                               coInformation.GetDescription(), coInformation.GetTemplateName(), coInformation.GetRelativeUrl(),
-                                                               coInformation.GetBaseType().ToString(), coInformation.GetVersioning(), AddNodeAsFirstChild);
+                    libraryRow = this.libraryRow.AddLibraryRow(coInformation.Name, coInformation.Title,
+                                                               coInformation.Description, coInformation.GetTemplateName(coInformation.TemplateType), coInformation.ServerPath,
+                                                               coInformation.BaseType.ToString(), coInformation.EnableVersioning, AddNodeAsFirstChild);
                     //add content type
                     bool isFirstOne = true;
-                    foreach (ContentTypeInformation ctypeinformation in coInformation.GetContentTypes())
+                    foreach (ListItemData ctypeinformation in coInformation.ContentTypes)
                     {
                         contentTypeRow.AddContentTypeRow(libraryRow, ctypeinformation.Name, isFirstOne);
                         isFirstOne = false;
                     }
                                         
-                    foreach (ISPLColumn column in coInformation.GetColumns())
+                    foreach (SharePointField column in coInformation.Fields)
                     {
-                        if(column.AddAtLibrarySettingsSheet())
-                           selectedColumnRow.AddLibraryColumnRow(libraryRow, column.GetName(), column.IsRequiredColumn(), true, column.IsSupportedSystemColumn());
+                        if(!column.Hidden)
+                           selectedColumnRow.AddLibraryColumnRow(libraryRow, column.InternalName, column.Required.ToString(), true, column.FromBaseType);
                     }
                 }                          
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.LibraryLogSource(), StringTable.LibraryRelationLocation(), coInformation.GetName(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.LibraryLogSource(), StringTable.LibraryRelationLocation(), coInformation.Name, e.Message);
             }
             finally
             {
@@ -711,7 +636,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.SettingsLogSource(), StringTable.LibrarySettingsLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.SettingsLogSource(), StringTable.LibrarySettingsLocation(), e.Message);
             }
             finally
             {
@@ -746,7 +671,7 @@ namespace Pelvera.SPListM.Updating
           }
           catch (Exception e)
           {
-              MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.TaskDetailsLocation(), e.Message);
+              LogManager.GetInstance().WriteToLog(StringTable.ProcessLogSource(), StringTable.TaskDetailsLocation(), e.Message);
           }
         }
         
@@ -761,7 +686,7 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 if(coInformation != null)
-                    destinationLibrary = coInformation.GetName();
+                    destinationLibrary = coInformation.Name;
                 else
                     destinationLibrary = "";
                 
@@ -794,7 +719,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 catch (Exception e)
                 {
-                    MCommon.MLoggerGroup.WriteToLog(StringTable.SettingsLogSource(), StringTable.StatisticsLocation(), e.Message);
+                    LogManager.GetInstance().WriteToLog(StringTable.SettingsLogSource(), StringTable.StatisticsLocation(), e.Message);
                 }
                 finally
                 {
@@ -806,7 +731,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.StatisticsLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.ProcessLogSource(), StringTable.StatisticsLocation(), e.Message);
             }
         }
         
@@ -820,66 +745,26 @@ namespace Pelvera.SPListM.Updating
             remoteUser = Environment.UserDomainName + StringTable.DomainSeparator() + Environment.UserName;
             try
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.LibraryLogSource(), StringTable.UserIdentityLocation(), StringTable.CurrentUserMessage(), remoteUser);
-                remoteUser = GetOriginalUserName(commandLineUser);
-                MCommon.MLoggerGroup.WriteToLog(StringTable.LibraryLogSource(), StringTable.UserIdentityLocation(), StringTable.OriginalUserMessage(), remoteUser);
+                LogManager.GetInstance().WriteToLog(StringTable.LibraryLogSource(), StringTable.UserIdentityLocation(), StringTable.CurrentUserMessage(), remoteUser);
+                remoteUser = getDisplayName(userCredential);
+                LogManager.GetInstance().WriteToLog(StringTable.LibraryLogSource(), StringTable.UserIdentityLocation(), StringTable.OriginalUserMessage(), remoteUser);
             }
             catch (Exception e)
             {
-                MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.UserStatusLocation(), e.Message);
+                LogManager.GetInstance().WriteToLog(StringTable.ProcessLogSource(), StringTable.UserStatusLocation(), e.Message);
             }
             finally
             {
                 try
                 {
-                    currentTaskRunnerEventSource.UpdateTaskStatus(remoteUser, StringTable.SaveStatus());
+                    currentTaskRunnerEventSource.RaiseTaskStatusChanged(remoteUser, StringTable.SaveStatus());
                 }
                 catch(Exception e)
                 {
-                    MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.UserStatusLocation(), StringTable.StatusUpdateFailedMessage(), e.Message);
+                    LogManager.GetInstance().WriteToLog(StringTable.ProcessLogSource(), StringTable.UserStatusLocation(), StringTable.StatusUpdateFailedMessage(), e.Message);
                 }
             }
         }
         
-        /// <summary>
-        /// Queues large-document work only when the worker pool is enabled and either full updates
-        /// are allowed or the folder already exists. Otherwise the call does nothing, with no log
-        /// entry.
-        /// </summary>
-        internal void ProcessBigDeploymentRequest(FolderItem source, double largeDocSize)
-        {
-            if (!parameterSettings.FolderOptions.UpdateFolderStructureOnly || isFolderExists)
-            {
-                if (IsMultiWorkerEnabled)
-                {
-                    Work w = null;
-                    operationName = StringTable.UpdatingLibraryMessage();
-                    sourceFileName = source.GetName();
-                    // Progress is reported before queuing, so the UI shows the file even if
-                    // queuing fails.
-                    UpdateCopyStatus();
-
-                    try
-                    {
-                        w = new Work(this, source, largeDocSize);
-                        // A failure to queue is logged with the item name and not rethrown, so the
-                        // caller goes on to the next item.
-                        processQueue.Place(RequestManagement.RequestType.ResolveContentTypeConflictByCopying, w, false);
-                    }
-                    catch (System.Web.Services.Protocols.SoapException SE)
-                    {
-                        MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.QueueWorkLocation(), SE.Detail.Value, source.GetName());
-                    }
-                    catch (Exception e)
-                    {
-                        MCommon.MLoggerGroup.WriteToLog(StringTable.ProcessLogSource(), StringTable.QueueWorkLocation(), e.Message, source.GetName());
-                    }
-                    finally
-                    {
-                        w = null;
-                    }
-                }
-            }
-        }
     }
 }

@@ -59,8 +59,10 @@ namespace Pelvera.SPListM.Updating
         /// <summary>Counters: items tried, skipped, updated, deleted; size updated; progress.</summary>
         internal int VQ4KzZ, dn, WgTMFZ, dk, dq, MUwWw;
         internal double di, ey;
-        /// <summary>The list row (folder entry) of the item being processed; its XmlRequest holds the values.</summary>
-        private RemoteObject currentEntry;
+        /// <summary>The list row (folder entry) of the item being processed, or the folder; its XmlRequest holds the values.</summary>
+        internal RemoteObject currentEntry;
+        /// <summary>The task service running the engine (none when run alone): it takes each record and the progress.</summary>
+        internal Updater host;
 
         /// <summary>
         /// The rule table: the item's own properties; gi adds a column per editable field.
@@ -273,6 +275,8 @@ namespace Pelvera.SPListM.Updating
         internal override void UpdateRow(DataRow row)
         {
             da = c.s.wm();
+            fv = row;
+            currentEntry = null;
             db = row == null || !row.Table.Columns.Contains(Utils.TargetPath()) ? string.Empty : row[Utils.TargetPath()].ToString().Trim();
             dd = DateTime.Now;
             bWxRE = 0;
@@ -336,6 +340,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal bool it(RemoteObject folder, string relativeUrl, bool withStructure, int weight, bool processChildren)
         {
+            currentEntry = folder;
             if (!ard || !PrepareItem(folder, folder.DisplayName, false))
             {
                 return false;
@@ -735,6 +740,10 @@ namespace Pelvera.SPListM.Updating
         {
             double done = dt > 0 ? (ds + 1) * NEChGZ : aqz > 0 ? ara * 100 / aqz : 0;
             MUwWw = (int)Math.Min(100, Math.Max(0, done));
+            if (host != null)
+            {
+                host.ReportEngineProgress();
+            }
         }
 
         /// <summary>
@@ -744,6 +753,10 @@ namespace Pelvera.SPListM.Updating
         {
             du = du && bWxRE >= 0;
             Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "ZmeCY", da, db, bWxRE, dc, xmw2z);
+            if (host != null)
+            {
+                host.WriteLogRecord();
+            }
         }
 
         private partial class ListItemScanCollector

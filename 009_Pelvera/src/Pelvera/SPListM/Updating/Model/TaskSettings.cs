@@ -193,6 +193,36 @@ namespace Pelvera.SPListM.Updating.Model
             return new TaskSettings(serverUrl, path, networkLocation);
         }
         /// <summary>
+        /// The saved task of that name (its Details.XML in the user's task folder), for a run of
+        /// the given type; a task saved without a type takes it.
+        /// </summary>
+        public static TaskSettings GetInstance(string taskName, string taskType)
+        {
+            TaskSettings settings = ReadTaskSettings(taskName, DetailsFilePathForTask(taskName));
+            if (string.IsNullOrEmpty(settings.TaskType))
+            {
+                settings.TaskType = taskType;
+            }
+            return settings;
+        }
+
+        /// <summary>
+        /// The task's settings file.
+        /// </summary>
+        public string GetPath()
+        {
+            return TaskSettingsFile;
+        }
+
+        /// <summary>
+        /// The task's preset file, beside its settings file; a task may have none.
+        /// </summary>
+        public string GetPresetPath()
+        {
+            return TaskSettingsFolderPath + Message.PRESET_FILE;
+        }
+
+        /// <summary>
         /// Saves the template.
         /// </summary>
         /// <returns>Returns true if saved successfully. Otherwise false.</returns>

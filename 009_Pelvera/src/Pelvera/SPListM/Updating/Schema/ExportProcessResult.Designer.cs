@@ -289,7 +289,7 @@ namespace Pelvera.SPListM.Updating.Schema {
                     this.ExportResultColumn.ColumnMapping = global::System.Data.MappingType.Attribute;
                 }
                 catch ( Exception e ) {
-                    Pelvera.Common.Logger.Log.LogHelper.GetLogger
+                    global::Logging.LogManager.GetInstance
                     ().WriteToLog( "Pelvera.SPListM.Updating.Schema" , "ListProcessStatisticsDataTable" ,
                      e.Message );
                 } finally {
