@@ -10,6 +10,8 @@ using Pelvera.Office.Application.Schedule;
 using Pelvera.SPListM;
 using Pelvera.SPListM.Updating;
 using Pelvera.SPListM.Updating.Model;
+using Pelvera.SPListM.Updating.Services;
+using Pelvera.Office.SharePoint.ListManager.Updating.Services;
 using Pelvera.Office.Application.WindowsManagement;
 using Xunit;
 
@@ -236,6 +238,37 @@ public class Part009ServiceTests
             DataSet statistics = new DataSet();
             statistics.ReadXml(Path.Combine(run, "Summary", "Statistics.xml"));
             Assert.Equal("1", statistics.Tables["TaskProcessDetails"].Rows[0]["TotalTaskErrorCount"]);
+        }
+        finally
+        {
+            Directory.Delete(task.TaskSettingsFolderPath, true);
+            Directory.Delete(folder, true);
+        }
+    }
+
+    [Fact]
+    public void UpdateListTellsAMissingOrBrokenTaskFileFromAListThatCannotBeOpened()
+    {
+        string folder = NewFolder();
+        string name = "Part009 " + Guid.NewGuid().ToString("N");
+        TaskSettings task = SaveTask(name, false, "");
+        string broken = Path.Combine(folder, "broken.xml");
+        File.WriteAllText(broken, "<TaskSettings>");
+        try
+        {
+            Assert.False(UpdateListService.Update_List("", task.DestinationSite));
+            Assert.False(UpdateListService.Update_List(Path.Combine(folder, "gone.xml"), task.DestinationSite));
+            using (ListUpdater updater = new ListUpdater(broken, task.DestinationSite))
+            {
+                Assert.False(updater.Succeeded);
+                Assert.Equal("The list was not updated: the XML file's format is not valid.", updater.Result.Message);
+            }
+            Assert.False(UpdateListService.Update_List(task.TaskSettingsFile, task.DestinationSite));
+            using (ListUpdater updater = new ListUpdater(task.TaskSettingsFile, task.DestinationSite))
+            {
+                Assert.Equal("The list was not updated: the SharePoint list is not valid.", updater.Result.Message);
+                Assert.True(updater.Result.Created);
+            }
         }
         finally
         {

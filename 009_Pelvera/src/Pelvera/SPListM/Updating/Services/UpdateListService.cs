@@ -11,7 +11,7 @@ namespace Pelvera.SPListM.Updating.Services
     public static class UpdateListService
     {
 
-        public static bool Update_List(string fileName, UpdateOptions options)
+        public static bool Update_List(string fileName, Model.SiteDetails options)
         {
             ListUpdater updater = null;
             bool Result = false;
@@ -24,7 +24,7 @@ namespace Pelvera.SPListM.Updating.Services
                 // creating it.
                 Result = updater.Succeeded;
 
-                Logger.GetInstance().WriteToLog
+                Logging.LogManager.GetInstance().WriteToLog
                     (ErrorStatus.Values.ServiceLogMessageTitle,
                     ErrorStatus.Values.EmptySpaceMessage, fileName,
                     string.Concat(ErrorStatus.Values.ResultMessagePrefix, Result));
@@ -39,7 +39,7 @@ namespace Pelvera.SPListM.Updating.Services
             catch (Exception ex)
             {
                 Result = false;
-                Logger.GetInstance().WriteToLog
+                Logging.LogManager.GetInstance().WriteToLog
                     (ErrorStatus.Values.ServiceLogErrorTitle,
                     ErrorStatus.Values.EmptySpaceMessage, ex.Message);
             }
