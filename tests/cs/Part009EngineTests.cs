@@ -1,12 +1,15 @@
 using System;
 using System.Collections.Generic;
+using System.Collections.Specialized;
 using System.Data;
 using System.IO;
 using System.Net;
 using System.Net.Sockets;
 using System.Reflection;
+using System.Runtime.Serialization;
 using System.Text;
 using System.Threading;
+using App.VersionHistory;
 using Logging;
 using Pelvera.Office.Application.Logging;
 using Pelvera.SPListM.Updating;
@@ -227,5 +230,31 @@ public class Part009EngineTests
         engine.ZLQ3L = null;
         Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.FTcjlZ(); });
         Assert.Equal(engine.eg, stop.Message);
+    }
+
+    [Fact]
+    public void AChoiceValueTakesTheSpellingOfTheFieldsChoices()
+    {
+        TaskSettings settings = new TaskSettings();
+        j8osm engine = NewEngine(settings);
+        engine.eb = new eVnf1Z(null, settings, new List<DataColumn>(), "", "");
+        SharePointField field = (SharePointField)FormatterServices.GetUninitializedObject(typeof(SharePointField));
+        engine.eb.arr.Add(field, new StringCollection { "Red", "Blue" });
+        RemoteObject2 item = (RemoteObject2)FormatterServices.GetUninitializedObject(typeof(RemoteObject2));
+        Func<string> written = delegate { return ((NameValueCollection)typeof(RemoteObject2).GetField("_queryParams", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(item))[null]; };
+        string error;
+
+        engine.PfXV6Z(item, field, " red ", out error);
+        Assert.Equal("", error);
+        Assert.Equal("Red", written());
+        engine.PfXV6Z(item, field, "Green", out error);
+        Assert.Null(error);
+        Assert.Equal("Red", written());
+
+        // A field of several values: each part spelled as its choice, parts without one kept.
+        typeof(SharePointField).GetField("m_bMultiValue", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(field, true);
+        engine.PfXV6Z(item, field, "red;BLUE;Green", out error);
+        Assert.Equal("", error);
+        Assert.Equal(";#Red;#Blue;#Green;#", written());
     }
 }

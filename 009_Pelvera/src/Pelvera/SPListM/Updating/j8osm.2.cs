@@ -665,7 +665,8 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Writes a value into a field of the item: a BDC field through its resolver, a choice
-        /// field only with one of its choices (error: the field's name).
+        /// field with the spelling of its choices, a single one only with one of them (error: the
+        /// field's name).
         /// </summary>
         internal void PfXV6Z(IRemoteObject item, SharePointField field, string value, out string error)
         {
@@ -675,8 +676,20 @@ namespace Pelvera.SPListM.Updating
             {
                 string identifier;
                 error = uBzz8Z(item, field, value, out identifier);
+                return;
             }
-            else if (value != "" && !field.AllowAnyChoice && eb.arr.TryGetValue(field, out choices) && !choices.Contains(value))
+            if (eb.arr.TryGetValue(field, out choices))
+            {
+                if (field.AllowMultiple)
+                {
+                    GetMultiLookupDelimitedValue(field, value, out value);
+                }
+                else
+                {
+                    GetLookupValue(field, value, out value);
+                }
+            }
+            if (value != "" && !field.AllowAnyChoice && !field.AllowMultiple && choices != null && !choices.Contains(value))
             {
                 error = field.DisplayName;
             }
