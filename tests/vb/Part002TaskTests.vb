@@ -1,0 +1,71 @@
+Imports System.IO
+Imports App.Core
+Imports Pelvera.SPListM
+Imports Xunit
+
+''' <summary>
+''' Part 002's task copy (as the console's copy dialog calls it, App.Core.ITaskCopier) and the
+''' checks of a new task's name (the schedule page's, Application2.CredentialResolver), against a
+''' data folder and task folders of the test's own.
+''' </summary>
+Public Class Part002TaskTests
+    Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "Part002-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly saved As New Dictionary(Of String, String)
+
+    Public Sub New()
+        For Each name As String In New String() {"SPLISTM_DATA", "XDG_CONFIG_HOME"}
+            saved(name) = Environment.GetEnvironmentVariable(name)
+            Environment.SetEnvironmentVariable(name, Path.Combine(folder, name))
+        Next
+        Directory.CreateDirectory(ActivityLogStore.GetDataPath())
+        Dim store As New ActivityLogStore()
+        store.GetDataSet().Tables("Tasks").Rows.Add("Weekly import", "DOC")
+        store.SaveChanges()
+        Directory.CreateDirectory(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly import"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each pair As KeyValuePair(Of String, String) In saved
+            Environment.SetEnvironmentVariable(pair.Key, pair.Value)
+        Next
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' J18: the copy looks the source up in the task table whose name is hidden; the read throws,
+    ''' and so does the log entry of the failure (its texts are hidden too), so nothing is copied.
+    ''' </summary>
+    <Fact>
+    Public Sub CopyTaskStopsAtTheHiddenTaskTableName()
+        Dim copier As ITaskCopier = New BdcSearch.TaskCopier()
+        Assert.Throws(Of NullReferenceException)(Function() copier.CopyTask("Weekly import", "Weekly copy", "CORP\bob", "secret"))
+        Assert.False(Directory.Exists(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly copy")))
+        Assert.Null(New ActivityLogStore().GetDataSet().Tables("Tasks").Rows.Find("Weekly copy"))
+    End Sub
+
+    ''' <summary>
+    ''' J19: the task summary starts its page with markup that is hidden.
+    ''' </summary>
+    <Fact>
+    Public Sub TaskSummaryStopsAtItsHiddenMarkup()
+        Dim report As New BdcSearch.TaskReportBuilder(TaskBase.DetailsFilePathForTask("Weekly import"), "DOC", Nothing, "")
+        Assert.Throws(Of NullReferenceException)(AddressOf report.GenerateReport)
+    End Sub
+
+    ''' <summary>
+    ''' A new task's name names its folder, so it can't hold the characters a file name can't;
+    ''' and it must not be in the task list yet, in any case.
+    ''' </summary>
+    <Fact>
+    Public Sub TaskNamesAreCheckedAgainstFolderRulesAndTheTaskList()
+        Assert.True(Application2.CredentialResolver.ValidateTaskName("Import 2024-01"))
+        For Each name As String In New String() {"a/b", "a\b", "a:b", "a*b", "a?b", "a""b", "a<b", "a>b", "a|b"}
+            Assert.False(Application2.CredentialResolver.ValidateTaskName(name), name)
+        Next
+        Dim taskList As New Application2.CredentialResolver()
+        Assert.True(taskList.TaskNameExists("WEEKLY IMPORT"))
+        Assert.False(taskList.TaskNameExists("Daily import"))
+    End Sub
+End Class
