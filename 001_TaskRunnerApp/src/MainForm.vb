@@ -24,7 +24,7 @@ Partial Public Class MainForm
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        _replicationManager = New TaskActivity.TaskActivityService(Program._appName, _
+        _replicationManager = New Pelvera.SPListM.Updating.Updater(Program._appName, _
                                                                    Program._appVersion, _
                                                                    Program._credentials)
         ' Assigning a WithEvents field attaches the Handles _package handlers. Setting EventSource
@@ -84,8 +84,8 @@ Partial Public Class MainForm
 #End Region
 
 #Region " Public Properties "
-    Public WriteOnly Property EventSource() As Product.IRunnerEventSource
-        Set(ByVal value As Product.IRunnerEventSource)
+    Public WriteOnly Property EventSource() As App.Core.TaskRunner
+        Set(ByVal value As App.Core.TaskRunner)
             _package = value
         End Set
     End Property
@@ -106,36 +106,36 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub OnProcessing(ByVal sender As Object, ByVal e As Product.ProgressEventArgs) Handles _package.ProgressChanged
+    Private Sub OnProcessing(ByVal sender As Object, ByVal e As App.Core.ImportEventArgs) Handles _package.TaskActivityLogged
         Try
-            ActionNameLabel.Text = e.ActivityDataTable()
-            SourceProcessLabel.Text = e.SourcePath()
-            DestinationProcessLabel.Text = e.DestinationPath()
+            ActionNameLabel.Text = e.FileName
+            SourceProcessLabel.Text = e.SheetName
+            DestinationProcessLabel.Text = e.Label
             ' ProgressBar.Value throws outside Minimum..Maximum (0..100 by default). The catch
             ' then logs the completion percentage.
-            ExportProgressBar.Value = e.CompletionPercentage()
-            OverallProgressBar.Value = e.OverallPercentage()
+            ExportProgressBar.Value = e.RowCount
+            OverallProgressBar.Value = e.ErrorCount
             ' The title is rewritten only when the overall percentage changes. At 42 it reads 42,
             ' PercentSuffix, the app name, then TitleSuffix.
-            If LastPercent <> e.OverallPercentage() Then
-                Me.Text = e.OverallPercentage() & StringResources.PercentSuffix() & Program._appName & StringResources.TitleSuffix()
-                LastPercent = e.OverallPercentage()
+            If LastPercent <> e.ErrorCount Then
+                Me.Text = e.ErrorCount & StringResources.PercentSuffix() & Program._appName & StringResources.TitleSuffix()
+                LastPercent = e.ErrorCount
             End If
 
         Catch ex As Exception
-            Logging.LogManager.GetInstance().WriteToLog(StringResources.FormName(), StringResources.OnProcessingLogTag(), StringResources.CompletionPrefix() & e.CompletionPercentage())
+            Logging.LogManager.GetInstance().WriteToLog(StringResources.FormName(), StringResources.OnProcessingLogTag(), StringResources.CompletionPrefix() & e.RowCount)
         End Try
     End Sub
 
-    Private Sub OnObjectProcessed(ByVal sender As Object, ByVal setButtonState As Boolean) Handles _package.EnabledChanged
+    Private Sub OnObjectProcessed(ByVal sender As Object, ByVal setButtonState As Boolean) Handles _package.CancelPermissionChanged
 
         Me.Invoke(InvokeSetSetCloseButtonState, setButtonState)
     End Sub
 
-    Private Sub OnTaskResult(ByVal sender As Object, ByVal e As Product.ResultEventArgs) Handles _package.TaskResult
+    Private Sub OnTaskResult(ByVal sender As Object, ByVal e As App.Core.FileSource) Handles _package.TaskStatusChanged
         ' The user name must be set before SaveRunRecord records the status.
-        Program._userName = e.UserName()
-        Program.SaveRunRecord(e.Status(), True)
+        Program._userName = e.Name
+        Program.SaveRunRecord(e.Path, True)
     End Sub
 #End Region
 
@@ -175,7 +175,8 @@ Partial Public Class MainForm
                 IO.Directory.CreateDirectory(Program._runKey)
             End If
 
-            result = _replicationManager.CreateTaskActivityPersistance(Program._runKey)
+            ' Given as a full path: Mono maps the service's backslashes only in full paths.
+            result = _replicationManager.CreateTaskActivityPersistance(IO.Path.GetFullPath(Program._runKey))
 
             ' The button is enabled only when preparation gets this far. If an exception occurs,
             ' it stays disabled as the designer set it.
@@ -191,9 +192,9 @@ Partial Public Class MainForm
 
     Private Sub RunTask()
 
-        ' FatalError is the default, so a failed preparation reports FatalError and sets its exit
+        ' Incomplete is the default, so a failed preparation reports Incomplete and sets its exit
         ' code.
-        Dim result As RunTaskResult = RunTaskResult.FatalError
+        Dim result As RunTaskResult = RunTaskResult.Incomplete
 
         Try
             If Me.PreparingTaskActivity() = True Then
@@ -204,16 +205,16 @@ Partial Public Class MainForm
 
             ' There is no Case Else, so other results leave _lastError as it was.
             Select Case result
-                Case RunTaskResult.Success
+                Case RunTaskResult.Completed
                     Program._lastError = StringResources.SuccessStatus()
 
-                Case RunTaskResult.FatalError
+                Case RunTaskResult.Incomplete
                     Program._lastError = StringResources.FatalErrorStatus()
 
-                Case RunTaskResult.IOError
+                Case RunTaskResult.ByEvalLimit
                     Program._lastError = StringResources.IOErrorStatus()
 
-                Case RunTaskResult.ResourceNotFound
+                Case RunTaskResult.ByCancellation
                     Program._lastError = StringResources.ResourceNotFoundStatus()
             End Select
 
@@ -252,8 +253,8 @@ Partial Public Class MainForm
 #End Region
 
 #Region " Local Variables "
-    Private _replicationManager As TaskActivity.TaskActivityService
-    Private WithEvents _package As Product.IRunnerEventSource
+    Private _replicationManager As Pelvera.SPListM.Updating.Updater
+    Private WithEvents _package As App.Core.TaskRunner
 #End Region
 
 #Region " Timer Methods "

@@ -42,12 +42,12 @@ Friend Module Program
 
         ' If the version details cannot be logged, the run stops before any handler, lock or
         ' store is touched.
-        If Not Product.LicenseChecker.LogCurrentAssemblyVersionDetails() Then
+        If Not App.Core.LicenseGuard.LogCurrentAssemblyVersionDetails() Then
             Exit Sub
         End If
 
-        Product.LicenseChecker.WriteAllExceptionsToFile(Product.DataStore.GetRootFolderPath() & _
-                                                        Messages.ExceptionLogFileName())
+        App.Core.LicenseGuard.SetDataPath(App.Core.ActivityLogStore.GetDataPath() & _
+                                          Messages.ExceptionLogFileName())
         MakeProductDetails()
         ' The named lock must exist before SaveRunRecord or ClearRunRecord, which wait on it
         ' without checking for Nothing.
@@ -56,10 +56,10 @@ Friend Module Program
         End If
         ' A startup error reported by the store ends the run silently, since the logger does
         ' not exist yet.
-        If Not String.IsNullOrEmpty(Product.DataStore.GetStartupError()) Then
+        If Not String.IsNullOrEmpty(App.Core.ActivityLogStore.CheckPrerequisites()) Then
             Exit Sub
         End If
-        ' Argument parsing writes through LogManager.Current(), so the logger has to be
+        ' Argument parsing writes through LogManager.GetInstance(), so the logger has to be
         ' created before it.
         If Not InitializeLogger() Then
             Exit Sub
@@ -76,8 +76,8 @@ Friend Module Program
         End If
         ' Activation is checked before the licence. Either failure ends the run before a run
         ' key or run record exists.
-        If Activation.ActivationState.Validate(False, False) Then
-            If Not Product.LicenseChecker.IsLicenseValid() Then
+        If App.Core.LicenseGuard.Run(False, False) Then
+            If Not App.Core.LicenseGuard.IsValid() Then
                 _logger.WriteToLog(Messages.LogSource(), Messages.MainMethodName(), Messages.LicenseInvalidText())
                 Exit Sub
             End If
@@ -87,15 +87,13 @@ Friend Module Program
         End If
         ' The run key includes the start time. It names this run's log file and is stored in
         ' the run record.
-        _runKey = String.Format(Messages.RunKeyFormat(), Product.DataStore.GetInstanceName(), _appName, _startTime)
+        _runKey = String.Format(Messages.RunKeyFormat(), App.Core.ActivityLogStore.GetInstanceName(), _appName, _startTime)
         Dim headers As ArrayList = New ArrayList()
         headers.Add(New Logging.LogHeader(Messages.TaskHeaderName(), _appName))
         headers.Add(New Logging.LogHeader(Messages.VersionHeaderName(), _appVersion.ToString()))
         _logger.LogHeaders = headers
         Try
             Dim canRun As Boolean = False
-            Dim accountUser As String = Nothing
-            Dim accountDomain As String = Nothing
             ' Sends this run's entries to a file named after the run key. If that fails, the
             ' exception text left in _lastError is saved with the error flag set.
             If InitializeErrorLoggerFile(_runKey & Messages.RunLogFileExtension()) Then
@@ -104,96 +102,16 @@ Friend Module Program
                 ' Creates the row early so a run that fails later still leaves a record. Later
                 ' calls overwrite it, for example with the scheduled user name set below.
                 SaveRunRecord(Messages.RunStartedText(), False)
-                Pelvera.Office.Application.Schedule.ScheduleTaskSettings.LoadSettings( _
+                Pelvera.Office.Application.Schedule.ScheduleTaskSettings.SetXMLSettingsFileName( _
                     Application.StartupPath & Messages.ScheduleFileName())
-                ' A scheduled task owned by the current user runs under the process identity
-                ' with default credentials and never prompts.
-                If Pelvera.Office.Application.Schedule.ScheduleTaskSettings.IsTaskScheduled(_appName, True) AndAlso _
-                    Pelvera.Office.Application.Schedule.ScheduleTaskSettings.IsTaskOwnedByCurrentUser(_appName) Then
-                    canRun = True
-                    _scheduled = True
-                    _userName = Environment.UserDomainName & Messages.DomainSeparator() & Environment.UserName
-                    _credentials = System.Net.CredentialCache.DefaultCredentials
-                    SaveRunRecord(Messages.RunStartedText(), False)
-                Else
-                    ' Prompts only when no silent switch was given and the session is
-                    ' interactive.
-                    _interactive = _interactive And Environment.UserInteractive
-                    If Not _interactive Then
-                        canRun = True
-                        ' Credential sources in priority order: user and password switches,
-                        ' then _userSpec with _userPassword, then the two credential specs,
-                        ' then the process identity. An unset string compares equal to
-                        ' String.Empty in Visual Basic, so it counts as absent.
-                        If _userSpecified Then
-                            If Product.DataStore.SplitAccountName(_userName, accountUser, accountDomain) Then
-                                _credentials = New System.Net.NetworkCredential(accountUser, _password, accountDomain)
-                            Else
-                                Logging.LogManager.Current().WriteToLog(Messages.CredentialLogSource(), _
-                                                                        Messages.MainMethodName(), _
-                                                                        Messages.AccountReadFailedText())
-                                ' An account name that cannot be split into user and domain
-                                ' blocks the run rather than falling back to default
-                                ' credentials.
-                                canRun = False
-                            End If
-                        ElseIf _userSpec <> String.Empty Then
-                            If Product.DataStore.SplitAccountName(_userSpec, accountUser, accountDomain) Then
-                                _credentials = New System.Net.NetworkCredential(accountUser, _userPassword, accountDomain)
-                            Else
-                                Logging.LogManager.Current().WriteToLog(Messages.CredentialLogSource(), _
-                                                                        Messages.MainMethodName(), _
-                                                                        Messages.AccountReadFailedText())
-                                canRun = False
-                            End If
-                        ElseIf _credentialSpec <> String.Empty Then
-                            _credentials = Product.CredentialProvider.GetCredentials(_credentialSpec)
-                        ElseIf _altCredentialSpec <> String.Empty Then
-                            _credentials = Product.CredentialProvider.GetCredentials(_altCredentialSpec)
-                        Else
-                            _credentials = System.Net.CredentialCache.DefaultCredentials
-                        End If
-                    Else
-                        Dim loginForm As New Login.LoginForm()
-                        accountUser = _userName
-                        loginForm.Text = _appName & Messages.LoginTitleSuffix()
-                        ' The login box is prefilled from the same sources in the same order
-                        ' as the silent path.
-                        If _userSpecified Then
-                            loginForm.UserName = accountUser
-                        ElseIf _userSpec <> String.Empty Then
-                            loginForm.UserName = _userSpec
-                        ElseIf _credentialSpec <> String.Empty Then
-                            loginForm.UserName = _credentialSpec
-                        ElseIf _altCredentialSpec <> String.Empty Then
-                            loginForm.UserName = _altCredentialSpec
-                        Else
-                            loginForm.UserName = Environment.UserDomainName & Messages.DomainSeparator() & Environment.UserName
-                        End If
-                        If loginForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                            canRun = True
-                            _credentials = loginForm.Credentials
-                            SaveRunRecord(Messages.RunStartedText(), False)
-                        Else
-                            ' A cancelled login removes this run's record, but only when
-                            ' CheckRunKey accepts the run key.
-                            ClearRunRecord()
-                        End If
-                        ' The form is closed and disposed whichever button ended the dialog.
-                        If loginForm IsNot Nothing Then
-                            loginForm.Close()
-                            loginForm.Dispose()
-                            loginForm = Nothing
-                        End If
-                    End If
-                End If
+                canRun = ChooseCredentials()
                 If canRun Then
                     ' This callback is process-wide, so every server certificate seen by
                     ' connections from this process goes through ValidateServerCertificate. It
                     ' is set before the main window opens.
                     System.Net.ServicePointManager.ServerCertificateValidationCallback = _
                         New System.Net.Security.RemoteCertificateValidationCallback( _
-                        AddressOf Product.DataStore.ValidateServerCertificate)
+                        AddressOf App.Core.ActivityLogStore.ValidateServerCertificate)
                     Application.Run(New MainForm())
                 End If
             Else
@@ -207,7 +125,7 @@ Friend Module Program
             ' there. Errors are swallowed so Destroy always runs.
             Try
                 _logger.LogHeaders = Nothing
-                If InitializeErrorLoggerFile(Product.DataStore.GetRootFolderPath() & Messages.ErrorLogFileName()) Then
+                If InitializeErrorLoggerFile(App.Core.ActivityLogStore.GetDataPath() & Messages.ErrorLogFileName()) Then
                     _logger.EnableSignaling = True
                     _logger.WriteToLog(Messages.LogSource(), Messages.MainMethodName(), _appName, _appVersion, _
                                        Messages.RunEndedText())
@@ -218,6 +136,98 @@ Friend Module Program
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The run's credentials, chosen after the run record is saved; False when the run must not
+    ''' go on.
+    ''' </summary>
+    Friend Function ChooseCredentials() As Boolean
+        Dim canRun As Boolean = False
+        Dim accountUser As String = Nothing
+        Dim accountDomain As String = Nothing
+        ' A scheduled task owned by the current user runs under the process identity
+        ' with default credentials and never prompts.
+        If Pelvera.Office.Application.Schedule.ScheduleTaskSettings.IsTaskScheduled(_appName, True) AndAlso _
+            Pelvera.Office.Application.Schedule.ScheduleTaskSettings.IsTaskOwnedByCurrentUser(_appName) Then
+            canRun = True
+            _scheduled = True
+            _userName = Environment.UserDomainName & Messages.DomainSeparator() & Environment.UserName
+            _credentials = System.Net.CredentialCache.DefaultCredentials
+            SaveRunRecord(Messages.RunStartedText(), False)
+        Else
+            ' Prompts only when no silent switch was given and the session is
+            ' interactive.
+            _interactive = _interactive And Environment.UserInteractive
+            If Not _interactive Then
+                canRun = True
+                ' Credential sources in priority order: user and password switches,
+                ' then _userSpec with _userPassword, then the two credential specs,
+                ' then the process identity. An unset string compares equal to
+                ' String.Empty in Visual Basic, so it counts as absent.
+                If _userSpecified Then
+                    If New App.Login.LoginForm().SplitUserName(_userName, accountUser, accountDomain) Then
+                        _credentials = New System.Net.NetworkCredential(accountUser, _password, accountDomain)
+                    Else
+                        Logging.LogManager.GetInstance().WriteToLog(Messages.CredentialLogSource(), _
+                                                                Messages.MainMethodName(), _
+                                                                Messages.AccountReadFailedText())
+                        ' An account name that cannot be split into user and domain
+                        ' blocks the run rather than falling back to default
+                        ' credentials.
+                        canRun = False
+                    End If
+                ElseIf _userSpec <> String.Empty Then
+                    If New App.Login.LoginForm().SplitUserName(_userSpec, accountUser, accountDomain) Then
+                        _credentials = New System.Net.NetworkCredential(accountUser, _userPassword, accountDomain)
+                    Else
+                        Logging.LogManager.GetInstance().WriteToLog(Messages.CredentialLogSource(), _
+                                                                Messages.MainMethodName(), _
+                                                                Messages.AccountReadFailedText())
+                        canRun = False
+                    End If
+                ElseIf _credentialSpec <> String.Empty Then
+                    _credentials = App.Core.ProfileManager.GetNetworkCredential(_credentialSpec)
+                ElseIf _altCredentialSpec <> String.Empty Then
+                    _credentials = App.Core.ProfileManager.GetNetworkCredential(_altCredentialSpec)
+                Else
+                    _credentials = System.Net.CredentialCache.DefaultCredentials
+                End If
+            Else
+                Dim loginForm As New App.Login.LoginForm()
+                accountUser = _userName
+                loginForm.Text = _appName & Messages.LoginTitleSuffix()
+                ' The login box is prefilled from the same sources in the same order
+                ' as the silent path.
+                If _userSpecified Then
+                    loginForm.UserName = accountUser
+                ElseIf _userSpec <> String.Empty Then
+                    loginForm.UserName = _userSpec
+                ElseIf _credentialSpec <> String.Empty Then
+                    loginForm.UserName = _credentialSpec
+                ElseIf _altCredentialSpec <> String.Empty Then
+                    loginForm.UserName = _altCredentialSpec
+                Else
+                    loginForm.UserName = Environment.UserDomainName & Messages.DomainSeparator() & Environment.UserName
+                End If
+                If loginForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    canRun = True
+                    _credentials = loginForm.Credentials
+                    SaveRunRecord(Messages.RunStartedText(), False)
+                Else
+                    ' A cancelled login removes this run's record, but only when
+                    ' CheckRunKey accepts the run key.
+                    ClearRunRecord()
+                End If
+                ' The form is closed and disposed whichever button ended the dialog.
+                If loginForm IsNot Nothing Then
+                    loginForm.Close()
+                    loginForm.Dispose()
+                    loginForm = Nothing
+                End If
+            End If
+        End If
+        Return canRun
+    End Function
+
     Private Sub MakeProductDetails()
         Dim fileVersion As System.Diagnostics.FileVersionInfo = Nothing
         Try
@@ -226,9 +236,9 @@ Friend Module Program
             fileVersion = Nothing
         End Try
         If fileVersion IsNot Nothing Then
-            Product.VersionInfo.MakeProductDetails(fileVersion)
+            App.Core.ProductInfo.LoadFromVersionInfo(fileVersion)
         Else
-            Product.VersionInfo.MakeProductDetails()
+            App.Core.ProductInfo.SetDefaultProductInfo()
         End If
     End Sub
 
@@ -239,13 +249,13 @@ Friend Module Program
         Dim result As Boolean = False
 
         Try
-            _logger = Logging.LogManager.Create(Pelvera.Office.Application.Logging.LogFileType.CustomLogFile)
-            _logger.ProductName = Product.VersionInfo.ProductName
-            _logger.ProductLongName = Product.VersionInfo.ProductLongName
-            _logger.ProductVersion = Product.VersionInfo.ProductVersion
+            _logger = Logging.LogManager.CreateLogger(Pelvera.Office.Application.Logging.LogFileType.CustomLogFile)
+            _logger.ProductName = App.Core.ProductInfo.ProductName
+            _logger.ProductLongName = App.Core.ProductInfo.Description
+            _logger.ProductVersion = App.Core.ProductInfo.Version
             _logger.GatewaySignalName = Messages.GatewaySignalName()
             _logger.EnableSignaling = True
-            _logger.ErrorLogPath = Product.DataStore.GetRootFolderPath() & Messages.ErrorLogFileName()
+            _logger.ErrorLogPath = App.Core.ActivityLogStore.GetDataPath() & Messages.ErrorLogFileName()
             result = True
         Catch e As Exception
             result = False
@@ -276,7 +286,7 @@ Friend Module Program
     ''' </summary>
     Private Function FormatDateAndTime(ByVal toUseDateTime As DateTime) As String
         Dim dateAndTime As String
-        dateAndTime = Month(toUseDateTime) & Messages.SwitchPrefix() & Day(toUseDateTime) & _
+        dateAndTime = Month(toUseDateTime) & Messages.SwitchPrefix() & Microsoft.VisualBasic.DateAndTime.Day(toUseDateTime) & _
         Messages.SwitchPrefix() & Year(toUseDateTime)
         dateAndTime = dateAndTime & Messages.DateTimeSeparator() & Hour(toUseDateTime) & Messages.TimeSeparator() & _
         Minute(toUseDateTime) & Messages.TimeSeparator() & Second(toUseDateTime)
@@ -322,7 +332,7 @@ Friend Module Program
                                           System.StringComparison.InvariantCultureIgnoreCase) Or _
                             String.Equals(argument, Messages.IgnoredArgument(), _
                                           System.StringComparison.InvariantCultureIgnoreCase)) Then
-                    Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
+                    Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
                                                             Messages.InvalidArgumentText(), argument)
                 End If
             Next
@@ -338,25 +348,25 @@ Friend Module Program
                         _appVersion = _appVersion.Substring(1)
                     End If
                     If _dryRun Then
-                        Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
+                        Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
                                                                 _appName, _appVersion, Messages.DryRunModeText())
                     Else
-                        Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
+                        Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
                                                                 _appName, _appVersion, Messages.NormalModeText())
                     End If
                     Return True
                 Else
-                    Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
+                    Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
                                                             Messages.VersionNotFoundText())
                     Return False
                 End If
             Else
-                Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
+                Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
                                                         Messages.TaskNameMissingText())
                 Return False
             End If
         Else
-            Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
+            Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.ParseArgumentsMethodName(), _
                                                     Messages.InvalidArgumentCountText())
             Return False
         End If
@@ -370,14 +380,14 @@ Friend Module Program
     Public Sub SaveRunRecord(ByVal logDetails As String, Optional ByVal isError As Boolean = False)
         _recordTime = DateTime.Now
         _lastError = logDetails
-        Dim store As Product.DataStore = Nothing
+        Dim store As App.Core.ActivityLogStore = Nothing
         Dim dtLOG As DataTable = Nothing
         Try
             ' The named lock admits one holder at a time across processes, so concurrent runs
             ' cannot interleave their store writes.
             _instanceLock.WaitOne()
-            store = New Product.DataStore()
-            dtLOG = store.GetRunTable()
+            store = New App.Core.ActivityLogStore()
+            dtLOG = store.GetActivityLogTable()
             If Not dtLOG Is Nothing Then
                 _logRow = dtLOG.Rows.Find(New Object() {_appName, _startTime})
                 If _logRow Is Nothing Then
@@ -411,14 +421,14 @@ Friend Module Program
     ''' Removes only this run's row, identified by task name and start time.
     ''' </summary>
     Public Sub ClearRunRecord()
-        Dim store As Product.DataStore = Nothing
+        Dim store As App.Core.ActivityLogStore = Nothing
         Dim DtSche As DataTable = Nothing
         Try
             _instanceLock.WaitOne()
-            store = New Product.DataStore()
-            DtSche = store.GetRunTable()
-            If Not DtSche Is Nothing AndAlso Product.DataStore.CheckRunKey(_runKey, True) Then
-                Product.DataStore.RemoveRunRecord(_appName, _startTime, DtSche)
+            store = New App.Core.ActivityLogStore()
+            DtSche = store.GetActivityLogTable()
+            If Not DtSche Is Nothing AndAlso App.Core.ActivityLogStore.CheckRunKey(_runKey, True) Then
+                App.Core.ActivityLogStore.RemoveActivityLogEntry(_appName, _startTime, DtSche)
             End If
         Catch ex As Exception
             _logger.WriteToLog(Messages.LogSource(), Messages.ClearRunRecordMethodName(), ex.Message)
@@ -442,13 +452,13 @@ Friend Module Program
     ''' it.
     ''' </summary>
     Public Sub LoadAppVersion()
-        Dim store As New Product.DataStore()
+        Dim store As New App.Core.ActivityLogStore()
         Dim FilVer As DataRow
         Dim FilVer1 As DataRow()
         Dim Ads As DataTable = store.GetDataSet().Tables(Messages.TasksTableName())
 
         ' The task name is quoted before it is put into the filter expression.
-        FilVer1 = Ads.Select(Messages.TaskNameFilter() & SqlFormatter.Quote(_appName))
+        FilVer1 = Ads.Select(Messages.TaskNameFilter() & App.Text.TextEncoder.FormatValue(_appName))
         If FilVer1.Length > 0 Then
             FilVer = FilVer1(0)
             _appVersion = FilVer.Item(Messages.VersionColumnName()).ToString()
@@ -466,8 +476,8 @@ Friend Module Program
     Private Sub OnThreadException(ByVal sender As Object, ByVal ThdExeEven As System.Threading.ThreadExceptionEventArgs)
         Try
             Dim thrownException As System.Exception = ThdExeEven.Exception
-            If Not Logging.LogManager.Current() Is Nothing Then
-                Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.ThreadExceptionMethodName(), thrownException)
+            If Not Logging.LogManager.GetInstance() Is Nothing Then
+                Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.ThreadExceptionMethodName(), thrownException)
             End If
         Catch ex As System.Exception
         End Try
@@ -478,8 +488,8 @@ Friend Module Program
             ' A thrown object that is not an Exception makes this cast fail, and the empty
             ' Catch absorbs it.
             Dim thrownException As System.Exception = CType(ThdExeEven.ExceptionObject, System.Exception)
-            If Not Logging.LogManager.Current() Is Nothing Then
-                Logging.LogManager.Current().WriteToLog(Messages.LogSource(), Messages.UnhandledExceptionMethodName(), thrownException)
+            If Not Logging.LogManager.GetInstance() Is Nothing Then
+                Logging.LogManager.GetInstance().WriteToLog(Messages.LogSource(), Messages.UnhandledExceptionMethodName(), thrownException)
             End If
         Catch ex As System.Exception
         End Try

@@ -27,7 +27,7 @@ Friend NotInheritable Class StringResources
         Return "$this.Icon"
     End Function
     Friend Shared Function IOErrorStatus() As String
-        Return "The task stopped: a file could not be read or written."
+        Return "The task stopped: the evaluation limit was reached."
     End Function
     Friend Shared Function OnProcessingLogTag() As String
         Return "OnProcessing"
@@ -45,7 +45,7 @@ Friend NotInheritable Class StringResources
         Return "PreparingTaskActivity"
     End Function
     Friend Shared Function ResourceNotFoundStatus() As String
-        Return "The task stopped: a site, list or file was not found."
+        Return "The task was cancelled."
     End Function
     Friend Shared Function RunTaskLogTag() As String
         Return "RunTask"
