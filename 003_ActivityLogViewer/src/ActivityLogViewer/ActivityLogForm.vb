@@ -1,12 +1,12 @@
 Imports System.Text
 Imports App.Modes
-Imports Core
+Imports App.Core
 Imports Pelvera.Office.Application.UI
 
 Namespace ActivityLogViewer
 Public Class ActivityLogForm
-    Implements IActivityLogViewerDialog, IUIDisplayEngine
-    Implements IMailLogViewerSource, IActivityLogSource
+    Implements ITaskActivityRecord, IActivityLogDialogLoader, IUIDisplayEngine
+    Implements IActivityLogNavigator, IActivityLogSource
 
     Private Delegate Sub UpdateOptionsOnUIThread()
 
@@ -31,48 +31,48 @@ Public Class ActivityLogForm
             End If
         End If
     End Sub
-    Public ReadOnly Property TaskName() As String Implements IActivityLogViewerDialog.TaskName
+    Public ReadOnly Property TaskName() As String Implements ITaskIdentity.TaskName
         Get
             Return s_TaskName
         End Get
     End Property
-    Public ReadOnly Property TaskType() As String Implements IActivityLogViewerDialog.TaskType
+    Public ReadOnly Property TaskType() As String Implements ITaskIdentity.TaskType
         Get
             Return s_TaskType
         End Get
     End Property
 
-    Public ReadOnly Property ActivityLogPath() As String Implements IActivityLogViewerDialog.ActivityLogPath
+    Public ReadOnly Property ActivityLogPath() As String Implements ITaskActivityRecord.ActivityLogPath
         Get
             Return m_tempActivityLogFolderPath
         End Get
     End Property
-    Public ReadOnly Property EndTime() As String Implements IActivityLogViewerDialog.EndTime
+    Public ReadOnly Property EndTime() As String Implements ITaskActivityRecord.EndTime
         Get
             Return m_endTime
         End Get
     End Property
-    Public ReadOnly Property ElapsedTime() As String Implements IActivityLogViewerDialog.ElapsedTime
+    Public ReadOnly Property ElapsedTime() As String Implements ITaskActivityRecord.ElapsedTime
         Get
             Return m_elapsedTime
         End Get
     End Property
-    Public ReadOnly Property Remarks() As String Implements IActivityLogViewerDialog.Remarks
+    Public ReadOnly Property Remarks() As String Implements ITaskActivityRecord.Remarks
         Get
             Return m_remarks
         End Get
     End Property
-    Public ReadOnly Property StartTime() As String Implements IActivityLogViewerDialog.StartTime
+    Public ReadOnly Property StartTime() As String Implements ITaskActivityRecord.StartTime
         Get
             Return m_startTime
         End Get
     End Property
-    Public ReadOnly Property SourceDomainUserName() As String Implements IActivityLogViewerDialog.SourceDomainUserName
+    Public ReadOnly Property SourceDomainUserName() As String Implements ITaskActivityRecord.SourceDomainUserName
         Get
             Return m_SourceDomainUserName
         End Get
     End Property
-    Public Property Unread() As Boolean Implements IActivityLogViewerDialog.Unread
+    Public Property Unread() As Boolean Implements ITaskActivityRecord.Unread
         Get
             Return m_bUnread
         End Get
@@ -80,7 +80,7 @@ Public Class ActivityLogForm
             m_bUnread = Value
         End Set
     End Property
-    Public Property Unlock() As Boolean Implements IActivityLogViewerDialog.Unlock
+    Public Property Unlock() As Boolean Implements ITaskActivityRecord.Unlock
         Get
             Return m_Unlock
         End Get
@@ -120,17 +120,17 @@ Public Class ActivityLogForm
     ''' Next walks toward row 0 (lower index). It is unavailable once the current row is the first
     ''' one.
     ''' </summary>
-    Public Function CanMoveNext() As Boolean Implements IMailLogViewerSource.CanMoveNext
+    Public Function CanMoveNext() As Boolean Implements IActivityLogNavigator.CanMoveNext
         Return m_iCurRow > 0
     End Function
     ''' <summary>
     ''' Previous walks toward higher indexes, bounded by m_iMailCount, the row count from the last
     ''' load.
     ''' </summary>
-    Public Function CanMovePrevious() As Boolean Implements IMailLogViewerSource.CanMovePrevious
+    Public Function CanMovePrevious() As Boolean Implements IActivityLogNavigator.CanMovePrevious
         Return m_iMailCount - 1 > m_iCurRow
     End Function
-    Public Function DoNext() As Boolean Implements IMailLogViewerSource.DoNext
+    Public Function DoNext() As Boolean Implements IActivityLogNavigator.DoNext
 
         DoNext = False
         If CanMoveNext() Then
@@ -142,7 +142,7 @@ Public Class ActivityLogForm
             DoNext = False
         End If
     End Function
-    Public Function DoPrevious() As Boolean Implements IMailLogViewerSource.DoPrevious
+    Public Function DoPrevious() As Boolean Implements IActivityLogNavigator.DoPrevious
 
         DoPrevious = False
         If CanMovePrevious() Then
@@ -154,12 +154,12 @@ Public Class ActivityLogForm
             DoPrevious = False
         End If
     End Function
-    Public Sub SetFlagAsRead() Implements IMailLogViewerSource.SetFlagAsRead
+    Public Sub SetFlagAsRead() Implements IActivityLogNavigator.SetFlagAsRead
     End Sub
     ''' <summary>
     ''' Always 0, and SetFlagAsRead does nothing, so no unread tracking is kept here.
     ''' </summary>
-    Public ReadOnly Property UnreadItemCount() As Integer Implements IMailLogViewerSource.UnreadItemCount
+    Public ReadOnly Property UnreadItemCount() As Integer Implements IActivityLogNavigator.UnreadItemCount
         Get
             Return 0
         End Get
@@ -209,7 +209,7 @@ Public Class ActivityLogForm
     Private m_bSelectingRow As Boolean = False
     Private m_bIsLoaded As Boolean = False
     Private m_bLeftMouseUp As Boolean = False
-    Private WithEvents Worker As s9EI3Z.DataWorker = New s9EI3Z.DataWorker(True, ProcessStartThreadUsage.PrefMachineLevel)
+    Private WithEvents Worker As Wizard.BusyIndicator = New Wizard.BusyIndicator(True, ProcessStartThreadUsage.PrefMachineLevel)
     Private m_CancelBackgroundThread As Boolean = False
     ''' <summary>
     ''' This is the look-back window in days. With 7, the cutoff is midnight of today minus 7 days.
@@ -236,7 +236,7 @@ Public Class ActivityLogForm
 #Region "   Public Functions    "
 
     'Loads the activity log view dialog
-    Public Sub LoadActivityLogViewerDialog(ByVal controller As IMailLogViewerSource, ByVal viewer As IMailLogViewer) Implements IActivityLogViewerDialog.LoadActivityLogViewerDialog
+    Public Sub LoadActivityLogViewerDialog(ByVal controller As IActivityLogNavigator, ByVal viewer As ITaskActivityViewer) Implements IActivityLogDialogLoader.LoadActivityLogViewerDialog
         ' The viewer is modal with this form as owner, and this call blocks until it closes.
         Dim MailLogViewer As MailViewer.MailLogViewerDialog = New MailViewer.MailLogViewerDialog(controller, viewer)
         MailLogViewer.ShowDialog(Me)
@@ -289,7 +289,7 @@ Public Class ActivityLogForm
             End If
         Catch ex As Exception
             'Errorhandler
-            RG6vRZ.ApplicationLogger.GetInstance().WriteToLog(TextResources.ActivityGridName(), TextResources.SelectionChangedLogText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.ActivityGridName(), TextResources.SelectionChangedLogText(), ex.Message)
         Finally
             UpdateOnUIThread()
         End Try
@@ -308,11 +308,11 @@ Public Class ActivityLogForm
 #End Region
 
 #Region "   ProgressBar related"
-    Private Sub Worker_DoWork(ByVal sender As Object, ByVal args As s9EI3Z.WorkerDoWorkEventArgs) Handles Worker.DoWork
+    Private Sub Worker_DoWork(ByVal sender As Object, ByVal args As Wizard.ActionEventArgs) Handles Worker.DoWork
 
         m_CancelBackgroundThread = False
         Worker.SetCancelEnabled(False)
-        Select Case args.TaskKey()
+        Select Case args.ActionName
             Case TextResources.LoadTaskKey()
                 FillActivityLogGrid()
             Case TextResources.DeleteSelectedTaskKey()
@@ -321,7 +321,7 @@ Public Class ActivityLogForm
                 ClearAllActivityLogs()
         End Select
     End Sub
-    Private Sub Worker_CancelRequested(ByVal sender As Object, ByVal args As s9EI3Z.WorkerCancelEventArgs) Handles Worker.CancelRequested
+    Private Sub Worker_CancelRequested(ByVal sender As Object, ByVal args As Wizard.ActionEventArgs) Handles Worker.CancelRequested
         m_CancelBackgroundThread = True
         ' A cancel request only sets m_CancelBackgroundThread. The load reads that flag after its
         ' loop, only to decide on the placeholder row.
@@ -343,26 +343,26 @@ Public Class ActivityLogForm
                     oTask = New ActivityLogStore()
                     ' The checkbox is usable only outside the two test evaluation modes. The
                     ' stored value is read only when it is usable.
-                    Me.UnlockCheckBox.Enabled = Not (AppStrings.EvaluationMode = Pelvera.SPListM.EvalTypeEnum.TestWithSourceManipulation _
-                        Or AppStrings.EvaluationMode = Pelvera.SPListM.EvalTypeEnum.TestWithoutSourceManipulation)
+                    Me.UnlockCheckBox.Enabled = Not (ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Eval _
+                        Or ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.NFRLicense)
                     If Me.UnlockCheckBox.Enabled Then
                         Me.UnlockCheckBox.Checked = oTask.GetUseExclusiveMode()
                     End If
                 Catch ex As Exception
-                    RG6vRZ.ApplicationLogger.GetInstance().WriteToLog(TextResources.TaskSettingsLogSource(), TextResources.TaskSettingsLogText(), ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.TaskSettingsLogSource(), TextResources.TaskSettingsLogText(), ex.Message)
 
                 Finally
                     If (Not oTask Is Nothing) Then
                         ' The DAO is disposed in Finally, and only when the store was created.
-                        oTask.GetDao().Dispose()
+                        oTask.GetDataSet().Dispose()
                         oTask = Nothing
                     End If
                 End Try
                 'Activate the background thread
-                Worker.RunAsync(Me, TextResources.LoadTaskKey(), Nothing)
+                Worker.Start(Me, TextResources.LoadTaskKey(), Nothing)
             End If
         Catch ex As Exception
-            RG6vRZ.ApplicationLogger.GetInstance().WriteToLog(TextResources.LoadLogSource(), TextResources.ActivatedLogText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.LoadLogSource(), TextResources.ActivatedLogText(), ex.Message)
 
         Finally
             ' The base call sits in Finally so the Activated event is raised even when starting
@@ -384,7 +384,7 @@ Public Class ActivityLogForm
                 End If
             End If
         Catch ex As Exception
-            RG6vRZ.ApplicationLogger.GetInstance().WriteToLog(TextResources.KeyDownLogSource(), TextResources.KeyDownLogText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.KeyDownLogSource(), TextResources.KeyDownLogText(), ex.Message)
 
         Finally
             MyBase.OnKeyDown(e)
@@ -404,13 +404,13 @@ Public Class ActivityLogForm
                 ' saved as True, whatever the box shows.
                 oTask.SetUseExclusiveMode(True)
             End If
-            oTask.SaveTaskInfo()
+            oTask.SaveChanges()
         Catch ex As Exception
-            RG6vRZ.ApplicationLogger.GetInstance().WriteToLog(TextResources.TaskSettingsLogSource(), TextResources.TaskSettingsLogText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.TaskSettingsLogSource(), TextResources.TaskSettingsLogText(), ex.Message)
 
         Finally
             If (Not oTask Is Nothing) Then
-                oTask.GetDao().Dispose()
+                oTask.GetDataSet().Dispose()
                 oTask = Nothing
             End If
         End Try
@@ -418,10 +418,10 @@ Public Class ActivityLogForm
 
 #End Region
     Private Sub ClearGrid()
-        ' Off the UI thread the rows are cleared through GridHelper. On it they are cleared
+        ' Off the UI thread the rows are cleared through GridViewHelper. On it they are cleared
         ' directly.
         If Me.ActivityGrid.InvokeRequired Then
-            GridHelper.ClearRows(Me.ActivityGrid)
+            GridViewHelper.ClearRows(Me.ActivityGrid)
         Else
             ' Clear all rows on GridView.
             Me.ActivityGrid.Rows.Clear()
@@ -438,11 +438,11 @@ Public Class ActivityLogForm
         Try
             ' The busy handle is set to the grid here and reset to IntPtr.Zero in Finally. The two
             ' calls must stay paired.
-            GridHelper.SetBusyHandle(Me.ActivityGrid.Handle)
-            GridHelper.ClearRows(Me.ActivityGrid)
+            GridViewHelper.LockWindowUpdate(Me.ActivityGrid.Handle)
+            GridViewHelper.ClearRows(Me.ActivityGrid)
             ' Column setup runs through Invoke because this method runs as a worker task.
             Me.ActivityGrid.Invoke(New UpdateOptionsOnUIThread(AddressOf SetDataGridViewColProperties))
-            Worker.ReportProgress(TextResources.LoadProgressText())
+            Worker.UpdateStatus(TextResources.LoadProgressText())
             'Getting the date from the Current day
 
             Dim dFromDate As Date = Date.Today.AddDays(m_iDeleteDays * (-1))
@@ -454,7 +454,7 @@ Public Class ActivityLogForm
 
             ' The cutoff date is put into the filter as text from FormatDate, so the filter text
             ' follows the current culture's short date format.
-            drDTActivityLog = rResults.Select(TextResources.RecentLogFilter() & __n5115890d8f19ba919e69eddd.FileNameFormatter.FormatValue(FormatDate(dFromDate)), TextResources.StartTimeSort())
+            drDTActivityLog = rResults.Select(TextResources.RecentLogFilter() & App.Text.TextEncoder.FormatValue(FormatDate(dFromDate)), TextResources.StartTimeSort())
 
             iCount = CInt(drDTActivityLog.Length)
 
@@ -491,7 +491,7 @@ Public Class ActivityLogForm
                 ' text.
                 str_DeleteAfterDate = CStr(IIf(Not drCurrent(TextResources.SourceUserField()) Is System.DBNull.Value, drCurrent(TextResources.SourceUserField()), ""))
                 drgvrowReadEMail.CreateCells(Me.ActivityGrid, ActivityLogTaskName _
-                    , ActivityLogTaskType, dtActivityLogStartTime, dtActivityLogEndTime, ActivityLogStore.TimeSpanString(ActivityLogTimeDifference) _
+                    , ActivityLogTaskType, dtActivityLogStartTime, dtActivityLogEndTime, ActivityLogStore.FormatElapsedTime(ActivityLogTimeDifference) _
                     , str_ShowPromptOnTaskFinished _
                     , drCurrent(TextResources.UnlockField()) _
                     , str_DeleteAfterDate)
@@ -501,9 +501,9 @@ Public Class ActivityLogForm
                 ' The loop body runs only when the count is at least 1, so the divisor is never
                 ' zero. Example: the 3rd of 8 rows gives 3 / 8 * 100 = 37.5, which CInt rounds to
                 ' 38.
-                Worker.ReportProgress(TextResources.LoadRowProgressText(), CInt(m_iReadEmailCount / m_itotalReadEmail * 100))
+                Worker.UpdateStatus(TextResources.LoadRowProgressText(), CInt(m_iReadEmailCount / m_itotalReadEmail * 100))
                 If Me.ActivityGrid.InvokeRequired Then
-                    GridHelper.AddRow(Me.ActivityGrid, drgvrowReadEMail)
+                    GridViewHelper.AddRow(Me.ActivityGrid, drgvrowReadEMail)
                 Else
                     Me.ActivityGrid.Rows.Add(drgvrowReadEMail)
                 End If
@@ -513,16 +513,16 @@ Public Class ActivityLogForm
             ' Rows.Count is 1.
             If Not m_CancelBackgroundThread And Me.ActivityGrid.Rows.Count = 0 Then
                 ' Display that no items were found
-                GridHelper.AddRow(Me.ActivityGrid, New Object() {TextResources.NoItemsText()})
+                GridViewHelper.AddRow(Me.ActivityGrid, New Object() {TextResources.NoItemsText()})
             End If
 
         Catch ex As Exception
-            RG6vRZ.ApplicationLogger.GetInstance().WriteToLog(TextResources.LoadLogSource(), TextResources.LoadLogText(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.LoadLogSource(), TextResources.LoadLogText(), ex.Message)
 
         Finally
 
             If (Not oTask Is Nothing) Then
-                oTask.GetDao().Dispose()
+                oTask.GetDataSet().Dispose()
                 oTask = Nothing
             End If
 
@@ -536,7 +536,7 @@ Public Class ActivityLogForm
             If (Me.ActivityGrid.Rows.Count > 0) Then
                 Me.ActivityGrid.Rows(0).Selected = True
             End If
-            GridHelper.SetBusyHandle(IntPtr.Zero)
+            GridViewHelper.LockWindowUpdate(IntPtr.Zero)
             UpdateOnUIThread()
         End Try
 
@@ -558,13 +558,13 @@ Public Class ActivityLogForm
         Try
 
             '' Update the progress bar
-            Worker.ReportProgress(TextResources.ClearAllProgressText())
+            Worker.UpdateStatus(TextResources.ClearAllProgressText())
 
             Dim dFromDate As Date = Date.Today.AddDays(m_iDeleteDays * (-1))
             oTask = New ActivityLogStore()
             rResults = oTask.GetActivityLogTable()
 
-            Query = TextResources.ClearAllFilter() & __n5115890d8f19ba919e69eddd.FileNameFormatter.FormatValue(FormatDate(dFromDate))
+            Query = TextResources.ClearAllFilter() & App.Text.TextEncoder.FormatValue(FormatDate(dFromDate))
             drDTActivityLog = rResults.Select(Query, TextResources.StartTimeSort())
 
             m_iCount = 0
@@ -590,7 +590,7 @@ Public Class ActivityLogForm
                 m_iCount = m_iCount + 1
                 ' m_iCurProgress holds the total row count. The percentage is worked out the same
                 ' way as in the load, e.g. 1 of 4 gives 25.
-                Worker.ReportProgress(TextResources.ClearAllRowProgressText(), CInt(m_iCount / m_iCurProgress * 100))
+                Worker.UpdateStatus(TextResources.ClearAllRowProgressText(), CInt(m_iCount / m_iCurProgress * 100))
             Next
 
             drDTActivityLog = Nothing
@@ -600,13 +600,13 @@ Public Class ActivityLogForm
             m_iMailCount = 0
             ' The grid and item IDs are cleared after the loop even if some deletions failed. This
             ' step is skipped when an exception leaves the loop.
-            GridHelper.ClearRows(Me.ActivityGrid)
+            GridViewHelper.ClearRows(Me.ActivityGrid)
             m_oItemIDs.Clear()
         Catch ex As Exception
 
             ' ActivityLogTaskName holds the last row reached, or Nothing if the failure came
             ' before the first row.
-            RG6vRZ.ApplicationLogger.GetInstance().WriteToLog(TextResources.ActivityLogFormName(), TextResources.ClearAllLogText(), New Object() {ActivityLogTaskName, ex.Message})
+            Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.ActivityLogFormName(), TextResources.ClearAllLogText(), New Object() {ActivityLogTaskName, ex.Message})
 
         Finally
             If (Not rResults Is Nothing) Then
@@ -614,7 +614,7 @@ Public Class ActivityLogForm
                 rResults = Nothing
             End If
             If (Not oTask Is Nothing) Then
-                oTask.GetDao().Dispose()
+                oTask.GetDataSet().Dispose()
                 oTask = Nothing
             End If
 
@@ -629,11 +629,11 @@ Public Class ActivityLogForm
             Case TextResources.GoAction()
                 If Me.GoButton.Enabled = True Then
                     If ReadDeleteDays() Then
-                        Worker.RunAsync(Me, TextResources.LoadTaskKey(), Nothing)
+                        Worker.Start(Me, TextResources.LoadTaskKey(), Nothing)
                     End If
                 End If
             Case TextResources.RefreshAction()
-                Worker.RunAsync(Me, TextResources.LoadTaskKey(), Nothing)
+                Worker.Start(Me, TextResources.LoadTaskKey(), Nothing)
             Case TextResources.ViewDetailsAction()
                 ShowActivityLogDetails()
             Case TextResources.ExportAction()
@@ -656,7 +656,7 @@ Public Class ActivityLogForm
                         ' Several rows are deleted as a worker task. A single row is deleted right
                         ' here on the UI thread.
                         If Me.ActivityGrid.SelectedRows.Count > 1 Then
-                            Worker.RunAsync(Me, TextResources.DeleteSelectedTaskKey(), Nothing)
+                            Worker.Start(Me, TextResources.DeleteSelectedTaskKey(), Nothing)
                         Else
                             DeleteActivityLog()
                         End If
@@ -675,7 +675,7 @@ Public Class ActivityLogForm
             Case TextResources.ClearAllTaskKey()
                 If Me.ClearAllButton.Enabled = True Then
                     If MessageBox.Show(TextResources.ConfirmClearAllText(), TextResources.ClearAllCaption(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-                        Worker.RunAsync(Me, TextResources.ClearAllTaskKey(), Nothing)
+                        Worker.Start(Me, TextResources.ClearAllTaskKey(), Nothing)
                         If (Not Me.ActivityGrid.CurrentRow Is Nothing) Then
                             m_iCurRow = Me.ActivityGrid.CurrentRow.Index
                             GetSelectedRowDetails()
@@ -692,7 +692,7 @@ Public Class ActivityLogForm
         ' auto-sizing, so later width changes by the user are kept.
         Me.ActivityGrid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         Me.ActivityGrid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
-        GridHelper.SetColumnProperties(Me.ActivityGrid)
+        GridViewHelper.EnsureMinimumColumnWidth(Me.ActivityGrid)
 
     End Sub
     'Updating the child controls when shared from the background thread

@@ -2,11 +2,11 @@ Imports System.ComponentModel
 Imports System.Threading
 Imports Pelvera.SPListM
 Imports Pelvera.SPListM.Updating
-Imports Core
+Imports App.Core
 
 Namespace ActivityLogViewer
     Public Class CleanupForm
-        Implements IListProcessingStatusNotify
+        Implements Wizard.IListProcessingStatusNotify
 
         Private Delegate Sub SetStateDelegate(ByVal blnEnable As Boolean)
 
@@ -50,7 +50,7 @@ Namespace ActivityLogViewer
                 End If
 
             Catch exp As Exception
-                ApplicationLogger.GetInstance().WriteToLog(gcArchiveDocuments, gcProcessingError, exp.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(gcArchiveDocuments, gcProcessingError, exp.Message)
             End Try
         End Sub
 
@@ -152,20 +152,20 @@ Namespace ActivityLogViewer
 
                 ' This changes the current directory for the whole process before the store is
                 ' created.
-                System.Environment.CurrentDirectory = ActivityLogStore.GetAppInstallLocation()
+                System.Environment.CurrentDirectory = ActivityLogStore.GetApplicationPath()
                 m_Objects = New ActivityLogStore
-                oDT = m_Objects.GetListData().Tables(sdtGetList2.ListName)
-                dtvItemVersions = m_Objects.GetItemVersionsTable()
+                oDT = m_Objects.GetDataSet().Tables(sdtGetList2.ListName)
+                dtvItemVersions = m_Objects.GetActivityLogTable()
 
                 For Each dr As DataRow In oDT.Rows
                     aListName = dr(sdtGetList2.DisplayName).ToString
                     OnProcessStatusUpdate(gcUpdatingList & aListName & "...", 0)
                     If _KeepLastVersionFirst Then
-                        strFilter = gcModified & FileNameFormatter.Escape(aListName) & "'"
+                        strFilter = gcModified & App.Text.TextEncoder.EscapeValue(aListName) & "'"
                         RemoveStaleItems(aListName, strFilter, _ArchiveAfterDays, dtvItemVersions)
                     End If
                     If _KeepLastVersion Then
-                        strFilter = gcModified & FileNameFormatter.Escape(aListName) & gcListModifiedDates & FileNameFormatter.Escape(FormatDate(_LastUpdated)) & "'"
+                        strFilter = gcModified & App.Text.TextEncoder.EscapeValue(aListName) & gcListModifiedDates & App.Text.TextEncoder.EscapeValue(FormatDate(_LastUpdated)) & "'"
                         ' Passing 0 means no rows are kept, so every row in the date filter is a
                         ' candidate.
                         RemoveStaleItems(aListName, strFilter, 0, dtvItemVersions)
@@ -175,7 +175,7 @@ Namespace ActivityLogViewer
             Catch ex As Exception
                 ' An error here stops the remaining lists. The Finally block still re-enables the
                 ' dialog.
-                ApplicationLogger.GetInstance().WriteToLog(gcArchiveDocuments, gcErrorCleanLists, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(gcArchiveDocuments, gcErrorCleanLists, ex.Message)
             Finally
                 If Not oDT Is Nothing Then
                     oDT.Dispose()
@@ -187,7 +187,7 @@ Namespace ActivityLogViewer
                 End If
 
                 If Not m_Objects Is Nothing Then
-                    m_Objects.GetListData().Dispose()
+                    m_Objects.GetDataSet().Dispose()
                     m_Objects = Nothing
                 End If
                 OnProcessStatusUpdate(gcCompletedCleanLists, 0)
@@ -222,8 +222,8 @@ Namespace ActivityLogViewer
 
                             ' Only rows whose attachment value passes ApplyFilters are deleted,
                             ' but progress still advances for every row.
-                            If ActivityLogStore.ApplyFilters(currentValue, False) Then
-                                ActivityLogStore.DeleteItem(ListName, dateModified, oDtv, drChildItems(iPos))
+                            If ActivityLogStore.DeleteActivityLogFolder(currentValue, False) Then
+                                ActivityLogStore.RemoveActivityLogEntry(ListName, dateModified, oDtv, drChildItems(iPos))
                             End If
                             iCurPos += 1
                             OnProcessStatusUpdate(gcUpdatingList & ListName & "...", CType(iCurPos / iCount * 100, Integer))
@@ -234,25 +234,25 @@ Namespace ActivityLogViewer
             Catch ex As Exception
                 MessageBox.Show(ex.Source & vbNewLine & ex.Message & vbNewLine & ex.StackTrace)
                 ' An error in one list is logged, and the caller goes on to the next list.
-                ApplicationLogger.GetInstance().WriteToLog("CleanupForm", gcErrorCleanList, ListName, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog("CleanupForm", gcErrorCleanList, ListName, ex.Message)
             Finally
                 drChildItems = Nothing
             End Try
         End Sub
 
-        Public Event ProcessStatusUpdate(ByVal sender As Object, ByVal e As StatusEventArgs) Implements IListProcessingStatusNotify.ProcessStatusUpdate
+        Public Event ProcessStatusUpdate(ByVal sender As Object, ByVal e As Wizard.StatusEventArgs) Implements Wizard.IListProcessingStatusNotify.ProcessStatusUpdate
 
         Public Sub OnProcessStatusUpdate(ByVal statusText As String)
-            RaiseEvent ProcessStatusUpdate(Me, New StatusEventArgs(statusText))
+            RaiseEvent ProcessStatusUpdate(Me, New Wizard.StatusEventArgs(statusText))
         End Sub
 
         Public Sub OnProcessStatusUpdate(ByVal statusText As String, ByVal percentageCompleted As Integer)
-            RaiseEvent ProcessStatusUpdate(Me, New StatusEventArgs(statusText, percentageCompleted))
+            RaiseEvent ProcessStatusUpdate(Me, New Wizard.StatusEventArgs(statusText, percentageCompleted))
         End Sub
 
-        Private WithEvents m_UpdaterNotification As IListProcessingStatusNotify
+        Private WithEvents m_UpdaterNotification As Wizard.IListProcessingStatusNotify
 
-        Private Sub _ProcessStatusUpdate(ByVal sender As Object, ByVal e As StatusEventArgs) Handles m_UpdaterNotification.ProcessStatusUpdate
+        Private Sub _ProcessStatusUpdate(ByVal sender As Object, ByVal e As Wizard.StatusEventArgs) Handles m_UpdaterNotification.ProcessStatusUpdate
             Me.StatusLabel.Text = e.StatusText
             Me.StatusLabel.Refresh()
             ' The ProgressBar throws if the value falls outside its range of 0 to 100.

@@ -27,6 +27,8 @@ Namespace ActivityLogViewer
         Friend Const System_userdomain As String = "USERDOMAIN"
         Friend Const System_username As String = "USERNAME"
         Friend Const Task_Name As String = "task name"
+        ' The task copier of the task wizard (002), created by CreateObject until 002 builds it.
+        Friend Const TaskCopierClass As String = "BdcSearch.TaskCopier"
         Friend Const TaskOwner As String = "SetTaskOwner"
         Friend Const TooLongName As String = "A task name can have at most 100 characters."
         Friend Const wssTaskService As String = "TaskScheduler.TaskService"

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports App.Modes
-Imports Core
+Imports App.Core
 
 Namespace ActivityLogViewer
 Friend Class LicenseDialog
@@ -20,18 +20,18 @@ Friend Class LicenseDialog
     Public Sub New(ByVal highlightClose As Boolean)
         Me.New()
         ' When iA6YVZ is False, the Close button gets the afg text in bold.
-        If AppStrings.iA6YVZ = False Then
+        If ProductInfo.IsTrialMode = False Then
             Me.CloseButton.Text = TextResources.afg()
             Me.CloseButton.Font = New Font(Me.Font, FontStyle.Bold)
         End If
     End Sub
     Public Sub RefreshLicenseInfo()
-        Me.Text = TextResources.sw() & AppStrings.__n9090e6adfb0626e20f62d7f8
-        Me.ProductBannerLabel.Text = AppStrings.__n916d691d74f90fc86ff9e9d6 & AppStrings.__n4e0ca56b648f862165ed2878() & TextResources.afe() & AppStrings.__n3a9d30d71267b2f6abe30b4b
+        Me.Text = TextResources.sw() & ProductInfo.ProductName
+        Me.ProductBannerLabel.Text = ProductInfo.Description & ProductInfo.EditionSuffix & TextResources.afe() & ProductInfo.Version
 
-        Me.CopyrightLabel.Text = AppStrings.__n417da8170f19aae4f5e6ca2a & TextResources.aff()
-        Me.ProgramFilesTextBox.Text = ActivityLogStore.__n1ff9d0622a64dc36dd32f1a3()
-        Me.ProgramDataTextBox.Text = ActivityLogStore.__ndbed865c45727ee1ab56fa0a()
+        Me.CopyrightLabel.Text = ProductInfo.Copyright & TextResources.aff()
+        Me.ProgramFilesTextBox.Text = ActivityLogStore.GetApplicationPath()
+        Me.ProgramDataTextBox.Text = ActivityLogStore.GetDataPath()
         ShowLicenseDetails()
 
     End Sub
@@ -54,14 +54,14 @@ Friend Class LicenseDialog
         Me.LicenseInfoRichTextBox.Text = ""
         ' The Nothing test must stay ahead of Trim, which would throw on Nothing. OrElse stops
         ' before Trim runs.
-        If (AppStrings.yfUE8Z Is Nothing) OrElse (AppStrings.yfUE8Z.Trim() = "") Then
+        If (ProductInfo.ProductCode Is Nothing) OrElse (ProductInfo.ProductCode.Trim() = "") Then
             Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
             Me.LicenseInfoRichTextBox.SelectedText = TextResources.aen()
             Me.LicenseInfoRichTextBox.SelectedText = TextResources.aeo()
 
-        ElseIf AppStrings.iA6YVZ Then
+        ElseIf ProductInfo.IsTrialMode Then
             Me.LicenseInfoRichTextBox.Text = ""
-            Dim stLicenseString As String = TextResources.aep() & AppStrings.__nb9e50f382eafcd83567b7260 & TextResources.aeq()
+            Dim stLicenseString As String = TextResources.aep() & ProductInfo.ShortName & TextResources.aeq()
 
             Me.LicenseInfoRichTextBox.SelectionFont = boldMadeFont
             Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
@@ -75,43 +75,43 @@ Friend Class LicenseDialog
             Dim versionStr As String()
             ' A yfUE8Z value that matches neither this test nor zv adds no text, and the Upgrade
             ' button keeps its designer text and tag.
-            If (AppStrings.yfUE8Z = TextResources.zp()) Or (AppStrings.yfUE8Z = TextResources.zq()) Or (AppStrings.yfUE8Z = TextResources.zr()) Then
+            If (ProductInfo.ProductCode = TextResources.zp()) Or (ProductInfo.ProductCode = TextResources.zq()) Or (ProductInfo.ProductCode = TextResources.zr()) Then
 
-                If AppStrings.yfUE8Z = TextResources.zr() Then
+                If ProductInfo.ProductCode = TextResources.zr() Then
                     Me.LicenseInfoRichTextBox.SelectionFont = boldMadeFont
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                     Me.LicenseInfoRichTextBox.SelectedText = TextResources.aet()
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                    Me.LicenseInfoRichTextBox.SelectedText = AppStrings.jTR7XZ
+                    Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.CompanyName
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                     Me.LicenseInfoRichTextBox.SelectedText = TextResources.aeu()
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                    Me.LicenseInfoRichTextBox.SelectedText = AppStrings.JS8ncZ
+                    Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicenseKey
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                     Me.LicenseInfoRichTextBox.SelectedText = TextResources.aev()
                 End If
-                versionStr = New String() {TextResources.aew(), AppStrings.__nb9e50f382eafcd83567b7260, TextResources.aex(), AppStrings.o2EwR, TextResources.rb(), AppStrings.__n103fbad555d2adc3b43431d7}
+                versionStr = New String() {TextResources.aew(), ProductInfo.ShortName, TextResources.aex(), ProductInfo.BuildNumber, TextResources.rb(), ProductInfo.ApplicationId}
                 versionInfo = String.Concat(versionStr)
                 ' For zr the button shows aey. For zp and zq it shows aez, the designer default.
-                Me.UpgradeButton.Text = IIf(AppStrings.yfUE8Z = TextResources.zr(), TextResources.aey(), TextResources.aez())
+                Me.UpgradeButton.Text = IIf(ProductInfo.ProductCode = TextResources.zr(), TextResources.aey(), TextResources.aez())
                 Me.UpgradeButton.Tag = TextResources.afa()
 
 
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = versionInfo
-            ElseIf AppStrings.yfUE8Z = TextResources.zv() Then
+            ElseIf ProductInfo.ProductCode = TextResources.zv() Then
                 Me.LicenseInfoRichTextBox.SelectionFont = boldMadeFont
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = TextResources.aet()
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                Me.LicenseInfoRichTextBox.SelectedText = AppStrings.jTR7XZ
+                Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.CompanyName
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = TextResources.aeu()
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                Me.LicenseInfoRichTextBox.SelectedText = AppStrings.JS8ncZ
+                Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicenseKey
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = TextResources.aev()
-                versionStr = New String() {TextResources.aew(), AppStrings.__nb9e50f382eafcd83567b7260, TextResources.rb(), AppStrings.__n103fbad555d2adc3b43431d7, TextResources.afb(), CStr(LicenseGuard.__nf23d36fcd2c4162f8b597450()), TextResources.afc(), AppStrings.JS8ncZ, TextResources.afd()}
+                versionStr = New String() {TextResources.aew(), ProductInfo.ShortName, TextResources.rb(), ProductInfo.ApplicationId, TextResources.afb(), CStr(LicenseGuard.RemainingDays()), TextResources.afc(), ProductInfo.LicenseKey, TextResources.afd()}
                 versionInfo = String.Concat(versionStr)
                 Me.LicenseInfoRichTextBox.SelectedText = versionInfo
                 Me.UpgradeButton.Text = TextResources.aey()
@@ -138,7 +138,7 @@ Friend Class LicenseDialog
     Private Sub ShowRegistration(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterButton.Click
         ' The details are redrawn only when this returns True. The title, banner and folder boxes
         ' are not refreshed here, because only RefreshLicenseInfo sets them.
-        If uhswS.StartupChecker.tkgYgZ(True, True) Then
+        If LicenseGuard.Run(True, True) Then
             ShowLicenseDetails()
         End If
 

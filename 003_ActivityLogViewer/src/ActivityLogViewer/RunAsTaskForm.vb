@@ -104,8 +104,8 @@ Public Class RunAsTaskForm
             MessageBox.Show(CommonStrings.NameValidbcsw, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         ElseIf Not TaskNameValidator.NameValid(DestinationTaskTitle) Then
             System.Windows.Forms.MessageBox.Show(Me, String.Format(CommonStrings.Name_Is_Invalid, CommonStrings.Task_Name), CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        ElseIf ScheduleTaskSettings.Contains(SourceName, True) Then
-            If ScheduleTaskSettings.Contains(DestinationTaskTitle, False) Then
+        ElseIf ScheduleTaskSettings.IsTaskScheduled(SourceName, True) Then
+            If ScheduleTaskSettings.IsTaskScheduled(DestinationTaskTitle, False) Then
                 MessageBox.Show(CommonStrings.NameDifferent + DestinationTaskTitle + CommonStrings.Endpartext, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ElseIf RunAsTextBox.Text.Trim().Length = 0 Then
                 MessageBox.Show(CommonStrings.RunasNotExists, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -130,13 +130,13 @@ Public Class RunAsTaskForm
                 'Displays the duplicating message until the task is duplicated
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-                TaskNameValidator.LogMessage(CommonStrings.Duplicating + FileNameFormatter.FormatTaskName(DestinationName) + CommonStrings.End_Task)
-                Dim CopyTasks As TaskCopyOperation = New TaskCopier() 'Calls the actual task copying code
+                TaskNameValidator.LogMessage(CommonStrings.Duplicating + App.Text.TextEncoder.FormatValue(DestinationName) + CommonStrings.End_Task)
+                Dim CopyTasks As App.Core.ITaskCopier = CType(CreateObject(CommonStrings.TaskCopierClass), App.Core.ITaskCopier) 'Calls the actual task copying code
                 ' The duplicating message is logged before the copy, so it appears even when the
                 ' copy fails.
                 CopyTasks.CopyTask(SourceName, DestinationName, RunAsName, Password)
             Catch ex As Exception
-                Dim ReportActivity As LogWriter = ApplicationLogger.CreateActivity()
+                Dim ReportActivity As Global.Logging.Logger = Global.Logging.LogManager.GetInstance()
                 ReportActivity.WriteToLog(CommonStrings.ErrorLabel, CommonStrings.CheckLogFile, SourceName, ex.Message)
             Finally
                 ' This runs even when the copy throws, so the dialog always closes with OK once
@@ -168,7 +168,7 @@ Public Class RunAsTaskForm
             TaskService = CreateObject(CommonStrings.wssTaskService, "")
             TaskService.SetTargetComputer = CommonStrings.localhost
 
-            If ScheduleTaskSettings.Contains(SourceName, True) Then
+            If ScheduleTaskSettings.IsTaskScheduled(SourceName, True) Then
                 Dim objTask As Object = TaskService.GetTask(SourceName)
                 Try
                     strDefaultName = objTask.UserName()
@@ -179,7 +179,7 @@ Public Class RunAsTaskForm
                 End Try
             End If
         Catch ex As Exception
-            Dim ReportActivity As LogWriter = ApplicationLogger.CreateActivity()
+            Dim ReportActivity As Global.Logging.Logger = Global.Logging.LogManager.GetInstance()
             ' A failure to reach the service is logged, not shown; the box still receives the
             ' fallback name.
             ReportActivity.WriteToLog(CommonStrings.ErrorLabel, CommonStrings.TaskOwner, SourceName, ex.Message)

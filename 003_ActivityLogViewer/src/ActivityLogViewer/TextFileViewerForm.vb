@@ -15,7 +15,7 @@ Public Class TextFileViewerForm
     End Sub
 
     Friend Sub ApplyAlternateSource()
-        Me.Text = Core.AppStrings.ProductName & "ConfigWizard" & Core.AppStrings.TitleSeparator & "Help"
+        Me.Text = App.Core.ProductInfo.ProductName & "ConfigWizard" & App.Core.ProductInfo.TitleSeparator & "Help"
         sHelpKey = "SharePointListMgr-ConfigWizard"
     End Sub
 
@@ -40,7 +40,7 @@ Public Class TextFileViewerForm
 
         Catch ex As Exception
             MessageBox.Show("ErrHelpView" & sHelpKey & "ErrCSuspends" & ex.Message, _
-                            Core.AppStrings.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             DialogResult = Windows.Forms.DialogResult.OK
         Finally
             ' In Finally so the Activated event is raised even when loading fails.
@@ -61,7 +61,7 @@ Public Class TextFileViewerForm
             oReader.Close()
             oInfileHandle.Close()
         Else
-            MessageBox.Show("ErrFileNotExists" & sKey & ", ErrResourceHelp", Core.AppStrings.ProductName, _
+            MessageBox.Show("ErrFileNotExists" & sKey & ", ErrResourceHelp", App.Core.ProductInfo.ProductName, _
                              MessageBoxButtons.OK, MessageBoxIcon.Warning)
             ' Closes the dialog when it was opened with ShowDialog.
             DialogResult = Windows.Forms.DialogResult.OK

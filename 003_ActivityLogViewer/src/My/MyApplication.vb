@@ -1,13 +1,13 @@
 Option Explicit On
 Imports System.Text
 Imports App.Modes
-Imports AppLogging
+Imports Logging
 Namespace My
     Partial Friend Class MyApplication
         'Loading window that shows the progress of the startup checks
         Friend Shadows SplashScreen As New ActivityLogViewer.SplashForm
         'Private member variable to store the logging object
-        Private appLog As LogWriter
+        Private appLog As Logger
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Public Sub New()
@@ -24,7 +24,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = My.Forms.MainWindow
+            Me.MainForm = My.Forms.MainForm
         End Sub
 
         'Event Handler for Startup of the Application
@@ -33,7 +33,7 @@ Namespace My
             'Set the current directory
             Environment.CurrentDirectory = System.Windows.Forms.Application.StartupPath
             'security check
-            If (Not Core.LicenseGuard.IsValid()) Then
+            If (Not App.Core.LicenseGuard.IsValid()) Then
                 'Not valid so return to get out of the application.
                 e.Cancel = True
                 ' Cancelling here stops startup before any logging, splash screen or main window
@@ -41,16 +41,16 @@ Namespace My
                 Return
             End If
             ' This runs only after the licence check passes.
-            Core.LicenseGuard.SetDataPath(Core.ActivityLogStore.GetDataPath() + TextResources.LogFolderName())
+            App.Core.LicenseGuard.SetDataPath(App.Core.ActivityLogStore.GetDataPath() + TextResources.LogFolderName())
             Control.CheckForIllegalCrossThreadCalls = False
 
             'setting of product version
             SetProductVersion()
 
             'checking the prerequisites
-            If (Not String.IsNullOrEmpty(Core.ActivityLogStore.CheckPrerequisites())) Then
+            If (Not String.IsNullOrEmpty(App.Core.ActivityLogStore.CheckPrerequisites())) Then
                 ' The prerequisite check is called a second time here to build the message text.
-                MessageBox.Show(Core.AppStrings.ProductName + TextResources.PrerequisiteErrorPrefix() + Core.ActivityLogStore.CheckPrerequisites(), Core.AppStrings.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(App.Core.ProductInfo.ProductName + TextResources.PrerequisiteErrorPrefix() + App.Core.ActivityLogStore.CheckPrerequisites(), App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 e.Cancel = True
                 Return
             End If
@@ -77,12 +77,12 @@ Namespace My
                         SplashScreen.SetActionText(TextResources.InitializingMessage())
                     Catch ex As Exception
                         ' A failure to update the splash text is logged and does not stop startup.
-                        ApplicationLogger.DefaultLog().WriteToLog(TextResources.LogModuleName(), TextResources.StartupErrorTitle(), ex.Message)
+                        LogManager.GetInstance().WriteToLog(TextResources.LogModuleName(), TextResources.StartupErrorTitle(), ex.Message)
                     End Try
                     SplashScreen.SetActionText(TextResources.LoadingMessage())
                     ' This callback applies process-wide to every later HTTPS connection made
                     ' through ServicePointManager.
-                    System.Net.ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf Core.ActivityLogStore.ValidateServerCertificate)
+                    System.Net.ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf App.Core.ActivityLogStore.ValidateServerCertificate)
                 End If
             Else
                 e.Cancel = True
@@ -91,7 +91,7 @@ Namespace My
         'Handles the shutdown event of the application and closes the log
         Private Sub MyApplication_Shutdown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shutdown
             Environment.CurrentDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
-            ApplicationLogger.CloseLog(appLog)
+            LogManager.Destroy(appLog)
         End Sub
         'Logging the Error in case of Unexpected Error
         Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
@@ -101,8 +101,8 @@ Namespace My
                 ' The empty Catch below keeps a failure while logging or showing the message from
                 ' raising a second exception. e.ExitApplication keeps its default, so the
                 ' application still exits.
-                ApplicationLogger.DefaultLog().WriteToLog(TextResources.LogModuleName(), TextResources.UnhandledErrorTitle(), ex)
-                MessageBox.Show(TextResources.UnexpectedErrorMessage() + ex.Message + TextResources.LineBreak() + ex.StackTrace, Core.AppStrings.MessageTitle(), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                LogManager.GetInstance().WriteToLog(TextResources.LogModuleName(), TextResources.UnhandledErrorTitle(), ex)
+                MessageBox.Show(TextResources.UnexpectedErrorMessage() + ex.Message + TextResources.LineBreak() + ex.StackTrace, App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Catch
             End Try
@@ -119,9 +119,9 @@ Namespace My
                 objFVI = Nothing
             End Try
             If (Not objFVI Is Nothing) Then
-                Core.AppStrings.SetProductVersion(objFVI)
+                App.Core.ProductInfo.LoadFromVersionInfo(objFVI)
             Else
-                Core.AppStrings.SetProductVersion()
+                App.Core.ProductInfo.SetDefaultProductInfo()
             End If
         End Sub
         'Exception handling
@@ -131,23 +131,23 @@ Namespace My
             ' exception types must stay ahead of the general Exception catch.
             Try
                 isInitialized = False
-                appLog = ApplicationLogger.CreateLog(Pelvera.Office.Application.Logging.LogFileType.Text)
-                appLog.ProductName = Core.AppStrings.ProductName
-                appLog.ProductLongName = Core.AppStrings.ProductLongName
+                appLog = LogManager.CreateLogger(Pelvera.Office.Application.Logging.LogFileType.Text)
+                appLog.ProductName = App.Core.ProductInfo.ProductName
+                appLog.ProductLongName = App.Core.ProductInfo.Description
                 ' This reads the version that SetProductVersion stored, which is why Startup calls
                 ' that method before this one.
-                appLog.ProductVersion = Core.AppStrings.ProductVersion
+                appLog.ProductVersion = App.Core.ProductInfo.Version
                 appLog.GatewaySignalName = TextResources.GatewaySignalName()
                 appLog.EnableSignaling = True
-                appLog.ErrorLogPath = Core.ActivityLogStore.GetDataPath() + TextResources.ErrorLogFolder()
+                appLog.ErrorLogPath = App.Core.ActivityLogStore.GetDataPath() + TextResources.ErrorLogFolder()
                 isInitialized = True
             Catch errorLogEx As ErrorLogException
-                MessageBox.Show(Core.AppStrings.ProductName + TextResources.ErrorLogFailedMessage() + errorLogEx.Message, Core.AppStrings.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(App.Core.ProductInfo.ProductName + TextResources.ErrorLogFailedMessage() + errorLogEx.Message, App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Catch configEx As LogConfigException
-                MessageBox.Show(Core.AppStrings.ProductName + TextResources.LogConfigFailedMessage() + configEx.Message, Core.AppStrings.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(App.Core.ProductInfo.ProductName + TextResources.LogConfigFailedMessage() + configEx.Message, App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Catch ex As Exception
-                MessageBox.Show(Core.AppStrings.ProductName + TextResources.LoggingFailedMessage() + ex.Message, Core.AppStrings.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(App.Core.ProductInfo.ProductName + TextResources.LoggingFailedMessage() + ex.Message, App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' Archiving needs ErrorLogPath and ErrorLogFile, so it runs only when the log object
             ' was fully set up.
@@ -185,13 +185,13 @@ Namespace My
             ' runs. It is closed before the real splash screen appears.
             Dim statusForm As New ActivityLogViewer.SplashForm
 
-            statusForm.Text = Core.AppStrings.ProductName
+            statusForm.Text = App.Core.ProductInfo.ProductName
 
             statusForm.ShowInTaskbar = True
             statusForm.WindowState = FormWindowState.Minimized
             statusForm.Show()
 
-            checkResult = Checks.StartupChecker.Run(False, False)
+            checkResult = App.Core.LicenseGuard.Run(False, False)
 
             statusForm.Close()
             statusForm = Nothing
@@ -210,7 +210,7 @@ Namespace My
             SplashScreen.SetActionText(TextResources.CheckingFilesMessage())
             For Each fileName In requiredFiles
                 ' Only the bare file name is shown in the splash text, not the full path.
-                SplashScreen.SetActionText(TextResources.CheckingFilePrefix() + Utilities.FileNameFormatter.GetFileName(fileName) + TextResources.Ellipsis())
+                SplashScreen.SetActionText(TextResources.CheckingFilePrefix() + IO.Path.GetFileName(fileName) + TextResources.Ellipsis())
                 ' Relative names resolve against the current directory, which Startup set to the
                 ' executable's folder.
                 If (IO.File.Exists(fileName) = False) Then
@@ -221,7 +221,7 @@ Namespace My
             SplashScreen.SetActionText(TextResources.CheckingFilesMessage())
             ' Every missing file is gathered before reporting, so one message lists them all.
             If (missingCount > 0) Then
-                MessageBox.Show(Core.AppStrings.ProductName + TextResources.MissingFilesMessage() + missingFiles.ToString(), Core.AppStrings.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(App.Core.ProductInfo.ProductName + TextResources.MissingFilesMessage() + missingFiles.ToString(), App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
             Return True
@@ -254,7 +254,7 @@ Namespace My
             Next
             SplashScreen.SetActionText(TextResources.CheckingComponentsMessage())
             If (missingCount > 0) Then
-                MessageBox.Show(Core.AppStrings.ProductName + TextResources.MissingComponentsMessage() + missingComponents.ToString(), Core.AppStrings.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(App.Core.ProductInfo.ProductName + TextResources.MissingComponentsMessage() + missingComponents.ToString(), App.Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
             Return True

@@ -169,7 +169,7 @@ Namespace App.Modes
             '
             'NewTaskMenuItem
             '
-            Me.NewTaskMenuItem.Image = My.Resources.Resources.NewTask
+            Me.NewTaskMenuItem.Image = Global.My.Resources.Resources.NewTask
             Me.NewTaskMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.NewTaskMenuItem.Name = TextResources.NEWTASKMENUITEMNAME
             Me.NewTaskMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
@@ -178,7 +178,7 @@ Namespace App.Modes
             '
             'EditTaskMenuItem
             '
-            Me.EditTaskMenuItem.Image = My.Resources.Resources.EditTask
+            Me.EditTaskMenuItem.Image = Global.My.Resources.Resources.EditTask
             Me.EditTaskMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.EditTaskMenuItem.Name = TextResources.EDITTASKMENUITEMNAME
             Me.EditTaskMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.E), System.Windows.Forms.Keys)
@@ -192,7 +192,7 @@ Namespace App.Modes
             '
             'CopyTaskMenuItem
             '
-            Me.CopyTaskMenuItem.Image = My.Resources.Resources.CopyTask
+            Me.CopyTaskMenuItem.Image = Global.My.Resources.Resources.CopyTask
             Me.CopyTaskMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.CopyTaskMenuItem.Name = TextResources.COPYTASKMENUITEMNAME
             Me.CopyTaskMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
@@ -201,7 +201,7 @@ Namespace App.Modes
             '
             'DeleteTaskMenuItem
             '
-            Me.DeleteTaskMenuItem.Image = My.Resources.Resources.DeleteTask
+            Me.DeleteTaskMenuItem.Image = Global.My.Resources.Resources.DeleteTask
             Me.DeleteTaskMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.DeleteTaskMenuItem.Name = TextResources.DELETETASKMENUITEMNAME
             Me.DeleteTaskMenuItem.ShortcutKeys = System.Windows.Forms.Keys.Delete
@@ -215,7 +215,7 @@ Namespace App.Modes
             '
             'ScheduleTaskMenuItem
             '
-            Me.ScheduleTaskMenuItem.Image = My.Resources.Resources.ScheduleTask
+            Me.ScheduleTaskMenuItem.Image = Global.My.Resources.Resources.ScheduleTask
             Me.ScheduleTaskMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.ScheduleTaskMenuItem.Name = TextResources.SCHEDULETASKMENUITEMNAME
             Me.ScheduleTaskMenuItem.Size = New System.Drawing.Size(205, 26)
@@ -228,7 +228,7 @@ Namespace App.Modes
             '
             'RunTaskMenuItem
             '
-            Me.RunTaskMenuItem.Image = My.Resources.Resources.RunTask
+            Me.RunTaskMenuItem.Image = Global.My.Resources.Resources.RunTask
             Me.RunTaskMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.RunTaskMenuItem.Name = TextResources.RUNTASKMENUITEMNAME
             Me.RunTaskMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.R), System.Windows.Forms.Keys)
@@ -256,7 +256,7 @@ Namespace App.Modes
             '
             'RefreshMenuItem
             '
-            Me.RefreshMenuItem.Image = My.Resources.Resources.Refresh
+            Me.RefreshMenuItem.Image = Global.My.Resources.Resources.Refresh
             Me.RefreshMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
             Me.RefreshMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.RefreshMenuItem.Name = TextResources.REFRESHMENUITEMNAME
@@ -271,7 +271,7 @@ Namespace App.Modes
             '
             'TaskHistoryMenuItem
             '
-            Me.TaskHistoryMenuItem.Image = My.Resources.Resources.TaskHistory
+            Me.TaskHistoryMenuItem.Image = Global.My.Resources.Resources.TaskHistory
             Me.TaskHistoryMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.TaskHistoryMenuItem.Name = TextResources.TASKHISTORYMENUITEMNAME
             Me.TaskHistoryMenuItem.Size = New System.Drawing.Size(157, 26)
@@ -292,7 +292,7 @@ Namespace App.Modes
             '
             'UrlListGeneratorMenuItem
             '
-            Me.UrlListGeneratorMenuItem.Image = My.Resources.Resources.UrlListGenerator
+            Me.UrlListGeneratorMenuItem.Image = Global.My.Resources.Resources.UrlListGenerator
             Me.UrlListGeneratorMenuItem.ImageTransparentColor = System.Drawing.Color.Fuchsia
             Me.UrlListGeneratorMenuItem.Name = TextResources.URLLISTGENERATORMENUITEMNAME
             Me.UrlListGeneratorMenuItem.Size = New System.Drawing.Size(224, 26)
@@ -300,7 +300,7 @@ Namespace App.Modes
             '
             'CleanupHistoryMenuItem
             '
-            Me.CleanupHistoryMenuItem.Image = My.Resources.Resources.CleanupTaskHistory
+            Me.CleanupHistoryMenuItem.Image = Global.My.Resources.Resources.CleanupTaskHistory
             Me.CleanupHistoryMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.CleanupHistoryMenuItem.Name = TextResources.CLEANUPHISTORYMENUITEMNAME
             Me.CleanupHistoryMenuItem.Size = New System.Drawing.Size(224, 26)
@@ -313,7 +313,7 @@ Namespace App.Modes
             '
             'ViewHistoryMenuItem
             '
-            Me.ViewHistoryMenuItem.Image = My.Resources.Resources.TaskHistory
+            Me.ViewHistoryMenuItem.Image = Global.My.Resources.Resources.TaskHistory
             Me.ViewHistoryMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.ViewHistoryMenuItem.Name = TextResources.VIEWHISTORYMENUITEMNAME
             Me.ViewHistoryMenuItem.Size = New System.Drawing.Size(224, 26)
@@ -321,7 +321,7 @@ Namespace App.Modes
             '
             'ClearHistoryMenuItem
             '
-            Me.ClearHistoryMenuItem.Image = My.Resources.Resources.TaskHistory
+            Me.ClearHistoryMenuItem.Image = Global.My.Resources.Resources.TaskHistory
             Me.ClearHistoryMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.ClearHistoryMenuItem.Name = TextResources.CLEARHISTORYMENUITEMNAME
             Me.ClearHistoryMenuItem.Size = New System.Drawing.Size(224, 26)
@@ -329,7 +329,7 @@ Namespace App.Modes
             '
             'DeleteHistoryMenuItem
             '
-            Me.DeleteHistoryMenuItem.Image = My.Resources.Resources.Delete
+            Me.DeleteHistoryMenuItem.Image = Global.My.Resources.Resources.Delete
             Me.DeleteHistoryMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
             Me.DeleteHistoryMenuItem.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.DeleteHistoryMenuItem.Name = TextResources.DELETEHISTORYMENUITEMNAME
@@ -373,7 +373,7 @@ Namespace App.Modes
             '
             'NewTaskButton
             '
-            Me.NewTaskButton.Image = My.Resources.Resources.NewTask
+            Me.NewTaskButton.Image = Global.My.Resources.Resources.NewTask
             Me.NewTaskButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.NewTaskButton.Name = TextResources.NEWTASKBUTTONNAME
             Me.NewTaskButton.Size = New System.Drawing.Size(57, 49)
@@ -383,7 +383,7 @@ Namespace App.Modes
             'EditTaskButton
             '
             Me.EditTaskButton.Enabled = False
-            Me.EditTaskButton.Image = My.Resources.Resources.EditTask
+            Me.EditTaskButton.Image = Global.My.Resources.Resources.EditTask
             Me.EditTaskButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.EditTaskButton.Name = TextResources.EDITTASKBUTTONNAME
             Me.EditTaskButton.Size = New System.Drawing.Size(54, 49)
@@ -393,7 +393,7 @@ Namespace App.Modes
             'CopyTaskButton
             '
             Me.CopyTaskButton.Enabled = False
-            Me.CopyTaskButton.Image = My.Resources.Resources.CopyTask
+            Me.CopyTaskButton.Image = Global.My.Resources.Resources.CopyTask
             Me.CopyTaskButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.CopyTaskButton.Name = TextResources.COPYTASKBUTTONNAME
             Me.CopyTaskButton.Size = New System.Drawing.Size(61, 49)
@@ -403,7 +403,7 @@ Namespace App.Modes
             'DeleteTaskButton
             '
             Me.DeleteTaskButton.Enabled = False
-            Me.DeleteTaskButton.Image = My.Resources.Resources.DeleteTask
+            Me.DeleteTaskButton.Image = Global.My.Resources.Resources.DeleteTask
             Me.DeleteTaskButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.DeleteTaskButton.Name = TextResources.DELETETASKBUTTONNAME
             Me.DeleteTaskButton.Size = New System.Drawing.Size(67, 49)
@@ -413,7 +413,7 @@ Namespace App.Modes
             'RunTaskButton
             '
             Me.RunTaskButton.Enabled = False
-            Me.RunTaskButton.Image = My.Resources.Resources.RunTask
+            Me.RunTaskButton.Image = Global.My.Resources.Resources.RunTask
             Me.RunTaskButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.RunTaskButton.Name = TextResources.RUNTASKBUTTONNAME
             Me.RunTaskButton.Size = New System.Drawing.Size(54, 49)
@@ -423,7 +423,7 @@ Namespace App.Modes
             'TaskHistoryButton
             '
             Me.TaskHistoryButton.Enabled = False
-            Me.TaskHistoryButton.Image = My.Resources.Resources.TaskHistory
+            Me.TaskHistoryButton.Image = Global.My.Resources.Resources.TaskHistory
             Me.TaskHistoryButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.TaskHistoryButton.Name = TextResources.TASKHISTORYBUTTONNAME
             Me.TaskHistoryButton.Size = New System.Drawing.Size(67, 49)
@@ -433,7 +433,7 @@ Namespace App.Modes
             'CleanupHistoryButton
             '
             Me.CleanupHistoryButton.Enabled = False
-            Me.CleanupHistoryButton.Image = My.Resources.Resources.CleanupTaskHistory
+            Me.CleanupHistoryButton.Image = Global.My.Resources.Resources.CleanupTaskHistory
             Me.CleanupHistoryButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.CleanupHistoryButton.Name = TextResources.CLEANUPHISTORYBUTTONNAME
             Me.CleanupHistoryButton.Size = New System.Drawing.Size(87, 49)
@@ -756,7 +756,7 @@ Namespace App.Modes
             'ClearHistoryButton
             '
             Me.ClearHistoryButton.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-            Me.ClearHistoryButton.Image = My.Resources.Resources.Delete
+            Me.ClearHistoryButton.Image = Global.My.Resources.Resources.Delete
             Me.ClearHistoryButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.ClearHistoryButton.Name = TextResources.CLEARHISTORYBUTTONNAME
             Me.ClearHistoryButton.Size = New System.Drawing.Size(70, 22)
@@ -765,7 +765,7 @@ Namespace App.Modes
             'ViewHistoryButton
             '
             Me.ViewHistoryButton.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-            Me.ViewHistoryButton.Image = My.Resources.Resources.TaskHistory
+            Me.ViewHistoryButton.Image = Global.My.Resources.Resources.TaskHistory
             Me.ViewHistoryButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.ViewHistoryButton.Name = TextResources.VIEWHISTORYBUTTONNAME
             Me.ViewHistoryButton.Size = New System.Drawing.Size(112, 22)
@@ -779,7 +779,7 @@ Namespace App.Modes
             'ViewDetailsButton
             '
             Me.ViewDetailsButton.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-            Me.ViewDetailsButton.Image = My.Resources.Resources.TaskHistory
+            Me.ViewDetailsButton.Image = Global.My.Resources.Resources.TaskHistory
             Me.ViewDetailsButton.ImageTransparentColor = System.Drawing.Color.Magenta
             Me.ViewDetailsButton.Name = TextResources.VIEWDETAILSBUTTONNAME
             Me.ViewDetailsButton.Size = New System.Drawing.Size(110, 22)

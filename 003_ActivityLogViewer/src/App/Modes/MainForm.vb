@@ -4,7 +4,7 @@ Imports Pelvera.Office.Application.Schedule
 Namespace App.Modes
 
     Partial Public Class MainForm
-        Implements ITaskSelection, IActivityLogSummary, IActivityLogSummaryController, IActivityLogDialogHost, IUISubscriber
+        Implements Core.ITaskIdentity, Core.ITaskActivityRecord, Core.IActivityLogNavigator, Core.IActivityLogDialogLoader, IUISubscriber
 
 #Region "Declarations"
 
@@ -25,7 +25,7 @@ Namespace App.Modes
         ''' blocks closing and settling of in-progress history.
         ''' </summary>
         Private m_listTaskName As New ArrayList
-        Private WithEvents AsyncProcess As ActivityLogger = New ActivityLogger(False, Pelvera.Office.Application.UI.ProcessStartThreadUsage.NewThread)
+        Private WithEvents AsyncProcess As Wizard.BusyIndicator = New Wizard.BusyIndicator(False, Pelvera.Office.Application.UI.ProcessStartThreadUsage.NewThread)
         Private m_bCancelRequested As Boolean = False
 
         Private m_StartTime As String
@@ -64,20 +64,20 @@ Namespace App.Modes
 
             AddHandler TaskList.SelectedIndexChanged, AddressOf TaskList_SelectedIndexChanged
             AddHandler DetailBrowser.Navigating, AddressOf DetailBrowser_Navigating
-            AddHandler AsyncProcess.MethodCompleted, AddressOf AsyncProcess_MethodCompleted
+            AddHandler AsyncProcess.Completed, AddressOf AsyncProcess_MethodCompleted
         End Sub
 
 #End Region
 
 #Region "Properties"
 
-        Public ReadOnly Property TaskName() As String Implements ITaskSelection.TaskName
+        Public ReadOnly Property TaskName() As String Implements Core.ITaskIdentity.TaskName
             Get
                 Return m_TaskName
             End Get
         End Property
 
-        Public ReadOnly Property TaskType() As String Implements ITaskSelection.TaskType
+        Public ReadOnly Property TaskType() As String Implements Core.ITaskIdentity.TaskType
             Get
                 Return m_TaskType
             End Get
@@ -121,7 +121,7 @@ Namespace App.Modes
 
             ' The current directory is pointed at the application path so relative paths resolve
             ' there.
-            System.Environment.CurrentDirectory = Core.TaskDatabase.GetApplicationPath()
+            System.Environment.CurrentDirectory = Core.ActivityLogStore.GetApplicationPath()
 
             Dim objListViewItem As ListViewItem = TaskList.FocusedItem
             Dim objTaskRecord As TaskRecord
@@ -142,43 +142,43 @@ Namespace App.Modes
 
 #Region "View History Information"
 
-        Public ReadOnly Property ActivityLogPath() As String Implements IActivityLogSummary.ActivityLogPath
+        Public ReadOnly Property ActivityLogPath() As String Implements Core.ITaskActivityRecord.ActivityLogPath
             Get
                 Return m_ActivityLogPath
             End Get
         End Property
 
-        Public ReadOnly Property EndTime() As String Implements IActivityLogSummary.EndTime
+        Public ReadOnly Property EndTime() As String Implements Core.ITaskActivityRecord.EndTime
             Get
                 Return m_EndTime
             End Get
         End Property
 
-        Public ReadOnly Property ElapsedTime() As String Implements IActivityLogSummary.ElapsedTime
+        Public ReadOnly Property ElapsedTime() As String Implements Core.ITaskActivityRecord.ElapsedTime
             Get
                 Return m_ElapsedTime
             End Get
         End Property
 
-        Public ReadOnly Property Remarks() As String Implements IActivityLogSummary.Remarks
+        Public ReadOnly Property Remarks() As String Implements Core.ITaskActivityRecord.Remarks
             Get
                 Return m_Remarks
             End Get
         End Property
 
-        Public ReadOnly Property StartTime() As String Implements IActivityLogSummary.StartTime
+        Public ReadOnly Property StartTime() As String Implements Core.ITaskActivityRecord.StartTime
             Get
                 Return m_StartTime
             End Get
         End Property
 
-        Public ReadOnly Property SourceDomainUserName() As String Implements IActivityLogSummary.SourceDomainUserName
+        Public ReadOnly Property SourceDomainUserName() As String Implements Core.ITaskActivityRecord.SourceDomainUserName
             Get
                 Return m_SourceDomainUserName
             End Get
         End Property
 
-        Public Property Unread() As Boolean Implements IActivityLogSummary.Unread
+        Public Property Unread() As Boolean Implements Core.ITaskActivityRecord.Unread
             Get
                 Return m_Unread
             End Get
@@ -187,7 +187,7 @@ Namespace App.Modes
             End Set
         End Property
 
-        Public Property Unlock() As Boolean Implements IActivityLogSummary.Unlock
+        Public Property Unlock() As Boolean Implements Core.ITaskActivityRecord.Unlock
             Get
                 Return m_Unlock
             End Get
@@ -233,17 +233,17 @@ Namespace App.Modes
         ''' "Next" steps toward row 0 and "Previous" toward the last row. For example, with 5 rows
         ''' and the current index at 2, DoNext moves to 1 and DoPrevious moves to 3.
         ''' </summary>
-        Public Function CanMoveNext() As Boolean Implements IActivityLogSummaryController.CanMoveNext
+        Public Function CanMoveNext() As Boolean Implements Core.IActivityLogNavigator.CanMoveNext
             Return m_currentRowContentIndex > 0
         End Function
 
-        Public Function CanMovePrevious() As Boolean Implements IActivityLogSummaryController.CanMovePrevious
+        Public Function CanMovePrevious() As Boolean Implements Core.IActivityLogNavigator.CanMovePrevious
             ' Stops at the last row. With 5 rows, moving is allowed only while the index is below
             ' 4.
             Return m_totalContentRowCount - 1 > m_currentRowContentIndex
         End Function
 
-        Public Function DoNext() As Boolean Implements IActivityLogSummaryController.DoNext
+        Public Function DoNext() As Boolean Implements Core.IActivityLogNavigator.DoNext
             If CanMoveNext() Then
                 m_currentRowContentIndex = m_currentRowContentIndex - 1
                 Return MoveToCurrentActivityLogSummary()
@@ -251,7 +251,7 @@ Namespace App.Modes
             Return False
         End Function
 
-        Public Function DoPrevious() As Boolean Implements IActivityLogSummaryController.DoPrevious
+        Public Function DoPrevious() As Boolean Implements Core.IActivityLogNavigator.DoPrevious
             If CanMovePrevious() Then
                 m_currentRowContentIndex = m_currentRowContentIndex + 1
                 Return MoveToCurrentActivityLogSummary()
@@ -259,7 +259,7 @@ Namespace App.Modes
             Return False
         End Function
 
-        Public ReadOnly Property UnreadItemCount() As Integer Implements IActivityLogSummaryController.UnreadItemCount
+        Public ReadOnly Property UnreadItemCount() As Integer Implements Core.IActivityLogNavigator.UnreadItemCount
             Get
                 Return m_UnreadItemCount
             End Get
@@ -310,8 +310,8 @@ Namespace App.Modes
 
 #Region "Load history viewer dialog"
 
-        Public Sub LoadActivityLogViewerDialog(ByVal controller As IActivityLogSummaryController, ByVal viewer As IActivityLogSummaryViewer) Implements IActivityLogDialogHost.LoadActivityLogViewerDialog
-            Dim objHistoryViewLog As New HistoryViewLog(controller, viewer)
+        Public Sub LoadActivityLogViewerDialog(ByVal controller As Core.IActivityLogNavigator, ByVal viewer As Core.ITaskActivityViewer) Implements Core.IActivityLogDialogLoader.LoadActivityLogViewerDialog
+            Dim objHistoryViewLog As New MailViewer.MailLogViewerDialog(controller, viewer)
             ' The viewer dialog is modal and owned by this form.
             objHistoryViewLog.ShowDialog(Me)
             objHistoryViewLog = Nothing
@@ -322,29 +322,29 @@ Namespace App.Modes
 #Region "Listen Process Status Update"
 
         Public Sub OnProcessStatusUpdate(ByVal statusText As String) Implements IUISubscriber.OnProcessStatusUpdate
-            RaiseEvent ProcessStatusUpdate(Me, New StatusUpdateEventArgs(statusText))
+            RaiseEvent ProcessStatusUpdate(Me, New Wizard.StatusEventArgs(statusText))
         End Sub
 
         ''' <summary>
         ''' The percentage is accepted to satisfy the interface but is not passed on.
         ''' </summary>
         Public Sub OnProcessStatusUpdate(ByVal statusText As String, ByVal percentageCompleted As Integer) Implements IUISubscriber.OnProcessStatusUpdate
-            RaiseEvent ProcessStatusUpdate(Me, New StatusUpdateEventArgs(statusText))
+            RaiseEvent ProcessStatusUpdate(Me, New Wizard.StatusEventArgs(statusText))
         End Sub
 
-        Public Event ProcessStatusUpdate(ByVal sender As Object, ByVal e As StatusUpdateEventArgs) Implements IUISubscriber.ProcessStatusUpdate
+        Public Event ProcessStatusUpdate(ByVal sender As Object, ByVal e As Wizard.StatusEventArgs) Implements IUISubscriber.ProcessStatusUpdate
 
 #End Region
 
 #Region "Initialization"
 
         Private Sub InitializeApplicationSettings()
-            My.Application.SplashDialog.UpdateStatus(TextResources.INITIALIZINGSTR)
-            Me.Text = Core.AppState.Title
-            AboutMenuItem.Text = String.Concat(TextResources.ABOUTMENUPREFIX, Core.AppState.TitleSeparator, TextResources.SUFFIXSTR)
+            Global.My.Application.SplashScreen.SetActionText(TextResources.INITIALIZINGSTR)
+            Me.Text = Core.ProductInfo.FullTitle
+            AboutMenuItem.Text = String.Concat(TextResources.ABOUTMENUPREFIX, Core.ProductInfo.TitleSeparator, TextResources.SUFFIXSTR)
 
             'Initialize event hook up modules
-            Core.TaskDatabase.InitFormEventTarget(Me)
+            Core.ActivityLogStore.InitFormEventTarget(Me)
         End Sub
 
         Private Sub InitiateListViewControlHandler()
@@ -374,12 +374,12 @@ Namespace App.Modes
         ''' </summary>
         Private Sub ClearDataGridViewControl()
 
-            Core.GridHelper.ResetGrid(TaskGrid)
+            Core.GridViewHelper.SizeColumnsToFill(TaskGrid)
 
             ' Off the UI thread, rows are cleared through the helper. On it, they are cleared
             ' directly.
             If TaskGrid.InvokeRequired Then
-                Core.GridHelper.ClearRows(TaskGrid)
+                Core.GridViewHelper.ClearRows(TaskGrid)
             Else
                 TaskGrid.Rows.Clear()
             End If
@@ -392,7 +392,7 @@ Namespace App.Modes
         End Sub
 
         ' Updates the engine status.
-        Private Sub AsyncProcessStatusHandler_ProcessStatusUpdate(ByVal sender As Object, ByVal e As StatusUpdateEventArgs) Handles AsyncProcessStatusHandler.ProcessStatusUpdate
+        Private Sub AsyncProcessStatusHandler_ProcessStatusUpdate(ByVal sender As Object, ByVal e As Wizard.StatusEventArgs) Handles AsyncProcessStatusHandler.ProcessStatusUpdate
             StatusLabel.Text = e.StatusText()
         End Sub
 
@@ -464,7 +464,7 @@ Namespace App.Modes
             SetupHistoryActions()
 
             'Change the title bar widget.
-            Me.Text = Core.AppState.Title
+            Me.Text = Core.ProductInfo.FullTitle
             OnProcessStatusUpdate(TextResources.PROCESSSTATUSREADY)
 
         End Sub
@@ -514,16 +514,16 @@ Namespace App.Modes
             RunTaskButton.Enabled = bEnableTaskAction
 
             'Task Scheduler
-            ScheduleTaskMenuItem.Enabled = CheckTaskSettingFileExists(pageName) AndAlso Not ScheduleTaskSettings.CheckSchedule(pageName, True)
+            ScheduleTaskMenuItem.Enabled = CheckTaskSettingFileExists(pageName) AndAlso Not ScheduleTaskSettings.IsTaskScheduled(pageName, True)
 
             SetupHistoryActions()
 
             'Change the title bar widget.
             If bEnableTaskAction Then
-                Me.Text = Core.AppState.Title
+                Me.Text = Core.ProductInfo.FullTitle
             Else
                 ' The title carries the HDTITLE suffix whenever task actions are disabled.
-                Me.Text = String.Concat(Core.AppState.Title, TextResources.HDTITLE)
+                Me.Text = String.Concat(Core.ProductInfo.FullTitle, TextResources.HDTITLE)
             End If
 
             DisplaySelectedPageItemsInListView(TaskList.FocusedItem, 0)
@@ -542,23 +542,23 @@ Namespace App.Modes
                 Me.Refresh()
 
                 'Licence check for evaluation versions
-                If Core.AppState.ByPassOnsiteVerificationFailureCheck Or _
-                    Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.SDK Or _
-                    Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.Timeout Or _
-                    Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.SPListM Then
+                If Core.ProductInfo.ByPassOnsiteVerificationFailureCheck Or _
+                    Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Expired Or _
+                    Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Eval Or _
+                    Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.NFRLicense Then
                     Dim licenseDialog As New ActivityLogViewer.LicenseDialog(True)
                     licenseDialog.ShowDialog(Me)
                     licenseDialog = Nothing
                     Me.Refresh()
                 End If
 
-                Dim shouldDisableAllButHistory As Boolean = Core.AppState.ByPassOnsiteVerificationFailureCheck Or _
-                    Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.SDK
+                Dim shouldDisableAllButHistory As Boolean = Core.ProductInfo.ByPassOnsiteVerificationFailureCheck Or _
+                    Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Expired
 
                 ' Closing is required when the bypass flag or SDK evaluation is set, or when no
                 ' mode name is present. Exit Sub skips the task refresh and history cleanup, while
                 ' Finally still calls the base OnShown.
-                If shouldDisableAllButHistory Or (Core.AppState.ModeName Is Nothing OrElse Core.AppState.ModeName.Trim() = "") Then
+                If shouldDisableAllButHistory Or (Core.ProductInfo.ReleaseLabel Is Nothing OrElse Core.ProductInfo.ReleaseLabel.Trim() = "") Then
                     OnProcessStatusUpdate(TextResources.PROCESSSTATUSCLOSING)
 
                     Application.Exit()
@@ -567,11 +567,11 @@ Namespace App.Modes
 
                 ' The task list is loaded through the async processor, not directly on this
                 ' thread.
-                AsyncProcess.InvokeAsynchronousMethod(Me, TextResources.REFRESHTASKS, Nothing)
+                AsyncProcess.Start(Me, TextResources.REFRESHTASKS, Nothing)
 
                 CleanupTaskHistory()
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.INTIALEXCLOAD, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.INTIALEXCLOAD, ex.Message)
             Finally
                 MyBase.OnShown(e)
             End Try
@@ -585,21 +585,21 @@ Namespace App.Modes
                 ' splash closed only on the first focus. The designer creates these panels hidden.
                 If bIsLoadFirstTime Then
                     bIsLoadFirstTime = False
-                    Core.GridHelper.SetWindowRedraw(Me.Handle)
+                    Core.GridViewHelper.LockWindowUpdate(Me.Handle)
                     ContentPanel.Visible = True
                     RightSplitContainer.Visible = True
                     OuterSplitContainer.Visible = True
                     LeftSplitContainer.Visible = True
-                    Core.GridHelper.SetWindowRedraw(IntPtr.Zero)
-                    My.Application.SplashDialog.Close()
-                    My.Application.SplashDialog = Nothing
+                    Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
+                    Global.My.Application.SplashScreen.Close()
+                    Global.My.Application.SplashScreen = Nothing
                 End If
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.INTIALEXCLOAD, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.INTIALEXCLOAD, ex.Message)
             Finally
                 ' Repeated in Finally so the second SetWindowRedraw call also runs when revealing
                 ' the panels throws.
-                Core.GridHelper.SetWindowRedraw(IntPtr.Zero)
+                Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
                 MyBase.OnGotFocus(e)
             End Try
         End Sub
@@ -609,14 +609,14 @@ Namespace App.Modes
                 ' Closing is refused while any task name is tracked. The message names the first
                 ' one still in the list.
                 If Not IsEmptyProcessList Then
-                    MessageBox.Show(String.Format(TextResources.PROCESSBUSYSTR, FileNameFormatter.Format(LastInstanceInProcessList)), _
-                                    Core.AppState.ViewerCaption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(String.Format(TextResources.PROCESSBUSYSTR, App.Text.TextEncoder.FormatValue(LastInstanceInProcessList)), _
+                                    Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     e.Cancel = True
                 Else
-                    AsyncProcess.InvokeAsynchronousMethod(Me, TextResources.CLOSETASKS, Nothing)
+                    AsyncProcess.Start(Me, TextResources.CLOSETASKS, Nothing)
                 End If
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.CLOSELOGVIEWER, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.CLOSELOGVIEWER, ex.Message)
             Finally
                 MyBase.OnClosing(e)
             End Try
@@ -629,14 +629,14 @@ Namespace App.Modes
         Private Sub LoadAllPageConfigurations()
 
             Dim progressTotal, progressCurrent As Integer
-            Dim objDataSet As Core.TaskDatabase = Nothing
+            Dim objDataSet As Core.ActivityLogStore = Nothing
             Dim pageName As String
             Dim row As DataRow
             Dim objDataTable As DataTable = Nothing
 
             'Set the current directory.
-            System.Environment.CurrentDirectory = Core.TaskDatabase.GetApplicationPath()
-            AsyncProcess.ShowProgress(False)
+            System.Environment.CurrentDirectory = Core.ActivityLogStore.GetApplicationPath()
+            AsyncProcess.ShowMarqueeProgress(False)
 
             Cursor.Current = Cursors.WaitCursor
 
@@ -650,9 +650,9 @@ Namespace App.Modes
                     RemovePagesFromCompletedList()
                 End If
 
-                objDataSet = New Core.TaskDatabase()
+                objDataSet = New Core.ActivityLogStore()
 
-                objDataTable = objDataSet.Database().Tables(TextResources.HISTORYSUMMARYTABLE)
+                objDataTable = objDataSet.GetDataSet().Tables(TextResources.HISTORYSUMMARYTABLE)
                 progressCurrent = 0
                 progressTotal = objDataTable.Rows.Count
 
@@ -681,12 +681,12 @@ Namespace App.Modes
                     InitiateRichTextControlHandler()
                     InitiateBrowserControlHandler()
                     ClearDataGridViewControl()
-                    Core.GridHelper.RefreshGrid(TaskGrid)
+                    Core.GridViewHelper.ResetColumnSizing(TaskGrid)
 
                 End If
 
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.LOADALLPAGECONFIG, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.LOADALLPAGECONFIG, ex.Message)
             Finally
 
                 If objDataTable IsNot Nothing Then
@@ -695,7 +695,7 @@ Namespace App.Modes
                 End If
 
                 If objDataSet IsNot Nothing Then
-                    objDataSet.Database().Dispose()
+                    objDataSet.GetDataSet().Dispose()
                     objDataSet = Nothing
                 End If
 
@@ -739,13 +739,13 @@ Namespace App.Modes
                     'Update or set new value to the cursor
                     Cursor.Current = Cursors.WaitCursor
 
-                    OnProcessStatusUpdate(String.Concat(TextResources.PAGEHISTORYLOADING, FileNameFormatter.Format(taskName), TextResources.SUFFIXSTR))
+                    OnProcessStatusUpdate(String.Concat(TextResources.PAGEHISTORYLOADING, App.Text.TextEncoder.FormatValue(taskName), TextResources.SUFFIXSTR))
 
-                    AsyncProcess.ShowProgress(False)
+                    AsyncProcess.ShowMarqueeProgress(False)
 
                     If loadTaskSettings Then
-                        System.Environment.CurrentDirectory = Core.TaskDatabase.GetApplicationPath()
-                        ActivityLogViewerController = New HistoryViewerController(taskName, taskType, DetailBrowser, Core.TaskDatabase.GetTaskRootPath())
+                        System.Environment.CurrentDirectory = Core.ActivityLogStore.GetApplicationPath()
+                        ActivityLogViewerController = New HistoryViewerController(taskName, taskType, DetailBrowser, Core.CredentialNameSplitter.UserApplicationPath)
                         ActivityLogViewerController.LoadHistory()
 
                         ' The user name from the loaded history goes through SourceUser, so a
@@ -763,7 +763,7 @@ Namespace App.Modes
                     End If
 
                 Catch ex As Exception
-                    ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.ASYNCLOADPAGEHISTCONF, ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.ASYNCLOADPAGEHISTCONF, ex.Message)
                 Finally
                     'Reset the cursor to default.
                     Cursor.Current = Cursors.Default
@@ -785,7 +785,7 @@ Namespace App.Modes
             Dim StartDateTime As DateTime
             Dim objGridRow As DataGridViewRow
             Dim objDataTable As DataTable
-            Dim objDataSet As Core.TaskDatabase = Nothing
+            Dim objDataSet As Core.ActivityLogStore = Nothing
 
             objDataTable = Nothing
             StartDateTime = New DateTime
@@ -802,10 +802,10 @@ Namespace App.Modes
 
                 AsyncProcess.UpdateStatus(TextResources.PROCESSSTATUSLOADINGHISTORYINFO)
 
-                objDataSet = New Core.TaskDatabase()
+                objDataSet = New Core.ActivityLogStore()
 
-                objDataTable = objDataSet.HistoryTable()
-                Dim arrDataRow() As DataRow = objDataTable.Select(String.Concat(TextResources.HISTORYFILTERPREFIX, FileNameFormatter.Format(taskName)), TextResources.HISTORYSORTORDER)
+                objDataTable = objDataSet.GetActivityLogTable()
+                Dim arrDataRow() As DataRow = objDataTable.Select(String.Concat(TextResources.HISTORYFILTERPREFIX, App.Text.TextEncoder.FormatValue(taskName)), TextResources.HISTORYSORTORDER)
 
                 'RowCount Initialization
                 m_currentRowContentIndex = 0
@@ -834,7 +834,7 @@ Namespace App.Modes
                     ' Cell values are positional and follow the designer column order: StartTime,
                     ' EndTime, Elapsed, Remarks, Unlock, SourceUser, Detail. Reordering either
                     ' list shifts every value after the change.
-                    objGridRow.CreateCells(TaskGrid, StartDateTime, EndDateTime, Core.TaskDatabase.FormatElapsedTime(Difference), strSuccess, row.Item(TextResources.SUCCESSSTR), strRemark)
+                    objGridRow.CreateCells(TaskGrid, StartDateTime, EndDateTime, Core.ActivityLogStore.FormatElapsedTime(Difference), strSuccess, row.Item(TextResources.SUCCESSSTR), strRemark)
                     ' The row Tag carries the log file path. LoadViewHistoryInformation reads it
                     ' back as ActivityLogPath.
                     objGridRow.Tag = row.Item(TextResources.LOGFILEPATHFIELD).ToString()
@@ -846,7 +846,7 @@ Namespace App.Modes
 
                     ' Rows are added through the helper off the UI thread, and directly on it.
                     If TaskGrid.InvokeRequired Then
-                        Core.GridHelper.AddRow(TaskGrid, objGridRow)
+                        Core.GridViewHelper.AddRow(TaskGrid, objGridRow)
                     Else
                         TaskGrid.Rows.Add(objGridRow)
                     End If
@@ -854,11 +854,11 @@ Namespace App.Modes
                 Next
 
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.LOADCONFHISTORY, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.LOADCONFHISTORY, ex.Message)
             Finally
 
                 If objDataSet IsNot Nothing Then
-                    objDataSet.Database().Dispose()
+                    objDataSet.GetDataSet().Dispose()
                     objDataSet = Nothing
                 End If
 
@@ -873,7 +873,7 @@ Namespace App.Modes
 
                 TaskGrid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
 
-                Core.GridHelper.SetWindowRedraw(IntPtr.Zero)
+                Core.GridViewHelper.LockWindowUpdate(IntPtr.Zero)
 
             End Try
         End Sub
@@ -887,10 +887,10 @@ Namespace App.Modes
             Try
                 ' One viewer is reused until it is disposed, and only then is a new one created.
                 If m_ActivityLogViewer Is Nothing OrElse m_ActivityLogViewer.IsDisposed Then
-                    m_ActivityLogViewer = New LogViewer(Core.TaskDatabase.GetApplicationPath())
+                    m_ActivityLogViewer = New LogViewer(Core.ActivityLogStore.GetApplicationPath())
                     m_ActivityLogViewer.SetShowCloseButton(True)
                     m_ActivityLogViewer.Schedule(New HistoryLogDelegate())
-                    If Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.Timeout Then
+                    If Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Eval Then
                         m_ActivityLogViewer.SetRefreshIntervalWhenActive(2000)
                     End If
                     m_ActivityLogViewer.Show(Me)
@@ -904,7 +904,7 @@ Namespace App.Modes
                 m_ActivityLogViewer.Visible = True
 
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.SHOWHISTORYVIEW, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.SHOWHISTORYVIEW, ex.Message)
             End Try
         End Sub
 
@@ -914,12 +914,12 @@ Namespace App.Modes
         Private Sub CleanupTaskHistory()
 
             ' Automatic cleanup is skipped for Timeout and SDK evaluation types.
-            If Not (Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.Timeout Or Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.SDK) Then
+            If Not (Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Eval Or Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Expired) Then
 
-                Dim dbSP As Core.TaskDatabase = Nothing
+                Dim dbSP As Core.ActivityLogStore = Nothing
 
                 Try
-                    dbSP = New Core.TaskDatabase
+                    dbSP = New Core.ActivityLogStore
 
                     ' The task history is refreshed only when cleanup reports it removed
                     ' something.
@@ -928,10 +928,10 @@ Namespace App.Modes
                         Me.Refresh()
                     End If
                 Catch ex As Exception
-                    ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.CLEANUPTASKHISTORY, ex.Message)
+                    Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.CLEANUPTASKHISTORY, ex.Message)
                 Finally
                     If dbSP IsNot Nothing Then
-                        dbSP.Database().Dispose()
+                        dbSP.GetDataSet().Dispose()
                         dbSP = Nothing
                     End If
                 End Try
@@ -1006,7 +1006,7 @@ Namespace App.Modes
             If File.Exists(helpFileFullPath) Then
                 Help.ShowHelp(Me, helpFileFullPath)
             Else
-                MessageBox.Show(TextResources.HELPNOTFOUNDSTR, Core.AppState.MessageBoxCaption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(TextResources.HELPNOTFOUNDSTR, Core.ProductInfo.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End Sub
 
@@ -1018,20 +1018,20 @@ Namespace App.Modes
 
             ' Same checks as at startup. Changing the licence in the dialog can lead to the
             ' application closing.
-            Dim shouldDisableAllButHistory As Boolean = Core.AppState.ByPassOnsiteVerificationFailureCheck Or _
-                Core.AppState.EvalType = Pelvera.SPListM.EvalTypeEnum.SDK
+            Dim shouldDisableAllButHistory As Boolean = Core.ProductInfo.ByPassOnsiteVerificationFailureCheck Or _
+                Core.ProductInfo.EvalType = Pelvera.SPListM.EvalTypeEnum.Expired
 
-            If shouldDisableAllButHistory Or (Core.AppState.ModeName Is Nothing OrElse Core.AppState.ModeName.Trim() = "") Then
+            If shouldDisableAllButHistory Or (Core.ProductInfo.ReleaseLabel Is Nothing OrElse Core.ProductInfo.ReleaseLabel.Trim() = "") Then
                 OnProcessStatusUpdate(TextResources.PROCESSSTATUSCLOSING)
                 Application.Exit()
             End If
 
             ' The title is read again because the licence dialog can change it.
-            Me.Text = Core.AppState.Title
+            Me.Text = Core.ProductInfo.FullTitle
         End Sub
 
         Private Sub Refresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshMenuItem.Click
-            AsyncProcess.InvokeAsynchronousMethod(Me, TextResources.REFRESHTASKS, Nothing)
+            AsyncProcess.Start(Me, TextResources.REFRESHTASKS, Nothing)
         End Sub
 
         Private Sub UrlListGenerator_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UrlListGeneratorMenuItem.Click
@@ -1110,7 +1110,7 @@ Namespace App.Modes
                     End If
                 End If
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.PAGESELCHANGED, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.PAGESELCHANGED, ex.Message)
             Finally
                 ' History actions are refreshed in Finally even when loading the summary fails.
                 SetupHistoryActions()
@@ -1173,7 +1173,7 @@ Namespace App.Modes
             Dim row As DataGridViewRow
             Dim taskRows() As DataRow
             Dim dataTable As DataTable
-            Dim dbHelper As Core.TaskDatabase = Nothing
+            Dim dbHelper As Core.ActivityLogStore = Nothing
             dataTable = Nothing
             row = Nothing
             taskRows = Nothing
@@ -1181,8 +1181,8 @@ Namespace App.Modes
             Try
                 Dim taskName As String
 
-                dbHelper = New Core.TaskDatabase
-                dataTable = dbHelper.HistoryTable()
+                dbHelper = New Core.ActivityLogStore
+                dataTable = dbHelper.GetActivityLogTable()
                 taskRows = dataTable.Select(TextResources.INPROGRESSFILTER)
 
                 If taskRows IsNot Nothing AndAlso taskRows.Length > 0 Then
@@ -1193,7 +1193,7 @@ Namespace App.Modes
                         ' Scheduled tasks are settled only when the scheduler reports no run in
                         ' progress. Unscheduled ones are settled only when this window tracks no
                         ' running task.
-                        If ScheduleTaskSettings.CheckSchedule(taskName, True) Then
+                        If ScheduleTaskSettings.IsTaskScheduled(taskName, True) Then
                             If Not ScheduleTaskSettings.IsTaskScheduledInProgress(taskName) Then
                                 taskRow.Item(TextResources.SUCCESSSTR) = True
                             End If
@@ -1205,10 +1205,10 @@ Namespace App.Modes
                 End If
 
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.PAGECOMPLETELST, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.PAGECOMPLETELST, ex.Message)
                 ' A failure here requests an abort of running work through the async processor.
                 ' That sets the cancel flag in AsyncProcess_MethodInvoking.
-                AsyncProcess.InvokeAsynchronousMethod(Me, TextResources.ABORTPROCESS, ArchiveMode.Multiple)
+                AsyncProcess.Start(Me, TextResources.ABORTPROCESS, ArchiveMode.Multiple)
             Finally
 
                 taskRows = Nothing
@@ -1223,7 +1223,7 @@ Namespace App.Modes
 
                 If dbHelper IsNot Nothing Then
                     dbHelper.SaveChanges()
-                    dbHelper.Database().Dispose()
+                    dbHelper.GetDataSet().Dispose()
                     dbHelper = Nothing
                 End If
             End Try
@@ -1232,19 +1232,19 @@ Namespace App.Modes
         Private Sub RemovePageFromCompletedList(ByVal taskName As String)
             Dim taskRows As DataRow()
             Dim dataTable As DataTable
-            Dim dbHelper As Core.TaskDatabase = Nothing
+            Dim dbHelper As Core.ActivityLogStore = Nothing
             dataTable = Nothing
             taskRows = Nothing
 
             Try
 
-                dbHelper = New Core.TaskDatabase
-                dataTable = dbHelper.HistoryTable()
+                dbHelper = New Core.ActivityLogStore
+                dataTable = dbHelper.GetActivityLogTable()
 
                 ' Only a scheduled task that is not currently running has its in-progress rows
                 ' marked as successful. Unscheduled tasks are left as they are.
-                If ScheduleTaskSettings.CheckSchedule(taskName, True) AndAlso Not ScheduleTaskSettings.IsTaskScheduledInProgress(taskName) Then
-                    taskRows = dataTable.Select(String.Concat(TextResources.TASKFILTERPREFIX, FileNameFormatter.Format(taskName), TextResources.TASKFILTERSUFFIX))
+                If ScheduleTaskSettings.IsTaskScheduled(taskName, True) AndAlso Not ScheduleTaskSettings.IsTaskScheduledInProgress(taskName) Then
+                    taskRows = dataTable.Select(String.Concat(TextResources.TASKFILTERPREFIX, App.Text.TextEncoder.FormatValue(taskName), TextResources.TASKFILTERSUFFIX))
 
                     For Each taskRow As DataRow In taskRows
                         taskRow.Item(TextResources.SUCCESSSTR) = True
@@ -1252,8 +1252,8 @@ Namespace App.Modes
                 End If
 
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.PAGECOMPLETEITEM, ex.Message)
-                AsyncProcess.InvokeAsynchronousMethod(Me, TextResources.ABORTPROCESS, ArchiveMode.Multiple)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.PAGECOMPLETEITEM, ex.Message)
+                AsyncProcess.Start(Me, TextResources.ABORTPROCESS, ArchiveMode.Multiple)
             Finally
 
                 taskRows = Nothing
@@ -1266,7 +1266,7 @@ Namespace App.Modes
 
                 If dbHelper IsNot Nothing Then
                     dbHelper.SaveChanges()
-                    dbHelper.Database().Dispose()
+                    dbHelper.GetDataSet().Dispose()
                     dbHelper = Nothing
                 End If
             End Try
@@ -1292,20 +1292,20 @@ Namespace App.Modes
         Private Sub CleanupHistoryFolder()
 
             Try
-                AsyncProcess.OnProcessStatus(True)
+                AsyncProcess.ShowMarqueeProgress(True)
                 AsyncProcess.UpdateStatus(TextResources.REMOVINGPAGEHISTORY)
 
-                If Directory.Exists(Core.TaskDatabase.GetHistoryFolder()) Then
+                If Directory.Exists(Core.ActivityLogStore.GetHistoryFolder()) Then
                     ' Deletes the whole history folder and everything in it. A missing folder is
                     ' skipped.
-                    Directory.Delete(Core.TaskDatabase.GetHistoryFolder(), True)
+                    Directory.Delete(Core.ActivityLogStore.GetHistoryFolder(), True)
                 End If
 
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.CLEANUPLOGSOURCE, TextResources.CLNHISTORY, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.CLEANUPLOGSOURCE, TextResources.CLNHISTORY, ex.Message)
             Finally
                 ' The processing status is cleared even when the delete fails.
-                AsyncProcess.OnProcessStatus(False)
+                AsyncProcess.ShowMarqueeProgress(False)
             End Try
         End Sub
 
@@ -1318,7 +1318,7 @@ Namespace App.Modes
             Try
                 bRetVal = File.Exists(GetTaskSettingFilePath(taskName))
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.CHKTASKEXISTS, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.CHKTASKEXISTS, ex.Message)
             End Try
             Return bRetVal
         End Function
@@ -1328,13 +1328,13 @@ Namespace App.Modes
         ''' &lt;root&gt;\Weekly\&lt;settings file name&gt;.
         ''' </summary>
         Private Function GetTaskSettingFilePath(ByVal taskName As String) As String
-            Dim retVal As String = Core.TaskDatabase.GetTaskRootPath()
+            Dim retVal As String = Core.CredentialNameSplitter.UserApplicationPath
 
             Try
                 retVal = Path.Combine(retVal, taskName)
                 retVal = Path.Combine(retVal, TextResources.TASKSETTINGFILENAME)
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.CHKTASKEXISTS, retVal, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.CHKTASKEXISTS, retVal, ex.Message)
                 ' An invalid task name gives an empty path, for which File.Exists returns False.
                 retVal = String.Empty
             End Try
@@ -1375,8 +1375,8 @@ Namespace App.Modes
             If taskName <> String.Empty Then
                 ' A scheduled task's busy state comes from the scheduler, not from this window's
                 ' list.
-                If ScheduleTaskSettings.CheckSchedule(taskName, True) Then
-                    ApplicationLogger.Instance().WriteToLog(TextResources.SCHEDULELOGSOURCE, TextResources.WRITEERR, TextResources.SCHEDINPRIG & _
+                If ScheduleTaskSettings.IsTaskScheduled(taskName, True) Then
+                    Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.SCHEDULELOGSOURCE, TextResources.WRITEERR, TextResources.SCHEDINPRIG & _
                       CStr(ScheduleTaskSettings.IsTaskScheduledInProgress(taskName)))
 
                     Return ScheduleTaskSettings.IsTaskScheduledInProgress(taskName)
@@ -1419,9 +1419,9 @@ Namespace App.Modes
                 ' Failing to query processes counts as "running". The caller then leaves
                 ' in-progress history rows untouched.
                 bRetVal = True
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.CHKPROCESSRUNNING, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.CHKPROCESSRUNNING, ex.Message)
             Catch ex As Exception
-                ApplicationLogger.Instance().WriteToLog(TextResources.FORMNAME, TextResources.CHKPROCESSRUNNING, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.CHKPROCESSRUNNING, ex.Message)
             Finally
                 processes = Nothing
             End Try
@@ -1438,8 +1438,8 @@ Namespace App.Modes
             End If
         End Sub
 
-        Private Sub AsyncProcess_MethodInvoking(ByVal sender As Object, ByVal e As MethodInvokingEventArgs) Handles AsyncProcess.MethodInvoking
-            Dim methodName As String = e.MethodName()
+        Private Sub AsyncProcess_MethodInvoking(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) Handles AsyncProcess.DoWork
+            Dim methodName As String = e.ActionName
             If methodName = TextResources.ABORTPROCESS Then
                 ' Abort sets the local cancel flag and also cancels the active history controller,
                 ' if there is one.

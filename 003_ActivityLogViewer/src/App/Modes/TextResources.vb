@@ -156,6 +156,9 @@ Namespace App.Modes
         Friend Shared Function CLEARHISTORYBUTTONTEXT() As String
             Return "Clear History"
         End Function
+        Friend Shared Function CLEARHISTORYCONFIRMSTR() As String
+            Return "Delete the history folder of all tasks?"
+        End Function
         Friend Shared Function CLEARHISTORYMENUITEMNAME() As String
             Return "ClearHistoryMenuItem"
         End Function
@@ -261,6 +264,9 @@ Namespace App.Modes
         Friend Shared Function DELETETASKBUTTONNAME() As String
             Return "DeleteTaskButton"
         End Function
+        Friend Shared Function DELETETASKCONFIRMSTR() As String
+            Return "Delete the task {0} with its settings and schedule?"
+        End Function
         Friend Shared Function DELETETASKMENUITEMNAME() As String
             Return "DeleteTaskMenuItem"
         End Function
@@ -347,6 +353,9 @@ Namespace App.Modes
         End Function
         Friend Shared Function ExportButtonText() As String
             Return "Export"
+        End Function
+        Friend Shared Function ExportFileFilter() As String
+            Return "XML spreadsheet (*.xml)|*.xml"
         End Function
         Friend Shared Function FILENAMEFIELD() As String
             Return "TaskName"
@@ -516,6 +525,9 @@ Namespace App.Modes
         Friend Shared Function LOGFILEPATHFIELD() As String
             Return "ActivityLogPath"
         End Function
+        Friend Shared Function LOGFILEPATTERN() As String
+            Return "*.txt"
+        End Function
         Friend Shared Function LogFolderName() As String
             Return "ErrorLog"
         End Function
@@ -582,6 +594,9 @@ Namespace App.Modes
         Friend Shared Function NEWTASKPREFIX() As String
             Return "New"
         End Function
+        Friend Shared Function NEXTBUTTONTEXT() As String
+            Return "Next >"
+        End Function
         Friend Shared Function NoItemsText() As String
             Return "No activity logs."
         End Function
@@ -620,6 +635,9 @@ Namespace App.Modes
         End Function
         Friend Shared Function PrerequisiteErrorPrefix() As String
             Return " cannot start: "
+        End Function
+        Friend Shared Function PREVIOUSBUTTONTEXT() As String
+            Return "< Previous"
         End Function
         Friend Shared Function PROCESSBUSYSTR() As String
             Return "The task {0} is still running. Close the program when it has ended."
@@ -695,6 +713,9 @@ Namespace App.Modes
         End Function
         Friend Shared Function RUNQUITSEPARATORNAME() As String
             Return "RunQuitSeparator"
+        End Function
+        Friend Shared Function RUNSUMMARYFORMAT() As String
+            Return "Started: {0}" & vbCrLf & "Ended: {1} ({2})" & vbCrLf & "Status: {3}" & vbCrLf & "Run by: {4}"
         End Function
         Friend Shared Function RUNTASK() As String
             Return "Run Task"
@@ -804,6 +825,9 @@ Namespace App.Modes
         Friend Shared Function SUFFIXSTR() As String
             Return "..."
         End Function
+        Friend Shared Function TASKBUSYSTR() As String
+            Return "The task {0} is running."
+        End Function
         Friend Shared Function TASKCOLUMNHEADER() As String
             Return "Tasks"
         End Function
@@ -855,6 +879,9 @@ Namespace App.Modes
         Friend Shared Function TASKSETTINGFILENAME() As String
             Return "Details.XML"
         End Function
+        Friend Shared Function TASKSETTINGSFORMAT() As String
+            Return "Task: {0}" & vbCrLf & "Type: {1}" & vbCrLf & "Scheduled: {2}" & vbCrLf & "Runs as: {3}" & vbCrLf & "Settings: {4}"
+        End Function
         Friend Shared Function TaskSettingsLogSource() As String
             Return "ActivityLogForm"
         End Function
@@ -875,6 +902,9 @@ Namespace App.Modes
         End Function
         Friend Shared Function TaskTypeHeader() As String
             Return "Task Type"
+        End Function
+        Friend Shared Function TASKWIZARDCLASS() As String
+            Return "SetupWizard.TaskWizard"
         End Function
         Friend Shared Function ToolBarName() As String
             Return "ToolBar"

@@ -15,6 +15,14 @@ Namespace App.Text
         End Function
 
         ''' <summary>
+        ''' Doubles the single quotes of a value that is put between quotes of a filter: O'Neil
+        ''' gives O''Neil.
+        ''' </summary>
+        Public Shared Function EscapeValue(ByVal value As String) As String
+            Return value.Replace("'", "''")
+        End Function
+
+        ''' <summary>
         ''' The account part of a login name: the text after the last backslash, or the whole
         ''' name when it has none. DOMAIN\jdoe gives jdoe.
         ''' </summary>

@@ -139,6 +139,17 @@ namespace App.Core
             return sslPolicyErrors == SslPolicyErrors.None;
         }
 
+        /// <summary>
+        /// The window of the program whose thread uses the store (the task manager's main window
+        /// hands itself in at start); kept for callers that have to marshal onto that thread.
+        /// </summary>
+        public static System.Windows.Forms.Form EventTarget { get; private set; }
+
+        public static void InitFormEventTarget(System.Windows.Forms.Form form)
+        {
+            EventTarget = form;
+        }
+
         #endregion
 
         #region Data

@@ -28,6 +28,15 @@ namespace App.Core
         public static string ProductCode;
         public static string InstallPath;
         public static bool Is64Bit;
+        /// <summary>
+        /// Set by the licence check when the on-site verification failed and was let pass; the
+        /// task manager then keeps only its history.
+        /// </summary>
+        public static bool ByPassOnsiteVerificationFailureCheck;
+        /// <summary>
+        /// Between the product name and the rest of a window title.
+        /// </summary>
+        public const string TitleSeparator = " - ";
         #endregion
 
         #region Public Properties
