@@ -1,0 +1,204 @@
+Imports System.IO
+Imports App.Core
+Imports Pelvera.Office.Application.Schedule
+Imports Xunit
+
+''' <summary>
+''' Part 003 tests run in a data folder, scheduler and task folders of their own (SPLISTM_DATA,
+''' XDG_DATA_HOME, XDG_CONFIG_HOME), whose store lists the tasks Weekly (two runs, each with an
+''' activity folder) and Nightly.
+''' </summary>
+Public MustInherit Class Part003Test
+    Implements IDisposable
+
+    Protected ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "Part003-" & Guid.NewGuid().ToString("N"))
+    Protected ReadOnly firstRun As Date = Date.Today.AddDays(-2).AddHours(9)
+    Private ReadOnly saved As New Dictionary(Of String, String)
+    Private ReadOnly currentFolder As String = Environment.CurrentDirectory
+
+    Public Sub New()
+        ' As the program's start sets it: its workers reach the windows' controls.
+        Control.CheckForIllegalCrossThreadCalls = False
+        For Each name As String In New String() {"SPLISTM_DATA", "XDG_DATA_HOME", "XDG_CONFIG_HOME"}
+            saved(name) = Environment.GetEnvironmentVariable(name)
+            Environment.SetEnvironmentVariable(name, Path.Combine(folder, name))
+        Next
+        ScheduleTaskSettings.SetXMLSettingsFileName(Path.Combine(folder, "ScheduleSettings.xml"))
+        Directory.CreateDirectory(ActivityLogStore.GetHistoryFolder())
+        Directory.CreateDirectory(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly"))
+        File.WriteAllText(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly", "Details.XML"), "<TaskSettings />")
+        Dim store As New ActivityLogStore()
+        store.GetDataSet().Tables("Tasks").Rows.Add("Weekly", "Metadata")
+        store.GetDataSet().Tables("Tasks").Rows.Add("Nightly", "Metadata")
+        For day As Integer = 0 To 1
+            Dim runFolder As String = Path.Combine(folder, "run" & day)
+            Directory.CreateDirectory(runFolder)
+            store.GetActivityLogTable().Rows.Add("Weekly", "Metadata", firstRun.AddDays(day), firstRun.AddDays(day).AddMinutes(5), "Completed", "DOMAIN\runner", True, True, runFolder)
+        Next
+        store.SaveChanges()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.CurrentDirectory = currentFolder
+        For Each pair As KeyValuePair(Of String, String) In saved
+            Environment.SetEnvironmentVariable(pair.Key, pair.Value)
+        Next
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+    End Sub
+
+    Protected Shared Function Runs() As DataRow()
+        Return New ActivityLogStore().GetActivityLogTable().Select("", "StartTime")
+    End Function
+
+    ''' <summary>
+    ''' Runs action and hands the first dialog or message box that it opens to answer.
+    ''' </summary>
+    Protected Shared Sub Answer(ByVal action As Action, ByVal answer As Action(Of Form))
+        Dim answered As Boolean = False
+        Using timer As New Timer()
+            timer.Interval = 100
+            AddHandler timer.Tick, Sub()
+                                       For Each open As Form In Application.OpenForms
+                                           If Not answered AndAlso open.Modal AndAlso open.GetType().Name <> "WaitForm" Then
+                                               answered = True
+                                               answer(open)
+                                               Exit For
+                                           End If
+                                       Next
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Assert.True(answered)
+    End Sub
+End Class
+
+''' <summary>
+''' The task manager's start and the windows its commands open, as far as they run with its
+''' hidden strings (TextResources' short names read as Nothing).
+''' </summary>
+Public Class Part003Tests
+    Inherits Part003Test
+
+    ''' <summary>
+    ''' The start: the splash window that My.Application creates first takes its logo from
+    ''' My.Resources, whose base name (TextResources.mu) is hidden, so the program stops there,
+    ''' before its licence check. That check asks the licence component, whose ProgId is hidden
+    ''' too, and refuses, also in the licence dialog's Register.
+    ''' </summary>
+    <Fact>
+    Public Sub TheStartStopsAtTheSplashAndTheLicenceCheckRefuses()
+        Dim start As New ProcessStartInfo("mono", """" & GetType(App.Modes.MainForm).Assembly.Location & """")
+        start.UseShellExecute = False
+        start.RedirectStandardError = True
+        Using console As Process = Process.Start(start)
+            Dim errors As String = console.StandardError.ReadToEnd()
+            Assert.True(console.WaitForExit(30000))
+            Assert.NotEqual(0, console.ExitCode)
+            Assert.Contains("baseName", errors)
+        End Using
+        Assert.Throws(Of ArgumentNullException)(Function() New ActivityLogViewer.SplashForm())
+        Assert.False(LicenseGuard.IsValid())
+        Assert.False(LicenseGuard.Run(True, True))
+    End Sub
+
+    ''' <summary>
+    ''' Task History (LogViewer): the runs of all tasks, newest first.
+    ''' </summary>
+    <Fact>
+    Public Sub TaskHistoryListsTheRunsNewestFirst()
+        Using viewer As New App.Modes.LogViewer(ActivityLogStore.GetApplicationPath())
+            viewer.SetShowCloseButton(True)
+            viewer.Schedule(New App.Modes.HistoryLogDelegate())
+            viewer.Show()
+            Dim history As DataView = New App.Modes.HistoryLogDelegate().LoadHistory()
+            Assert.Equal(2, history.Count)
+            Assert.Equal(firstRun.AddDays(1), history(0)("StartTime"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Cleanup History (CleanupForm), keep the newest run of each task: the older run loses its
+    ''' activity folder and its record.
+    ''' </summary>
+    <Fact>
+    Public Sub CleanupHistoryKeepsTheNewestRuns()
+        Using cleanup As New ActivityLogViewer.CleanupForm()
+            cleanup.Show()
+            cleanup.CountCheckBox.Checked = True
+            cleanup.DaysCheckBox.Checked = False
+            cleanup.CountTextBox.Text = "1"
+            cleanup.RunButton.PerformClick()
+            Dim deadline As Date = Date.Now.AddSeconds(20)
+            While Not cleanup.CloseButton.Enabled AndAlso Date.Now < deadline
+                Application.DoEvents()
+            End While
+        End Using
+        Dim remaining As DataRow() = Runs()
+        Assert.Single(remaining)
+        Assert.Equal(firstRun.AddDays(1), remaining(0)("StartTime"))
+        Assert.False(Directory.Exists(Path.Combine(folder, "run0")))
+    End Sub
+
+    ''' <summary>
+    ''' Schedule Task (ScheduleTaskPasswordForm): the schedule goes to the scheduler with the
+    ''' password typed for its account.
+    ''' </summary>
+    <Fact>
+    Public Sub ScheduleTaskHandsTheScheduleToTheScheduler()
+        Dim schedule As New ScheduleTaskSettings("Weekly", ScheduleTaskRunType.Weekly)
+        schedule.EnableSchedule = True
+        schedule.UserName = "DOMAIN\runner"
+        Using passwordForm As New App.Modes.ScheduleTaskPasswordForm(schedule)
+            passwordForm.Show()
+            Application.DoEvents()
+            Assert.Equal("DOMAIN\runner", passwordForm.RunAsTextBox.Text)
+            passwordForm.PasswordTextBox.Text = " secret "
+            passwordForm.AcceptButton.PerformClick()
+            Assert.Equal(DialogResult.OK, passwordForm.DialogResult)
+        End Using
+        Assert.Equal("secret", schedule.Password)
+        Assert.True(ScheduleTaskSettings.IsTaskScheduled("Weekly", True))
+        Assert.True(ScheduleTaskSettings.IsPasswordRequired("Weekly"))
+    End Sub
+
+    ''' <summary>
+    ''' Copy Task (RunAsTaskForm) checks the new name against the task list and the reserved
+    ''' names before it hands the copy to the task wizard's copier (002), which is not built yet:
+    ''' the dialog still closes with OK and nothing is copied.
+    ''' </summary>
+    <Fact>
+    Public Sub CopyTaskChecksTheNewName()
+        Using copyForm As New ActivityLogViewer.RunAsTaskForm("Weekly")
+            copyForm.Show()
+            Dim destination As Control = copyForm.Controls.Find("txtDestinationName", True)(0)
+            For Each rejected As String In New String() {"", "nightly", "wssBackupData1", "a/b"}
+                destination.Text = rejected
+                Answer(Sub() copyForm.AcceptButton.PerformClick(), Sub(box) box.Close())
+                Assert.Null(copyForm.DestinationName)
+            Next
+            destination.Text = "Weekly copy"
+            copyForm.AcceptButton.PerformClick()
+            Assert.Equal("Weekly copy", copyForm.DestinationName)
+            Assert.Equal(DialogResult.OK, copyForm.DialogResult)
+        End Using
+        Assert.False(Directory.Exists(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly copy")))
+    End Sub
+
+    ''' <summary>
+    ''' View Log (LogListDialog): the program's error logs, the archived ones too.
+    ''' </summary>
+    <Fact>
+    Public Sub ViewLogListsTheErrorLogs()
+        Dim logFolder As String = ActivityLogStore.GetErrorLogPath()
+        Directory.CreateDirectory(Path.Combine(logFolder, "Archive"))
+        File.WriteAllText(Path.Combine(logFolder, "ErrorLog.txt"), "now")
+        File.WriteAllText(Path.Combine(logFolder, "Archive", "ErrorLog_20240101_000000.txt"), "before")
+        Using logList As New App.Modes.LogListDialog()
+            Dim list As ListBox = logList.Controls.OfType(Of ListBox)().Single()
+            Assert.Equal(2, list.Items.Count)
+            list.SelectedIndex = list.Items.IndexOf(list.Items.Cast(Of String)().Single(Function(f) f.EndsWith("ErrorLog.txt")))
+            Assert.Equal("now", logList.Controls.OfType(Of TextBox)().Single().Text)
+        End Using
+    End Sub
+End Class
