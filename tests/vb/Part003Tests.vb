@@ -38,7 +38,7 @@ Public MustInherit Class Part003Test
         store.SaveChanges()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Environment.CurrentDirectory = currentFolder
         For Each pair As KeyValuePair(Of String, String) In saved
             Environment.SetEnvironmentVariable(pair.Key, pair.Value)
@@ -51,26 +51,31 @@ Public MustInherit Class Part003Test
     End Function
 
     ''' <summary>
-    ''' Runs action and hands the first dialog or message box that it opens to answer.
+    ''' Runs action and hands the dialog or message box it opens (the last modal window, once no
+    ''' wait form is up) to answer until answer returns True.
     ''' </summary>
-    Protected Shared Sub Answer(ByVal action As Action, ByVal answer As Action(Of Form))
+    Protected Shared Sub Answer(ByVal action As Action, ByVal answer As Func(Of Form, Boolean))
         Dim answered As Boolean = False
         Using timer As New Timer()
             timer.Interval = 100
             AddHandler timer.Tick, Sub()
+                                       Dim dialog As Form = Nothing
                                        For Each open As Form In Application.OpenForms
-                                           If Not answered AndAlso open.Modal AndAlso open.GetType().Name <> "WaitForm" Then
-                                               answered = True
-                                               answer(open)
-                                               Exit For
-                                           End If
+                                           If open.GetType().Name = "WaitForm" Then Return
+                                           If open.Modal Then dialog = open
                                        Next
+                                       If Not answered AndAlso dialog IsNot Nothing Then answered = answer(dialog)
                                    End Sub
             timer.Start()
             action()
         End Using
         Assert.True(answered)
     End Sub
+
+    Protected Shared Function Close(ByVal dialog As Form) As Boolean
+        dialog.Close()
+        Return True
+    End Function
 End Class
 
 ''' <summary>
@@ -174,7 +179,7 @@ Public Class Part003Tests
             Dim destination As Control = copyForm.Controls.Find("txtDestinationName", True)(0)
             For Each rejected As String In New String() {"", "nightly", "wssBackupData1", "a/b"}
                 destination.Text = rejected
-                Answer(Sub() copyForm.AcceptButton.PerformClick(), Sub(box) box.Close())
+                Answer(Sub() copyForm.AcceptButton.PerformClick(), AddressOf Close)
                 Assert.Null(copyForm.DestinationName)
             Next
             destination.Text = "Weekly copy"

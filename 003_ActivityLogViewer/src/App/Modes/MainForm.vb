@@ -220,8 +220,9 @@ Namespace App.Modes
                 m_Remarks = row.Cells(TextResources.REMARKSCOLUMNNAME).Value.ToString()
                 m_ActivityLogPath = row.Tag.ToString()
                 m_SourceDomainUserName = row.Cells(TextResources.SOURCEUSERCOLUMNNAME).Value.ToString()
-                ' A bold row font is what marks a history entry as unread.
-                m_Unread = row.InheritedStyle.Font.Bold
+                ' A bold row font is what marks a history entry as unread. It is read from a cell:
+                ' Mono gives a row's inherited style no font.
+                m_Unread = row.Cells(TextResources.STARTTIMECOLUMNNAME).InheritedStyle.Font.Bold
                 ' The Unlock column is filled from the history row's success flag, so this
                 ' reflects that flag.
                 m_Unlock = CBool(row.Cells(TextResources.UNLOCKCOLUMNNAME).Value)
