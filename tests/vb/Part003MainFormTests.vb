@@ -34,7 +34,9 @@ Public Class Part003MainFormTests
         ProductInfo.ReleaseLabel = "Full"
         Global.Logging.LogManager.GetInstance().ErrorLogPath = ActivityLogStore.GetErrorLogPath()
         ' The main window closes the start's splash window; each test starts with one.
-        Global.My.MyProject.Application.SplashScreen = New ActivityLogViewer.SplashForm()
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim console As Object = GetType(App.Modes.MainForm).Assembly.GetType("My.MyProject").GetProperty("Application", flags).GetValue(Nothing, Nothing)
+        console.GetType().GetField("SplashScreen", flags).SetValue(console, New ActivityLogViewer.SplashForm())
         mainForm = New App.Modes.MainForm()
         mainForm.Show()
         Dim deadline As Date = Date.Now.AddSeconds(20)
@@ -44,7 +46,9 @@ Public Class Part003MainFormTests
     End Sub
 
     Public Overrides Sub Dispose()
-        If mainForm IsNot Nothing Then mainForm.Dispose()
+        ' Hidden, not disposed: Mono's browser engine doesn't start again once its last browser is gone.
+        If mainForm IsNot Nothing Then mainForm.Hide()
+        Global.Logging.LogManager.Destroy(Global.Logging.LogManager.GetInstance())
         MyBase.Dispose()
     End Sub
 
@@ -74,9 +78,9 @@ Public Class Part003MainFormTests
 
     ''' <summary>
     ''' New Task stops at its task-type dialog, whose image list key (TextResources.aav) is
-    ''' hidden. Edit Task and the default Action open the task wizard through
-    ''' App.Core.ITaskWizard, created by its class name; until 002 builds it they stop there and
-    ''' log why. The task list stays.
+    ''' hidden. Edit Task and the default Action open the task wizard (002's WizardContext, as
+    ''' App.Core.ITaskWizard), whose licence check stops at its hidden message; each is logged and
+    ''' the task list stays.
     ''' </summary>
     <MainFormFact>
     Public Sub NewEditAndActionStopAtTheTaskWizard()
@@ -85,7 +89,7 @@ Public Class Part003MainFormTests
         mainForm.SendMessageReceived("Action", "Default")
         Dim log As String = LogText()
         Assert.Contains("New Task", log)
-        Assert.Equal(2, log.Split(New String() {"ActiveX"}, StringSplitOptions.None).Length - 1)
+        Assert.Equal(2, log.Split(New String() {vbTab & "Edit Task" & vbTab}, StringSplitOptions.None).Length - 1)
         Assert.Equal(New String() {"Weekly", "Nightly"}, TaskNames())
     End Sub
 

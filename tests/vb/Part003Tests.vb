@@ -89,7 +89,7 @@ Public Class Part003Tests
     ''' The start: the splash window that My.Application creates first takes its logo from
     ''' My.Resources, whose base name (TextResources.mu) is hidden, so the program stops there,
     ''' before its licence check. That check asks the licence component, whose ProgId is hidden
-    ''' too, and refuses, also in the licence dialog's Register.
+    ''' too, and refuses.
     ''' </summary>
     <Fact>
     Public Sub TheStartStopsAtTheSplashAndTheLicenceCheckRefuses()
@@ -104,7 +104,6 @@ Public Class Part003Tests
         End Using
         Assert.Throws(Of ArgumentNullException)(Function() New ActivityLogViewer.SplashForm())
         Assert.False(LicenseGuard.IsValid())
-        Assert.False(LicenseGuard.Run(True, True))
     End Sub
 
     ''' <summary>
@@ -169,8 +168,8 @@ Public Class Part003Tests
 
     ''' <summary>
     ''' Copy Task (RunAsTaskForm) checks the new name against the task list and the reserved
-    ''' names before it hands the copy to the task wizard's copier (002), which is not built yet:
-    ''' the dialog still closes with OK and nothing is copied.
+    ''' names before it hands the copy to the task wizard's copier (002 TaskCopier), which stops at
+    ''' its hidden task-table name: the dialog still closes with OK and nothing is copied.
     ''' </summary>
     <Fact>
     Public Sub CopyTaskChecksTheNewName()

@@ -20,22 +20,22 @@ Partial Public Class MetadataUpdateForm
     Private Const UseSpecifiedText As String = "Use specified"
 
     Private initialText As String = String.Empty
-    Private traceWriter As AppLogger.LogWriter
+    Private traceWriter As Global.Logging.Logger
     Private settings As TaskSettings
     Private fileMetadataList As List(Of FileMetadata)
     Private folderMetadataList As List(Of FolderMetadata)
-    Private currentField As r61hVZ.MetadataItem = Nothing
+    Private currentField As App.VersionHistory.SharePointField = Nothing
     Private valueList As List(Of String) = Nothing
     Private connection As Wizard.ConnectionInfo = Nothing
     Private WithEvents progressIndicator As Wizard.BusyIndicator = New Wizard.BusyIndicator(False)
     Private networkCredentials As ICredentials = Nothing
     Private siteUrl As String = Nothing
-    Private clientFactory As __n83f100b874dda354e66bd637.RemoteClientFactory = Nothing
+    Private clientFactory As App.SharePoint.Sync.SharePointRequestClient = Nothing
     Private browseObjectType As RemoteObjectType = Nothing
     Private remoteObject As Object = Nothing
     Private isWebServiceEnabled As Boolean = False
-    Private Shared remoteContext As r61hVZ.ProviderContext = Nothing
-    Private journal As r61hVZ.JournalLog
+    Private Shared remoteContext As App.VersionHistory.SharePointWeb = Nothing
+    Private journal As App.VersionHistory.SharePointList
 
     ''' <summary>
     ''' One entry in FieldNameComboBox. ToString returns DisplayName because the combo box shows and
@@ -70,7 +70,7 @@ Partial Public Class MetadataUpdateForm
     ''' context goes into the Shared remoteContext, so a new instance replaces it for all instances.
     ''' Nothing is loaded here; RefreshState does that when the form is shown.
     ''' </summary>
-    Public Sub New(ByVal context As r61hVZ.ProviderContext, ByVal listJournal As r61hVZ.JournalLog, ByVal taskOptions As TaskSettings, ByVal connectionDetails As Wizard.ConnectionInfo, ByVal userCredentials As ICredentials)
+    Public Sub New(ByVal context As App.VersionHistory.SharePointWeb, ByVal listJournal As App.VersionHistory.SharePointList, ByVal taskOptions As TaskSettings, ByVal connectionDetails As Wizard.ConnectionInfo, ByVal userCredentials As ICredentials)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
@@ -107,7 +107,7 @@ Partial Public Class MetadataUpdateForm
             Next
             Return False
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.EncodedText246(), StringTable.EncodedText247(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.EncodedText246(), StringTable.EncodedText247(), ex.Message)
             Return False
         End Try
     End Function
@@ -156,7 +156,7 @@ Partial Public Class MetadataUpdateForm
                 End If
             Next
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText245(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText245(), ex.Message)
         End Try
     End Function
 
@@ -205,7 +205,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText244(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText244(), ex.Message)
         End Try
     End Function
 #End Region
@@ -228,22 +228,22 @@ Partial Public Class MetadataUpdateForm
                 StatusToolTip.SetToolTip(WebServiceStatusBox, StringTable.EncodedText241())
             End If
             If journal IsNot Nothing Then
-                For Each field As r61hVZ.MetadataItem In journal.__nec6e1c77fb34b500939e1aa0()
+                For Each field As App.VersionHistory.SharePointField In journal.Fields
                     ' Fields passing q4CKF() are listed, except TextAt9480Len22, which goes
                     ' through the second branch. The system columns in the ElseIf list are offered
                     ' only when the provider is enabled. Without it, only TextAt9480Len22 and
                     ' ReadText4994Of10 are offered.
-                    If field.q4CKF() And Not field.d6vDpZ() = StringTable.TextAt9480Len22() Then
-                        FieldNameComboBox.Items.Add(New MetadataChoice(field.ytPx1Z(), field.d6vDpZ(), field.__nb0abfb095c5eae6afe17cf63(), field.__nebf296fcac8fda7c76028b0c()))
-                    ElseIf field.d6vDpZ() = StringTable.EncodedText229() Or field.d6vDpZ() = StringTable.EncodedText230() Or _
-                    field.d6vDpZ() = StringTable.EncodedText212() Or field.d6vDpZ() = StringTable.EncodedText231() Or field.d6vDpZ() = StringTable.TextAt9480Len22() Or _
-                    field.d6vDpZ() = StringTable.EncodedText232() Or field.d6vDpZ() = StringTable.EncodedText233() Or field.d6vDpZ() = StringTable.EncodedText226() Or _
-                    field.d6vDpZ() = StringTable.ReadText4994Of10() Then
+                    If field.IsEditable And Not field.InternalName = StringTable.TextAt9480Len22() Then
+                        FieldNameComboBox.Items.Add(New MetadataChoice(field.DisplayName, field.InternalName, field.Type, field.Required))
+                    ElseIf field.InternalName = StringTable.EncodedText229() Or field.InternalName = StringTable.EncodedText230() Or _
+                    field.InternalName = StringTable.EncodedText212() Or field.InternalName = StringTable.EncodedText231() Or field.InternalName = StringTable.TextAt9480Len22() Or _
+                    field.InternalName = StringTable.EncodedText232() Or field.InternalName = StringTable.EncodedText233() Or field.InternalName = StringTable.EncodedText226() Or _
+                    field.InternalName = StringTable.ReadText4994Of10() Then
                         If settingsProvider.IsEnabled Then
-                            FieldNameComboBox.Items.Add(New MetadataChoice(field.ytPx1Z(), field.d6vDpZ(), field.__nb0abfb095c5eae6afe17cf63(), field.__nebf296fcac8fda7c76028b0c()))
+                            FieldNameComboBox.Items.Add(New MetadataChoice(field.DisplayName, field.InternalName, field.Type, field.Required))
                         Else
-                            If field.d6vDpZ() = StringTable.TextAt9480Len22() Or field.d6vDpZ() = StringTable.ReadText4994Of10() Then
-                                FieldNameComboBox.Items.Add(New MetadataChoice(field.ytPx1Z(), field.d6vDpZ(), field.__nb0abfb095c5eae6afe17cf63(), field.__nebf296fcac8fda7c76028b0c()))
+                            If field.InternalName = StringTable.TextAt9480Len22() Or field.InternalName = StringTable.ReadText4994Of10() Then
+                                FieldNameComboBox.Items.Add(New MetadataChoice(field.DisplayName, field.InternalName, field.Type, field.Required))
                             End If
                         End If
                     End If
@@ -253,7 +253,7 @@ Partial Public Class MetadataUpdateForm
             ' default, False.
             Return True
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt16024Len20(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt16024Len20(), ex.Message)
         End Try
     End Function
 
@@ -294,14 +294,14 @@ Partial Public Class MetadataUpdateForm
     Private Sub SelectField(ByVal internalName As String)
         Try
             Dim unusedText As String = String.Empty
-            For Each field As r61hVZ.MetadataItem In journal.__nec6e1c77fb34b500939e1aa0()
-                If internalName = field.d6vDpZ() Then
+            For Each field As App.VersionHistory.SharePointField In journal.Fields
+                If internalName = field.InternalName Then
                     currentField = field
                     Exit For
                 End If
             Next
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText239(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText239(), ex.Message)
         End Try
     End Sub
 
@@ -315,13 +315,13 @@ Partial Public Class MetadataUpdateForm
         Dim defaultText As String = String.Empty
 
         Try
-            For Each field As r61hVZ.MetadataItem In journal.__nec6e1c77fb34b500939e1aa0()
-                If internalName = field.d6vDpZ() Then
+            For Each field As App.VersionHistory.SharePointField In journal.Fields
+                If internalName = field.InternalName Then
                     currentField = field
 
                     ' Each type shows exactly one of the four value editors. The assign handlers
                     ' rely on that to know which control holds the value.
-                    Select Case field.__nb0abfb095c5eae6afe17cf63()
+                    Select Case field.Type
                         Case StringTable.TextAt600Len16()
                             FieldValueDatePicker.Visible = True
                             ValueTextBox.Visible = False
@@ -331,11 +331,11 @@ Partial Public Class MetadataUpdateForm
                             ' An empty default or EncodedText236 starts the picker at today,
                             ' formatted by CStr with the current culture. Any other default text
                             ' is given to the picker as is.
-                            If String.IsNullOrEmpty(field.rtMrnZ()) = False Then
-                                If field.rtMrnZ() = StringTable.EncodedText236() Then
+                            If String.IsNullOrEmpty(field.DefaultValue) = False Then
+                                If field.DefaultValue = StringTable.EncodedText236() Then
                                     FieldValueDatePicker.Text = CStr(DateTime.Today)
                                 Else
-                                    FieldValueDatePicker.Text = field.rtMrnZ()
+                                    FieldValueDatePicker.Text = field.DefaultValue
                                 End If
                             Else
                                 FieldValueDatePicker.Text = CStr(DateTime.Today)
@@ -345,25 +345,25 @@ Partial Public Class MetadataUpdateForm
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            choices = field.__nc7f9c0771b0438e0da885fae()
+                            choices = field.Choices
                         Case StringTable.EncodedText220(), StringTable.TextAt38620Len22()
                             ValueTextBox.Visible = True
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            lookupName = field.QMUSnZ()
+                            lookupName = field.ListGuid
                         Case StringTable.EncodedText222(), StringTable.EncodedText223()
                             ValueTextBox.Visible = True
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            defaultText = field.rtMrnZ()
+                            defaultText = field.DefaultValue
                         Case StringTable.EncodedText237()
                             FieldValueComboBox.Visible = True
                             MetadataOptionsComboBox.Visible = False
@@ -375,15 +375,15 @@ Partial Public Class MetadataUpdateForm
                             ' field default as its text.
                             FieldValueComboBox.Items.Add(StringTable.TextAt7268Len6())
                             FieldValueComboBox.Items.Add(StringTable.ReadText406Of4())
-                            FieldValueComboBox.Text = field.rtMrnZ()
+                            FieldValueComboBox.Text = field.DefaultValue
                         Case StringTable.EncodedText214()
                             ValueTextBox.Visible = True
                             FieldValueComboBox.Visible = False
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                             SelectValuesButton.Enabled = True
-                            defaultText = field.rtMrnZ()
+                            defaultText = field.DefaultValue
                         Case Else
                             ValueTextBox.Visible = True
                             ValueTextBox.Text = ""
@@ -391,14 +391,14 @@ Partial Public Class MetadataUpdateForm
                             MetadataOptionsComboBox.Visible = False
                             FieldValueDatePicker.Visible = False
                             SelectValuesButton.Enabled = False
-                            ValueTextBox.Text = field.rtMrnZ()
+                            ValueTextBox.Text = field.DefaultValue
                     End Select
                     Exit For
                 End If
             Next
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText238(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText238(), ex.Message)
         End Try
     End Sub
 
@@ -419,7 +419,7 @@ Partial Public Class MetadataUpdateForm
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText235(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText235(), ex.Message)
         End Try
     End Sub
 
@@ -571,7 +571,7 @@ Partial Public Class MetadataUpdateForm
                 settings.FileOptions.VersionSuppressRequired = True
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt17476Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt17476Len8(), ex.Message)
         End Try
     End Sub
 
@@ -608,10 +608,10 @@ Partial Public Class MetadataUpdateForm
         settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.None
         settings.Metadata.FolderModifiedBy = ""
 
-        settings.Metadata.FileContentTypeOption = ContentTypeOptions.None
+        settings.Metadata.FileContentTypeOption = ContentTypeOptions.UseDefault
         settings.Metadata.FileContentType = ""
 
-        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.None
+        settings.Metadata.FolderContentTypeOption = ContentTypeOptions.UseDefault
         settings.Metadata.FolderContentType = ""
 
         settings.Metadata.FileContentApprovalStatus = ContentApprovalStatusOptions.None
@@ -683,7 +683,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt546Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt546Len8(), ex.Message)
         End Try
     End Sub
 
@@ -778,19 +778,19 @@ Partial Public Class MetadataUpdateForm
                 ShowFieldValueEditor(internalName)
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText234(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText234(), ex.Message)
         End Try
     End Sub
 
     Private Sub SelectValuesButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectValuesButton.Click
         Dim searchForm As BdcSearchForm
         Dim pickerForm As FieldValuePickerForm = Nothing
-        Dim selectedField As r61hVZ.MetadataItem = Nothing
+        Dim selectedField As App.VersionHistory.SharePointField = Nothing
         Dim valueNames As New List(Of String)
         Dim appendValues As Boolean
-        Dim multiPicker As TlkZxZ.MultiValuePicker = Nothing
+        Dim multiPicker As App.Menus.PeoplePickerForm = Nothing
         Dim selectedText As String
-        Dim entries As List(Of TlkZxZ.ValueEntry) = Nothing
+        Dim entries As List(Of App.Menus.NamePair) = Nothing
         selectedText = Nothing
         appendValues = False
         searchForm = Nothing
@@ -801,7 +801,7 @@ Partial Public Class MetadataUpdateForm
             ' disposed in Finally.
             pickerForm = New FieldValuePickerForm(selectedField, ValueTextBox.Text)
             Try
-                Select Case selectedField.__nb0abfb095c5eae6afe17cf63()
+                Select Case selectedField.Type
                     Case StringTable.EncodedText220()
                         pickerForm.MultiSelect = False
                         pickerForm.AlternateTitle = False
@@ -816,27 +816,27 @@ Partial Public Class MetadataUpdateForm
                         pickerForm.AlternateTitle = True
                     Case StringTable.EncodedText222()
                         pickerForm.MultiSelect = False
-                        multiPicker = New TlkZxZ.MultiValuePicker(remoteContext, True)
+                        multiPicker = New App.Menus.PeoplePickerForm(remoteContext, True)
                         appendValues = False
                     Case StringTable.EncodedText223()
                         pickerForm.MultiSelect = True
-                        multiPicker = New TlkZxZ.MultiValuePicker(remoteContext, False)
+                        multiPicker = New App.Menus.PeoplePickerForm(remoteContext, False)
                         appendValues = True
                     Case StringTable.EncodedText214()
-                        searchForm = New BdcSearchForm(remoteContext.__n35486bd99d56c30be7b46863(), networkCredentials, selectedField)
+                        searchForm = New BdcSearchForm(remoteContext.Url, networkCredentials, selectedField)
                 End Select
             Catch selectEx As Exception
-                AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText224(), selectEx.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText224(), selectEx.Message)
                 System.Windows.Forms.MessageBox.Show(StringTable.EncodedText225() & selectEx.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Try
 
             ' The EncodedText226 column opens the comment editor instead of any picker.
-            If selectedField.d6vDpZ() <> StringTable.EncodedText226() Then
-                If Not (selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText222()) And Not (selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText223()) And Not (selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText214()) Then
+            If selectedField.InternalName <> StringTable.EncodedText226() Then
+                If Not (selectedField.Type = StringTable.EncodedText222()) And Not (selectedField.Type = StringTable.EncodedText223()) And Not (selectedField.Type = StringTable.EncodedText214()) Then
                     If pickerForm.ShowDialog() = DialogResult.OK Then
                         ValueTextBox.Text = pickerForm.SelectedValues
                     End If
-                ElseIf selectedField.__nb0abfb095c5eae6afe17cf63() = StringTable.EncodedText214() Then
+                ElseIf selectedField.Type = StringTable.EncodedText214() Then
                     If searchForm.ShowDialog() = DialogResult.OK Then
                         ' Text is set before Tag on purpose. Assigning Text raises TextChanged,
                         ' which empties Tag, so the reverse order would lose the key the search
@@ -846,16 +846,16 @@ Partial Public Class MetadataUpdateForm
                     End If
                 ElseIf multiPicker IsNot Nothing Then
                     If multiPicker.ShowDialog() = DialogResult.OK Then
-                        entries = multiPicker.vlScMZ()
-                        For Each entry As TlkZxZ.ValueEntry In entries
+                        entries = multiPicker.CachedItems
+                        For Each entry As App.Menus.NamePair In entries
                             ' In append mode each entry is followed by EncodedText227, so entries
                             ' A and B give A, separator, B, separator. In single mode the last
                             ' entry wins. selectedText starts as Nothing, which & treats as an
                             ' empty string.
                             If appendValues Then
-                                selectedText = selectedText & entry.__n8ce5b0e1ad08923e462bdd0f & StringTable.EncodedText227()
+                                selectedText = selectedText & entry.Key & StringTable.EncodedText227()
                             Else
-                                selectedText = entry.__n8ce5b0e1ad08923e462bdd0f
+                                selectedText = entry.Key
                             End If
                         Next
                         ' SpecifyValueTextBox is enabled only while an option with a specify value
@@ -873,7 +873,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText228(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText228(), ex.Message)
         Finally
             If multiPicker IsNot Nothing Then
                 multiPicker.Dispose()
@@ -897,31 +897,31 @@ Partial Public Class MetadataUpdateForm
             If String.IsNullOrEmpty(settings.DestinationSite.UserContextName) = False Then
                 macroValues.Add(StringTable.ReadText5490Of18(), settings.DestinationSite.UserContextName)
             Else
-                macroValues.Add(StringTable.ReadText5490Of18(), VisualBasicHost.CurrentUserContext.User.Name)
+                macroValues.Add(StringTable.ReadText5490Of18(), Global.My.User.Name)
             End If
 
             ' Without a PF7lmZ value the second macro falls back to ReadText33074Of16. The
             ' dictionary is new on each call, so each key is added only once.
-            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).PF7lmZ()) = False Then
-                macroValues.Add(StringTable.TextAt4196Len18(), CType(settings, Pelvera.SPListM.TaskBase).PF7lmZ())
+            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).TaskName) = False Then
+                macroValues.Add(StringTable.TextAt4196Len18(), CType(settings, Pelvera.SPListM.TaskBase).TaskName)
             Else
                 macroValues.Add(StringTable.TextAt4196Len18(), StringTable.ReadText33074Of16())
             End If
 
             commentEditor = New Wizard.CommentEditorDialog(StringTable.ReadText32916Of124(), ValueTextBox.Text, macroValues)
-            commentEditor.aZlmwZ(True)
+            commentEditor.SetValidation(True)
 
             commentEditor.Text = StringTable.ReadText30778Of34()
-            commentEditor.LBQS3(StringTable.ReadText20462Of10(), StringTable.ReadText30186Of24())
-            commentEditor.__n04f2c44c11eaac0b4afedeaf(Pelvera.Office.Application.UI.MacroFieldParenthesis.Locale)
+            commentEditor.CreateParameters(StringTable.ReadText20462Of10(), StringTable.ReadText30186Of24())
+            commentEditor.SetMacroFieldParenthesis(Pelvera.Office.Application.UI.MacroFieldParenthesis.Locale)
 
             ' The editor's text replaces the box only on OK; any other result keeps the earlier
             ' text.
             If commentEditor.ShowDialog() = DialogResult.OK Then
-                ValueTextBox.Text = commentEditor.__n8fe79d8e1cbe5b12df6fb04a()
+                ValueTextBox.Text = commentEditor.UpdatedExpression()
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText219(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText219(), ex.Message)
         Finally
             macroValues = Nothing
             If commentEditor IsNot Nothing Then
@@ -995,7 +995,7 @@ Partial Public Class MetadataUpdateForm
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText218(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText218(), ex.Message)
         End Try
     End Sub
 
@@ -1009,9 +1009,9 @@ Partial Public Class MetadataUpdateForm
 
                 If Not String.IsNullOrEmpty(columnName) Then
                     ' EncodedText212 cannot be assigned to files when
-                    ' journal.__n44743630dc4ac83e8f128480() returns 1. The folder handler has no
+                    ' journal.BaseType returns 1. The folder handler has no
                     ' such check.
-                    If journal IsNot Nothing AndAlso internalName = StringTable.EncodedText212() AndAlso journal.__n44743630dc4ac83e8f128480() = 1 Then
+                    If journal IsNot Nothing AndAlso internalName = StringTable.EncodedText212() AndAlso journal.BaseType = 1 Then
                         System.Windows.Forms.MessageBox.Show(StringTable.EncodedText213(), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
                         alreadyAdded = HasRowWithInternalName(internalName, FileMetadataView)
@@ -1066,7 +1066,7 @@ Partial Public Class MetadataUpdateForm
             End If
             FileMetadataView.Refresh()
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText217(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText217(), ex.Message)
         End Try
     End Sub
 
@@ -1104,7 +1104,7 @@ Partial Public Class MetadataUpdateForm
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText211(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText211(), ex.Message)
         End Try
     End Sub
 
@@ -1159,7 +1159,7 @@ Partial Public Class MetadataUpdateForm
 
                 If settings.Metadata.ImportFileCreatedDate Then
                     'Here we set type of DateUpdateValue, not value
-                    settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                    settings.Metadata.FileCreatedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                     ' Text without a zone is read as UTC (AssumeUniversal) and the result stays
                     ' UTC (AdjustToUniversal), using invariant culture rules. Text that fails to
                     ' parse turns the option back to None.
@@ -1178,7 +1178,7 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.ImportFolderCreatedDate = Not String.IsNullOrEmpty(value)
                 If settings.Metadata.ImportFolderCreatedDate Then
                     'Here we set type of DateUpdateValue, not value
-                    settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                    settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                     If Date.TryParse(value, CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal Or DateTimeStyles.AssumeUniversal, folderDate) = False Then
                         settings.Metadata.FolderCreatedDateOptions = SystemDateUpdateOptions.None
                     End If
@@ -1188,7 +1188,7 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.FolderCreatedDate = CStr(folderDate)
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText207(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText207(), ex.Message)
         End Try
     End Sub
 
@@ -1205,10 +1205,10 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.None
                         settings.Metadata.FileModifiedDate = ""
                     Case StringTable.ReadText46018Of68()
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.SetCurrentDate
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.SharePointColumn
                         settings.Metadata.FileModifiedDate = ""
                     Case Else
-                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FileModifiedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FileModifiedDate = value
                 End Select
             Else
@@ -1218,15 +1218,15 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.None
                         settings.Metadata.FolderModifiedDate = ""
                     Case StringTable.ReadText46018Of68()
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.SetCurrentDate
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.SharePointColumn
                         settings.Metadata.FolderModifiedDate = ""
                     Case Else
-                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FolderModifiedDate = value
                 End Select
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText206(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText206(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1238,15 +1238,15 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.ImportFileCreatedBy = Not String.IsNullOrEmpty(value)
                 ' The option is SetSpecifiedValue even for an empty value; only the import flag
                 ' reflects emptiness.
-                settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                 settings.Metadata.FileCreatedBy = value
             Else
                 settings.Metadata.ImportFolderCreatedBy = Not String.IsNullOrEmpty(value)
-                settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                 settings.Metadata.FolderCreatedBy = value
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText204(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText204(), ex.Message)
         End Try
     End Sub
 
@@ -1262,10 +1262,10 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FileModifiedBy = ""
                     Case StringTable.ReadText42954Of78()
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.SetCurrentUser
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.SharePointColumn
                         settings.Metadata.FileModifiedBy = ""
                     Case Else
-                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FileModifiedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FileModifiedBy = value
                 End Select
             Else
@@ -1275,15 +1275,15 @@ Partial Public Class MetadataUpdateForm
                         settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.None
                         settings.Metadata.FolderModifiedBy = ""
                     Case StringTable.ReadText42954Of78()
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.SetCurrentUser
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.SharePointColumn
                         settings.Metadata.FolderModifiedBy = ""
                     Case Else
-                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.SetSpecifiedValue
+                        settings.Metadata.FolderModifiedByOptions = SystemUserUpdateOptions.UseSpecifiedValue
                         settings.Metadata.FolderModifiedBy = value
                 End Select
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText203(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText203(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1295,23 +1295,23 @@ Partial Public Class MetadataUpdateForm
                 ' TextAt23416Len22 leaves the content type unchanged. Any other text is taken as
                 ' the content type to set.
                 If value = StringTable.TextAt23416Len22() Then
-                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.None
+                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.UseDefault
                     settings.Metadata.FileContentType = ""
                 Else
-                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.SetSpecifiedValue
+                    settings.Metadata.FileContentTypeOption = ContentTypeOptions.Specified
                     settings.Metadata.FileContentType = value
                 End If
             Else
                 If value = StringTable.TextAt23416Len22() Then
-                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.None
+                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.UseDefault
                     settings.Metadata.FolderContentType = ""
                 Else
-                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.SetSpecifiedValue
+                    settings.Metadata.FolderContentTypeOption = ContentTypeOptions.Specified
                     settings.Metadata.FolderContentType = value
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText201(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText201(), ex.Message)
         End Try
     End Sub
 
@@ -1353,7 +1353,7 @@ Partial Public Class MetadataUpdateForm
                 End Select
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText200(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText200(), ex.Message)
         End Try
     End Sub
 
@@ -1368,7 +1368,7 @@ Partial Public Class MetadataUpdateForm
                 settings.Metadata.FolderContentApprovalStatusComment = value
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText199(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText199(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1378,11 +1378,11 @@ Partial Public Class MetadataUpdateForm
         Try
             ' Check-in comments apply only to files; a call with isFile False changes nothing.
             If isFile Then
-                settings.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.DefaultCheckInComments
+                settings.FileOptions.DefaultCheckInCommentOption = CheckInCommentOptions.Default
                 settings.FileOptions.CheckInComments = value
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText198(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.EncodedText198(), ex.Message)
         End Try
     End Sub
 #End Region
@@ -1429,7 +1429,7 @@ Partial Public Class MetadataUpdateForm
     End Sub
 
     Private Sub RefreshButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
-        progressIndicator.__n8ac99317c1eaf9a81127e756(Me, "", Nothing)
+        progressIndicator.Start(Me, "", Nothing)
         ' After reconnecting, the field list is rebuilt and the value editors are cleared, so no
         ' text typed for a field from the old list remains.
         LoadFieldChoices()
@@ -1446,10 +1446,10 @@ Partial Public Class MetadataUpdateForm
 #End Region
 
 #Region "Remote Document Container and Browsing when page loading"
-    Private Sub ProgressIndicator_Initialize(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) Handles progressIndicator.Initialize
+    Private Sub ProgressIndicator_Initialize(ByVal sender As Object, ByVal e As Wizard.ActionEventArgs) Handles progressIndicator.DoWork
         Try
-            progressIndicator.__n31a2719482419b0b956ec4ca(True)
-            progressIndicator.__na8681e1addc28b345904a4d2(StringTable.ReadText67868Of54())
+            progressIndicator.ShowMarqueeProgress(True)
+            progressIndicator.UpdateStatus(StringTable.ReadText67868Of54())
             ' remoteContext is Shared, so disposing and replacing it here also changes what every
             ' other instance of this form sees.
             If remoteContext IsNot Nothing Then
@@ -1459,35 +1459,35 @@ Partial Public Class MetadataUpdateForm
             If journal IsNot Nothing Then
                 ' The site URL is read from the journal before the journal is disposed. It is the
                 ' only source of siteUrl for the new context built below.
-                siteUrl = journal.__na125081a0ea7a5c88b26f709()
+                siteUrl = journal.Context.Url
                 journal.Dispose()
                 journal = Nothing
             End If
-            clientFactory = New __n83f100b874dda354e66bd637.RemoteClientFactory(networkCredentials, AppSettings.up())
-            remoteContext = clientFactory.__nf0aee4889e3db025d72c081c(siteUrl, "")
-            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).PF7lmZ()) Then
-                remoteObject = remoteContext.__n86160922911807d518cf89cb(siteUrl, browseObjectType)
+            clientFactory = New App.SharePoint.Sync.SharePointRequestClient(networkCredentials, AppSettings.GetConnectionOptions())
+            remoteContext = clientFactory.OpenSession(siteUrl, "")
+            If String.IsNullOrEmpty(CType(settings, Pelvera.SPListM.TaskBase).TaskName) Then
+                remoteObject = remoteContext.FindObject(siteUrl, browseObjectType)
             Else
-                remoteObject = remoteContext.__n86160922911807d518cf89cb(settings.DestinationSite.TargetLibraryUrl, browseObjectType)
+                remoteObject = remoteContext.FindObject(settings.DestinationSite.TargetLibraryUrl, browseObjectType)
             End If
 
             ' journal is replaced only when the browsed object is a list. Otherwise it stays
             ' Nothing after the disposal above, and LoadFieldChoices then adds no columns.
             If browseObjectType = RemoteObjectType.List Then
-                journal = CType(remoteObject, r61hVZ.JournalLog)
+                journal = CType(remoteObject, App.VersionHistory.SharePointList)
             End If
 
             ' The web service check runs only when the version family is not SP1e11. For SP1e11,
             ' isWebServiceEnabled and the provider's IsEnabled flag keep their earlier values.
-            If remoteContext.__nb51a80b70327edd44be69cbd().__n1c94c7bc37d47bde89cffede() <> SPVersionFamily.SP1e11 Then
-                isWebServiceEnabled = __nd1297cca971184273d7db585.__nc9da59e6f92725ceed51187c.__n2f1205d551d94b4fb6c9a09a(remoteContext.__n35486bd99d56c30be7b46863(), CType(CObj(networkCredentials), __n83f100b874dda354e66bd637.RemoteClientFactory))
+            If remoteContext.SiteContext.Family <> SPVersionFamily.SharePoint2003 Then
+                isWebServiceEnabled = RecordSource.IsServiceAvailable(remoteContext.Url, clientFactory)
                 CType(CObj(connection), ITaskSettingsProvider).IsEnabled = isWebServiceEnabled
             End If
         Catch ex As Exception
-            AppLogger.LogManager.eWkNW().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
         Finally
             ' Hiding the indicator in Finally keeps it from staying up when connecting fails.
-            progressIndicator.__n31a2719482419b0b956ec4ca(False)
+            progressIndicator.ShowMarqueeProgress(False)
         End Try
     End Sub
 

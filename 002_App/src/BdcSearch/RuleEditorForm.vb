@@ -16,7 +16,7 @@ Public Class RuleEditorForm
     ''' whether metadata or delete rules are edited. InitializeComponent must run first because the
     ''' captions below are set on its controls.
     ''' </summary>
-    Public Sub New(ByVal m_TaskSettings As TaskSettings, ByVal s1 As JournalLog, ByVal obj_SitelistPath As String, ByVal credentials As ICredentials)
+    Public Sub New(ByVal m_TaskSettings As TaskSettings, ByVal s1 As App.VersionHistory.SharePointList, ByVal obj_SitelistPath As String, ByVal credentials As ICredentials)
         InitializeComponent()
         myTaskSettings = m_TaskSettings
         SharepointList5Browser = s1
@@ -119,7 +119,7 @@ Public Class RuleEditorForm
 
             ' GetBaseType() = 1 adds two entries and any other base type adds one. The
             ' TextAt64302Len18 entry requires an integer value.
-            If SharepointList5Browser IsNot Nothing AndAlso SharepointList5Browser.GetBaseType() = 1 Then
+            If SharepointList5Browser IsNot Nothing AndAlso SharepointList5Browser.BaseType = 1 Then
                 FieldComboBox.Items.Add(New FilterChoice(StringTable.TextAt64302Len18(), StringTable.TextAt1018Len20(), StringTable.TextAt64302Len18(), StringTable.TextAt38030Len12(), True, False))
                 FieldComboBox.Items.Add(New FilterChoice(StringTable.TextAt64076Len28(), StringTable.TextAt1018Len20(), StringTable.TextAt64076Len28(), StringTable.TextAt2634Len8(), False, False))
             Else
@@ -132,31 +132,31 @@ Public Class RuleEditorForm
             FieldComboBox.Items.Add(New FilterChoice(StringTable.TextAt4718Len30(), StringTable.TextAt1018Len20(), StringTable.TextAt4718Len30(), StringTable.TextAt2634Len8(), False, False))
 
             If SharepointList5Browser IsNot Nothing Then
-                For Each column As MetadataItem In SharepointList5Browser.GetFields()
+                For Each column As App.VersionHistory.SharePointField In SharepointList5Browser.Fields
                     ' This skips non-editable columns, the TextAt9480Len22 column and three field
                     ' types.
-                    If column.IsEditable() And Not (column.GetInternalName() = StringTable.TextAt9480Len22()) And Not (column.GetFieldType() = StringTable.TextAt39250Len8()) And Not (column.GetFieldType() = StringTable.TextAt304Len10()) And Not (column.GetFieldType() = StringTable.TextAt458Len6()) Then
+                    If column.IsEditable() And Not (column.InternalName = StringTable.TextAt9480Len22()) And Not (column.Type = StringTable.TextAt39250Len8()) And Not (column.Type = StringTable.TextAt304Len10()) And Not (column.Type = StringTable.TextAt458Len6()) Then
                         ' Each pair of types is stored under its first name, so list columns never
                         ' carry TextAt39364Len16 or TextAt38620Len22 in _fieldType. Integer types
                         ' set requiresIntegerValue, and multi-valued columns set
                         ' usesOperatorSubset.
-                        If column.GetFieldType() = StringTable.TextAt38030Len12() Or column.GetFieldType() = StringTable.TextAt39364Len16() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), StringTable.TextAt38030Len12(), True, False))
-                        ElseIf column.GetFieldType() = StringTable.TextAt600Len16() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), StringTable.TextAt600Len16(), False, False))
-                        ElseIf column.GetFieldType() = StringTable.TextAt38232Len22() Or column.GetFieldType() = StringTable.TextAt38620Len22() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), StringTable.TextAt38232Len22(), False, False))
-                        ElseIf column.IsMultiValued() Then
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), column.GetFieldType(), False, True))
+                        If column.Type = StringTable.TextAt38030Len12() Or column.Type = StringTable.TextAt39364Len16() Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, StringTable.TextAt38030Len12(), True, False))
+                        ElseIf column.Type = StringTable.TextAt600Len16() Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, StringTable.TextAt600Len16(), False, False))
+                        ElseIf column.Type = StringTable.TextAt38232Len22() Or column.Type = StringTable.TextAt38620Len22() Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, StringTable.TextAt38232Len22(), False, False))
+                        ElseIf column.AllowMultiple Then
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, column.Type, False, True))
                         Else
-                            FieldComboBox.Items.Add(New FilterChoice(column.GetDisplayName(), StringTable.TextAt1018Len20(), column.GetInternalName(), column.GetFieldType(), False, False))
+                            FieldComboBox.Items.Add(New FilterChoice(column.DisplayName, StringTable.TextAt1018Len20(), column.InternalName, column.Type, False, False))
                         End If
                     End If
                 Next
             End If
 
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt16024Len20(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt16024Len20(), ex.Message)
         End Try
     End Sub
 
@@ -197,7 +197,7 @@ Public Class RuleEditorForm
             ' Import; an existing task restores its saved choice.
             If _SitelistPath = StringTable.ReadText84Of12() Then
                 myMetadataRuleSettings = cursettings.UpdateRuleSettings
-                If Not String.IsNullOrEmpty(cursettings.GetTaskId()) Then
+                If Not String.IsNullOrEmpty(cursettings.TaskName) Then
                     ImportRadioButton.Checked = myMetadataRuleSettings.ImportIfRuleSatisfied
                     DontImportRadioButton.Checked = Not myMetadataRuleSettings.ImportIfRuleSatisfied
                 Else
@@ -222,7 +222,7 @@ Public Class RuleEditorForm
                 End If
             Else
                 myDeleteRuleSettings = cursettings.DeleteRuleSettings
-                If Not String.IsNullOrEmpty(cursettings.GetTaskId()) Then
+                If Not String.IsNullOrEmpty(cursettings.TaskName) Then
                     ImportRadioButton.Checked = myDeleteRuleSettings.ImportIfRuleSatisfied
                     DontImportRadioButton.Checked = Not myDeleteRuleSettings.ImportIfRuleSatisfied
                 Else
@@ -244,7 +244,7 @@ Public Class RuleEditorForm
                 End If
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58956Len18(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58956Len18(), ex.Message)
         End Try
     End Sub
 
@@ -325,7 +325,7 @@ Public Class RuleEditorForm
             Next
 
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58430Len32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58430Len32(), ex.Message)
         Finally
             ' Because this is set in Finally, the partial counts are still compared after a logged
             ' exception.
@@ -352,7 +352,7 @@ Public Class RuleEditorForm
             result -= 1
             numOfString = result
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58156Len18(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt58156Len18(), ex.Message)
         End Try
         Return numOfString
     End Function
@@ -378,7 +378,7 @@ Public Class RuleEditorForm
 
         Catch ex As Exception
             rulevaliadtionState = False
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt14666Len16(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt14666Len16(), ex.Message)
         End Try
         Return rulevaliadtionState
     End Function
@@ -431,7 +431,7 @@ Public Class RuleEditorForm
             isValid = True
         Catch ex As Exception
             isValid = False
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt54244Len32(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt54244Len32(), ex.Message)
         End Try
         Return isValid
     End Function
@@ -470,19 +470,19 @@ Public Class RuleEditorForm
                 InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text
                 DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text
             ElseIf OperatorComboBox.Text = StringTable.TextAt60592Len22() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(value + StringTable.TextAt854Len2())
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(value + StringTable.TextAt854Len2())
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             ElseIf OperatorComboBox.Text = StringTable.TextAt60356Len18() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt854Len2() + value)
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() + value)
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             ElseIf OperatorComboBox.Text = StringTable.TextAt53566Len8() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2())
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2())
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             ElseIf OperatorComboBox.Text = StringTable.TextAt60088Len16() Then
-                InternalRule = txt_Savebtn + StringTable.TextAt2412Len4() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt53024Len6() + value + StringTable.TextAt11846Len6()) + _
-                    StringTable.TextAt52398Len8() + getfieldvalues.ToInternalString() + StringTable.TextAt11478Len6() + DateTextFormatter.EscapeValue(value) + _
-                    StringTable.TextAt52396Len10() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + DateTextFormatter.EscapeValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2()) + StringTable.TextAt2512Len2()
-                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                InternalRule = txt_Savebtn + StringTable.TextAt2412Len4() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt53024Len6() + value + StringTable.TextAt11846Len6()) + _
+                    StringTable.TextAt52398Len8() + getfieldvalues.ToInternalString() + StringTable.TextAt11478Len6() + App.Text.TextEncoder.FormatValue(value) + _
+                    StringTable.TextAt52396Len10() + getfieldvalues.ToInternalString() + StringTable.TextAt53562Len14() + App.Text.TextEncoder.FormatValue(StringTable.TextAt854Len2() + value + StringTable.TextAt854Len2()) + StringTable.TextAt2512Len2()
+                DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
             Else
                 Dim dateValue As DateTime = DateTime.MinValue
                 ' Any value that DateTime.TryParse accepts under the current culture is treated as
@@ -504,8 +504,8 @@ Public Class RuleEditorForm
                         InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + value
                         DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + value
                     Else
-                        InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
-                        DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + DateTextFormatter.EscapeValue(value)
+                        InternalRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToInternalString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
+                        DisplayRule = txt_Savebtn + StringTable.TextAt2384Len2() + getfieldvalues.ToString() + StringTable.TextAt2408Len4() + OperatorComboBox.Text + StringTable.TextAt8Len2() + App.Text.TextEncoder.FormatValue(value)
                     End If
                 End If
             End If
@@ -517,7 +517,7 @@ Public Class RuleEditorForm
             OrToFilterButton.Enabled = True
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt52076Len26(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt52076Len26(), ex.Message)
         Finally
             SetControlEnableState()
         End Try
@@ -569,7 +569,7 @@ Public Class RuleEditorForm
             End If
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt10498Len34(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt10498Len34(), ex.Message)
         End Try
     End Sub
 
@@ -615,7 +615,7 @@ Public Class RuleEditorForm
                 RulesList.Items(index) = cI
             End If
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt74688Len40(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt74688Len40(), ex.Message)
         End Try
     End Sub
 
@@ -661,7 +661,7 @@ Public Class RuleEditorForm
             End If
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt50608Len36(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt50608Len36(), ex.Message)
         End Try
     End Sub
 
@@ -700,7 +700,7 @@ Public Class RuleEditorForm
             End If
             ValueComboBox.Items.Clear()
         Catch ex As Exception
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt47570Len68(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt47570Len68(), ex.Message)
         End Try
     End Sub
 
@@ -814,7 +814,7 @@ Public Class RuleEditorForm
             ' End savemetadatarule  
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt17476Len8(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt732Len44(), StringTable.TextAt17476Len8(), ex.Message)
         End Try
     End Sub
 
@@ -840,30 +840,30 @@ Public Class RuleEditorForm
         InitializeData()
 
     End Sub
-    Private Sub BrowseandSaveAction(ByVal sender As Object, ByVal h As Wizard.ActionEventArgs) Handles _EventHandlerObject.BrowseTypeChanged
+    Private Sub BrowseandSaveAction(ByVal sender As Object, ByVal h As Wizard.ActionEventArgs) Handles _EventHandlerObject.DoWork
 
         Try
-            _EventHandlerObject.ShowBusy(True)
-            _EventHandlerObject.SetStatusText(StringTable.ReadText67868Of54())
+            _EventHandlerObject.ShowMarqueeProgress(True)
+            _EventHandlerObject.UpdateStatus(StringTable.ReadText67868Of54())
 
             ' The site URL is read before the old browser is disposed. Without a browser the
             ' previous _SiteUrl is reused, which is Nothing at first.
             If Not SharepointList5Browser Is Nothing Then
-                _SiteUrl = SharepointList5Browser.GetSiteUrl()
+                _SiteUrl = SharepointList5Browser.Context.Url
                 SharepointList5Browser.Dispose()
                 SharepointList5Browser = Nothing
             End If
-            _ClientContext = New RemoteClientFactory(_credentials, AppSettings.GetConnectionOptions())
+            _ClientContext = New App.SharePoint.Sync.SharePointRequestClient(_credentials, AppSettings.GetConnectionOptions())
 
-            _ListDataRemoting = _ClientContext.OpenSite(_SiteUrl, "")
+            _ListDataRemoting = _ClientContext.OpenSession(_SiteUrl, "")
 
             If Not _ListDataRemoting Is Nothing Then
                 ' A task without an id resolves the site URL; a saved task resolves its
                 ' destination TargetLibraryUrl instead.
-                If String.IsNullOrEmpty(myTaskSettings.GetTaskId()) Then
-                    _objectToCall = _ListDataRemoting.ResolveObject(_SiteUrl, _RemoteObjectType)
+                If String.IsNullOrEmpty(myTaskSettings.TaskName) Then
+                    _objectToCall = _ListDataRemoting.FindObject(_SiteUrl, _RemoteObjectType)
                 Else
-                    _objectToCall = _ListDataRemoting.ResolveObject(myTaskSettings.DestinationSite.TargetLibraryUrl, _RemoteObjectType)
+                    _objectToCall = _ListDataRemoting.FindObject(myTaskSettings.DestinationSite.TargetLibraryUrl, _RemoteObjectType)
                 End If
             End If
 
@@ -871,15 +871,15 @@ Public Class RuleEditorForm
             ' Nothing and BindFieldValues offers only the fixed entries.
             If _RemoteObjectType = RemoteObjectType.List Then
 
-                SharepointList5Browser = CType(_objectToCall, JournalLog)
+                SharepointList5Browser = CType(_objectToCall, App.VersionHistory.SharePointList)
             End If
 
         Catch ex As Exception
 
-            AppLogger.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
+            Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt3798Len42(), StringTable.TextAt19138Len66(), ex.Message)
         Finally
             ' The busy state is cleared even when connecting fails.
-            _EventHandlerObject.ShowBusy(False)
+            _EventHandlerObject.ShowMarqueeProgress(False)
         End Try
     End Sub
 
@@ -887,7 +887,7 @@ Public Class RuleEditorForm
     ''' Start the browse action and reload the fields 
     ''' </summary>
     Private Sub RefreshButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
-        _EventHandlerObject.RaiseAction(Me, "", Nothing)
+        _EventHandlerObject.Start(Me, "", Nothing)
 
         ' This rebinds from whatever SharepointList5Browser holds once the raise returns.
         BindFieldValues(myTaskSettings)

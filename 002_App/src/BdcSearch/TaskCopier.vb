@@ -7,31 +7,31 @@ Imports Pelvera.SPListM.Updating.Model
 Namespace BdcSearch
 
     Public Class TaskCopier
-        Inherits TaskCopierBase
+        Implements App.Core.ITaskCopier
 
 
         ''' <summary>
         ''' Returns True on every path, because exceptions are logged and not rethrown. An unknown
         ''' source name also does nothing and still returns True.
         ''' </summary>
-        Public Function CopyTask(ByVal sourceTaskName As String, ByVal destinationTaskName As String, ByVal userName As String, ByVal password As String) As Boolean
-            Dim objTaskService As CredentialResolver = Nothing
+        Public Function CopyTask(ByVal sourceTaskName As String, ByVal destinationTaskName As String, ByVal userName As String, ByVal password As String) As Boolean Implements App.Core.ITaskCopier.CopyTask
+            Dim objTaskService As Application2.CredentialResolver = Nothing
             Dim objTaskSettings As TaskSettings = Nothing
             Dim objTasks As DataTable = Nothing
             Dim dataRow As DataRow = Nothing
             Try
-                objTaskService = New CredentialResolver
-                objTasks = objTaskService.GetTaskList.Tables(StringTable.TextAt274Len8())
+                objTaskService = New Application2.CredentialResolver
+                objTasks = objTaskService.GetDataSet().Tables(StringTable.TextAt274Len8())
                 dataRow = objTasks.Rows.Find(sourceTaskName)
 
                 If Not dataRow Is Nothing Then
                     Dim tasksFilesDirectory As String = ""
-                    Dim tasksDirectory As String = CredentialResolver.GetTasksFolder() & StringTable.TextAt5610Len2() & sourceTaskName
-                    Dim destinationTaskDirectory As String = CredentialResolver.GetTasksFolder() & StringTable.TextAt5610Len2() & destinationTaskName
+                    Dim tasksDirectory As String = App.Core.CredentialNameSplitter.UserApplicationPath & StringTable.TextAt5610Len2() & sourceTaskName
+                    Dim destinationTaskDirectory As String = App.Core.CredentialNameSplitter.UserApplicationPath & StringTable.TextAt5610Len2() & destinationTaskName
                     ' The destination must resolve inside the tasks folder before anything is
                     ' written, so names with ".." or a rooted path are rejected. The throw lands
                     ' in the catch below and is only logged.
-                    If Not IsInsideFolder(CredentialResolver.GetTasksFolder() & StringTable.TextAt5610Len2(), destinationTaskDirectory) Then
+                    If Not IsInsideFolder(App.Core.CredentialNameSplitter.UserApplicationPath & StringTable.TextAt5610Len2(), destinationTaskDirectory) Then
                         Throw New ArgumentException("The task name does not denote a folder inside the tasks folder.", "destinationTaskName")
                     End If
                     tasksFilesDirectory = dataRow(StringTable.TextAt3194Len8()).ToString
@@ -39,8 +39,8 @@ Namespace BdcSearch
                         ' Settings are saved under the new name before the files are copied. A
                         ' later copy failure therefore leaves the saved settings without their
                         ' files.
-                        objTaskSettings = TaskSettings.Load(sourceTaskName, tasksFilesDirectory)
-                        objTaskSettings.Name = destinationTaskName
+                        objTaskSettings = TaskSettings.ReadTaskSettings(sourceTaskName, tasksFilesDirectory)
+                        objTaskSettings.TaskName = destinationTaskName
                         objTaskSettings.ScheduleSettings.UserName = userName
                         objTaskSettings.ScheduleSettings.Password = password
                         objTaskSettings.ScheduleSettings.HasPasswordChanged = True
@@ -69,19 +69,19 @@ Namespace BdcSearch
                     End If
 
                     ' This runs even when the source task folder does not exist.
-                    objTaskService.UpdateTask(tasksFilesDirectory, destinationTaskName, StringTable.TextAt37732Len16() & DateTextFormatter.Format(sourceTaskName))
+                    objTaskService.UpdateTask(tasksFilesDirectory, destinationTaskName, StringTable.TextAt37732Len16() & App.Text.TextEncoder.FormatValue(sourceTaskName))
                 End If
 
 
             Catch ex As Exception
-                LogManager.GetInstance().WriteToLog(StringTable.TextAt37098Len52(), StringTable.TextAt36462Len16(), sourceTaskName, destinationTaskName, userName, ex.Message)
+                Global.Logging.LogManager.GetInstance().WriteToLog(StringTable.TextAt37098Len52(), StringTable.TextAt36462Len16(), sourceTaskName, destinationTaskName, userName, ex.Message)
             Finally
                 If objTasks IsNot Nothing Then
                     objTasks.Dispose()
                     objTasks = Nothing
                 End If
                 If Not objTaskService Is Nothing Then
-                    objTaskService.GetTaskList.Dispose()
+                    objTaskService.GetDataSet().Dispose()
                     objTaskService = Nothing
                 End If
             End Try

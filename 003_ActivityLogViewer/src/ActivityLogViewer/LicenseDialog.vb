@@ -54,7 +54,7 @@ Friend Class LicenseDialog
         Me.LicenseInfoRichTextBox.Text = ""
         ' The Nothing test must stay ahead of Trim, which would throw on Nothing. OrElse stops
         ' before Trim runs.
-        If (ProductInfo.ProductCode Is Nothing) OrElse (ProductInfo.ProductCode.Trim() = "") Then
+        If (ProductInfo.LicenseEdition Is Nothing) OrElse (ProductInfo.LicenseEdition.Trim() = "") Then
             Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
             Me.LicenseInfoRichTextBox.SelectedText = TextResources.aen()
             Me.LicenseInfoRichTextBox.SelectedText = TextResources.aeo()
@@ -75,43 +75,43 @@ Friend Class LicenseDialog
             Dim versionStr As String()
             ' A yfUE8Z value that matches neither this test nor zv adds no text, and the Upgrade
             ' button keeps its designer text and tag.
-            If (ProductInfo.ProductCode = TextResources.zp()) Or (ProductInfo.ProductCode = TextResources.zq()) Or (ProductInfo.ProductCode = TextResources.zr()) Then
+            If (ProductInfo.LicenseEdition = TextResources.zp()) Or (ProductInfo.LicenseEdition = TextResources.zq()) Or (ProductInfo.LicenseEdition = TextResources.zr()) Then
 
-                If ProductInfo.ProductCode = TextResources.zr() Then
+                If ProductInfo.LicenseEdition = TextResources.zr() Then
                     Me.LicenseInfoRichTextBox.SelectionFont = boldMadeFont
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                     Me.LicenseInfoRichTextBox.SelectedText = TextResources.aet()
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                    Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.CompanyName
+                    Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicensedTo
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                     Me.LicenseInfoRichTextBox.SelectedText = TextResources.aeu()
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                    Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicenseKey
+                    Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicensedCompany
                     Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                     Me.LicenseInfoRichTextBox.SelectedText = TextResources.aev()
                 End If
                 versionStr = New String() {TextResources.aew(), ProductInfo.ShortName, TextResources.aex(), ProductInfo.BuildNumber, TextResources.rb(), ProductInfo.ApplicationId}
                 versionInfo = String.Concat(versionStr)
                 ' For zr the button shows aey. For zp and zq it shows aez, the designer default.
-                Me.UpgradeButton.Text = IIf(ProductInfo.ProductCode = TextResources.zr(), TextResources.aey(), TextResources.aez())
+                Me.UpgradeButton.Text = IIf(ProductInfo.LicenseEdition = TextResources.zr(), TextResources.aey(), TextResources.aez())
                 Me.UpgradeButton.Tag = TextResources.afa()
 
 
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = versionInfo
-            ElseIf ProductInfo.ProductCode = TextResources.zv() Then
+            ElseIf ProductInfo.LicenseEdition = TextResources.zv() Then
                 Me.LicenseInfoRichTextBox.SelectionFont = boldMadeFont
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = TextResources.aet()
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.CompanyName
+                Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicensedTo
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = TextResources.aeu()
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.Red
-                Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicenseKey
+                Me.LicenseInfoRichTextBox.SelectedText = ProductInfo.LicensedCompany
                 Me.LicenseInfoRichTextBox.SelectionColor = System.Drawing.Color.FromKnownColor(KnownColor.ControlText)
                 Me.LicenseInfoRichTextBox.SelectedText = TextResources.aev()
-                versionStr = New String() {TextResources.aew(), ProductInfo.ShortName, TextResources.rb(), ProductInfo.ApplicationId, TextResources.afb(), CStr(LicenseGuard.RemainingDays()), TextResources.afc(), ProductInfo.LicenseKey, TextResources.afd()}
+                versionStr = New String() {TextResources.aew(), ProductInfo.ShortName, TextResources.rb(), ProductInfo.ApplicationId, TextResources.afb(), ProductInfo.RemainingDays, TextResources.afc(), ProductInfo.LicensedCompany, TextResources.afd()}
                 versionInfo = String.Concat(versionStr)
                 Me.LicenseInfoRichTextBox.SelectedText = versionInfo
                 Me.UpgradeButton.Text = TextResources.aey()
@@ -138,7 +138,7 @@ Friend Class LicenseDialog
     Private Sub ShowRegistration(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterButton.Click
         ' The details are redrawn only when this returns True. The title, banner and folder boxes
         ' are not refreshed here, because only RefreshLicenseInfo sets them.
-        If LicenseGuard.Run(True, True) Then
+        If Evaluation.EvaluationRunner.RunEvaluation(True, True) Then
             ShowLicenseDetails()
         End If
 

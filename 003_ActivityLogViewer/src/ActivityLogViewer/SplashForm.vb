@@ -12,9 +12,9 @@ Namespace ActivityLogViewer
             CopyRightLabel.Text = ProductInfo.Copyright & TextResources.zo() & ProductInfo.ContactInfo
             ' Three editions get the long title and one the short; any other leaves the label
             ' empty.
-            If ProductInfo.ProductCode = TextResources.zp() Or ProductInfo.ProductCode = TextResources.zq() Or ProductInfo.ProductCode = TextResources.zr() Then
+            If ProductInfo.LicenseEdition = TextResources.zp() Or ProductInfo.LicenseEdition = TextResources.zq() Or ProductInfo.LicenseEdition = TextResources.zr() Then
                 editionTitle = TextResources.zs() & ProductInfo.BuildNumber & TextResources.zt() & ProductInfo.ShortName & TextResources.zu() & ProductInfo.ApplicationId
-            ElseIf ProductInfo.ProductCode = TextResources.zv() Then
+            ElseIf ProductInfo.LicenseEdition = TextResources.zv() Then
                 editionTitle = ProductInfo.ApplicationId & TextResources.zt() & ProductInfo.ShortName & TextResources.zw()
             End If
             LicenseInfoLabel.Text = editionTitle

@@ -191,7 +191,7 @@ Namespace My
             statusForm.WindowState = FormWindowState.Minimized
             statusForm.Show()
 
-            checkResult = App.Core.LicenseGuard.Run(False, False)
+            checkResult = Evaluation.EvaluationRunner.RunEvaluation(False, False)
 
             statusForm.Close()
             statusForm = Nothing

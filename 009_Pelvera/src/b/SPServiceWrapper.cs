@@ -3,11 +3,11 @@ using System.Text;
 using System.Security;
 using System.Net;
 using System.Xml;
-using RG6vRZ;
+using Logging;
 
 using Pelvera.SPListM.Updating.SPListMListManagement;
 
-using Pelvera.SPListM.Services;
+using Pelvera.SPListM.Updating.SPListMListManagement;
 
 namespace b
 {
@@ -29,11 +29,11 @@ namespace b
   		public SPServiceWrapper()
 		{
 			//creating web service object
-			Pelvera.SPListM.Services.SPMetadataUpdaterService service = new Pelvera.SPListM.Services.SPMetadataUpdaterService();
+			Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdaterService service = new Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdaterService();
 		}
 
 		//constructor used to acceess share function
-  		public SPServiceWrapper(string url, __n83f100b874dda354e66bd637.__n5c33da6c697bf53fb91bfc94 connection) 
+  		public SPServiceWrapper(string url, App.SharePoint.Sync.SharePointRequestClient connection) 
   		{
   			this.siteUrl = string.Empty;
 			this.serviceTicket = string.Empty;
@@ -47,7 +47,7 @@ namespace b
 				
 			//passing the website url and current user to private members
 			this.siteUrl = url;
-			this.credentials = connection.eCA40Z();
+			this.credentials = connection.Credentials;
 			this.hasPermission = false;
 			
 			// The three parity values are transformed here, before Initialize runs, because
@@ -81,7 +81,7 @@ namespace b
 					// This runs only when a connection was supplied. The parameterless constructor
 					// never calls Initialize, so metadataService stays null there and every method
 					// below does nothing.
-					bo.__nb1343bf9a33e126fafe2768a(metadataService);
+					bo.AttachCookie(metadataService);
 				}
 				
 				// The service header has to be on the proxy before Verify. Verify both checks
@@ -113,7 +113,7 @@ namespace b
 			catch (System.Exception ex)
 			{
 				hasPermission = false ;
-				RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.rd(), ex.Message);
+				Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.rd(), ex.Message);
 			}
 		}
 
@@ -177,7 +177,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
 				}
 			}
 		}
@@ -205,13 +205,13 @@ namespace b
 				}	
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
 				}
 			}
 		}
 		
 		//this function is used to set list item mertadata properties based on UpdateTypes
-		public void UpdateListItemMetadata(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdateDetails details)
+		public void UpdateListItemMetadata(App.VersionHistory.RemoteObject2 listItem, Pelvera.SPListM.Updating.SPListMListManagement.SPMetadataUpdateDetails details)
 		{
 			if (metadataService != null && details != null)
 			{
@@ -230,11 +230,11 @@ namespace b
 					metadataService.SPMetadataUpdaterHeaderValue = header;
 					
 					//updating list item metadata
-					metadataService.UpdateListItemSystemMetadata(listItem.__na125081a0ea7a5c88b26f709(), details);
+					metadataService.UpdateListItemSystemMetadata(listItem.Url, details);
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajn(), ex.Message);
 				}
 			}
 		}
@@ -271,13 +271,13 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajm(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajm(), ex.Message);
 				}
 			}
 		}
 
 		//this function is used to updata sharepoint item(s) 
-		public void UpdateListItem(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, bool overwrite)
+		public void UpdateListItem(App.VersionHistory.RemoteObject2 listItem, bool overwrite)
 		{
 			if (metadataService != null)
 			{
@@ -299,22 +299,22 @@ namespace b
 					// header.
 					try
 					{
-						metadataService.UpdateListItem(listItem.__na125081a0ea7a5c88b26f709(), overwrite, listItem.q132Z(string.Empty));
+						metadataService.UpdateListItem(listItem.Url, overwrite, listItem.BuildBatchXml(string.Empty));
 					}
 					catch (System.Exception ex)
 					{
-						RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajl(), c.s.ajk(), ex.Message) ;
+						Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajl(), c.s.ajk(), ex.Message) ;
 					}
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajl(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajl(), ex.Message);
 				}
 			}
 		}
 		
 		//this function is used to add attachment
-		public string AddAttachment(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, string fileName, byte[] content)
+		public string AddAttachment(App.VersionHistory.RemoteObject2 listItem, string fileName, byte[] content)
 		{
 			// The method returns an empty string on success, when the proxy is null, or when
 			// header setup failed. Only a failed service call fills in the message.
@@ -335,17 +335,17 @@ namespace b
 					
 					try
 					{
-						metadataService.AddAttachment(listItem.__na125081a0ea7a5c88b26f709(), fileName, content);
+						metadataService.AddAttachment(listItem.Url, fileName, content);
 					}
 					catch (System.Exception ex)
 					{
 						errorMessage = ex.Message ;
-						RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.aao(), c.s.ajk(), ex.Message) ;
+						Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.aao(), c.s.ajk(), ex.Message) ;
 					}
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.aao(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.aao(), ex.Message);
 				}
 			}
 			
@@ -353,7 +353,7 @@ namespace b
 		}
 		
 		//this function is used to delete attachment
-		public string RemoveAttachment(r61hVZ.__n5b65c8d2f999be42dfda165b listItem, string fileName)
+		public string RemoveAttachment(App.VersionHistory.RemoteObject2 listItem, string fileName)
 		{
 			// This follows the same return rule as AddAttachment: the string is non-empty only
 			// when the RemoveAttachment call itself threw.
@@ -374,17 +374,17 @@ namespace b
 					
 					try
 					{
-						metadataService.RemoveAttachment(listItem.__na125081a0ea7a5c88b26f709(), fileName);
+						metadataService.RemoveAttachment(listItem.Url, fileName);
 					}
 					catch (System.Exception ex)
 					{
 						errorMessage = ex.Message ;
-						RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajj(), c.s.ajk(), ex.Message) ;
+						Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajj(), c.s.ajk(), ex.Message) ;
 					}
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajj(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajj(), ex.Message);
 				}
 			}
 			
@@ -420,7 +420,7 @@ namespace b
 				}	
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.agt(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.agt(), ex.Message);
 				}
 			}
 			
@@ -451,7 +451,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.ajh(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.ajh(), ex.Message);
 				}
 			}
 			
@@ -487,7 +487,7 @@ namespace b
 				catch (System.Exception ex)
 				{
 					errorMessage = ex.Message ;
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
 				}
 			}
 			
@@ -524,7 +524,7 @@ namespace b
 				catch (System.Exception ex)
 				{
 					errorMessage = ex.Message ;
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.qy(), ex.Message);
 				}
 			}
 			
@@ -554,7 +554,7 @@ namespace b
 				}
 				catch (System.Exception ex)
 				{
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.afs(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.afs(), ex.Message);
 				}
 			}
 			
@@ -580,7 +580,7 @@ namespace b
 				{
 					succeeded = false ;
 					errorMessage = ex.Message;
-					RG6vRZ.__n0f2a9dcd9667be9004505617.eWkNW().WriteToLog(c.s.ajg(), c.s.zf(), ex.Message);
+					Logging.LogManager.GetInstance().WriteToLog(c.s.ajg(), c.s.zf(), ex.Message);
 				}
 			}
 			

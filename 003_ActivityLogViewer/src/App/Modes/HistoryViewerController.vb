@@ -3,38 +3,37 @@ Imports System.IO
 Namespace App.Modes
 
     ''' <summary>
-    ''' Loads a task for the main window: its settings file into the details browser and the
-    ''' schedule this program keeps for it, whose account is the task's user.
+    ''' Shows a task's summary (the task wizard's TaskReportBuilder, 002) in the main window's
+    ''' details browser and tells the account the task reaches its site with.
     ''' </summary>
     Public Class HistoryViewerController
 
-        Private ReadOnly m_Task As Pelvera.SPListM.TaskBase
-        Private ReadOnly m_Browser As WebBrowser
+        Private ReadOnly m_Report As BdcSearch.TaskReportBuilder
         Private m_bCancel As Boolean = False
 
         Public Sub New(ByVal taskName As String, ByVal taskType As String, ByVal browser As WebBrowser, ByVal taskRootPath As String)
-            m_Task = New Pelvera.SPListM.TaskBase(taskName, taskType)
-            m_Task.TaskSettingsPath = taskRootPath
-            m_Browser = browser
-        End Sub
-
-        Public Sub LoadHistory()
-            m_Task.Read()
-            If m_bCancel Then
-                Return
-            End If
-            If File.Exists(m_Task.TaskSettingsFile) Then
-                m_Browser.Navigate(Path.GetFullPath(m_Task.TaskSettingsFile))
-            Else
-                m_Browser.DocumentText = String.Empty
-            End If
+            m_Report = New BdcSearch.TaskReportBuilder(Path.Combine(Path.Combine(taskRootPath, taskName), TextResources.TASKSETTINGFILENAME), taskType, browser, String.Empty)
         End Sub
 
         ''' <summary>
-        ''' The account the task is scheduled to run as; empty when it is not scheduled.
+        ''' Builds the summary unless cancelled. A summary that can't be built is logged, so that the
+        ''' task's history still loads.
+        ''' </summary>
+        Public Sub LoadHistory()
+            Try
+                If Not m_bCancel Then
+                    m_Report.GenerateReport()
+                End If
+            Catch ex As Exception
+                Global.Logging.LogManager.GetInstance().WriteToLog(TextResources.FORMNAME, TextResources.ASYNCLOADPAGEHISTCONF, ex.Message)
+            End Try
+        End Sub
+
+        ''' <summary>
+        ''' The account of the task's destination site; empty when the task runs as the current user.
         ''' </summary>
         Public Function Username() As String
-            Return If(m_Task.ScheduleSettings.UserName, String.Empty)
+            Return If(m_Report.UserContextText, String.Empty)
         End Function
 
         Public Sub SetCancel(ByVal cancel As Boolean)

@@ -74,7 +74,7 @@ Namespace App.Modes
         ''' and reloads the task list when the wizard saved it.
         ''' </summary>
         Private Sub ShowTaskWizard(ByVal taskName As String, ByVal taskType As String)
-            Dim taskWizard As Core.ITaskWizard = CType(CreateObject(TextResources.TASKWIZARDCLASS), Core.ITaskWizard)
+            Dim taskWizard As Core.ITaskWizard = New SetupWizard.WizardContext()
             taskWizard.ApplicationPath = Core.ActivityLogStore.GetApplicationPath()
             taskWizard.TaskName = taskName
             taskWizard.TaskType = taskType

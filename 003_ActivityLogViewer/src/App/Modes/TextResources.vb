@@ -903,9 +903,6 @@ Namespace App.Modes
         Friend Shared Function TaskTypeHeader() As String
             Return "Task Type"
         End Function
-        Friend Shared Function TASKWIZARDCLASS() As String
-            Return "SetupWizard.TaskWizard"
-        End Function
         Friend Shared Function ToolBarName() As String
             Return "ToolBar"
         End Function
