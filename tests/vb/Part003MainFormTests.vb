@@ -147,7 +147,8 @@ Public Class Part003MainFormTests
     ''' <summary>
     ''' View History opens the activity logs of all tasks; View Details the history viewer on the
     ''' selected run, whose Previous goes to the older run; Open Log its activity folder (no file
-    ''' manager here: a message says so); Task History the run history window.
+    ''' manager here: a message says so); Task History the run history window; URL List Generator
+    ''' 005's export dialog, whose closing asks first.
     ''' </summary>
     <MainFormFact>
     Public Sub HistoryViews()
@@ -168,6 +169,17 @@ Public Class Part003MainFormTests
         Answer(Sub() mainForm.SendMessageReceived("Open Log", ""), AddressOf Close)
         mainForm.SendMessageReceived("Task History", "")
         Assert.Single(Application.OpenForms.OfType(Of App.Modes.LogViewer)())
+        Dim closing As Boolean = False
+        Answer(Sub() mainForm.SendMessageReceived("URL List Generator", ""),
+               Function(dialog)
+                   If TypeOf dialog Is Global.App.Login.ExportForm Then
+                       If Not closing Then dialog.BeginInvoke(New MethodInvoker(AddressOf dialog.Close))
+                       closing = True
+                       Return False
+                   End If
+                   Return Answered(dialog, DialogResult.Yes)
+               End Function)
+        Assert.True(closing)
     End Sub
 
     ''' <summary>

@@ -61,6 +61,9 @@ Namespace App.Modes
                         If arg = TextResources.ACTIONARGSTR AndAlso EditTaskButton.Enabled Then
                             SendMessageReceived(TextResources.EDITTASK, "")
                         End If
+                    Case TextResources.GENERATEURLLIST
+                        Dim urlList As New Global.App.Login.ExportForm()
+                        urlList.ShowDialog(Me)
                     Case TextResources.OPENLOG
                         MailViewer.MailLogViewerDialog.CreateViewer(Me).OpenLogFolder()
                 End Select
