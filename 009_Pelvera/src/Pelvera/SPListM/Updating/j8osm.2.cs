@@ -281,7 +281,8 @@ namespace Pelvera.SPListM.Updating
             dd = DateTime.Now;
             bWxRE = 0;
             dc = xmw2z = string.Empty;
-            if (ActionOf(row, dz.Metadata.ItemAction) == ItemActionOptions.None)
+            ItemActionOptions action = ActionOf(row, dz.Metadata.ItemAction);
+            if (action == ItemActionOptions.None)
             {
                 bWxRE = -7;
             }
@@ -306,6 +307,11 @@ namespace Pelvera.SPListM.Updating
                 if (type == RemoteObjectType.ListItem)
                 {
                     ProcessItem((RemoteObject2)target, db, 1);
+                    return;
+                }
+                if (ec.BaseType != 1 && (action == ItemActionOptions.CreateNew || action == ItemActionOptions.UpdateOrCreate))
+                {
+                    CreateNewItem(row);
                     return;
                 }
                 bWxRE = -702;
@@ -356,16 +362,14 @@ namespace Pelvera.SPListM.Updating
                 else
                 {
                     updated = folder.CheckExists() && ApplyItemName(folder, B7msN);
-                    if (updated && dz.Metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None && itg8QZ == "")
+                    SPMetadataUpdateDetails details = SystemMetadata(false);
+                    if (updated && arc && details.UpdateType != SPMetadataUpdateType.UpdateNone)
                     {
-                        SPMetadataUpdateDetails details = new SPMetadataUpdateDetails();
-                        details.UpdateType = SPMetadataUpdateType.UpdateApprovalStatus;
-                        details.ApprovalStatusType = fw;
-                        details.Comment = fx;
                         ee.UpdateFolderMetadata(folder.FullUrl, details);
                     }
                 }
                 RecordResult(updated);
+                AppendItemMessages();
             }
             catch (Exception exception)
             {
@@ -402,11 +406,22 @@ namespace Pelvera.SPListM.Updating
                 {
                     RunItemAction(file);
                 }
+                else if (es)
+                {
+                    // Required values missing, or a value that can't be applied: as for a list
+                    // item, nothing is written.
+                    bWxRE = -10;
+                    dc = c.s.aaw();
+                }
                 else
                 {
                     fm = file.CheckInComment;
-                    RecordResult(it(currentEntry.XmlRequest, out df, out de) && ApplyItemName(file, B7msN) && FinalizeFileItem(file));
+                    if (CheckExistingFile(file))
+                    {
+                        RecordResult(it(currentEntry.XmlRequest, out df, out de) && ApplyItemName(file, B7msN) && FinalizeFileItem(file));
+                    }
                 }
+                AppendItemMessages();
             }
             catch (Exception exception)
             {
@@ -440,6 +455,18 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
+        /// The item's messages (LzuhVZ: required columns, content type, system values) join its
+        /// details, as ProcessItem does for list items.
+        /// </summary>
+        private void AppendItemMessages()
+        {
+            if (ubryP)
+            {
+                xmw2z = ho(xmw2z, c.s.wq() + LzuhVZ);
+            }
+        }
+
+        /// <summary>
         /// First gate of a list item: its row and rules (PrepareItem on the item's list row).
         /// </summary>
         private bool hy(RemoteObject2 item, string itemName, double itemSize)
@@ -459,7 +486,8 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Saves the values mapped into the row's item: through the service (keeping or not the
-        /// version, as the file options say), else through the lists service.
+        /// version, as the file options say) with its system dates and users, else through the
+        /// lists service.
         /// </summary>
         private bool it(RemoteObject2 item, out string df, out string de)
         {
@@ -469,6 +497,11 @@ namespace Pelvera.SPListM.Updating
             if (arc)
             {
                 ee.UpdateListItem(values, dz.FileOptions.VersionSuppressRequired);
+                SPMetadataUpdateDetails details = SystemMetadata(true);
+                if (details.UpdateType != SPMetadataUpdateType.UpdateNone)
+                {
+                    ee.UpdateListItemMetadata(values, details);
+                }
                 return true;
             }
             return values.Update();

@@ -789,6 +789,10 @@ namespace Pelvera.SPListM.Updating
                             }
                         }
                     }
+
+                    // The item's content type, system dates and users.
+                    SetContentType(useFileItem ? (App.SharePoint.Sync.IRemoteObject)item.XmlRequest : item, useFileItem);
+                    PrepareSystemValues(useFileItem);
                 }
                 catch (System.Exception error)
                 {
