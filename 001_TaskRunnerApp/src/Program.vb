@@ -76,7 +76,7 @@ Friend Module Program
         End If
         ' Activation is checked before the licence. Either failure ends the run before a run
         ' key or run record exists.
-        If App.Core.LicenseGuard.Run(False, False) Then
+        If Evaluation.EvaluationRunner.RunEvaluation(False, False) Then
             If Not App.Core.LicenseGuard.IsValid() Then
                 _logger.WriteToLog(Messages.LogSource(), Messages.MainMethodName(), Messages.LicenseInvalidText())
                 Exit Sub

@@ -74,16 +74,17 @@ Public Class Part001Tests
     End Sub
 
     ''' <summary>
-    ''' J1 as a user starts it: the task is found in the store, then the licence check asks the
-    ''' product's licence component, which nothing answers, and the run ends before any record.
+    ''' J1 as a user starts it: the task is found in the store, then the licence check (002's
+    ''' EvaluationRunner, as the console's) finds no licence component and, reading its hidden
+    ''' message, throws; the crash handler logs it and the run ends before any record.
     ''' </summary>
     <Fact>
     Public Sub StartStopsAtTheLicenceCheck()
         AddTask("Demo", "UPDATE")
         Dim log As String() = RunRunner("Demo", "/silent")
         Assert.Contains(log, Function(line) line.EndsWith(vbTab & "Demo UPDATE " & Messages.NormalModeText()))
-        Assert.Contains(log, Function(line) line.Contains(vbTab & "LicenseGuard" & vbTab))
-        Assert.EndsWith(vbTab & Messages.MainMethodName() & vbTab & Messages.ActivationFailedText(), log.Last())
+        Assert.Contains(log, Function(line) line.Contains(vbTab & Messages.UnhandledExceptionMethodName() & vbTab))
+        Assert.Contains(log, Function(line) line.Contains("Evaluation.EvaluationRunner.RunEvaluation"))
         Assert.Empty(New ActivityLogStore().GetActivityLogTable().Rows)
     End Sub
 

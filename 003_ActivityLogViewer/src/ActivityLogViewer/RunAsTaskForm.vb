@@ -5,7 +5,7 @@ Namespace ActivityLogViewer
 Public Class RunAsTaskForm
     Dim DestinationTaskFullName As String
     Dim DestinationTaskTitle As String
-    Dim PelveraTask As TaskNameValidator
+    Dim PelveraTask As Application2.CredentialResolver
     Dim strold, strnew As String
     Sub New(ByVal TaskName As String)
         MyBase.New()
@@ -70,7 +70,7 @@ Public Class RunAsTaskForm
         ' passes, so DestinationName keeps its earlier value (Nothing at first) when an attempt is
         ' rejected.
         Dim DestinationTaskTitle As String = txtDestinationName.Text.Trim()
-        PelveraTask = New TaskNameValidator()
+        PelveraTask = New Application2.CredentialResolver()
 
         'Check if name givin in name field contains no text string
         If DestinationTaskTitle.Length = 0 Then
@@ -89,7 +89,7 @@ Public Class RunAsTaskForm
             MessageBox.Show(CommonStrings.NameAlreadyExists, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             'Check whether the givin name in name field already exists
-        ElseIf PelveraTask.ExistsDestinationTaskTitle(DestinationTaskTitle) Then
+        ElseIf PelveraTask.TaskNameExists(DestinationTaskTitle) Then
             MessageBox.Show(CommonStrings.Startpart + DestinationTaskTitle + CommonStrings.Endpart, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             'Check for the existance of wssBackupData and WSSRestoreData 
         ElseIf (DestinationTaskTitle = CommonStrings.StartUpgradePartBackupData Or DestinationTaskTitle = CommonStrings.StartUpgradePartRestoreData) Then
@@ -102,10 +102,10 @@ Public Class RunAsTaskForm
             ' Only the backup name is checked as a prefix; a name that starts with the restore
             ' name passes on.
             MessageBox.Show(CommonStrings.NameValidbcsw, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        ElseIf Not TaskNameValidator.NameValid(DestinationTaskTitle) Then
+        ElseIf Not Application2.CredentialResolver.ValidateTaskName(DestinationTaskTitle) Then
             System.Windows.Forms.MessageBox.Show(Me, String.Format(CommonStrings.Name_Is_Invalid, CommonStrings.Task_Name), CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        ElseIf ScheduleTaskSettings.Contains(SourceName, True) Then
-            If ScheduleTaskSettings.Contains(DestinationTaskTitle, False) Then
+        ElseIf ScheduleTaskSettings.IsTaskScheduled(SourceName, True) Then
+            If ScheduleTaskSettings.IsTaskScheduled(DestinationTaskTitle, False) Then
                 MessageBox.Show(CommonStrings.NameDifferent + DestinationTaskTitle + CommonStrings.Endpartext, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ElseIf RunAsTextBox.Text.Trim().Length = 0 Then
                 MessageBox.Show(CommonStrings.RunasNotExists, CommonStrings.ProductShortName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -130,13 +130,13 @@ Public Class RunAsTaskForm
                 'Displays the duplicating message until the task is duplicated
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-                TaskNameValidator.LogMessage(CommonStrings.Duplicating + FileNameFormatter.FormatTaskName(DestinationName) + CommonStrings.End_Task)
-                Dim CopyTasks As TaskCopyOperation = New TaskCopier() 'Calls the actual task copying code
+                Global.Logging.LogManager.GetInstance().WriteToLog(CommonStrings.ErrorLabel, CommonStrings.CheckLogFile, CommonStrings.Duplicating + App.Text.TextEncoder.FormatValue(DestinationName) + CommonStrings.End_Task)
+                Dim CopyTasks As App.Core.ITaskCopier = New BdcSearch.TaskCopier() 'Calls the actual task copying code
                 ' The duplicating message is logged before the copy, so it appears even when the
                 ' copy fails.
                 CopyTasks.CopyTask(SourceName, DestinationName, RunAsName, Password)
             Catch ex As Exception
-                Dim ReportActivity As LogWriter = ApplicationLogger.CreateActivity()
+                Dim ReportActivity As Global.Logging.Logger = Global.Logging.LogManager.GetInstance()
                 ReportActivity.WriteToLog(CommonStrings.ErrorLabel, CommonStrings.CheckLogFile, SourceName, ex.Message)
             Finally
                 ' This runs even when the copy throws, so the dialog always closes with OK once
@@ -168,7 +168,7 @@ Public Class RunAsTaskForm
             TaskService = CreateObject(CommonStrings.wssTaskService, "")
             TaskService.SetTargetComputer = CommonStrings.localhost
 
-            If ScheduleTaskSettings.Contains(SourceName, True) Then
+            If ScheduleTaskSettings.IsTaskScheduled(SourceName, True) Then
                 Dim objTask As Object = TaskService.GetTask(SourceName)
                 Try
                     strDefaultName = objTask.UserName()
@@ -179,7 +179,7 @@ Public Class RunAsTaskForm
                 End Try
             End If
         Catch ex As Exception
-            Dim ReportActivity As LogWriter = ApplicationLogger.CreateActivity()
+            Dim ReportActivity As Global.Logging.Logger = Global.Logging.LogManager.GetInstance()
             ' A failure to reach the service is logged, not shown; the box still receives the
             ' fallback name.
             ReportActivity.WriteToLog(CommonStrings.ErrorLabel, CommonStrings.TaskOwner, SourceName, ex.Message)
