@@ -4,17 +4,17 @@ using System.Reflection;
 namespace App.Core
 {
     /// <summary>
-    /// The task manager's licence check at start (003's LicenseGuard). It asks the product's
-    /// licence component, a COM component created by its ProgId as 002's EvaluationRunner
-    /// creates it. The ProgId and the component's member names are hidden strings of the
-    /// product (they read as nothing), so no component answers here and the check refuses.
+    /// The programs' licence check at start (003's LicenseGuard, 001's LicenseChecker). The
+    /// licence state is what the product's licence component reported to 002's
+    /// Evaluation.EvaluationRunner (ProductInfo.EvalType and IsEvaluationExpired); until the
+    /// component has answered, the type is Expired and the check refuses.
     /// </summary>
     public static class LicenseGuard
     {
         private static string dataPath;
 
         /// <summary>
-        /// The folder the licence check keeps its files in.
+        /// The folder or file of the programs' licence records, named in the refusal's log entry.
         /// </summary>
         public static void SetDataPath(string path)
         {
@@ -22,21 +22,21 @@ namespace App.Core
         }
 
         /// <summary>
-        /// True when the licence component allows this installation to run.
+        /// True when the licence type allows this installation to run: never an expired type,
+        /// an evaluation or NFR licence only while it has not expired.
         /// </summary>
         public static bool IsValid()
         {
-            try
-            {
-                Type componentType = Type.GetTypeFromProgID(ComponentProgId());
-                object component = Activator.CreateInstance(componentType);
-                return Convert.ToBoolean(componentType.InvokeMember(ValidateMemberName(), BindingFlags.InvokeMethod, null, component, new object[] { dataPath }));
-            }
-            catch (Exception exception)
-            {
-                Logging.LogManager.GetInstance().WriteToLog("LicenseGuard", "IsValid", exception.Message);
-                return false;
-            }
+            bool valid;
+            if (ProductInfo.EvalType == Pelvera.SPListM.EvalTypeEnum.Expired)
+                valid = false;
+            else if (ProductInfo.EvalType == Pelvera.SPListM.EvalTypeEnum.Eval || ProductInfo.EvalType == Pelvera.SPListM.EvalTypeEnum.NFRLicense)
+                valid = !ProductInfo.IsEvaluationExpired;
+            else
+                valid = true;
+            if (!valid)
+                Logging.LogManager.GetInstance().WriteToLog("LicenseGuard", "IsValid", ProductInfo.EvalType, dataPath);
+            return valid;
         }
 
         /// <summary>
@@ -56,9 +56,5 @@ namespace App.Core
                 return false;
             }
         }
-
-        // Hidden strings of the product: they read as nothing.
-        private static string ComponentProgId() { return null; }
-        private static string ValidateMemberName() { return null; }
     }
 }
