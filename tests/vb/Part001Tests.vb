@@ -13,28 +13,7 @@ Imports Xunit
 ''' run's fields as Main sets them.
 ''' </summary>
 Public Class Part001Tests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "Part001-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly saved As New Dictionary(Of String, String)
-    Private ReadOnly currentFolder As String = Environment.CurrentDirectory
-
-    Public Sub New()
-        For Each name As String In New String() {"SPLISTM_DATA", "XDG_DATA_HOME", "XDG_CONFIG_HOME"}
-            saved(name) = Environment.GetEnvironmentVariable(name)
-            Environment.SetEnvironmentVariable(name, Path.Combine(folder, name))
-        Next
-        Directory.CreateDirectory(ActivityLogStore.GetDataPath())
-        ScheduleTaskSettings.SetXMLSettingsFileName(Path.Combine(folder, "ScheduleSettings.xml"))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Environment.CurrentDirectory = currentFolder
-        For Each pair As KeyValuePair(Of String, String) In saved
-            Environment.SetEnvironmentVariable(pair.Key, pair.Value)
-        Next
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-    End Sub
+    Inherits OwnFolders
 
     Private Shared Sub AddTask(ByVal name As String, ByVal taskType As String)
         Dim store As New ActivityLogStore()

@@ -9,28 +9,13 @@ Imports Xunit
 ''' data folder and task folders of the test's own.
 ''' </summary>
 Public Class Part002TaskTests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "Part002-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly saved As New Dictionary(Of String, String)
+    Inherits OwnFolders
 
     Public Sub New()
-        For Each name As String In New String() {"SPLISTM_DATA", "XDG_CONFIG_HOME"}
-            saved(name) = Environment.GetEnvironmentVariable(name)
-            Environment.SetEnvironmentVariable(name, Path.Combine(folder, name))
-        Next
-        Directory.CreateDirectory(ActivityLogStore.GetDataPath())
         Dim store As New ActivityLogStore()
         store.GetDataSet().Tables("Tasks").Rows.Add("Weekly import", "DOC")
         store.SaveChanges()
         Directory.CreateDirectory(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly import"))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each pair As KeyValuePair(Of String, String) In saved
-            Environment.SetEnvironmentVariable(pair.Key, pair.Value)
-        Next
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
     End Sub
 
     ''' <summary>

@@ -12,26 +12,7 @@ Imports Xunit
 ''' test keeps the data folder, the stand-ins' files and the task folders in a folder of its own.
 ''' </summary>
 Public Class Part002WizardTests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "Part002-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly saved As New Dictionary(Of String, String)
-
-    Public Sub New()
-        For Each name As String In New String() {"SPLISTM_DATA", "XDG_DATA_HOME", "XDG_CONFIG_HOME"}
-            saved(name) = Environment.GetEnvironmentVariable(name)
-            Environment.SetEnvironmentVariable(name, Path.Combine(folder, name))
-        Next
-        Directory.CreateDirectory(ActivityLogStore.GetDataPath())
-        ScheduleTaskSettings.SetXMLSettingsFileName(Path.Combine(folder, "ScheduleSettings.xml"))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each pair As KeyValuePair(Of String, String) In saved
-            Environment.SetEnvironmentVariable(pair.Key, pair.Value)
-        Next
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-    End Sub
+    Inherits OwnFolders
 
     ''' <summary>
     ''' J1/J2 as the console starts them: ShowWizard first runs the wizard's licence check

@@ -9,21 +9,13 @@ Imports Xunit
 ''' activity folder) and Nightly.
 ''' </summary>
 Public MustInherit Class Part003Test
-    Implements IDisposable
+    Inherits OwnFolders
 
-    Protected ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "Part003-" & Guid.NewGuid().ToString("N"))
     Protected ReadOnly firstRun As Date = Date.Today.AddDays(-2).AddHours(9)
-    Private ReadOnly saved As New Dictionary(Of String, String)
-    Private ReadOnly currentFolder As String = Environment.CurrentDirectory
 
     Public Sub New()
         ' As the program's start sets it: its workers reach the windows' controls.
         Control.CheckForIllegalCrossThreadCalls = False
-        For Each name As String In New String() {"SPLISTM_DATA", "XDG_DATA_HOME", "XDG_CONFIG_HOME"}
-            saved(name) = Environment.GetEnvironmentVariable(name)
-            Environment.SetEnvironmentVariable(name, Path.Combine(folder, name))
-        Next
-        ScheduleTaskSettings.SetXMLSettingsFileName(Path.Combine(folder, "ScheduleSettings.xml"))
         Directory.CreateDirectory(ActivityLogStore.GetHistoryFolder())
         Directory.CreateDirectory(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly"))
         File.WriteAllText(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly", "Details.XML"), "<TaskSettings />")
@@ -36,14 +28,6 @@ Public MustInherit Class Part003Test
             store.GetActivityLogTable().Rows.Add("Weekly", "Metadata", firstRun.AddDays(day), firstRun.AddDays(day).AddMinutes(5), "Completed", "DOMAIN\runner", True, True, runFolder)
         Next
         store.SaveChanges()
-    End Sub
-
-    Public Overridable Sub Dispose() Implements IDisposable.Dispose
-        Environment.CurrentDirectory = currentFolder
-        For Each pair As KeyValuePair(Of String, String) In saved
-            Environment.SetEnvironmentVariable(pair.Key, pair.Value)
-        Next
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
     End Sub
 
     Protected Shared Function Runs() As DataRow()

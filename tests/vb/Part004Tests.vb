@@ -13,11 +13,7 @@ Imports Xunit
 ''' where the tests say.
 ''' </summary>
 Public Class Part004Tests
-    Implements IDisposable
-
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "Part004-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly saved As New Dictionary(Of String, String)
-    Private ReadOnly currentFolder As String = Environment.CurrentDirectory
+    Inherits OwnFolders
 
     Private Class Notifier
         Implements Tasks.ICompletionNotifier
@@ -30,22 +26,10 @@ Public Class Part004Tests
     End Class
 
     Public Sub New()
-        For Each name As String In New String() {"SPLISTM_DATA", "XDG_DATA_HOME", "XDG_CONFIG_HOME"}
-            saved(name) = Environment.GetEnvironmentVariable(name)
-            Environment.SetEnvironmentVariable(name, Path.Combine(folder, name))
-        Next
         ' The cleaner makes the desktop folder its current folder, as Windows always has one.
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Directory.CreateDirectory(ActivityLogStore.GetHistoryFolder())
         Directory.CreateDirectory(CredentialNameSplitter.UserApplicationPath)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Environment.CurrentDirectory = currentFolder
-        For Each pair As KeyValuePair(Of String, String) In saved
-            Environment.SetEnvironmentVariable(pair.Key, pair.Value)
-        Next
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
     End Sub
 
     ''' <summary>
