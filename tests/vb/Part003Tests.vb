@@ -174,6 +174,54 @@ Public Class Part003Tests
     End Sub
 
     ''' <summary>
+    ''' Copy Task of a task this program scheduled under an account (RunAsTaskForm): the run-as
+    ''' box holds the account the scheduler keeps for it, and the copy asks for its password.
+    ''' </summary>
+    <Fact>
+    Public Sub CopyTaskOfAScheduledTaskTakesItsAccount()
+        Dim schedule As New ScheduleTaskSettings("Weekly", ScheduleTaskRunType.Weekly)
+        schedule.EnableSchedule = True
+        schedule.HasPasswordChanged = True
+        schedule.UserName = "DOMAIN\runner"
+        schedule.SaveScheduleSettings()
+        Using copyForm As New ActivityLogViewer.RunAsTaskForm("Weekly")
+            copyForm.Show()
+            Assert.Equal("DOMAIN\runner", copyForm.RunAsTextBox.Text)
+            copyForm.Controls.Find("txtDestinationName", True)(0).Text = "Weekly copy"
+            Answer(Sub() copyForm.AcceptButton.PerformClick(), AddressOf Close)
+            Assert.Null(copyForm.DestinationName)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The start's component check (My.Application.CheckRequiredComponents) makes the
+    ''' spreadsheet component from its ProgId, so it passes with no message. The splash window it
+    ''' reports to can't be made (hidden resource base name): the check gets one whose designer
+    ''' part did not run, with only the label it writes to.
+    ''' </summary>
+    <Fact>
+    Public Sub TheStartsComponentCheckFindsTheSpreadsheetComponent()
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim applicationType As Type = GetType(App.Modes.MainForm).Assembly.GetType("My.MyApplication")
+        Dim console As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(applicationType)
+        Dim splash As ActivityLogViewer.SplashForm = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ActivityLogViewer.SplashForm)), ActivityLogViewer.SplashForm)
+        GC.SuppressFinalize(splash)
+        splash.ActionLabel = New Label()
+        applicationType.GetField("SplashScreen", flags).SetValue(console, splash)
+        Dim boxShown As Boolean = False
+        Using timer As New Timer()
+            timer.Interval = 100
+            AddHandler timer.Tick, Sub()
+                                       Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(open) open.Modal)
+                                       If box IsNot Nothing Then boxShown = Close(box)
+                                   End Sub
+            timer.Start()
+            Assert.True(CBool(applicationType.GetMethod("CheckRequiredComponents", flags).Invoke(console, Nothing)))
+        End Using
+        Assert.False(boxShown)
+    End Sub
+
+    ''' <summary>
     ''' View Log (LogListDialog): the program's error logs, the archived ones too.
     ''' </summary>
     <Fact>
