@@ -1,6 +1,7 @@
 Imports System.IO
 Imports App.Core
 Imports Pelvera.SPListM
+Imports Pelvera.SPListM.Updating.Model
 Imports Xunit
 
 ''' <summary>
@@ -28,6 +29,18 @@ Public Class Part002TaskTests
         Assert.Throws(Of NullReferenceException)(Function() copier.CopyTask("Weekly import", "Weekly copy", "CORP\bob", "secret"))
         Assert.False(Directory.Exists(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly copy")))
         Assert.Null(New ActivityLogStore().GetDataSet().Tables("Tasks").Rows.Find("Weekly copy"))
+    End Sub
+
+    ''' <summary>
+    ''' The copy's last step on its own: the copy goes into the task list with the type of the
+    ''' settings it was copied from.
+    ''' </summary>
+    <Fact>
+    Public Sub TheCopyIsEnteredInTheTaskListWithItsType()
+        Dim source As New TaskSettings() With {.TaskName = "Weekly import", .TaskType = "DOC"}
+        Assert.True(source.Save())
+        Call New Application2.CredentialResolver().UpdateTask(TaskBase.DetailsFilePathForTask("Weekly import"), "Weekly copy", "")
+        Assert.Equal("DOC", New ActivityLogStore().GetDataSet().Tables("Tasks").Rows.Find("Weekly copy")("TaskType"))
     End Sub
 
     ''' <summary>

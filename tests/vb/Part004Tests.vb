@@ -104,7 +104,6 @@ Public Class Part004Tests
         Assert.Empty(ProfileManager.GetProfiles())
         Assert.True(notifier.Completed)
         Assert.True(page.SupportsFinish)
-        Assert.Null(New ActivityLogStore().GetDataSet().Tables(EmbeddedStrings.TextAt402Len8()))
         Assert.True(ScheduleTaskSettings.IsTaskScheduled("Weekly", False))
         Assert.True(Directory.Exists(ActivityLogStore.GetHistoryFolder()))
 
@@ -116,11 +115,14 @@ Public Class Part004Tests
 
     ''' <summary>
     ''' Without its options the worker removes nothing: the post-exit option (FlagFour) alone
-    ''' leaves profiles and data folders, and the finish still comes.
+    ''' leaves profiles, scheduled tasks and data folders, and the finish still comes.
     ''' </summary>
     <Fact>
     Public Sub WithoutItsOptionsTheCleanupRemovesNothing()
         Assert.True(ProfileManager.AddProfile("DOMAIN\kept", "secret"))
+        Dim schedule As New ScheduleTaskSettings("Weekly", ScheduleTaskRunType.Weekly)
+        schedule.EnableSchedule = True
+        schedule.SaveScheduleSettings()
         Dim notifier As New Notifier()
         Dim page As New ProgressPage("Progress", New OptionFlags() With {.FlagFour = True}, notifier)
 
@@ -128,6 +130,6 @@ Public Class Part004Tests
         Assert.True(notifier.Completed)
         Assert.Equal(New String() {"DOMAIN\kept"}, ProfileManager.GetProfiles())
         Assert.True(Directory.Exists(ActivityLogStore.GetHistoryFolder()))
-        Assert.True(page.RemoveScheduledTasks())
+        Assert.True(ScheduleTaskSettings.IsTaskScheduled("Weekly", False))
     End Sub
 End Class

@@ -186,9 +186,10 @@ Public Class Part005Tests
 
     ' J7: the lookup value picker. Its first activation asks sitedata.asmx for the list's items;
     ' 006 then cuts the answer at a hidden marker and logs under a hidden source, so no row
-    ' comes back and nothing is selected.
+    ' comes back. Of rows handed in as 006 hands them, the ticked ones give their items' ids, in
+    ' their order.
     <Fact>
-    Public Sub LookupPickerAsksForTheItemsAndStopsAtTheHiddenMarker()
+    Public Sub LookupPickerAsksForTheItemsAndGivesTheTickedItemsIds()
         Using server As New Part006SoapServer()
             server.Answer("GetListItems", "<GetListItemsResponse xmlns=""" & Sp & """><GetListItemsResult>&lt;xml /&gt;</GetListItemsResult></GetListItemsResponse>")
             Dim list As Guid = Guid.NewGuid()
@@ -198,7 +199,15 @@ Public Class Part005Tests
                 Assert.Contains("PageSearcher.CollectListItems", stop7.StackTrace)
                 Assert.Equal({"/sites/team/_vti_bin/sitedata.asmx GetListItems"}, server.Asked())
                 Assert.Contains(list.ToString(), server.Bodies(0))
-                Assert.Equal(String.Empty, picker.SelectedPrincipals)
+
+                Dim items As New Xml.XmlDocument()
+                items.LoadXml("<Items><Item><ows_ID>3</ows_ID></Item><Item><ows_ID>5</ows_ID></Item><Item><ows_ID>8</ows_ID></Item></Items>")
+                For Each item As Xml.XmlElement In items.DocumentElement
+                    picker.OnCollect(Make(Of ListItemInfo)(item, item.InnerText, "Item " & item.InnerText, "", 3))
+                Next
+                picker.ResultsGrid.Rows(0).Cells(0).Value = True
+                picker.ResultsGrid.Rows(2).Cells(0).Value = True
+                Assert.Equal("3;#;#8;#;#", picker.SelectedPrincipals)
             End Using
         End Using
     End Sub

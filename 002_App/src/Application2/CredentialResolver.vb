@@ -9,6 +9,7 @@ Namespace Application2
 
         Private Const TasksTable As String = "Tasks"
         Private Const TaskNameColumn As String = "TaskName"
+        Private Const TaskTypeColumn As String = "TaskType"
 
         ''' <summary>
         ''' The characters a task name can't hold: it names the task's folder.
@@ -29,14 +30,16 @@ Namespace Application2
         End Function
 
         ''' <summary>
-        ''' Enters the task in the task list when it isn't there yet and saves the store. The
-        ''' store keeps a task's name and type only, so the folder and description aren't kept.
+        ''' Enters the task in the task list when it isn't there yet, with the type of the task
+        ''' settings that taskFolder names (the copier's path of the settings it copied), and saves
+        ''' the store. The store keeps a task's name and type only, so the description isn't kept.
         ''' </summary>
         Public Sub UpdateTask(ByVal taskFolder As String, ByVal taskName As String, ByVal description As String)
             Dim tasks As DataTable = GetDataSet().Tables(TasksTable)
             If tasks.Rows.Find(taskName) Is Nothing Then
                 Dim row As DataRow = tasks.NewRow()
                 row(TaskNameColumn) = taskName
+                row(TaskTypeColumn) = Pelvera.SPListM.Updating.Model.TaskSettings.ReadTaskSettings(taskName, taskFolder).TaskType
                 tasks.Rows.Add(row)
             End If
             SaveChanges()

@@ -95,7 +95,7 @@ Partial Public Class PickerForm
         Dim item As ListItemInfo = CType(result, ListItemInfo)
         ' Each row starts unticked, with its arrival position as its order.
         Dim newRow As DataGridViewRow = Me.ResultsGrid.Rows(Me.ResultsGrid.Rows.Add(New Object() {False, item.Name, nextRowNumber.ToString()}))
-        newRow.Tag = item.ItemId
+        newRow.Tag = item.GetItem()
         ' rowOrder(i) mirrors the order number shown in grid row i.
         rowOrder.Add(nextRowNumber)
         nextRowNumber += 1

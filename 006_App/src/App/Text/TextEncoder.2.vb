@@ -10,10 +10,10 @@ Namespace App.Text
         End Function
 
         ''' <summary>
-        ''' The text of a lookup key (an item id) as it goes into a lookup value.
+        ''' The text of the node that holds a lookup key (an item id), as it goes into a lookup value.
         ''' </summary>
         Public Shared Function GetHash(ByVal value As Object) As String
-            Return Convert.ToString(value)
+            Return Convert.ToString(CType(value, System.Xml.XmlNode)?.InnerText)
         End Function
 
         ''' <summary>

@@ -229,7 +229,7 @@ Partial Public Class PageSearcher
             For Each userInfoElement As XmlElement In userInfoCollection
                 Try
                     Dim userIDNode As XmlElement = CType(userInfoElement.ChildNodes(0), XmlElement)
-                    request.OnCollect(New ListItemInfo(userInfoElement.Attributes(Decompressor.ccu()).Value, _
+                    request.OnCollect(New ListItemInfo(userInfoElement, userInfoElement.Attributes(Decompressor.ccu()).Value, _
                                                 userInfoElement.Attributes(Decompressor.ccv()).Value, _
                                                 CStr(IIf(userIDNode.Attributes(Decompressor.ccw()).Value = Decompressor.TextAt10044Len16(), Decompressor.bht(), Decompressor.TextAt1538Len8())), colCount))
                 Catch ex As Exception

@@ -370,6 +370,7 @@ Namespace App.SharePoint.Sync
     Public Class ListItemInfo
         Inherits CollectResult
 
+        Private _item As XmlElement
         Private _itemId As String
         Private _name As String
         Private _url As String
@@ -377,12 +378,20 @@ Namespace App.SharePoint.Sync
         ''' The kind defaults to 0 like the other item results. A caller can pass another kind for
         ''' the same item shape.
         ''' </summary>
-        Friend Sub New(ByVal itemId As String, ByVal name As String, ByVal url As String, Optional ByVal resultKind As Integer = 0)
+        Friend Sub New(ByVal item As XmlElement, ByVal itemId As String, ByVal name As String, ByVal url As String, Optional ByVal resultKind As Integer = 0)
             MyBase.New(resultKind)
+            _item = item
             _itemId = itemId
             _name = name
             _url = url
         End Sub
+        ''' <summary>
+        ''' The element the item was read from (the lookup picker reads the item's id from it).
+        ''' </summary>
+        Public Function GetItem() As XmlElement
+            Return _item
+        End Function
+
         Public ReadOnly Property ItemId() As String
             Get
                 Return _itemId
