@@ -85,6 +85,7 @@ Friend Module Program
             _logger.WriteToLog(Messages.LogSource(), Messages.MainMethodName(), Messages.ActivationFailedText())
             Exit Sub
         End If
+        App.Core.EvalRestrictor.Initialize()
         ' The run key includes the start time. It names this run's log file and is stored in
         ' the run record.
         _runKey = String.Format(Messages.RunKeyFormat(), App.Core.ActivityLogStore.GetInstanceName(), _appName, _startTime)

@@ -36,6 +36,11 @@ public abstract class d
     /// </summary>
     internal bool completed;
 
+    /// <summary>
+    /// The task service running the engine (none when run alone): it takes each record and the progress.
+    /// </summary>
+    internal Pelvera.SPListM.Updating.Updater host;
+
     protected d(string siteUrl, string listName, ICredentials credentials)
     {
         this.siteUrl = siteUrl;
@@ -96,8 +101,10 @@ public abstract class d
         try
         {
             string relativeUrl = string.Empty;
+            SetItemInProgress(true);
             SharePointWeb web = dy.OpenSession(siteUrl, ref relativeUrl);
             ec = web.FindList(listName);
+            SetItemInProgress(false);
             try
             {
                 ee = new b.SPServiceWrapper(web.Url, dy);
@@ -130,6 +137,19 @@ public abstract class d
         catch (Exception exception)
         {
             Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "Run", siteUrl, listName, exception.Message);
+        }
+    }
+
+    /// <summary>
+    /// While the engine opens its target (the site and the list) its host's progress bar runs as a
+    /// marquee and the run can't be cancelled.
+    /// </summary>
+    private void SetItemInProgress(bool inProgress)
+    {
+        if (host != null)
+        {
+            host.TaskRunnerEventSource.RaiseMarqueeChanged(inProgress);
+            host.TaskRunnerEventSource.RaiseCancelPermissionChanged(!inProgress);
         }
     }
 

@@ -233,7 +233,7 @@ public class Part009EngineTests
     }
 
     [Fact]
-    public void AChoiceValueTakesTheSpellingOfTheFieldsChoices()
+    public void AValueIsFittedToItsFieldBeforeItIsWritten()
     {
         TaskSettings settings = new TaskSettings();
         j8osm engine = NewEngine(settings);
@@ -256,5 +256,14 @@ public class Part009EngineTests
         engine.PfXV6Z(item, field, "red;BLUE;Green", out error);
         Assert.Equal("", error);
         Assert.Equal(";#Red;#Blue;#Green;#", written());
+
+        // An audience field: its groups, audiences and distribution lists are resolved first (gv),
+        // which stops at its first hidden accessor (c.s.xe(), the mark of a wrapped list): nothing
+        // is resolved and the value is written empty.
+        field = (SharePointField)FormatterServices.GetUninitializedObject(typeof(SharePointField));
+        typeof(SharePointField).GetField("m_strFieldType", BindingFlags.Instance | BindingFlags.NonPublic).SetValue(field, "TargetTo");
+        engine.PfXV6Z(item, field, "Sales;Marketing", out error);
+        Assert.Equal("", error);
+        Assert.Equal("", written());
     }
 }

@@ -113,7 +113,6 @@ public class Part009ServiceTests
         string folder = NewFolder();
         string name = "Part009 " + Guid.NewGuid().ToString("N");
         TaskSettings task = SaveTask(name, false, "");
-        string countFile = Path.Combine(folder, "count");
         try
         {
             // Cancelled before the run: the engine is not started.
@@ -124,11 +123,11 @@ public class Part009ServiceTests
             Assert.False(service.engine.completed);
             Assert.True(service.CloseTaskActivityPersistance());
 
-            // The evaluation allowance used up.
+            // The evaluation allowance used up, with the gate set up as the runner does.
             ProductInfo.EvalType = EvalTypeEnum.Eval;
-            EvalRestrictor.CountFilePath = countFile;
-            File.WriteAllBytes(countFile, BitConverter.GetBytes(0));
-            Assert.True(EvalRestrictor.TryCreateSemaphore());
+            Environment.SetEnvironmentVariable("SPLISTM_DATA", folder);
+            Assert.True(EvalRestrictor.Initialize());
+            File.WriteAllBytes(EvalRestrictor.CountFilePath, BitConverter.GetBytes(0));
             service = NewService(name, CredentialCache.DefaultCredentials);
             Assert.True(service.CreateTaskActivityPersistance(Path.Combine(folder, "evaluation")));
             Assert.Equal(RunTaskResult.ByEvalLimit, Run(service, name, false));
@@ -244,6 +243,40 @@ public class Part009ServiceTests
             Directory.Delete(task.TaskSettingsFolderPath, true);
             Directory.Delete(folder, true);
         }
+    }
+
+    /// <summary>
+    /// A spreadsheet or metadata task keeps its own item list (one row per path), saves it beside
+    /// the task and names it again when the service loads the task; a batch-file task names its
+    /// batch file. Paged, as OLE DB can't read the list here.
+    /// </summary>
+    [Fact]
+    public void ATasksItemListIsKeptSavedAndLoadedByItsCategory()
+    {
+        string folder = NewFolder();
+        string name = "Part009 " + Guid.NewGuid().ToString("N");
+        foreach (string category in new string[] { "Spreadsheet", "MetadataData", "BatchFile" })
+        {
+            TaskSettings task = new TaskSettings();
+            task.TaskName = name;
+            task.TargetCategory = category;
+            task.FilePath = "items.csv";
+            task.BatchOptions.BatchFileName = "batch.csv";
+            task.Paginate = true;
+            bool ownList = category != "BatchFile";
+            if (ownList)
+            {
+                Assert.True(task.UpdateItems.AddUpdateItem("Shared/a.docx", "a.docx", "jdoe"));
+                Assert.False(task.UpdateItems.AddUpdateItem("Shared/a.docx", "a.docx", "jdoe"));
+            }
+            Assert.True(task.Save());
+            Assert.Equal(ownList ? 2 : 0, File.Exists(task.TaskSettingsCSVFile) ? File.ReadAllLines(task.TaskSettingsCSVFile).Length : 0);
+            TaskSettings loaded = TaskSettings.GetInstance(name, "UPDATE");
+            loaded.Paginate = true;
+            Assert.Equal(ownList ? task.TaskSettingsCSVFile : "batch.csv", loaded.UpdateItems.FileName);
+            Directory.Delete(task.TaskSettingsFolderPath, true);
+        }
+        Directory.Delete(folder, true);
     }
 
     [Fact]

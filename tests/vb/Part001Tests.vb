@@ -158,9 +158,10 @@ Public Class Part001Tests
         Control.CheckForIllegalCrossThreadCalls = False
         Dim logger As Global.Logging.Logger = Global.Logging.LogManager.CreateLogger(Pelvera.Office.Application.Logging.LogFileType.CustomLogFile)
         Dim exitCode As Integer
+        Dim form As New MainForm()
         Try
             logger.ErrorLogPath = Path.Combine(folder, "Run.log")
-            Application.Run(New MainForm())
+            Application.Run(form)
             exitCode = Environment.ExitCode
         Finally
             Environment.ExitCode = 0
@@ -175,5 +176,9 @@ Public Class Part001Tests
         Assert.True(CBool(run("Unlock")))
         Assert.True(File.Exists(Path.Combine(folder, Program._runKey, "Task.xml")))
         Assert.True(File.Exists(Path.Combine(folder, Program._runKey, "Details", "Tasks.txt")))
+        ' The engine's events as the window handled them: opening the site (where the run stops)
+        ' turned the bar into a marquee and the Exit button off.
+        Assert.Equal(ProgressBarStyle.Marquee, form.ExportProgressBar.Style)
+        Assert.False(form.EndTaskButton.Enabled)
     End Sub
 End Class

@@ -145,6 +145,16 @@ namespace App.Core
             }
         }
 
+        /// <summary>
+        /// Sets the gate up for a run, after the licence check: its count file in the store's data
+        /// folder and its semaphore (false when the semaphore can't be had).
+        /// </summary>
+        public static bool Initialize()
+        {
+            CountFilePath = ActivityLogStore.GetDataPath() + "EvalCount.dat";
+            return TryCreateSemaphore();
+        }
+
         public static bool TryCreateSemaphore()
         {
             bool success = false;

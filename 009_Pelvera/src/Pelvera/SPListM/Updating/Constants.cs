@@ -5,6 +5,7 @@ namespace Pelvera.SPListM.Updating
     /// </summary>
     internal static class Constants
     {
+        internal const string AudienceFieldType = "TargetTo";
         internal const string ChoiceFieldType = "Choice";
         internal const string ClassName = "eVnf1Z";
         internal const string CollectExcludedColumnsMethod = "CollectExcludedColumns";

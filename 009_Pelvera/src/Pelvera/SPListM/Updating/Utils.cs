@@ -8,12 +8,12 @@ namespace Pelvera.SPListM.Updating
     {
         internal static string ColumnName() { return "ColumnName"; }
         internal static string CSVColumnFormat() { return "\"{0}\",\"{1}\",\"{2}\""; }
-        internal static string CSVDataTarget() { return "CSV"; }
+        internal static string CSVDataTarget() { return "MetadataData"; }
         internal static string Error_LookupFileContainInvalidColumns() { return "The lookup file has no Path column."; }
         internal static string Error_LookupFileContainOnlyFileName() { return "The lookup file has only the Path column: it needs at least one more."; }
         internal static string Error_MetadataFileInvalidColumns() { return "The metadata file has no Path column: "; }
         internal static string ExcelColumnFormat() { return "{0}\t{2}\t{4}"; }
-        internal static string ExcelDataTarget() { return "Excel"; }
+        internal static string ExcelDataTarget() { return "Spreadsheet"; }
         internal static string FilePath() { return "FilePath"; }
         internal static string LoggerMethodCompareBatch() { return "LoadSavedItems"; }
         internal static string LoggerMethodDataTableSource() { return "ReadPage"; }

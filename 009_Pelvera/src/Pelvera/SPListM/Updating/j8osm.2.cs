@@ -61,8 +61,6 @@ namespace Pelvera.SPListM.Updating
         internal double di, ey;
         /// <summary>The list row (folder entry) of the item being processed, or the folder; its XmlRequest holds the values.</summary>
         internal RemoteObject currentEntry;
-        /// <summary>The task service running the engine (none when run alone): it takes each record and the progress.</summary>
-        internal Updater host;
 
         /// <summary>
         /// The rule table: the item's own properties; gi adds a column per editable field.
@@ -697,9 +695,10 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Writes a value into a field of the item: a BDC field through its resolver, a choice
-        /// field with the spelling of its choices, a single one only with one of them (error: the
-        /// field's name).
+        /// Writes a value into a field of the item: a BDC field through its resolver, an audience
+        /// field as the groups, audiences and distribution lists it names (error: those not found),
+        /// a choice field with the spelling of its choices, a single one only with one of them
+        /// (error: the field's name).
         /// </summary>
         internal void PfXV6Z(IRemoteObject item, SharePointField field, string value, out string error)
         {
@@ -710,6 +709,10 @@ namespace Pelvera.SPListM.Updating
                 string identifier;
                 error = uBzz8Z(item, field, value, out identifier);
                 return;
+            }
+            if (field.Type == Constants.AudienceFieldType)
+            {
+                error = gv(value, out value);
             }
             if (eb.arr.TryGetValue(field, out choices))
             {
