@@ -14,6 +14,7 @@ Public Class Part002ScheduleTests
     ''' </summary>
     Private Shared Function ClickOk(ByVal dialog As Form) As DialogResult
         dialog.Show()
+        Application.DoEvents()
         Using closer As New Timer()
             closer.Interval = 200
             AddHandler closer.Tick, Sub()

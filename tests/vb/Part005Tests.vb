@@ -68,6 +68,7 @@ Public Class Part005Tests
     Public Sub LoginFormChecksTheNameAndStopsSplittingItAtTheHiddenSeparator()
         Using closer As New MessageBoxCloser(), login As New LoginForm()
             login.Show()
+            Application.DoEvents()
             Assert.Same(CredentialCache.DefaultCredentials, login.Credentials)
             login.UseSpecifiedUserRadio.Checked = True
             Assert.True(login.UserNameBox.Enabled)

@@ -188,6 +188,7 @@ Public Class Part005WizardTests
         AddHandler indicator.Completed, Sub(sender, e) completed = e
         Using owner As New Form()
             owner.Text = "Owner"
+            Application.DoEvents()
             indicator.Start(owner, "load", 7)
         End Using
 
@@ -210,6 +211,7 @@ Public Class Part005WizardTests
                 waitForm.Invoke(New MethodInvoker(AddressOf waitForm.CancelButton.PerformClick))
                 If Not indicator.IsCancelled Then Throw New InvalidOperationException("failed")
             End Sub
+        Application.DoEvents()
         Dim thrown As Exception = Record.Exception(Sub() indicator.Start(Nothing, "", Nothing))
         Assert.Equal("failed", thrown.Message)
     End Sub
