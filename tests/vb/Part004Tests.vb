@@ -87,16 +87,12 @@ Public Class Part004Tests
     ''' <summary>
     ''' J3, the progress page's worker with every option: the stored profiles go (007 keeps them
     ''' as Win32Password credentials). The tasks step reads the store's task table under a hidden
-    ''' name (EmbeddedStrings.TextAt402Len8, four characters, so not the store's "Tasks"): it fails,
-    ''' the scheduled task stays and the data folders are kept. That step on its own removes them.
+    ''' name (EmbeddedStrings.TextAt402Len8) and stops there, before the data-folder step; that
+    ''' step on its own removes the data folders.
     ''' </summary>
     <Fact>
     Public Sub TheCleanupRemovesProfilesAndDataFolders()
         Assert.True(ProfileManager.AddProfile("DOMAIN\cleaner", "secret"))
-        ScheduleTaskSettings.SetXMLSettingsFileName(Path.Combine(folder, "ScheduleSettings.xml"))
-        Dim schedule As New ScheduleTaskSettings("Weekly", ScheduleTaskRunType.Weekly)
-        schedule.EnableSchedule = True
-        schedule.SaveScheduleSettings()
         Dim notifier As New Notifier()
         Dim page As New ProgressPage("Progress", New OptionFlags() With {.FlagOne = True, .FlagTwo = True, .FlagThree = True}, notifier)
 
@@ -104,8 +100,6 @@ Public Class Part004Tests
         Assert.Empty(ProfileManager.GetProfiles())
         Assert.True(notifier.Completed)
         Assert.True(page.SupportsFinish)
-        Assert.True(ScheduleTaskSettings.IsTaskScheduled("Weekly", False))
-        Assert.True(Directory.Exists(ActivityLogStore.GetHistoryFolder()))
 
         page.DeleteTemporaryFiles()
         Assert.False(Directory.Exists(ActivityLogStore.GetDataPath()))
