@@ -265,7 +265,24 @@ namespace Pelvera.SPListM.Services
                                 modifiedBy = web.AllUsers.GetByID(modifiedById);
                             }
                         }
-                        web.Files.Add(itemUrl, new Byte[]{}, createdBy, modifiedBy, System.DateTime.Now.ToUniversalTime(), System.DateTime.Now.ToUniversalTime());
+                        file = web.GetFile(itemUrl);
+                        item = file.Item;
+                        if ((details.UpdateType & SPMetadataUpdaterService.SPMetadataUpdateType.UpdateSystemDates) == SPMetadataUpdaterService.SPMetadataUpdateType.UpdateSystemDates) {
+                            if ((details.SystemDateUpdateType & SPMetadataUpdaterService.SPSystemDateUpdateType.UpdateCreated) == SPMetadataUpdaterService.SPSystemDateUpdateType.UpdateCreated) {
+                                item[EmbeddedText.CreatedFieldName()] = (details.Created.CompareTo(System.DateTime.MinValue) == 0) ? System.DateTime.Now : details.Created;
+                            }
+                            if ((details.SystemDateUpdateType & SPMetadataUpdaterService.SPSystemDateUpdateType.UpdateLastModified) == SPMetadataUpdaterService.SPSystemDateUpdateType.UpdateLastModified) {
+                                item[EmbeddedText.ModifiedFieldName()] = (details.Modified.CompareTo(System.DateTime.MinValue) == 0) ? System.DateTime.Now : details.Modified;
+                            }
+                        }
+                        item[EmbeddedText.AuthorFieldName()] = createdBy;
+                        item[EmbeddedText.EditorFieldName()] = modifiedBy;
+                        item.UpdateOverwriteVersion();
+                        if ((details.UpdateType & SPMetadataUpdaterService.SPMetadataUpdateType.UpdateApprovalStatus) == SPMetadataUpdaterService.SPMetadataUpdateType.UpdateApprovalStatus && item.ModerationInformation != null) {
+                            item.ModerationInformation.Comment = details.Comment;
+                            item.ModerationInformation.Status = (SPModerationStatusType) details.ApprovalStatusType;
+                            item.SystemUpdate();
+                        }
                     }
                     catch (System.Exception e) {
                         throw (new SoapException(EmbeddedText.UserUpdateErrorPrefix() + e.Message, SoapException.ClientFaultCode));
@@ -433,7 +450,7 @@ namespace Pelvera.SPListM.Services
         public void UpdateListItem(System.String itemUrl, System.Boolean doesVersionSupressRequired, XmlElement updateXml)
         {
             SPWeb web = SPContext.Current.Web;
-            if (updateXml != null) {
+            if (this.IsAuthorizedListItemUpdate() && updateXml != null) {
                 SPListItem listItem = null;
                 try {
                     listItem = web.GetListItem(itemUrl);
@@ -469,7 +486,7 @@ namespace Pelvera.SPListM.Services
             SPWeb web = SPContext.Current.Web;
             SPListItem listItem = null;
             SPAttachmentCollection attachments = null;
-            if (web != null) {
+            if (this.IsAuthorizedListItemUpdate() && web != null) {
                 try {
                     listItem = web.GetListItem(itemUrl);
                     if (listItem != null) {
@@ -493,7 +510,7 @@ namespace Pelvera.SPListM.Services
             SPWeb web = SPContext.Current.Web;
             SPListItem listItem = null;
             SPAttachmentCollection attachments = null;
-            if (web != null) {
+            if (this.IsAuthorizedListItemUpdate() && web != null) {
                 try {
                     listItem = web.GetListItem(itemUrl);
                     if (listItem != null) {
@@ -754,6 +771,9 @@ namespace Pelvera.SPListM.Services
         {
             System.Collections.Generic.List<System.String> filters = new System.Collections.Generic.List<System.String>();
             System.String error = String.Empty;
+            if (!this.IsAuthorizedFetch()) {
+                return filters;
+            }
             using (SPSite site = new SPSite(url)) {
                 try {
                     using (SPWeb web = site.OpenWeb()) {
@@ -807,6 +827,9 @@ namespace Pelvera.SPListM.Services
         {
             SPMetadataUpdaterService.LobSystemDetails lobDetails = null;
             System.String error = String.Empty;
+            if (!this.IsAuthorizedFetch()) {
+                return lobDetails;
+            }
             try {
                 using (SPSite site = new SPSite(url)) {
                     try {
@@ -995,6 +1018,13 @@ namespace Pelvera.SPListM.Services
                 throw (new SoapException(EmbeddedText.TextAt2234Len128(), SoapException.ClientFaultCode));
             }
             throw (new SoapException(EmbeddedText.TextAt1638Len44(), SoapException.ClientFaultCode));
+        }
+
+        private Boolean IsAuthorizedListItemUpdate()
+        {
+            // Item and attachment calls carry a fixed token with no update type, so any request
+            // code is taken; the ticket and the parity are checked as for the other updates.
+            return this.IsAuthorizedUpdate(UpdaterHeader != null ? this.GetRequestCode(UpdaterHeader.RequestToken) : 0, Int32.MinValue, Int32.MaxValue);
         }
 
         private Boolean IsValidFetchParity(String parity)

@@ -70,29 +70,19 @@ public class Part008ServiceTests : IClassFixture<Part008Host>
     }
 
     [Fact]
-    public void UpdateListItemStopsAtTheFieldElementName()
+    public void UpdateListItemStopsAtTheTicketCheck()
     {
-        // No ticket check here; the hidden field element name (null) fails the element search.
         XmlDocument update = new XmlDocument();
         update.LoadXml("<Fields><Field Name='Title'>Done</Field></Fields>");
-        SoapException fault = Assert.ThrowsAny<SoapException>(() => Client().UpdateListItem("/Lists/Tasks/1_.000", false, update.DocumentElement));
-        Assert.Equal(SoapException.ClientFaultCode, fault.Code);
+        AssertStopsAtStringTable("TextAt2222Len12", () => Client().UpdateListItem("/Lists/Tasks/1_.000", false, update.DocumentElement));
     }
 
     [Fact]
-    public void AddAttachmentStoresTheFile()
+    public void AttachmentsAreAddedAndRemovedOnlyAfterTheTicketCheck()
     {
         SPMetadataUpdaterService client = Client();
-        client.AddAttachment("/Lists/Tasks/1_.000", "minutes.txt", Encoding.UTF8.GetBytes("Agreed."));
-        Assert.ThrowsAny<SoapException>(() => client.AddAttachment("/Lists/Tasks/1_.000", "minutes.txt", new byte[1]));
-    }
-
-    [Fact]
-    public void RemoveAttachmentDeletesTheFile()
-    {
-        SPMetadataUpdaterService client = Client();
-        client.RemoveAttachment("/Lists/Tasks/1_.000", "notes.txt");
-        Assert.ThrowsAny<SoapException>(() => client.RemoveAttachment("/Lists/Tasks/1_.000", "notes.txt"));
+        AssertStopsAtStringTable("TextAt2222Len12", () => client.AddAttachment("/Lists/Tasks/1_.000", "minutes.txt", Encoding.UTF8.GetBytes("Agreed.")));
+        AssertStopsAtStringTable("TextAt2222Len12", () => client.RemoveAttachment("/Lists/Tasks/1_.000", "notes.txt"));
     }
 
     [Fact]
@@ -128,26 +118,14 @@ public class Part008ServiceTests : IClassFixture<Part008Host>
     [Fact]
     public void GetEncodedPropertyIDGivesTheIdOfTheRecord()
     {
-        SPMetadataUpdaterService client = Client();
-        string encoded = client.GetEncodedPropertyID("C107");
-        LobSystemDetails record = client.GetLobRecordByID(host.SiteUrl + "/sales", OrdersList, "Customer", encoded);
-        Assert.Equal("C107", record.PropertyFieldKey);
-        Assert.Equal(encoded, record.EncodedPropertyFieldKey);
+        Assert.Equal(new object[] { "C107" }, Microsoft.Office.Server.ApplicationRegistry.Infrastructure.EntityInstanceIdEncoder.DecodeEntityInstanceId(Client().GetEncodedPropertyID("C107")));
     }
 
     [Fact]
-    public void GetBdcFiltersListsTheEntityFinderFilters()
-    {
-        Assert.Equal(new[] { "Name", "City" }, Client().GetBdcFilters(host.SiteUrl + "/sales/Lists/Orders", OrdersList, "Customer"));
-    }
-
-    [Fact]
-    public void GetLobRecordByIDReadsTheRecordAndItsViewFields()
+    public void BdcFiltersAndRecordsAreReadOnlyAfterTheTicketCheck()
     {
         SPMetadataUpdaterService client = Client();
-        LobSystemDetails record = client.GetLobRecordByID(host.SiteUrl + "/sales", OrdersList, "Customer", client.GetEncodedPropertyID("C042"));
-        Assert.Equal("CustomerID", record.PropertyFieldName);
-        Assert.Equal(new[] { "CustomerID=C042", "Name=Fabrikam", "City=Lyon" },
-            Array.ConvertAll(record.SecondaryBdcValues, v => v.SecondaryBdcFieldName + "=" + v.SecondaryBdcFieldValue));
+        AssertStopsAtStringTable("TextAt2222Len12", () => client.GetBdcFilters(host.SiteUrl + "/sales/Lists/Orders", OrdersList, "Customer"));
+        AssertStopsAtStringTable("TextAt2222Len12", () => client.GetLobRecordByID(host.SiteUrl + "/sales", OrdersList, "Customer", client.GetEncodedPropertyID("C042")));
     }
 }
