@@ -624,25 +624,25 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Sends a column value to the OnUpdateRow overload that matches the exact runtime type of
-        /// the lookup object. A type that matches none of them leaves lookupValue null.
+        /// Sends a column value to the OnUpdateRow overload for the interface that the lookup
+        /// object implements. A type that matches none of them leaves lookupValue null.
         /// </summary>
         private void UpdateColumnValue(LookupBase SinletonData, ColumnReference columnRef, string value, out string lookupValue)
         {
             lookupValue = null;
             try
             {
-                if (typeof(ILookup).Equals(SinletonData.GetType()))
+                if (SinletonData is ILookup)
                 {
                     ILookup itemLookup = SinletonData as ILookup;
                     OnUpdateRow(itemLookup, columnRef, value, out lookupValue);
                 }
-                else if (typeof(IFolderLookup).Equals(SinletonData.GetType()))
+                else if (SinletonData is IFolderLookup)
                 {
                     IFolderLookup folderLookup = SinletonData as IFolderLookup;
                     OnUpdateRow(folderLookup, columnRef, value, out lookupValue);
                 }
-                else if (typeof(IFileLookup).Equals(SinletonData.GetType()))
+                else if (SinletonData is IFileLookup)
                 {
                     IFileLookup fileLookup = SinletonData as IFileLookup;
                     OnUpdateRow(fileLookup, columnRef, value, out lookupValue);
