@@ -266,7 +266,7 @@ namespace Pelvera.SPListM.Updating
                             // it as a prefix followed by the documents-folder pattern. Rows under
                             // the same list therefore reuse currentList.
                             if (strPrevItemPath == string.Empty || (string.Compare(strPrevItemPath, currentItemPath, true, CultureInfo.InvariantCulture) != 0
-                                && !Regex.IsMatch(currentItemPath.ToLower(), String.Concat(strPrevItemPath.ToLower(), Literal.DocumentsFolderRegexPattern))))
+                                && !Regex.IsMatch(currentItemPath.ToLower(), String.Concat(Regex.Escape(strPrevItemPath.ToLower()), Literal.DocumentsFolderRegexPattern))))
                             {
                                 isTargetPathChanged = true;
                                 // The previous target is released and disposed before a new one is
@@ -424,7 +424,8 @@ namespace Pelvera.SPListM.Updating
                             }
 
                             // Process returns false only when the run stops early through the
-                            // evaluation limit or cancellation, or when exact-file mapping fails.
+                            // evaluation limit or cancellation, when exact-file mapping fails, or
+                            // when the target cannot be resolved.
                             // In those cases the summary below is not written for this row.
                             if (Process())
                             {
@@ -737,6 +738,7 @@ namespace Pelvera.SPListM.Updating
                 errorMsgDescription = Message.TargetUnavailable;
                 GetTaskArgumentsStatus();
                 UpdatedStatus();
+                return false;
             }
 
             if (CompleteUpdation == UpdateResult.InCompleteByEvalLimit || CompleteUpdation == UpdateResult.InCompleteByCancellation)
@@ -932,7 +934,7 @@ namespace Pelvera.SPListM.Updating
                     if (this.targetListExe != null)
                     {
                         RemoteObjectType targetObjectType = RemoteObjectType.Invalid;
-                        object targetingItem = updateTarget.GetTargetByFileReference(referenceList, targetReferenceColumn, ref targetObjectType);
+                        object targetingItem = updateTarget.GetTargetByFileReference(this.targetListExe, targetReferenceColumn, ref targetObjectType);
                         if (targetObjectType == RemoteObjectType.ListItem)
                         {
                             listItem = targetingItem as RemoteItem;
