@@ -994,12 +994,15 @@ namespace Pelvera.SPListM.Updating.LibraryManagement
                             return true;
                         }
 
-                        // DontOverwrite advances the counter and progress but still returns true,
-                        // and it writes no log entry or status here.
+                        // DontOverwrite leaves the file as it is: the item is logged as not
+                        // updated, the counter and progress advance, and false is returned.
                         _errorCode = 2;
+                        _statusDescription = Messages.NotUpdatedStatus();
+                        updatedToDocNameNotExists++;
+                        WriteLogEntry();
                         _counter += docCounter;
                         UpdateProgress();
-                        return true;
+                        return false;
 
                     case FileOptions.ExistingFileSettingsOptions.Overwrite:
                         string checkedOutMessage = "";
@@ -1172,9 +1175,14 @@ namespace Pelvera.SPListM.Updating.LibraryManagement
                                 {
                                     if ((file != null) && (file.Exists()))
                                     {
-                                        // The return value of the delete is not checked here, so a
-                                        // failed delete still gets the code set earlier.
-                                        DeleteItem(file);
+                                        // A failed delete is reported as a failure; a successful
+                                        // one keeps the code set earlier.
+                                        if (DeleteItem(file) == false)
+                                        {
+                                            success = false;
+                                            _errorCode = -7;
+                                            _statusDescription = Messages.UpdateFailed();
+                                        }
                                     }
                                     else
                                     {
