@@ -599,9 +599,9 @@ namespace Pelvera.SPListM.Updating
                     }
                     udtFileOrFolderItem.Columns.Add(new DataColumn(PROPERTIES.FOLDER_CREATED_COLUMN, typeof(DateTime)));
                     udtFileOrFolderItem.Columns.Add(new DataColumn(PROPERTIES.FOLDER_MODIFIED_COLUMN, typeof(DateTime)));
-                    // FILE_NAME_TEXT is typed as double here. Rule values compared against this
+                    // FILE_NAME_TEXT is typed as string here. Rule values compared against this
                     // column are converted to that type by the table.
-                    udtFileOrFolderItem.Columns.Add(new DataColumn(PROPERTIES.FILE_NAME_TEXT, typeof(double)));
+                    udtFileOrFolderItem.Columns.Add(new DataColumn(PROPERTIES.FILE_NAME_TEXT, typeof(string)));
                     udtFileOrFolderItem.Columns.Add(new DataColumn(PROPERTIES.FOLDER_NAME_TEXT, typeof(string)));
                     udtFileOrFolderItem.Columns.Add(new DataColumn(PROPERTIES.FILES_UNIQUE_RESOURCE_INTERNAL_COULUMN, typeof(string)));
                     udtFileOrFolderItem.Columns.Add(new DataColumn(PROPERTIES.FOLDERS_UNIQUE_RESOURCE_INTERNAL_COULUMN, typeof(string)));
@@ -833,12 +833,13 @@ namespace Pelvera.SPListM.Updating
 
                                     if (objMetadataSubRule.Operator == PROPERTIES.EQUALS_OPERATOR || objMetadataSubRule.Operator == PROPERTIES.CONTAINS_OPERATOR)
                                     {
-                                        // EQUALS and CONTAINS append the operator only, with no
+                                        // EQUALS and CONTAINS append the operator followed by the
                                         // value. This branch reads filter.SubRules, which is the
                                         // same object as objMetadataSubRule.
                                         filter.InternalRule += objMetadataSubRule.Relation + PROPERTIES.NAME_QUOTE_CHAR
                                         + filter.SubRules.InternalName + PROPERTIES.NAME_OPERATOR_SEPERATOR
-                                        + filter.SubRules.Operator;
+                                        + filter.SubRules.Operator + PROPERTIES.CONDITION_RELATION_STRING
+                                        + SPListMResources.InternalResourceString(filter.SubRules.Value);
                                         break;
                                     }
                                     else if (objMetadataSubRule.Operator == PROPERTIES.STARTSWITH_OPERATOR)
