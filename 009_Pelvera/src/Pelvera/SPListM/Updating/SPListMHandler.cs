@@ -51,6 +51,7 @@ namespace Pelvera.SPListM.Updating
 
         private void UpdateFileToContentTypeName(ISPListFile oSPListFile)
         {
+            sContentTypeUpdateExceptionMessage = string.Empty;
             try
             {
                 switch (oSettings.Metadata.FileContentTypeOption)
@@ -90,9 +91,8 @@ namespace Pelvera.SPListM.Updating
             {
                 SPListMLogger.GetInstance().WriteToLog(GlobalConstants.EXCEPTIONCATEGORY, UpdatingMessageConstants.SPLISTMHANDLER_CONTENTTYPEUPDATE, e1.Message);
             }
-            // A failure is signalled by a non-empty message, so an exception caught above leaves
-            // the flag at whatever message the previous item set, because the field is not cleared
-            // on entry.
+            // A failure is signalled by a non-empty message; the field is cleared on entry, so the
+            // flag reflects only the message set for this item.
             bContentTypeUpdateFailed = sContentTypeUpdateExceptionMessage != string.Empty;
 
         }
