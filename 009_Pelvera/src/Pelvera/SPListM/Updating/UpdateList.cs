@@ -38,7 +38,9 @@ namespace Pelvera.SPListM.Updating
 		public UpdateList(ForwardMessages.Update_List_Types info)
 		{
 			FileName = info.FileName;
-			DestinationURL = info.DestinationURL;
+			// GetErrorMessage matches on DestinationURL, so it holds the status code until the
+			// message is chosen.
+			DestinationURL = info.ErrorStatus;
 			// Counts as success only when no exception was raised and either the status is NoError
 			// or the list was not created or overwritten completely.
 			Result = ((!info.ThereIsAnyException) &&
@@ -51,6 +53,7 @@ namespace Pelvera.SPListM.Updating
 			Message = "";
 			ErrorCode = info.ErrorStatus;
 			GetErrorMessage();
+			DestinationURL = info.DestinationURL;
 
 		}
 		private void GetErrorMessage()
