@@ -987,9 +987,9 @@ namespace Pelvera.SPListM.Updating
                     ruleResult = ValidateMetadataRule(out ruleMessage);
                     if (ruleResult == MetadataRuleValidationResult.Satisfied)
                     {
-                        // Satisfied rules proceed only if import-on-satisfied is set for update or
-                        // for delete.
-                        if (dz.UpdateRuleSettings.ImportIfRuleSatisfied || dz.DeleteRuleSettings.ImportIfRuleSatisfied)
+                        // Satisfied rules proceed only if import-on-satisfied is set in the rule
+                        // settings that apply to this job, chosen as for unsatisfied rules.
+                        if ((ZLQ3L == c.s.sb() && eo == ItemActionOptions.Delete) ? dz.DeleteRuleSettings.ImportIfRuleSatisfied : dz.UpdateRuleSettings.ImportIfRuleSatisfied)
                         {
                             eq = true;
                         }
