@@ -5,7 +5,7 @@ namespace Pelvera.SPListM.Services
 {
     /// <summary>
     /// Reads a parity value as the client sends it in a SOAP header: the parity text's UTF-8
-    /// bytes in Base64 (009's l.nu writes it). A value that is not Base64 throws FormatException.
+    /// bytes in Base64 (009's ParityEncoder.Encode writes it). A value that is not Base64 throws FormatException.
     /// </summary>
     internal static class ParityDecoder
     {

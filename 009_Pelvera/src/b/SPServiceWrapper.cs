@@ -52,9 +52,9 @@ namespace b
 			
 			// The three parity values are transformed here, before Initialize runs, because
 			// Initialize and every later request header read the transformed values.
-			this.serviceParity = l.nu(serviceParity);
-			this.requestParity = l.nu(requestParity);
-			this.fetchRequestParity = l.nu(fetchRequestParity);
+			this.serviceParity = ParityEncoder.Encode(serviceParity);
+			this.requestParity = ParityEncoder.Encode(requestParity);
+			this.fetchRequestParity = ParityEncoder.Encode(fetchRequestParity);
 			
 			// Initialize makes the Verify round trip inside the constructor. If it fails, the
 			// object still exists, with HasPermission false and an empty ServiceTicket.
