@@ -911,7 +911,7 @@ namespace Pelvera.SPListM.Services
         private System.String CreateServiceTicket()
         {
             Byte[] ticketBytes = new Byte[16];
-            Array.Clear(((Array) ticketBytes), 0, 16);
+            Array.Clear(ticketBytes, 0, 16);
             RandomNumberGenerator generator = RandomNumberGenerator.Create();
             generator.GetBytes(ticketBytes);
             String signature = EmbeddedText.TextAt2222Len12();
@@ -948,7 +948,7 @@ namespace Pelvera.SPListM.Services
                 ticketGuid = new Guid(ticket);
                 Byte[] ticketBytes = ticketGuid.ToByteArray();
                 Byte[] signatureBytes = new Byte[6];
-                Array.Clear(((Array) signatureBytes), 0, 6);
+                Array.Clear(signatureBytes, 0, 6);
                 Int32 position = 2;
                 Int32 index = 0;
                 while (position <= 12) {
