@@ -78,11 +78,15 @@ public class Part008ServiceTests : IClassFixture<Part008Host>
     }
 
     [Fact]
-    public void AttachmentsAreAddedAndRemovedOnlyAfterTheTicketCheck()
+    public void AddAttachmentStopsAtTheTicketCheck()
     {
-        SPMetadataUpdaterService client = Client();
-        AssertStopsAtStringTable("TextAt2222Len12", () => client.AddAttachment("/Lists/Tasks/1_.000", "minutes.txt", Encoding.UTF8.GetBytes("Agreed.")));
-        AssertStopsAtStringTable("TextAt2222Len12", () => client.RemoveAttachment("/Lists/Tasks/1_.000", "notes.txt"));
+        AssertStopsAtStringTable("TextAt2222Len12", () => Client().AddAttachment("/Lists/Tasks/1_.000", "minutes.txt", Encoding.UTF8.GetBytes("Agreed.")));
+    }
+
+    [Fact]
+    public void RemoveAttachmentStopsAtTheTicketCheck()
+    {
+        AssertStopsAtStringTable("TextAt2222Len12", () => Client().RemoveAttachment("/Lists/Tasks/1_.000", "notes.txt"));
     }
 
     [Fact]
@@ -122,10 +126,15 @@ public class Part008ServiceTests : IClassFixture<Part008Host>
     }
 
     [Fact]
-    public void BdcFiltersAndRecordsAreReadOnlyAfterTheTicketCheck()
+    public void GetBdcFiltersStopsAtTheTicketCheck()
+    {
+        AssertStopsAtStringTable("TextAt2222Len12", () => Client().GetBdcFilters(host.SiteUrl + "/sales/Lists/Orders", OrdersList, "Customer"));
+    }
+
+    [Fact]
+    public void GetLobRecordByIDStopsAtTheTicketCheck()
     {
         SPMetadataUpdaterService client = Client();
-        AssertStopsAtStringTable("TextAt2222Len12", () => client.GetBdcFilters(host.SiteUrl + "/sales/Lists/Orders", OrdersList, "Customer"));
         AssertStopsAtStringTable("TextAt2222Len12", () => client.GetLobRecordByID(host.SiteUrl + "/sales", OrdersList, "Customer", client.GetEncodedPropertyID("C042")));
     }
 }
