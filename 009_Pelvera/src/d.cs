@@ -12,20 +12,20 @@ using Pelvera.SPListM.Updating.Model;
 /// request/row loop. Run opens the list, lets the engine prepare (__n5c1e…) and check its
 /// metadata and batch files (FTcjlZ), then hands it each row of the items to update, or with no
 /// rows the list's root folder, and lets it finish (__nbb30…). Cancel and the evaluation allowance
-/// (ard) end the loop.
+/// (canContinue) end the loop.
 /// </summary>
 public abstract class d
 {
-    internal SharePointRequestClient dy;
-    internal SharePointList ec;
-    internal TaskSettings dz;
-    internal b.SPServiceWrapper ee;
-    internal string ZLQ3L;
-    internal long dt;
-    internal long ds;
-    internal double NEChGZ;
-    internal double aqz;
-    internal double ara;
+    internal SharePointRequestClient requestClient;
+    internal SharePointList targetList;
+    internal TaskSettings taskSettings;
+    internal b.SPServiceWrapper productService;
+    internal string taskInputMode;
+    internal long rowCount;
+    internal long rowIndex;
+    internal double percentPerRow;
+    internal double itemsTotal;
+    internal double itemsDone;
     internal string siteUrl;
     private string listName;
     private bool cancelled;
@@ -45,14 +45,14 @@ public abstract class d
     {
         this.siteUrl = siteUrl;
         this.listName = listName;
-        dy = new SharePointRequestClient(credentials, null);
-        dz = new TaskSettings();
+        requestClient = new SharePointRequestClient(credentials, null);
+        taskSettings = new TaskSettings();
     }
 
     /// <summary>
     /// False once the run is cancelled or the evaluation allowance is used up.
     /// </summary>
-    internal bool ard
+    internal bool canContinue
     {
         get { return !cancelled && EvalRestrictor.CanImport; }
     }
@@ -73,7 +73,7 @@ public abstract class d
     }
 
     /// <summary>
-    /// Checks the metadata and batch files and counts the rows (dt); false when the rows must name
+    /// Checks the metadata and batch files and counts the rows (rowCount); false when the rows must name
     /// their targets, so that the list is not walked.
     /// </summary>
     internal virtual bool FTcjlZ()
@@ -96,22 +96,22 @@ public abstract class d
     /// </summary>
     public void Run(TaskSettings settings, string inputMode)
     {
-        dz = settings;
-        ZLQ3L = inputMode;
+        taskSettings = settings;
+        taskInputMode = inputMode;
         try
         {
             string relativeUrl = string.Empty;
             SetItemInProgress(true);
-            SharePointWeb web = dy.OpenSession(siteUrl, ref relativeUrl);
-            ec = web.FindList(listName);
+            SharePointWeb web = requestClient.OpenSession(siteUrl, ref relativeUrl);
+            targetList = web.FindList(listName);
             SetItemInProgress(false);
             try
             {
-                ee = new b.SPServiceWrapper(web.Url, dy);
+                productService = new b.SPServiceWrapper(web.Url, requestClient);
             }
             catch (Exception exception)
             {
-                // The engine works without the product's service (ee null): no approval,
+                // The engine works without the product's service (productService null): no approval,
                 // audiences or BDC values.
                 Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "Run", web.Url, exception.Message);
             }
@@ -120,16 +120,16 @@ public abstract class d
                 return;
             }
             bool walkList = FTcjlZ();
-            if (dt > 0)
+            if (rowCount > 0)
             {
-                while (ard && ++ds < dt)
+                while (canContinue && ++rowIndex < rowCount)
                 {
                     UpdateRow(NextRow());
                 }
             }
-            else if (walkList && ard)
+            else if (walkList && canContinue)
             {
-                UpdateFolder(ec.RootFolder);
+                UpdateFolder(targetList.RootFolder);
             }
             __nbb30a77463b4d9f9b2dba59f();
             completed = true;
@@ -154,30 +154,30 @@ public abstract class d
     }
 
     /// <summary>
-    /// Row ds of the batch file, or of the metadata file when it is also the batch file.
+    /// Row rowIndex of the batch file, or of the metadata file when it is also the batch file.
     /// </summary>
     internal DataRow NextRow()
     {
         DataTable page;
-        if (dz.IsBatchFileUsedAsLookupFile)
+        if (taskSettings.IsBatchFileUsedAsLookupFile)
         {
-            dz.Lookup.ReadPage((int)ds, 1, false);
-            page = dz.Lookup.PageTable;
+            taskSettings.Lookup.ReadPage((int)rowIndex, 1, false);
+            page = taskSettings.Lookup.PageTable;
         }
         else
         {
-            dz.UpdateItems.ReadPage((int)ds, 1, false);
-            page = dz.UpdateItems.PageTable;
+            taskSettings.UpdateItems.ReadPage((int)rowIndex, 1, false);
+            page = taskSettings.UpdateItems.PageTable;
         }
         return page.Rows.Count > 0 ? page.Rows[0] : null;
     }
 
     /// <summary>
-    /// Stops the run: the loop and the collectors end at their next check of ard.
+    /// Stops the run: the loop and the collectors end at their next check of canContinue.
     /// </summary>
     public void Cancel()
     {
         cancelled = true;
-        dy.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
+        requestClient.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
     }
 }

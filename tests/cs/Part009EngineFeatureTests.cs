@@ -23,7 +23,7 @@ public class Part009EngineFeatureTests
     private static j8osm NewEngine(TaskSettings settings)
     {
         j8osm engine = new j8osm("http://127.0.0.1:9/sites/team", "Docs", new NetworkCredential("jdoe", "secret", "DOM"));
-        engine.dz = settings;
+        engine.taskSettings = settings;
         engine.eb = new eVnf1Z(null, settings, new List<DataColumn>(), "", "");
         NextItem(engine, null);
         return engine;
@@ -126,7 +126,7 @@ public class Part009EngineFeatureTests
         ArrayList list = (ArrayList)typeof(CollectionBase).GetProperty("InnerList", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(types, null);
         list.Add(Made<ListItemData>("Name", "Document", "Id", "0x0101009A"));
         list.Add(Made<ListItemData>("Name", "Project Folder", "Id", "0x0120007B"));
-        engine.ec = Made<SharePointList>("_baseType", 1, "_contentTypes", types);
+        engine.targetList = Made<SharePointList>("_baseType", 1, "_contentTypes", types);
         RemoteObject2 item = Made<RemoteObject2>();
         Func<string, string> written = delegate(string field) { NameValueCollection values = (NameValueCollection)typeof(RemoteObject2).GetField("_queryParams", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(item); return values == null ? null : values[field]; };
 

@@ -26,7 +26,7 @@ public class Part009EngineTests
     private static j8osm NewEngine(TaskSettings settings)
     {
         j8osm engine = new j8osm("http://127.0.0.1:9/sites/team", "Docs", new NetworkCredential("jdoe", "secret", "DOM"));
-        engine.dz = settings;
+        engine.taskSettings = settings;
         return engine;
     }
 
@@ -86,7 +86,7 @@ public class Part009EngineTests
             engine.Run(new TaskSettings(), null);
 
             Assert.Contains("/sites/team/Docs/_vti_bin/webs.asmx WebUrlFromPageUrl", asked);
-            Assert.Null(engine.ec);
+            Assert.Null(engine.targetList);
             Assert.Contains(File.ReadAllLines(log), delegate(string line) { return line.Contains("\tPelvera.SPListM.Updating.j8osm\tRun\t" + root + "/sites/team/Docs Docs "); });
         }
         finally
@@ -110,7 +110,7 @@ public class Part009EngineTests
             engine.qFzLeZ["Status"] = status;
             return Check(engine, rule, out error);
         };
-        engine.ZLQ3L = "documents";
+        engine.taskInputMode = "documents";
         engine.ga = j8osm.JoinRules(new List<string> { "Status = 'Final'", "", "Status <> 'Draft'" });
 
         Assert.Equal("(Status = 'Final') AND (Status <> 'Draft')", engine.ga);
@@ -121,7 +121,7 @@ public class Part009EngineTests
         Assert.Contains("Missing", error);
 
         // The batch mode (its hidden name is null, like this mode) checks deletes against the delete rules.
-        engine.ZLQ3L = null;
+        engine.taskInputMode = null;
         engine.eo = ItemActionOptions.Delete;
         engine.NcQwL = "Status = 'Draft'";
         Assert.Equal(MetadataRuleValidationResult.Satisfied, check("Draft", "ValidateMetadataRule"));
@@ -129,9 +129,9 @@ public class Part009EngineTests
         engine.eo = ItemActionOptions.CreateNew;
         Assert.Equal(MetadataRuleValidationResult.ErrorOccurred, check("Draft", "ValidateMetadataRule"));
 
-        Assert.True(engine.ard);
+        Assert.True(engine.canContinue);
         engine.Cancel();
-        Assert.False(engine.ard);
+        Assert.False(engine.canContinue);
     }
 
     [Fact]
@@ -227,7 +227,7 @@ public class Part009EngineTests
         Assert.Null(engine.mEDxvZ);
 
         // In the batch mode the rows are counted first: a batch file that can't be read stops the run.
-        engine.ZLQ3L = null;
+        engine.taskInputMode = null;
         Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.FTcjlZ(); });
         Assert.Equal(engine.eg, stop.Message);
     }

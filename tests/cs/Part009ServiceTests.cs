@@ -169,15 +169,15 @@ public class Part009ServiceTests
                 return service;
             };
 
-            NetworkCredential saved = (NetworkCredential)runAs(true).engine.dy.Credentials;
+            NetworkCredential saved = (NetworkCredential)runAs(true).engine.requestClient.Credentials;
             Assert.Equal("PART009", saved.Domain);
             Assert.Equal("saved", saved.Password);
             Assert.Contains("status PART009\\" + profile.Substring(8) + "|Running", events);
-            Assert.Same(given, runAs(false).engine.dy.Credentials);
+            Assert.Same(given, runAs(false).engine.requestClient.Credentials);
 
             task.DestinationSite.SaveCredential = false;
             Assert.True(task.Save());
-            Assert.Same(given, runAs(true).engine.dy.Credentials);
+            Assert.Same(given, runAs(true).engine.requestClient.Credentials);
         }
         finally
         {
@@ -200,16 +200,16 @@ public class Part009ServiceTests
             Assert.True(service.CreateTaskActivityPersistance(run));
             Run(service, name, false);
             j8osm engine = service.engine;
-            engine.dz.Metadata.MixedActionOption = true;
-            engine.dz.Metadata.ActionColumn = "Action";
+            engine.taskSettings.Metadata.MixedActionOption = true;
+            engine.taskSettings.Metadata.ActionColumn = "Action";
             DataTable batch = new DataTable();
             batch.Columns.Add("Path");
             batch.Columns.Add("Action");
 
             // A row whose action names none: -7, written to the failure files with its row.
-            engine.dt = 2;
-            engine.ds = 0;
-            engine.NEChGZ = 50;
+            engine.rowCount = 2;
+            engine.rowIndex = 0;
+            engine.percentPerRow = 50;
             engine.UpdateRow(batch.Rows.Add("Shared/a.docx", "Archive"));
             // A done item: status 1 (the engine records it once its update went through).
             engine.dd = new DateTime(2024, 5, 6, 7, 8, 9);
@@ -219,7 +219,7 @@ public class Part009ServiceTests
             engine.dc = "Updated";
             engine.xmw2z = "Title";
             engine.ZmeCY();
-            engine.ds = 1;
+            engine.rowIndex = 1;
             engine.eaBt();
             Assert.True(service.CloseTaskActivityPersistance());
 

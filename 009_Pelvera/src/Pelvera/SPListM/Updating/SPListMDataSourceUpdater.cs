@@ -97,8 +97,8 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        createdLocal = createdDate.AddMinutes((double)(-ec.TimeZoneId));
-                        modifiedLocal = modifiedDate.AddMinutes((double)(-ec.TimeZoneId));
+                        createdLocal = createdDate.AddMinutes((double)(-targetList.TimeZoneId));
+                        modifiedLocal = modifiedDate.AddMinutes((double)(-targetList.TimeZoneId));
                         qFzLeZ[c.s.ss()] = (createdLocal.ToShortDateString());
                         qFzLeZ[c.s.st()] = (modifiedLocal.ToShortDateString());
                         qFzLeZ[c.s.su()] = (this.hm(size));
@@ -140,7 +140,7 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        foreach (App.VersionHistory.SharePointField column in ec.Fields)
+                        foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                         {
                             if (column.IsEditable && column.InternalName != c.s.sf())
                             {
@@ -148,7 +148,7 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     if (DateTime.TryParse(item.Fields[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.TimeZoneId)).ToShortDateString());
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
@@ -222,7 +222,7 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        foreach (App.VersionHistory.SharePointField column in ec.Fields)
+                        foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                         {
                             if (column.IsEditable && column.InternalName != c.s.sf())
                             {
@@ -230,7 +230,7 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     if (DateTime.TryParse(folder.Values[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.TimeZoneId)).ToShortDateString());
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
@@ -304,7 +304,7 @@ namespace Pelvera.SPListM.Updating
                         {
                             qFzLeZ = this.XDP31.NewRow();
                         }
-                        foreach (App.VersionHistory.SharePointField column in ec.Fields)
+                        foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                         {
                             if (column.IsEditable && column.InternalName != c.s.sf())
                             {
@@ -312,7 +312,7 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     if (DateTime.TryParse(file.Fields[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * ec.TimeZoneId)).ToShortDateString());
+                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
@@ -387,7 +387,7 @@ namespace Pelvera.SPListM.Updating
                         this.XDP31.Rows.Add(qFzLeZ);
                         qFzLeZ.AcceptChanges();
                     }
-                    if (this.ZLQ3L == c.s.sb())
+                    if (this.taskInputMode == c.s.sb())
                     {
                         if (eo == 0 || eo == Model.ItemActionOptions.UpdateAll)
                         {
@@ -463,7 +463,7 @@ namespace Pelvera.SPListM.Updating
                         XDP31.Rows.Add(qFzLeZ);
                         qFzLeZ.AcceptChanges();
                     }
-                    if (this.ZLQ3L == c.s.sb())
+                    if (this.taskInputMode == c.s.sb())
                     {
                         if (this.NcQwL != System.String.Empty)
                         {
@@ -495,9 +495,9 @@ namespace Pelvera.SPListM.Updating
             foundColumn = null;
             try
             {
-                if (ec != null)
+                if (targetList != null)
                 {
-                    foreach (App.VersionHistory.SharePointField column in ec.Fields)
+                    foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                     {
                         try
                         {
@@ -533,9 +533,9 @@ namespace Pelvera.SPListM.Updating
                 PqdTaZ = list.Context.Id;
                 jr = progress;
                 slfJ7 = progress;
-                jq = jv.ara;
-                jt = jv.ec.Context;
-                drDtpZ = jv.ec;
+                jq = jv.itemsDone;
+                jt = jv.targetList.Context;
+                drDtpZ = jv.targetList;
                 ju = new App.VersionHistory.HistoryOptions();
                 ju.Label = c.s.rn();
             }
@@ -601,11 +601,11 @@ namespace Pelvera.SPListM.Updating
                     succeeded = true;
                     if (jp == 0)
                     {
-                        jv.ara = 0;
-                        jv.aqz = result.ItemCount;
-                        jv.ara = jp++;
+                        jv.itemsDone = 0;
+                        jv.itemsTotal = result.ItemCount;
+                        jv.itemsDone = jp++;
                     }
-                    if (jv.ard == false)
+                    if (jv.canContinue == false)
                     {
                         jt.RequestManager.ReleaseRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult);
                         return;
@@ -664,10 +664,10 @@ namespace Pelvera.SPListM.Updating
                 PqdTaZ = list.Context.Id;
                 ka = progress;
                 slfJ7 = progress;
-                jz = kf.ara;
+                jz = kf.itemsDone;
                 ke = processChildren;
-                kc = kf.ec.Context;
-                drDtpZ = kf.ec;
+                kc = kf.targetList.Context;
+                drDtpZ = kf.targetList;
                 kd = new App.VersionHistory.HistoryOptions();
                 kd.Label = c.s.rs();
             }
@@ -741,11 +741,11 @@ namespace Pelvera.SPListM.Updating
                         App.VersionHistory.RemoteObject folder;
                         if (jy == 0)
                         {
-                            kf.ara = 0;
-                            kf.aqz = result.ItemCount;
-                            kf.ara = jy++;
+                            kf.itemsDone = 0;
+                            kf.itemsTotal = result.ItemCount;
+                            kf.itemsDone = jy++;
                         }
-                        if (kf.ard == false)
+                        if (kf.canContinue == false)
                         {
                             kc.RequestManager.ReleaseRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult);
                             return;
@@ -754,9 +754,9 @@ namespace Pelvera.SPListM.Updating
                         try
                         {
                             folder = drDtpZ.CreateFolderEntry(result.FolderUrl, result.ParentUrl);
-                            if (folder.CheckExists() && kf.it(folder, jx, kf.dz.FolderOptions.UpdateWithFolderStructure, 1, ke) == false)
+                            if (folder.CheckExists() && kf.it(folder, jx, kf.taskSettings.FolderOptions.UpdateWithFolderStructure, 1, ke) == false)
                             {
-                                kf.ara = kf.ara + 1;
+                                kf.itemsDone = kf.itemsDone + 1;
                                 kf.eaBt();
                             }
                         }
@@ -807,9 +807,9 @@ namespace Pelvera.SPListM.Updating
                 PqdTaZ = list.Context.Id;
                 kl = progress;
                 slfJ7 = progress;
-                kk = kp.ara;
-                kn = kp.ec.Context;
-                drDtpZ = kp.ec;
+                kk = kp.itemsDone;
+                kn = kp.targetList.Context;
+                drDtpZ = kp.targetList;
                 ko = new App.VersionHistory.HistoryOptions();
                 ko.Label = c.s.rn();
             }

@@ -122,7 +122,7 @@ namespace Pelvera.SPListM.Updating
             {
                 engine.Run(settings, inputMode);
             }
-            coInformation = engine.ec;
+            coInformation = engine.targetList;
             associatedFieldSourceList = engine.eb;
             if (coInformation != null)
             {
@@ -163,7 +163,7 @@ namespace Pelvera.SPListM.Updating
 
         private void ReadEngineCounters()
         {
-            totalCount = engine.dt > 0 ? engine.dt : engine.VQ4KzZ;
+            totalCount = engine.rowCount > 0 ? engine.rowCount : engine.VQ4KzZ;
             processedCount = engine.VQ4KzZ;
             filteredItems = engine.dn;
             nonfilteredItems = engine.WgTMFZ;
@@ -175,7 +175,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void WriteLogRecord()
         {
-            coInformation = engine.ec;
+            coInformation = engine.targetList;
             processedTime = engine.dd;
             operationName = engine.da;
             sharePointPath = engine.db;

@@ -28,20 +28,20 @@ namespace Pelvera.SPListM.Updating
                                 loaded = true;
 
 
-                                // The first call only (kj is 0) seeds kp from this result. kp.ara
-                                // = kj++ stores the old value, so ara stays 0 and kj becomes 1.
+                                // The first call only (kj is 0) seeds kp from this result. kp.itemsDone
+                                // = kj++ stores the old value, so itemsDone stays 0 and kj becomes 1.
                                 // Later calls skip this block.
                                 if (kj == 0)
                                 {
-                                    kp.ara = 0;
-                                    kp.aqz = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
-                                    kp.ara = kj++;
+                                    kp.itemsDone = 0;
+                                    kp.itemsTotal = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
+                                    kp.itemsDone = kj++;
                                 }
 
-                                // When kp.ard is false, an Update request is issued and the method
+                                // When kp.canContinue is false, an Update request is issued and the method
                                 // returns at once. Nothing is loaded, ZmeCY is not called and the
                                 // progress line is not written for this result.
-                                if (!kp.ard)
+                                if (!kp.canContinue)
                                 {                                    
                                     kn.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                                     return;
@@ -128,9 +128,9 @@ namespace Pelvera.SPListM.Updating
                 // ku and slfJ7 both start from the same dataCount.
                 ku = dataCount;
                 slfJ7 = dataCount;
-                kt = enclosingInstance.ara;
-                kw = enclosingInstance.ec.Context;
-                drDtpZ = enclosingInstance.ec;
+                kt = enclosingInstance.itemsDone;
+                kw = enclosingInstance.targetList.Context;
+                drDtpZ = enclosingInstance.targetList;
                 // The query is created once and returned by ViewQuery on every call.
                 kx = new App.VersionHistory.HistoryOptions();
                 kx.Label = "";
@@ -217,17 +217,17 @@ namespace Pelvera.SPListM.Updating
 
                 loaded = true;
 
-                // This seeds ky on the first call after OnPrepareCollect. ky.ara = ks++ leaves ara
+                // This seeds ky on the first call after OnPrepareCollect. ky.itemsDone = ks++ leaves itemsDone
                 // at 0 and sets ks to 1.
                 if (ks == 0)
                 {
-                    ky.ara = 0;
-                    ky.aqz = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
-                    ky.ara = ks++;
+                    ky.itemsDone = 0;
+                    ky.itemsTotal = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
+                    ky.itemsDone = ks++;
                 }
 
                 
-                if (!ky.ard)
+                if (!ky.canContinue)
                 {                    
                     kw.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                     return;

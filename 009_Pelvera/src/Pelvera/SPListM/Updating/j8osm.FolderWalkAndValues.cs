@@ -7,11 +7,11 @@ namespace Pelvera.SPListM.Updating
         internal void gr(App.VersionHistory.RemoteObject item, double progress)
         {
             // In folder-structure-only mode, folders are created only when nZeH5 is set.
-            if (dz.FolderOptions.UpdateFolderStructureOnly && !nZeH5)
+            if (taskSettings.FolderOptions.UpdateFolderStructureOnly && !nZeH5)
             {
                 return;
             }
-            if (!ard)
+            if (!canContinue)
             {
                 return;
             }
@@ -24,7 +24,7 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 request = new j8osm.ListItemScanCollector(this, item, progress);
-                dy.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
+                requestClient.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
             {
@@ -40,13 +40,13 @@ namespace Pelvera.SPListM.Updating
             }
         }
         /// <summary>
-        /// Returns true whenever ard is false or the request fails. The result comes from the
+        /// Returns true whenever canContinue is false or the request fails. The result comes from the
         /// request only when it completes.
         /// </summary>
         internal bool gs(App.VersionHistory.RemoteObject item, double progress)
         {
             bool result = true;
-            if (!ard)
+            if (!canContinue)
             {
                 return result;
             }
@@ -57,7 +57,7 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 request = new j8osm.k(this, item, progress);
-                dy.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
+                requestClient.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
                 result = request.UpdateCompleted;
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
@@ -79,7 +79,7 @@ namespace Pelvera.SPListM.Updating
         }
         internal void gt(App.VersionHistory.RemoteObject item, double progress, bool flag)
         {
-            if (!ard)
+            if (!canContinue)
             {
                 return;
             }
@@ -90,7 +90,7 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 request = new j8osm.ListFolderCollector(this, item, progress, flag);
-                dy.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
+                requestClient.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectListItemWithXmlResult, request, false);
             }
             catch (System.Web.Services.Protocols.SoapException soapException)
             {
@@ -114,9 +114,9 @@ namespace Pelvera.SPListM.Updating
         }
         internal void gu()
         {
-            // The audience map is built only when ee is present and aqv is set. Otherwise dv keeps
+            // The audience map is built only when productService is present and aqv is set. Otherwise dv keeps
             // its earlier value, which may be null, and gv then skips the audience stage.
-            if (ee == null || !ee.HasPermission)
+            if (productService == null || !productService.HasPermission)
             {
                 return;
             }
@@ -125,7 +125,7 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 audiences = null;
-                audiences = ee.GetGlobalAudiences();
+                audiences = productService.GetGlobalAudiences();
                 if (audiences != null)
                 {
                     foreach (Pelvera.SPListM.Updating.SPListMListManagement.SPGlobalAudience audience in audiences)
@@ -138,7 +138,7 @@ namespace Pelvera.SPListM.Updating
             }
             catch (System.Exception exception)
             {
-                string message = c.s.ags() + ec.Context.Url + c.s.ul();
+                string message = c.s.ags() + targetList.Context.Url + c.s.ul();
                 Logging.LogManager.GetInstance().WriteToLog(c.s.ry(), c.s.agt(), new System.Object[2] { message, exception.Message });
             }
         }
@@ -182,7 +182,7 @@ namespace Pelvera.SPListM.Updating
                     string groupValue = c.s.vf();
                     if (entry.Trim() != string.Empty)
                     {
-                        groupValue = ec.Context.ResolveGroupId(entry.Trim());
+                        groupValue = targetList.Context.ResolveGroupId(entry.Trim());
                         if (groupValue != c.s.vf())
                         {
                             // Remove drops only the first equal string, so a duplicate entry stays
@@ -255,9 +255,9 @@ namespace Pelvera.SPListM.Updating
             entries = null;
             try
             {
-                // Distribution lists are looked up only when ee is present and aqv is set;
+                // Distribution lists are looked up only when productService is present and aqv is set;
                 // otherwise the remaining entries stay as they were.
-                if (ee != null && ee.HasPermission)
+                if (productService != null && productService.HasPermission)
                 {
                     entries = pending.ToArray();
                     foreach (string entry in entries)
@@ -265,7 +265,7 @@ namespace Pelvera.SPListM.Updating
                         string distributionList = c.s.vf();
                         if (entry.Trim() != string.Empty)
                         {
-                            distributionList = ee.GetADsPath(entry.Trim());
+                            distributionList = productService.GetADsPath(entry.Trim());
                             if (!string.IsNullOrEmpty(distributionList))
                             {
                                 if (distributionList.StartsWith(c.s.ago(), System.StringComparison.InvariantCultureIgnoreCase))
@@ -349,9 +349,9 @@ namespace Pelvera.SPListM.Updating
                         fieldValue = c.s.xw() + bdcIdentifier;
                     }
                     fieldName = field.Reference;
-                    // When ec reports mode 1, the internal field name is converted by
+                    // When targetList reports mode 1, the internal field name is converted by
                     // __nf642d4821b67aa20eb580cb8 before it is written.
-                    if (ec != null && ec.BaseType == 1)
+                    if (targetList != null && targetList.BaseType == 1)
                     {
                         fieldName = App.Text.EncodingHelpers.EncodeFieldName(field.Reference);
                     }
@@ -383,9 +383,9 @@ namespace Pelvera.SPListM.Updating
                             string relatedError = string.Empty;
                             string relatedFieldName = string.Empty;
                             relatedFieldName = field.Mappings[encodedName];
-                            if (ec != null)
+                            if (targetList != null)
                             {
-                                foreach (App.VersionHistory.SharePointField otherField in ec.Fields)
+                                foreach (App.VersionHistory.SharePointField otherField in targetList.Fields)
                                 {
                                     try
                                     {
@@ -498,7 +498,7 @@ namespace Pelvera.SPListM.Updating
                 // writes nothing.
                 if (bdcValue != null && bdcValue.Trim() != string.Empty)
                 {
-                    if (ee == null || !ee.HasPermission)
+                    if (productService == null || !productService.HasPermission)
                     {
                         errorMessage = c.s.aga() + field.DisplayName + c.s.aan();
                     }
@@ -519,7 +519,7 @@ namespace Pelvera.SPListM.Updating
                             string primaryKey;
                             if (gw(bdcValue, out strName, out primaryKey))
                             {
-                                lobSystem = ee.GetBdcFieldDetails(ec.Context.Url, ec.Id.ToString(), field.InternalName, strName, primaryKey, out errorMessage);
+                                lobSystem = productService.GetBdcFieldDetails(targetList.Context.Url, targetList.Id.ToString(), field.InternalName, strName, primaryKey, out errorMessage);
                             }
                             else
                             {
@@ -528,7 +528,7 @@ namespace Pelvera.SPListM.Updating
                         }
                         else
                         {
-                            lobSystem = ee.GetBdcFieldDetails(ec.Context.Url, ec.Id.ToString(), field.InternalName, bdcValue, out errorMessage);
+                            lobSystem = productService.GetBdcFieldDetails(targetList.Context.Url, targetList.Id.ToString(), field.InternalName, bdcValue, out errorMessage);
                         }
                         // Only successful lookups are cached. Failed values are looked up again
                         // each time they come up.
@@ -566,9 +566,9 @@ namespace Pelvera.SPListM.Updating
             string str = string.Empty;
             try
             {
-                if (ee != null && ee.HasPermission)
+                if (productService != null && productService.HasPermission)
                 {
-                    str = ee.GetEncodedPropertyID(value);
+                    str = productService.GetEncodedPropertyID(value);
                 }
             }
             catch (System.Exception exception)
@@ -585,8 +585,8 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 resolver = new BDCFieldsResolver();
-                resolver.Url = ec.Context.Url + c.s.afp();
-                resolver.Credentials = ec.RequestManager.Credentials;
+                resolver.Url = targetList.Context.Url + c.s.afp();
+                resolver.Credentials = targetList.RequestManager.Credentials;
                 resolveResult = resolver.Resolve(field.AdditionalSettings, field.SourcePath, propertyFieldKey, propertyFieldName);
                 // Both a unique match and a multiple match yield the returned identifier. Any
                 // other status leaves it empty.
@@ -698,14 +698,14 @@ namespace Pelvera.SPListM.Updating
         }
         internal override bool FTcjlZ()
         {
-            // With a metadata file, the lookup comes from the batch file, which also sets dt, or
+            // With a metadata file, the lookup comes from the batch file, which also sets rowCount, or
             // from hi. Without one, both names get sm() and n7MJd runs.
-            if (dz.Lookup.MetadataFile != "")
+            if (taskSettings.Lookup.MetadataFile != "")
             {
                 aYoSiZ = "";
-                if (dz.IsBatchFileUsedAsLookupFile)
+                if (taskSettings.IsBatchFileUsedAsLookupFile)
                 {
-                    hj(out dt);
+                    hj(out rowCount);
                 }
                 else
                 {
@@ -718,13 +718,13 @@ namespace Pelvera.SPListM.Updating
                 eg = c.s.sm();
                 n7MJd();
             }
-            if (ZLQ3L == c.s.sb() || ZLQ3L == c.s.ack())
+            if (taskInputMode == c.s.sb() || taskInputMode == c.s.ack())
             {
                 string errorMessage = string.Empty;
                 // A count of -1 with an error message stops the run. A count of -1 with no message
                 // is kept.
-                dt = dz.UpdateItems.GetTotalRowCount(out errorMessage);
-                if (dt == -1 && !string.IsNullOrEmpty(errorMessage))
+                rowCount = taskSettings.UpdateItems.GetTotalRowCount(out errorMessage);
+                if (rowCount == -1 && !string.IsNullOrEmpty(errorMessage))
                 {
                     throw new System.Exception(errorMessage);
                 }
@@ -732,14 +732,14 @@ namespace Pelvera.SPListM.Updating
             gn();
             go();
             W1Lgh();
-            ds = -1;
-            // Percent per item: for dt = 200 this is 0.5. Because the division is double, dt = 0
+            rowIndex = -1;
+            // Percent per item: for rowCount = 200 this is 0.5. Because the division is double, rowCount = 0
             // gives infinity rather than an exception.
-            NEChGZ = 1d / dt * 100d;
-            aqz = 1;
-            ara = 0;
+            percentPerRow = 1d / rowCount * 100d;
+            itemsTotal = 1;
+            itemsDone = 0;
             // Returns false only for UpdateOrCreate and true for every other option.
-            if (dz.Metadata.ItemAction == Model.ItemActionOptions.UpdateOrCreate)
+            if (taskSettings.Metadata.ItemAction == Model.ItemActionOptions.UpdateOrCreate)
             {
                 return false;
             }

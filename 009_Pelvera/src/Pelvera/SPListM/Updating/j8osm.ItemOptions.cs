@@ -24,7 +24,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void PrepareSystemValues(bool isFile)
         {
-            MetadataSettings metadata = dz.Metadata;
+            MetadataSettings metadata = taskSettings.Metadata;
             if (isFile ? metadata.ImportFileCreatedDate : metadata.ImportFolderCreatedDate)
             {
                 ReadSystemDate(isFile ? metadata.FileCreatedDateOptions : metadata.FolderCreatedDateOptions, isFile ? metadata.FileCreatedDate : metadata.FolderCreatedDate, KUZEz, ref qPBhn, ref fb);
@@ -76,7 +76,7 @@ namespace Pelvera.SPListM.Updating
                 default:
                     return;
             }
-            string dateTimeFormat = string.Concat(dz.Lookup.DateFormat, Strings.Default.Space(), dz.Lookup.TimeFormat);
+            string dateTimeFormat = string.Concat(taskSettings.Lookup.DateFormat, Strings.Default.Space(), taskSettings.Lookup.TimeFormat);
             try
             {
                 if (option == SystemDateUpdateOptions.MetadataFileColumn && dateTimeFormat.Trim() != "")
@@ -133,7 +133,7 @@ namespace Pelvera.SPListM.Updating
                 default:
                     return;
             }
-            userId = ec.Context.ResolveUserId(user, dz.Metadata.SystemUserIDQueryType);
+            userId = targetList.Context.ResolveUserId(user, taskSettings.Metadata.SystemUserIDQueryType);
             int id;
             if (!int.TryParse(userId, out id) || id <= 0)
             {
@@ -150,11 +150,11 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal SPMetadataUpdateDetails SystemMetadata(bool isFile)
         {
-            MetadataSettings metadata = dz.Metadata;
+            MetadataSettings metadata = taskSettings.Metadata;
             SPMetadataUpdateDetails updateDetails = new SPMetadataUpdateDetails();
             // Start from UpdateNone and OR in each kind below.
             updateDetails.UpdateType = SPMetadataUpdateType.UpdateNone;
-            updateDetails.SuppressVersion = dz.FileOptions.VersionSuppressRequired;
+            updateDetails.SuppressVersion = taskSettings.FileOptions.VersionSuppressRequired;
 
             // A file's approval goes with its check-in (FinalizeFileItem).
             if (!isFile && metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None && itg8QZ == "")
@@ -233,8 +233,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void SetContentType(IRemoteObject item, bool isFile)
         {
-            ContentTypeOptions option = isFile ? dz.Metadata.FileContentTypeOption : dz.Metadata.FolderContentTypeOption;
-            string setting = isFile ? dz.Metadata.FileContentType : dz.Metadata.FolderContentType;
+            ContentTypeOptions option = isFile ? taskSettings.Metadata.FileContentTypeOption : taskSettings.Metadata.FolderContentTypeOption;
+            string setting = isFile ? taskSettings.Metadata.FileContentType : taskSettings.Metadata.FolderContentType;
             string sErrorMessage = string.Empty;
             string sContentTypeName = option == ContentTypeOptions.Specified ? setting : option == ContentTypeOptions.FromMetadata && fv != null ? fv[setting].ToString() : null;
             if (sContentTypeName == null)
@@ -248,12 +248,12 @@ namespace Pelvera.SPListM.Updating
                 {
                     eb.zDm7vZ.Add(sContentTypeName, option == ContentTypeOptions.Specified ? ContentTypeSource.Specific : ContentTypeSource.LookupFile);
                 }
-                ListItemData oSPContentType = ec.ContentTypes[sContentTypeName];
+                ListItemData oSPContentType = targetList.ContentTypes[sContentTypeName];
                 if (oSPContentType == null)
                 {
                     sErrorMessage = string.Format(ms.ReadLocalizedText(isFile ? "SPLISTMHANDLER_FILE_CONTENTTYPE_NOTFOUND" : "SPLISTMHANDLER_FOLDER_CONTENTTYPE_NOTFOUND"), sContentTypeName);
                 }
-                else if (ec.BaseType == 1 && oSPContentType.Id.StartsWith(Strings.Default.DocumentContentTypePrefix(), StringComparison.InvariantCultureIgnoreCase) != isFile)
+                else if (targetList.BaseType == 1 && oSPContentType.Id.StartsWith(Strings.Default.DocumentContentTypePrefix(), StringComparison.InvariantCultureIgnoreCase) != isFile)
                 {
                     sErrorMessage = string.Format(ms.ReadLocalizedText(isFile ? "SPLISTMHANDLER_CONTENTTYPE_FILENOTAVAILABLE" : "SPLISTMHANDLER_CONTENTTYPE_FOLDERNOTAVAILABLE"), sContentTypeName);
                 }
@@ -282,12 +282,12 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal bool CheckExistingFile(RemoteDocument file)
         {
-            if (dz.FileOptions.Option != Model.FileOptions.ExistingFileSettingsOptions.CreateNewVersion || string.IsNullOrEmpty(file.CheckedOutTo))
+            if (taskSettings.FileOptions.Option != Model.FileOptions.ExistingFileSettingsOptions.CreateNewVersion || string.IsNullOrEmpty(file.CheckedOutTo))
             {
                 return true;
             }
             bool checkedIn;
-            switch (dz.FileOptions.UserCheckedOutAction)
+            switch (taskSettings.FileOptions.UserCheckedOutAction)
             {
                 case Model.FileOptions.CheckedOutUserOptions.LeaveAsIs:
                     bWxRE = 2;
@@ -326,7 +326,7 @@ namespace Pelvera.SPListM.Updating
             {
                 dd = DateTime.Now;
                 da = Message.ACTION_CREATE;
-                RemoteObject2 targetData = ec.CreateItemEntry(db.Substring(db.LastIndexOf('/') + 1), db);
+                RemoteObject2 targetData = targetList.CreateItemEntry(db.Substring(db.LastIndexOf('/') + 1), db);
                 xmw2z = PZzPXZ(targetData, row, out es, true);
                 flag = !es && targetData.Update();
             }

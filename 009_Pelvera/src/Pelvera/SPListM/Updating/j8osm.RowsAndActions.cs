@@ -88,16 +88,16 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void gi()
         {
-            eo = dz.Metadata.ItemAction;
-            fy = dz.UpdateRuleSettings.ApplyImportCondition;
-            ZISES = dz.DeleteRuleSettings.ApplyImportCondition;
-            ga = JoinRules(dz.metadataRules.ConvertAll(rule => rule.InternalRule));
-            NcQwL = JoinRules(dz.deleteRules.ConvertAll(rule => rule.InternalRule));
-            ek = string.Join("; ", dz.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
+            eo = taskSettings.Metadata.ItemAction;
+            fy = taskSettings.UpdateRuleSettings.ApplyImportCondition;
+            ZISES = taskSettings.DeleteRuleSettings.ApplyImportCondition;
+            ga = JoinRules(taskSettings.metadataRules.ConvertAll(rule => rule.InternalRule));
+            NcQwL = JoinRules(taskSettings.deleteRules.ConvertAll(rule => rule.InternalRule));
+            ek = string.Join("; ", taskSettings.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
             umLokZ = ga != string.Empty || NcQwL != string.Empty;
-            arc = ee != null && ee.HasPermission;
+            arc = productService != null && productService.HasPermission;
             ei = new StringCollection();
-            foreach (SharePointField field in ec.Fields)
+            foreach (SharePointField field in targetList.Fields)
             {
                 if (field.Required)
                 {
@@ -124,7 +124,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void gn()
         {
-            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", ZLQ3L, aYoSiZ, eg);
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", taskInputMode, aYoSiZ, eg);
         }
 
         /// <summary>
@@ -136,7 +136,7 @@ namespace Pelvera.SPListM.Updating
             {
                 eb.Dispose();
             }
-            eb = new eVnf1Z(ec, dz, metadataColumnsList, siteUrl, ec.Name);
+            eb = new eVnf1Z(targetList, taskSettings, metadataColumnsList, siteUrl, targetList.Name);
             if (dv == null)
             {
                 gu();
@@ -150,15 +150,15 @@ namespace Pelvera.SPListM.Updating
         {
             try
             {
-                dz.Lookup.Read(dz.Lookup.MetadataFile, dz.Lookup.MetadataSheet);
+                taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet);
                 aYoSiZ = c.s.sm();
-                ooBIY = dz.Lookup.DataSource;
+                ooBIY = taskSettings.Lookup.DataSource;
                 SelectMetadataColumns(ooBIY);
             }
             catch (Exception exception)
             {
                 aYoSiZ = exception.Message.Trim();
-                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hi", dz.Lookup.MetadataFile, exception.Message);
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hi", taskSettings.Lookup.MetadataFile, exception.Message);
             }
         }
 
@@ -168,19 +168,19 @@ namespace Pelvera.SPListM.Updating
         internal void hj(out long rows)
         {
             rows = 0;
-            dz.Paginate = true;
+            taskSettings.Paginate = true;
             try
             {
-                dz.Lookup.Read(dz.Lookup.MetadataFile, dz.Lookup.MetadataSheet, out rows);
+                taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet, out rows);
                 aYoSiZ = c.s.sm();
                 eg = c.s.sm();
-                ooBIY = dz.Lookup.DataSource;
+                ooBIY = taskSettings.Lookup.DataSource;
                 SelectMetadataColumns(ooBIY);
             }
             catch (Exception exception)
             {
                 aYoSiZ = exception.Message.Trim();
-                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hj", dz.Lookup.MetadataFile, exception.Message);
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hj", taskSettings.Lookup.MetadataFile, exception.Message);
             }
         }
 
@@ -193,10 +193,10 @@ namespace Pelvera.SPListM.Updating
             metadataColumnsList = new List<DataColumn>();
             foreach (DataColumn column in table.Columns)
             {
-                bool selected = dz.Lookup.Columns.Contains(column.ColumnName);
-                if (dz.Lookup.MetadataOption == MetadataOptions.ImportAll
-                    || (dz.Lookup.MetadataOption == MetadataOptions.ImportSelected && selected)
-                    || (dz.Lookup.MetadataOption == MetadataOptions.IgnoreSelected && !dz.Metadata.Columns.Contains(column.ColumnName)))
+                bool selected = taskSettings.Lookup.Columns.Contains(column.ColumnName);
+                if (taskSettings.Lookup.MetadataOption == MetadataOptions.ImportAll
+                    || (taskSettings.Lookup.MetadataOption == MetadataOptions.ImportSelected && selected)
+                    || (taskSettings.Lookup.MetadataOption == MetadataOptions.IgnoreSelected && !taskSettings.Metadata.Columns.Contains(column.ColumnName)))
                 {
                     metadataColumnsList.Add(column);
                 }
@@ -209,14 +209,14 @@ namespace Pelvera.SPListM.Updating
         internal void n7MJd()
         {
             DataTable table = new DataTable();
-            foreach (FolderMetadata metadata in dz.FolderMetadataColumns)
+            foreach (FolderMetadata metadata in taskSettings.FolderMetadataColumns)
             {
                 if (!table.Columns.Contains(metadata.ColumnName))
                 {
                     table.Columns.Add(metadata.ColumnName);
                 }
             }
-            foreach (FileMetadata metadata in dz.FileMetadataColumns)
+            foreach (FileMetadata metadata in taskSettings.FileMetadataColumns)
             {
                 if (!table.Columns.Contains(metadata.ColumnName))
                 {
@@ -236,18 +236,18 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void W1Lgh()
         {
-            if (dz.BatchOptions.BatchFileName == "" || dz.IsBatchFileUsedAsLookupFile)
+            if (taskSettings.BatchOptions.BatchFileName == "" || taskSettings.IsBatchFileUsedAsLookupFile)
             {
                 return;
             }
             try
             {
-                eg = dz.UpdateItems.BatchValidation(dz.BatchOptions.BatchFileName, dz.BatchOptions.BatchSheetName, out mEDxvZ) ? c.s.sm() : c.s.sn();
+                eg = taskSettings.UpdateItems.BatchValidation(taskSettings.BatchOptions.BatchFileName, taskSettings.BatchOptions.BatchSheetName, out mEDxvZ) ? c.s.sm() : c.s.sn();
             }
             catch (Exception exception)
             {
                 eg = exception.Message.Trim();
-                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "W1Lgh", dz.BatchOptions.BatchFileName, exception.Message);
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "W1Lgh", taskSettings.BatchOptions.BatchFileName, exception.Message);
             }
         }
 
@@ -257,8 +257,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal ItemActionOptions ActionOf(DataRow row, ItemActionOptions fallback)
         {
-            string column = dz.Metadata.ActionColumn;
-            if (!dz.Metadata.MixedActionOption || row == null || string.IsNullOrEmpty(column) || !row.Table.Columns.Contains(column) || row[column].ToString().Trim() == "")
+            string column = taskSettings.Metadata.ActionColumn;
+            if (!taskSettings.Metadata.MixedActionOption || row == null || string.IsNullOrEmpty(column) || !row.Table.Columns.Contains(column) || row[column].ToString().Trim() == "")
             {
                 return fallback;
             }
@@ -279,7 +279,7 @@ namespace Pelvera.SPListM.Updating
             dd = DateTime.Now;
             bWxRE = 0;
             dc = xmw2z = string.Empty;
-            ItemActionOptions action = ActionOf(row, dz.Metadata.ItemAction);
+            ItemActionOptions action = ActionOf(row, taskSettings.Metadata.ItemAction);
             if (action == ItemActionOptions.None)
             {
                 bWxRE = -7;
@@ -291,10 +291,10 @@ namespace Pelvera.SPListM.Updating
             else
             {
                 RemoteObjectType type = RemoteObjectType.Unknown;
-                object target = ec.ResolveRemoteObject(db, ref type);
+                object target = targetList.ResolveRemoteObject(db, ref type);
                 if (type == RemoteObjectType.Folder)
                 {
-                    it((RemoteObject)target, db, dz.FolderOptions.UpdateWithFolderStructure, 1, dz.FolderOptions.UpdateFolderItems);
+                    it((RemoteObject)target, db, taskSettings.FolderOptions.UpdateWithFolderStructure, 1, taskSettings.FolderOptions.UpdateFolderItems);
                     return;
                 }
                 if (type == RemoteObjectType.File)
@@ -307,7 +307,7 @@ namespace Pelvera.SPListM.Updating
                     ProcessItem((RemoteObject2)target, db, 1);
                     return;
                 }
-                if (ec.BaseType != 1 && (action == ItemActionOptions.CreateNew || action == ItemActionOptions.UpdateOrCreate))
+                if (targetList.BaseType != 1 && (action == ItemActionOptions.CreateNew || action == ItemActionOptions.UpdateOrCreate))
                 {
                     CreateNewItem(row);
                     return;
@@ -324,14 +324,14 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal override void UpdateFolder(RemoteObject folder)
         {
-            gt(folder, 1, !dz.FolderOptions.UpdateRootFolderOnly);
-            if (dz.FolderOptions.UpdateFolderStructureOnly || !ard)
+            gt(folder, 1, !taskSettings.FolderOptions.UpdateRootFolderOnly);
+            if (taskSettings.FolderOptions.UpdateFolderStructureOnly || !canContinue)
             {
                 return;
             }
-            if (ec.BaseType == 1)
+            if (targetList.BaseType == 1)
             {
-                dy.ExecuteRequest(RequestType.CollectListItemWithXmlResult, new ListItemCollector(this, folder, 1), false);
+                requestClient.ExecuteRequest(RequestType.CollectListItemWithXmlResult, new ListItemCollector(this, folder, 1), false);
             }
             else
             {
@@ -345,7 +345,7 @@ namespace Pelvera.SPListM.Updating
         internal bool it(RemoteObject folder, string relativeUrl, bool withStructure, int weight, bool processChildren)
         {
             currentEntry = folder;
-            if (!ard || !PrepareItem(folder, folder.DisplayName, false))
+            if (!canContinue || !PrepareItem(folder, folder.DisplayName, false))
             {
                 return false;
             }
@@ -363,7 +363,7 @@ namespace Pelvera.SPListM.Updating
                     SPMetadataUpdateDetails details = SystemMetadata(false);
                     if (updated && arc && details.UpdateType != SPMetadataUpdateType.UpdateNone)
                     {
-                        ee.UpdateFolderMetadata(folder.FullUrl, details);
+                        productService.UpdateFolderMetadata(folder.FullUrl, details);
                     }
                 }
                 RecordResult(updated);
@@ -376,7 +376,7 @@ namespace Pelvera.SPListM.Updating
             }
             finally
             {
-                ara += weight;
+                itemsDone += weight;
                 ZmeCY();
                 eaBt();
             }
@@ -392,8 +392,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void ic(RemoteDocument file, string url, int weight)
         {
-            currentEntry = ec.CreateFolderEntry(file.FileName, file.Path);
-            if (!ard || !PrepareItem(currentEntry, file.FileName, true))
+            currentEntry = targetList.CreateFolderEntry(file.FileName, file.Path);
+            if (!canContinue || !PrepareItem(currentEntry, file.FileName, true))
             {
                 return;
             }
@@ -428,7 +428,7 @@ namespace Pelvera.SPListM.Updating
             }
             finally
             {
-                ara += weight;
+                itemsDone += weight;
                 ZmeCY();
                 eaBt();
             }
@@ -469,8 +469,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private bool hy(RemoteObject2 item, string itemName, double itemSize)
         {
-            currentEntry = ec.CreateFolderEntry(item.Name, item.Path);
-            return ard && PrepareItem(currentEntry, itemName, true);
+            currentEntry = targetList.CreateFolderEntry(item.Name, item.Path);
+            return canContinue && PrepareItem(currentEntry, itemName, true);
         }
 
         /// <summary>
@@ -479,7 +479,7 @@ namespace Pelvera.SPListM.Updating
         private bool ib(RemoteObject2 item, double itemSize)
         {
             ey = itemSize;
-            return ard;
+            return canContinue;
         }
 
         /// <summary>
@@ -494,11 +494,11 @@ namespace Pelvera.SPListM.Updating
             df = item.Id.ToString();
             if (arc)
             {
-                ee.UpdateListItem(values, dz.FileOptions.VersionSuppressRequired);
+                productService.UpdateListItem(values, taskSettings.FileOptions.VersionSuppressRequired);
                 SPMetadataUpdateDetails details = SystemMetadata(true);
                 if (details.UpdateType != SPMetadataUpdateType.UpdateNone)
                 {
-                    ee.UpdateListItemMetadata(values, details);
+                    productService.UpdateListItemMetadata(values, details);
                 }
                 return true;
             }
@@ -531,7 +531,7 @@ namespace Pelvera.SPListM.Updating
             string errors = string.Empty;
             foreach (string name in new List<string>(item.ItemManager.CollectedNames))
             {
-                string error = arc ? ee.RemoveAttachment(item, name) : item.ItemManager.Remove(name);
+                string error = arc ? productService.RemoveAttachment(item, name) : item.ItemManager.Remove(name);
                 if (!string.IsNullOrEmpty(error))
                 {
                     errors = ho(errors, error);
@@ -562,8 +562,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void ht(RemoteObject item, bool useFileItem)
         {
-            DataRow[] rows = dz.Metadata.MixedActionOption ? GetMetadataRows(item.FullUrl) : null;
-            eo = ActionOf(rows != null && rows.Length != 0 ? rows[0] : null, useFileItem ? dz.Metadata.ItemAction : dz.Metadata.FolderAction);
+            DataRow[] rows = taskSettings.Metadata.MixedActionOption ? GetMetadataRows(item.FullUrl) : null;
+            eo = ActionOf(rows != null && rows.Length != 0 ? rows[0] : null, useFileItem ? taskSettings.Metadata.ItemAction : taskSettings.Metadata.FolderAction);
         }
 
         private DataRow[] hu(string itemKey)
@@ -576,8 +576,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void iz(RemoteObject item)
         {
-            string column = dz.Metadata.AttachmentColumn;
-            G9UG9 = dz.Metadata.AttachmentOption && fv != null && fv.Table.Columns.Contains(column) ? fv[column].ToString() : string.Empty;
+            string column = taskSettings.Metadata.AttachmentColumn;
+            G9UG9 = taskSettings.Metadata.AttachmentOption && fv != null && fv.Table.Columns.Contains(column) ? fv[column].ToString() : string.Empty;
         }
 
         /// <summary>
@@ -618,8 +618,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private string jf(bool forFile)
         {
-            ContentApprovalStatusOptions option = forFile ? dz.Metadata.FileContentApprovalStatus : dz.Metadata.FolderContentApprovalStatus;
-            if (option == ContentApprovalStatusOptions.None || (ec.EnableModeration && arc))
+            ContentApprovalStatusOptions option = forFile ? taskSettings.Metadata.FileContentApprovalStatus : taskSettings.Metadata.FolderContentApprovalStatus;
+            if (option == ContentApprovalStatusOptions.None || (targetList.EnableModeration && arc))
             {
                 return string.Empty;
             }
@@ -631,9 +631,9 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void Hd6Am(RemoteObject folder)
         {
-            if (dz.DocumentMetadata() == GlobalConstants.SelectedMetadata)
+            if (taskSettings.DocumentMetadata() == GlobalConstants.SelectedMetadata)
             {
-                foreach (FolderMetadata metadata in dz.FolderMetadataColumns)
+                foreach (FolderMetadata metadata in taskSettings.FolderMetadataColumns)
                 {
                     folder.SetQueryParam(metadata.InternalName, metadata.Value);
                 }
@@ -642,11 +642,11 @@ namespace Pelvera.SPListM.Updating
 
         private void Hd6Am(RemoteObject2 item, bool isFile)
         {
-            if (dz.DocumentMetadata() == GlobalConstants.SelectedMetadata)
+            if (taskSettings.DocumentMetadata() == GlobalConstants.SelectedMetadata)
             {
                 if (isFile)
                 {
-                    foreach (FileMetadata metadata in dz.FileMetadataColumns)
+                    foreach (FileMetadata metadata in taskSettings.FileMetadataColumns)
                     {
                         item.SetQueryParam(metadata.InternalName, metadata.Value);
                     }
@@ -740,13 +740,13 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private string xNtNZZ(string comment, bool fromOptions)
         {
-            if (fromOptions && dz.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.Specified)
+            if (fromOptions && taskSettings.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.Specified)
             {
-                return dz.FileOptions.CheckInComments;
+                return taskSettings.FileOptions.CheckInComments;
             }
-            if (fromOptions && dz.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.FromMetadata && fv != null && fv.Table.Columns.Contains(dz.FileOptions.CheckInComments))
+            if (fromOptions && taskSettings.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.FromMetadata && fv != null && fv.Table.Columns.Contains(taskSettings.FileOptions.CheckInComments))
             {
-                return fv[dz.FileOptions.CheckInComments].ToString();
+                return fv[taskSettings.FileOptions.CheckInComments].ToString();
             }
             return comment;
         }
@@ -783,11 +783,11 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Progress of the run in percent: rows done of dt, or items done of aqz.
+        /// Progress of the run in percent: rows done of rowCount, or items done of itemsTotal.
         /// </summary>
         internal void eaBt()
         {
-            double done = dt > 0 ? (ds + 1) * NEChGZ : aqz > 0 ? ara * 100 / aqz : 0;
+            double done = rowCount > 0 ? (rowIndex + 1) * percentPerRow : itemsTotal > 0 ? itemsDone * 100 / itemsTotal : 0;
             MUwWw = (int)Math.Min(100, Math.Max(0, done));
             if (host != null)
             {

@@ -65,12 +65,12 @@ namespace Pelvera.SPListM.Updating
                                     // Attachments are only added after the metadata update, and
                                     // only in the mode compared through wu(); the folder path list
                                     // comes from G9UG9.
-                                    if (dz.Metadata.AttachmentOption && ZLQ3L == c.s.wu())
+                                    if (taskSettings.Metadata.AttachmentOption && taskInputMode == c.s.wu())
                                     {
-                                        // When the check on ec fails, the attachment step is
+                                        // When the check on targetList fails, the attachment step is
                                         // skipped and a warning is appended instead of stopping
                                         // the update.
-                                        if (ec != null && ec.EnableAttachments)
+                                        if (targetList != null && targetList.EnableAttachments)
                                         {
                                             AddAttachments(item);
                                         }
@@ -149,9 +149,9 @@ namespace Pelvera.SPListM.Updating
                     }
                     finally
                     {
-                        // The size is added in finally, so ara grows for every item that passed
+                        // The size is added in finally, so itemsDone grows for every item that passed
                         // the gates, whether it failed or succeeded.
-                        ara += itemSize;
+                        itemsDone += itemSize;
                         // ubryP means the item has a mapping or required-column message in LzuhVZ;
                         // that text is appended to the item's message and recorded against the
                         // metadata row fv.
@@ -333,7 +333,7 @@ namespace Pelvera.SPListM.Updating
                     // uploaded.
                     using (stream = System.IO.File.Open(file.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read))
                     {
-                        // The byte-array upload through ee is used only when arc is set and the
+                        // The byte-array upload through productService is used only when arc is set and the
                         // length fits in an int, because ReadBytes takes an int count. Larger
                         // files, or arc being false, use the stream upload instead.
                         if (int.MaxValue > stream.Length && arc)
@@ -342,7 +342,7 @@ namespace Pelvera.SPListM.Updating
                             {
                                 content = reader.ReadBytes((int)stream.Length);
 
-                                message = ee.AddAttachment(item, file.Name, content);
+                                message = productService.AddAttachment(item, file.Name, content);
 
                                 if (!string.IsNullOrEmpty(message))
                                 {
@@ -551,21 +551,21 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Commits a checked-out file that is not yet committed. When file approval is on and
-        /// ee.aqv holds, approval is set to Pending with comment fx before the commit.
+        /// productService.aqv holds, approval is set to Pending with comment fx before the commit.
         /// </summary>
         private bool FinalizeFileItem(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
             if (item.Exists() && !string.IsNullOrEmpty(item.CheckedOutTo))
             {
-                if (ee != null && ee.HasPermission && ec.EnableModeration && dz.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
+                if (productService != null && productService.HasPermission && targetList.EnableModeration && taskSettings.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
                 {
                     SPMetadataUpdateDetails details = new SPMetadataUpdateDetails();
                     details.UpdateType = SPMetadataUpdateType.UpdateApprovalStatus;
                     details.ApprovalStatusType = SPContentApprovalStatusType.Pending;
                     details.Comment = fx;
 
-                    ee.UpdateFileMetadata(item.ServerUrl, details);
+                    productService.UpdateFileMetadata(item.ServerUrl, details);
                 }
                 succeeded = CommitFile(item);
             }
@@ -620,7 +620,7 @@ namespace Pelvera.SPListM.Updating
             {
                 if (ooBIY != null)
                 {
-                    if (dz.IsBatchFileUsedAsLookupFile)
+                    if (taskSettings.IsBatchFileUsedAsLookupFile)
                     {
                         // Rows[0] throws when the table is empty; the catch block then logs the
                         // error and null is returned.
@@ -634,7 +634,7 @@ namespace Pelvera.SPListM.Updating
                         rows = ooBIY.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
                     }
                 }
-                else if (ZLQ3L == c.s.sb() && mEDxvZ != null && mEDxvZ.Rows.Count > 0)
+                else if (taskInputMode == c.s.sb() && mEDxvZ != null && mEDxvZ.Rows.Count > 0)
                 {
                     rows = new System.Data.DataRow[] { mEDxvZ.Rows[0] };
                 }
@@ -658,7 +658,7 @@ namespace Pelvera.SPListM.Updating
             System.Data.DataRow[] rows = null;
             rows = GetMetadataRows(item.FullUrl);
 
-            if (ZLQ3L == c.s.wu())
+            if (taskInputMode == c.s.wu())
             {
                 if (rows != null && rows.Length != 0)
                 {
@@ -741,7 +741,7 @@ namespace Pelvera.SPListM.Updating
                     // Determine the folder approval status
                     if (itg8QZ == "")
                     {
-                        switch (dz.Metadata.FolderContentApprovalStatus)
+                        switch (taskSettings.Metadata.FolderContentApprovalStatus)
                         {
                             case ContentApprovalStatusOptions.None:
                                 itg8QZ = "";
@@ -753,7 +753,7 @@ namespace Pelvera.SPListM.Updating
                                 // itg8QZ when it names no status. With no matching row, nothing changes.
                                 if (rows != null && rows.Length != 0)
                                 {
-                                    itg8QZ = jc(rows[0][dz.Metadata.FolderContentApprovalStatusColumnName].ToString(), true);
+                                    itg8QZ = jc(rows[0][taskSettings.Metadata.FolderContentApprovalStatusColumnName].ToString(), true);
                                     fx = "";
                                 }
                                 break;
@@ -761,15 +761,15 @@ namespace Pelvera.SPListM.Updating
                                 itg8QZ = "";
                                 // Every other option value is cast directly, which relies on the
                                 // option enum values lining up with SPContentApprovalStatusType.
-                                fw = (SPContentApprovalStatusType)dz.Metadata.FolderContentApprovalStatus;
+                                fw = (SPContentApprovalStatusType)taskSettings.Metadata.FolderContentApprovalStatus;
                                 fx = "";
                                 break;
                         }
 
                         // Determine the approval comment
-                        if (dz.Metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None)
+                        if (taskSettings.Metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None)
                         {
-                            switch (dz.Metadata.FolderApproverCommentsOption)
+                            switch (taskSettings.Metadata.FolderApproverCommentsOption)
                             {
                                 case ApproverCommentOptions.None:
                                     fx = "";
@@ -780,11 +780,11 @@ namespace Pelvera.SPListM.Updating
                                         // The comment is read from the column named by
                                         // FolderContentApprovalStatusComment; the default branch
                                         // uses the same setting as literal text.
-                                        fx = rows[0][dz.Metadata.FolderContentApprovalStatusComment].ToString();
+                                        fx = rows[0][taskSettings.Metadata.FolderContentApprovalStatusComment].ToString();
                                     }
                                     break;
                                 default:
-                                    fx = dz.Metadata.FolderContentApprovalStatusComment;
+                                    fx = taskSettings.Metadata.FolderContentApprovalStatusComment;
                                     break;
                             }
                         }
@@ -819,7 +819,7 @@ namespace Pelvera.SPListM.Updating
             {
                 if (ei != null)
                 {
-                    foreach (App.VersionHistory.SharePointField column in ec.Fields)
+                    foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                     {
                         if (column != null && column.IsEditable
                             && ei.Contains(column.InternalName) && column.DefaultValue == string.Empty
@@ -989,7 +989,7 @@ namespace Pelvera.SPListM.Updating
                     {
                         // Satisfied rules proceed only if import-on-satisfied is set in the rule
                         // settings that apply to this job, chosen as for unsatisfied rules.
-                        if ((ZLQ3L == c.s.sb() && eo == ItemActionOptions.Delete) ? dz.DeleteRuleSettings.ImportIfRuleSatisfied : dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                        if ((taskInputMode == c.s.sb() && eo == ItemActionOptions.Delete) ? taskSettings.DeleteRuleSettings.ImportIfRuleSatisfied : taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                         {
                             eq = true;
                         }
@@ -998,21 +998,21 @@ namespace Pelvera.SPListM.Updating
                     {
                         // In sb() mode, the rule settings for a delete job are taken from
                         // DeleteRuleSettings; in every other case UpdateRuleSettings is used.
-                        if (ZLQ3L == c.s.sb())
+                        if (taskInputMode == c.s.sb())
                         {
                             if (eo == ItemActionOptions.Delete)
                             {
-                                if (!dz.DeleteRuleSettings.ImportIfRuleSatisfied)
+                                if (!taskSettings.DeleteRuleSettings.ImportIfRuleSatisfied)
                                 {
                                     eq = true;
                                 }
                             }
-                            else if (!dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                            else if (!taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                             {
                                 eq = true;
                             }
                         }
-                        else if (!dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                        else if (!taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                         {
                             eq = true;
                         }

@@ -72,7 +72,7 @@ namespace Pelvera.Office.SharePoint.ListManager.Updating.Services
                         ICredentials credentials = options.SaveCredential ? ProfileManager.GetNetworkCredential(options.UserContextName) : CredentialCache.DefaultCredentials;
                         engine = new j8osm(options.URL, options.TargetLibraryUrl, credentials);
                         engine.Run(settings, settings.TaskType);
-                        if (engine.ec == null)
+                        if (engine.targetList == null)
                         {
                             info.ErrorStatus = ErrorStatus.ErrorStatusValues.InvalidSPList;
                         }
@@ -101,9 +101,9 @@ namespace Pelvera.Office.SharePoint.ListManager.Updating.Services
 
         public void Dispose()
         {
-            if (engine != null && engine.ec != null)
+            if (engine != null && engine.targetList != null)
             {
-                engine.ec.Dispose();
+                engine.targetList.Dispose();
             }
             engine = null;
         }
