@@ -101,32 +101,32 @@ public class Part009EngineTests
     public void RulesDecideOnTheItemsRowAndCancelStopsTheRun()
     {
         j8osm engine = NewEngine(new TaskSettings());
-        engine.XDP31.Columns.Add("Status");
+        engine.ruleTable.Columns.Add("Status");
         string error = null;
         Func<string, string, MetadataRuleValidationResult> check = delegate(string status, string rule)
         {
             // Each item gets a new row of the rule table, as PrepareItem's fill does.
-            engine.qFzLeZ = engine.XDP31.NewRow();
-            engine.qFzLeZ["Status"] = status;
+            engine.currentRuleRow = engine.ruleTable.NewRow();
+            engine.currentRuleRow["Status"] = status;
             return Check(engine, rule, out error);
         };
         engine.taskInputMode = "documents";
-        engine.ga = j8osm.JoinRules(new List<string> { "Status = 'Final'", "", "Status <> 'Draft'" });
+        engine.updateRuleFilter = j8osm.JoinRules(new List<string> { "Status = 'Final'", "", "Status <> 'Draft'" });
 
-        Assert.Equal("(Status = 'Final') AND (Status <> 'Draft')", engine.ga);
+        Assert.Equal("(Status = 'Final') AND (Status <> 'Draft')", engine.updateRuleFilter);
         Assert.Equal(MetadataRuleValidationResult.Satisfied, check("Final", "ValidateMetadataRule"));
         Assert.Equal(MetadataRuleValidationResult.NotSatisfied, check("Draft", "ValidateMetadataRule"));
-        engine.ga = "Missing = 1";
+        engine.updateRuleFilter = "Missing = 1";
         Assert.Equal(MetadataRuleValidationResult.ErrorOccurred, check("Final", "ValidateMetadataRule"));
         Assert.Contains("Missing", error);
 
         // The batch mode (its hidden name is null, like this mode) checks deletes against the delete rules.
         engine.taskInputMode = null;
-        engine.eo = ItemActionOptions.Delete;
-        engine.NcQwL = "Status = 'Draft'";
+        engine.itemAction = ItemActionOptions.Delete;
+        engine.deleteRuleFilter = "Status = 'Draft'";
         Assert.Equal(MetadataRuleValidationResult.Satisfied, check("Draft", "ValidateMetadataRule"));
         Assert.Equal(MetadataRuleValidationResult.NotSatisfied, check("Final", "ValidateDeleteRule"));
-        engine.eo = ItemActionOptions.CreateNew;
+        engine.itemAction = ItemActionOptions.CreateNew;
         Assert.Equal(MetadataRuleValidationResult.ErrorOccurred, check("Draft", "ValidateMetadataRule"));
 
         Assert.True(engine.canContinue);

@@ -49,14 +49,14 @@ namespace Pelvera.SPListM.Updating
         }
         void ClearCurrentRow()
         {
-            if (qFzLeZ != null)
+            if (currentRuleRow != null)
             {
-                qFzLeZ.Delete();
-                qFzLeZ = null;
+                currentRuleRow.Delete();
+                currentRuleRow = null;
             }
-            if (this.XDP31 != null)
+            if (this.ruleTable != null)
             {
-                this.XDP31.Rows.Clear();
+                this.ruleTable.Rows.Clear();
             }
         }
         void LoadCurrentRow(DataRow sourceRow)
@@ -65,16 +65,16 @@ namespace Pelvera.SPListM.Updating
             {
                 try
                 {
-                    if (this.XDP31 != null)
+                    if (this.ruleTable != null)
                     {
-                        if (qFzLeZ == null)
+                        if (currentRuleRow == null)
                         {
-                            qFzLeZ = this.XDP31.NewRow();
+                            currentRuleRow = this.ruleTable.NewRow();
                         }
                         if (sourceRow != null)
                         {
                             System.Object[] values = sourceRow.ItemArray;
-                            qFzLeZ.ItemArray = values;
+                            currentRuleRow.ItemArray = values;
                         }
                     }
                 }
@@ -91,34 +91,34 @@ namespace Pelvera.SPListM.Updating
             {
                 try
                 {
-                    if (this.XDP31 != null)
+                    if (this.ruleTable != null)
                     {
-                        if (qFzLeZ == null)
+                        if (currentRuleRow == null)
                         {
-                            qFzLeZ = this.XDP31.NewRow();
+                            currentRuleRow = this.ruleTable.NewRow();
                         }
                         createdLocal = createdDate.AddMinutes((double)(-targetList.TimeZoneId));
                         modifiedLocal = modifiedDate.AddMinutes((double)(-targetList.TimeZoneId));
-                        qFzLeZ[c.s.ss()] = (createdLocal.ToShortDateString());
-                        qFzLeZ[c.s.st()] = (modifiedLocal.ToShortDateString());
-                        qFzLeZ[c.s.su()] = (this.hm(size));
-                        qFzLeZ[c.s.sv()] = (System.String.Empty);
-                        qFzLeZ[c.s.sw()] = (System.String.Empty);
+                        currentRuleRow[c.s.ss()] = (createdLocal.ToShortDateString());
+                        currentRuleRow[c.s.st()] = (modifiedLocal.ToShortDateString());
+                        currentRuleRow[c.s.su()] = (this.hm(size));
+                        currentRuleRow[c.s.sv()] = (System.String.Empty);
+                        currentRuleRow[c.s.sw()] = (System.String.Empty);
                         if (isAdded)
                         {
-                            qFzLeZ[c.s.sw()] = (userName);
+                            currentRuleRow[c.s.sw()] = (userName);
                         }
                         else
                         {
-                            qFzLeZ[c.s.sv()] = (userName);
+                            currentRuleRow[c.s.sv()] = (userName);
                         }
-                        qFzLeZ[c.s.sx()] = (firstText);
-                        qFzLeZ[c.s.sy()] = (secondText);
-                        qFzLeZ[c.s.sz()] = (fourthText);
-                        qFzLeZ[c.s.ta()] = (fifthText);
-                        qFzLeZ[c.s.tb()] = (thirdText);
-                        qFzLeZ[c.s.tc()] = (sixthText);
-                        qFzLeZ[c.s.td()] = (seventhText);
+                        currentRuleRow[c.s.sx()] = (firstText);
+                        currentRuleRow[c.s.sy()] = (secondText);
+                        currentRuleRow[c.s.sz()] = (fourthText);
+                        currentRuleRow[c.s.ta()] = (fifthText);
+                        currentRuleRow[c.s.tb()] = (thirdText);
+                        currentRuleRow[c.s.tc()] = (sixthText);
+                        currentRuleRow[c.s.td()] = (seventhText);
                     }
                 }
                 catch (System.Exception ex)
@@ -134,11 +134,11 @@ namespace Pelvera.SPListM.Updating
             {
                 try
                 {
-                    if (this.XDP31 != null)
+                    if (this.ruleTable != null)
                     {
-                        if (qFzLeZ == null)
+                        if (currentRuleRow == null)
                         {
-                            qFzLeZ = this.XDP31.NewRow();
+                            currentRuleRow = this.ruleTable.NewRow();
                         }
                         foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                         {
@@ -148,33 +148,33 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     if (DateTime.TryParse(item.Fields[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (DateTime.MinValue);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (DateTime.MinValue);
                                     }
                                 }
                                 else if (column.Type == c.s.si())
                                 {
                                     if (string.IsNullOrEmpty(item.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(item.Fields[column.InternalName].ToString())));
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(item.Fields[column.InternalName].ToString())));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ((int)0);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ((int)0);
                                     }
                                 }
                                 else if (column.Type == c.s.sj())
                                 {
                                     if (string.IsNullOrEmpty(item.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (double.Parse(item.Fields[column.InternalName].ToString()));
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (double.Parse(item.Fields[column.InternalName].ToString()));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ((double)0);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ((double)0);
                                     }
                                 }
                                 else if (column.Type == c.s.sk())
@@ -183,21 +183,21 @@ namespace Pelvera.SPListM.Updating
                                     {
                                         if (item.Fields[column.InternalName].ToString() == c.s.sl())
                                         {
-                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sm());
+                                            currentRuleRow[column.InternalName + c.s.sh()] = (c.s.sm());
                                         }
                                         else
                                         {
-                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sn());
+                                            currentRuleRow[column.InternalName + c.s.sh()] = (c.s.sn());
                                         }
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ("");
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ("");
                                     }
                                 }
                                 else
                                 {
-                                    qFzLeZ[column.InternalName + c.s.sh()] = (item.Fields[column.InternalName].ToString());
+                                    currentRuleRow[column.InternalName + c.s.sh()] = (item.Fields[column.InternalName].ToString());
                                 }
                             }
                         }
@@ -216,11 +216,11 @@ namespace Pelvera.SPListM.Updating
             {
                 try
                 {
-                    if (this.XDP31 != null)
+                    if (this.ruleTable != null)
                     {
-                        if (qFzLeZ == null)
+                        if (currentRuleRow == null)
                         {
-                            qFzLeZ = this.XDP31.NewRow();
+                            currentRuleRow = this.ruleTable.NewRow();
                         }
                         foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                         {
@@ -230,33 +230,33 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     if (DateTime.TryParse(folder.Values[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (DateTime.MinValue);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (DateTime.MinValue);
                                     }
                                 }
                                 else if (column.Type == c.s.si())
                                 {
                                     if (string.IsNullOrEmpty(folder.Values[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(folder.Values[column.InternalName].ToString())));
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(folder.Values[column.InternalName].ToString())));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ((int)0);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ((int)0);
                                     }
                                 }
                                 else if (column.Type == c.s.sj())
                                 {
                                     if (string.IsNullOrEmpty(folder.Values[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (double.Parse(folder.Values[column.InternalName].ToString()));
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (double.Parse(folder.Values[column.InternalName].ToString()));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ((double)0);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ((double)0);
                                     }
                                 }
                                 else if (column.Type == c.s.sk())
@@ -265,21 +265,21 @@ namespace Pelvera.SPListM.Updating
                                     {
                                         if (folder.Values[column.InternalName].ToString() == c.s.sl())
                                         {
-                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sm());
+                                            currentRuleRow[column.InternalName + c.s.sh()] = (c.s.sm());
                                         }
                                         else
                                         {
-                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sn());
+                                            currentRuleRow[column.InternalName + c.s.sh()] = (c.s.sn());
                                         }
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ("");
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ("");
                                     }
                                 }
                                 else
                                 {
-                                    qFzLeZ[column.InternalName + c.s.sh()] = (folder.Values[column.InternalName].ToString());
+                                    currentRuleRow[column.InternalName + c.s.sh()] = (folder.Values[column.InternalName].ToString());
                                 }
                             }
                         }
@@ -298,11 +298,11 @@ namespace Pelvera.SPListM.Updating
             {
                 try
                 {
-                    if (this.XDP31 != null)
+                    if (this.ruleTable != null)
                     {
-                        if (qFzLeZ == null)
+                        if (currentRuleRow == null)
                         {
-                            qFzLeZ = this.XDP31.NewRow();
+                            currentRuleRow = this.ruleTable.NewRow();
                         }
                         foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                         {
@@ -312,33 +312,33 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     if (DateTime.TryParse(file.Fields[column.InternalName].ToString(), System.Globalization.CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal | DateTimeStyles.AssumeUniversal, out parsedDate) == true)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (parsedDate.AddMinutes((double)(-1 * targetList.TimeZoneId)).ToShortDateString());
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (DateTime.MinValue);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (DateTime.MinValue);
                                     }
                                 }
                                 else if (column.Type == c.s.si())
                                 {
                                     if (string.IsNullOrEmpty(file.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(file.Fields[column.InternalName].ToString())));
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (Convert.ToInt32(double.Parse(file.Fields[column.InternalName].ToString())));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ((int)0);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ((int)0);
                                     }
                                 }
                                 else if (column.Type == c.s.sj())
                                 {
                                     if (string.IsNullOrEmpty(file.Fields[column.InternalName].ToString()) == false)
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = (double.Parse(file.Fields[column.InternalName].ToString()));
+                                        currentRuleRow[column.InternalName + c.s.sh()] = (double.Parse(file.Fields[column.InternalName].ToString()));
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ((double)0);
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ((double)0);
                                     }
                                 }
                                 else if (column.Type == c.s.sk())
@@ -347,21 +347,21 @@ namespace Pelvera.SPListM.Updating
                                     {
                                         if (file.Fields[column.InternalName].ToString() == c.s.sl())
                                         {
-                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sm());
+                                            currentRuleRow[column.InternalName + c.s.sh()] = (c.s.sm());
                                         }
                                         else
                                         {
-                                            qFzLeZ[column.InternalName + c.s.sh()] = (c.s.sn());
+                                            currentRuleRow[column.InternalName + c.s.sh()] = (c.s.sn());
                                         }
                                     }
                                     else
                                     {
-                                        qFzLeZ[column.InternalName + c.s.sh()] = ("");
+                                        currentRuleRow[column.InternalName + c.s.sh()] = ("");
                                     }
                                 }
                                 else
                                 {
-                                    qFzLeZ[column.InternalName + c.s.sh()] = (file.Fields[column.InternalName].ToString());
+                                    currentRuleRow[column.InternalName + c.s.sh()] = (file.Fields[column.InternalName].ToString());
                                 }
                             }
                         }
@@ -377,24 +377,24 @@ namespace Pelvera.SPListM.Updating
         {
             MetadataRuleValidationResult result = MetadataRuleValidationResult.ErrorOccurred;
             errorMessage = "";
-            if (this.XDP31 != null)
+            if (this.ruleTable != null)
             {
                 try
                 {
-                    this.XDP31.Rows.Clear();
-                    if (qFzLeZ != null)
+                    this.ruleTable.Rows.Clear();
+                    if (currentRuleRow != null)
                     {
-                        this.XDP31.Rows.Add(qFzLeZ);
-                        qFzLeZ.AcceptChanges();
+                        this.ruleTable.Rows.Add(currentRuleRow);
+                        currentRuleRow.AcceptChanges();
                     }
                     if (this.taskInputMode == c.s.sb())
                     {
-                        if (eo == 0 || eo == Model.ItemActionOptions.UpdateAll)
+                        if (itemAction == 0 || itemAction == Model.ItemActionOptions.UpdateAll)
                         {
-                            if (this.ga != System.String.Empty)
+                            if (this.updateRuleFilter != System.String.Empty)
                             {
                                 DataRow[] updateRows;
-                                updateRows = this.XDP31.Select(this.ga);
+                                updateRows = this.ruleTable.Select(this.updateRuleFilter);
                                 if (updateRows != null && updateRows.Length == 1)
                                 {
                                     result = MetadataRuleValidationResult.Satisfied;
@@ -405,12 +405,12 @@ namespace Pelvera.SPListM.Updating
                                 }
                             }
                         }
-                        else if (this.eo == Model.ItemActionOptions.Delete)
+                        else if (this.itemAction == Model.ItemActionOptions.Delete)
                         {
-                            if (NcQwL != System.String.Empty)
+                            if (deleteRuleFilter != System.String.Empty)
                             {
                                 DataRow[] deleteRows;
-                                deleteRows = this.XDP31.Select(NcQwL);
+                                deleteRows = this.ruleTable.Select(deleteRuleFilter);
                                 if (deleteRows != null && deleteRows.Length == 1)
                                 {
                                     result = MetadataRuleValidationResult.Satisfied;
@@ -424,10 +424,10 @@ namespace Pelvera.SPListM.Updating
                     }
                     else
                     {
-                        if (this.ga != System.String.Empty)
+                        if (this.updateRuleFilter != System.String.Empty)
                         {
                             DataRow[] matchedRows;
-                            matchedRows = this.XDP31.Select(this.ga);
+                            matchedRows = this.ruleTable.Select(this.updateRuleFilter);
                             if (matchedRows != null && matchedRows.Length == 1)
                             {
                                 result = MetadataRuleValidationResult.Satisfied;
@@ -443,7 +443,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     result = MetadataRuleValidationResult.ErrorOccurred;
                     errorMessage = c.s.sc() + ex.Message;
-                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.se(), ex.Message, this.ga);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.se(), ex.Message, this.updateRuleFilter);
                 }
             }
             return result;
@@ -453,22 +453,22 @@ namespace Pelvera.SPListM.Updating
             MetadataRuleValidationResult result;
             result = MetadataRuleValidationResult.ErrorOccurred;
             errorMessage = "";
-            if (this.XDP31 != null)
+            if (this.ruleTable != null)
             {
                 try
                 {
-                    XDP31.Rows.Clear();
-                    if (qFzLeZ != null)
+                    ruleTable.Rows.Clear();
+                    if (currentRuleRow != null)
                     {
-                        XDP31.Rows.Add(qFzLeZ);
-                        qFzLeZ.AcceptChanges();
+                        ruleTable.Rows.Add(currentRuleRow);
+                        currentRuleRow.AcceptChanges();
                     }
                     if (this.taskInputMode == c.s.sb())
                     {
-                        if (this.NcQwL != System.String.Empty)
+                        if (this.deleteRuleFilter != System.String.Empty)
                         {
                             DataRow[] matchedRows;
-                            matchedRows = this.XDP31.Select(NcQwL);
+                            matchedRows = this.ruleTable.Select(deleteRuleFilter);
                             if (matchedRows != null && matchedRows.Length == 1)
                             {
                                 result = MetadataRuleValidationResult.Satisfied;
@@ -484,7 +484,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     result = MetadataRuleValidationResult.ErrorOccurred;
                     errorMessage = c.s.sc() + ex.Message;
-                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.sd(), ex.Message, ga);
+                    Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.sd(), ex.Message, updateRuleFilter);
                 }
             }
             return result;

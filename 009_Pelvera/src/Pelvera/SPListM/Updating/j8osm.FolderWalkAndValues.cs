@@ -624,7 +624,7 @@ namespace Pelvera.SPListM.Updating
             eh = "";
             DHnxq = "";
             Z4Pz7Z = "";
-            ek = "";
+            ruleDisplayText = "";
             el = "";
             em = "";
             en = "";
@@ -632,7 +632,7 @@ namespace Pelvera.SPListM.Updating
             VVec4Z = "";
             u0tZSZ = "";
             G9UG9 = "";
-            eo = Model.ItemActionOptions.UpdateOrCreate;
+            itemAction = Model.ItemActionOptions.UpdateOrCreate;
             ep = true;
             B7msN = string.Empty;
             rRgYy = string.Empty;
@@ -678,8 +678,8 @@ namespace Pelvera.SPListM.Updating
             fw = Pelvera.SPListM.Updating.SPListMListManagement.SPContentApprovalStatusType.Pending;
             fx = "";
             itg8QZ = "";
-            ga = string.Empty;
-            NcQwL = string.Empty;
+            updateRuleFilter = string.Empty;
+            deleteRuleFilter = string.Empty;
             // gk and gm run last, after every field above has its default.
             gk();
             gm();

@@ -28,13 +28,13 @@ namespace Pelvera.SPListM.Updating
         internal string ff, Rvpqe, fh, WEw05, fg, qnBPAZ, AXP7rZ;
         /// <summary>The state of the metadata file (aYoSiZ) and of the batch file (eg): c.s.sm() when valid, else the reason.</summary>
         internal string aYoSiZ, eg;
-        /// <summary>Rule texts (ek), update and delete rule filters (ga, NcQwL) of the rule table XDP31 and its current row qFzLeZ.</summary>
-        internal string ek, ga, NcQwL;
-        internal DataTable XDP31;
-        internal DataRow qFzLeZ;
+        /// <summary>Rule texts (ruleDisplayText), update and delete rule filters (updateRuleFilter, deleteRuleFilter) of the rule table ruleTable and its current row currentRuleRow.</summary>
+        internal string ruleDisplayText, updateRuleFilter, deleteRuleFilter;
+        internal DataTable ruleTable;
+        internal DataRow currentRuleRow;
         internal bool fy, ZISES, umLokZ;
         /// <summary>The item's action.</summary>
-        internal ItemActionOptions eo;
+        internal ItemActionOptions itemAction;
         /// <summary>Attachment paths (G9UG9), new name (B7msN), check-in comment (fm) of the item.</summary>
         internal string G9UG9, B7msN, fm;
         internal SPContentApprovalStatusType fw;
@@ -43,8 +43,8 @@ namespace Pelvera.SPListM.Updating
         internal string da, db, dc, xmw2z, df, de;
         internal DateTime dd;
         internal int bWxRE;
-        /// <summary>Per item: rule passed (eq), values missing (es), row found (et), label to record (ubryP), criteria (eu), name too long (yVWHu).</summary>
-        internal bool eq, es, et, ubryP, eu, ef, ex, yVWHu;
+        /// <summary>Per item: rule passed (rulePassed), values missing (es), row found (et), label to record (ubryP), criteria (eu), name too long (yVWHu).</summary>
+        internal bool rulePassed, es, et, ubryP, eu, ef, ex, yVWHu;
         internal DataRow fv;
         /// <summary>The metadata rows (ooBIY) and the batch rows (mEDxvZ).</summary>
         internal DataTable ooBIY, mEDxvZ;
@@ -67,12 +67,12 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void gk()
         {
-            XDP31 = new DataTable();
+            ruleTable = new DataTable();
             foreach (string column in new string[] { c.s.ss(), c.s.st(), c.s.sv(), c.s.sw(), c.s.sx(), c.s.sy(), c.s.sz(), c.s.ta(), c.s.tb(), c.s.tc(), c.s.td() })
             {
-                XDP31.Columns.Add(column, typeof(string));
+                ruleTable.Columns.Add(column, typeof(string));
             }
-            XDP31.Columns.Add(c.s.su(), typeof(double));
+            ruleTable.Columns.Add(c.s.su(), typeof(double));
         }
 
         internal void gm()
@@ -88,13 +88,13 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void gi()
         {
-            eo = taskSettings.Metadata.ItemAction;
+            itemAction = taskSettings.Metadata.ItemAction;
             fy = taskSettings.UpdateRuleSettings.ApplyImportCondition;
             ZISES = taskSettings.DeleteRuleSettings.ApplyImportCondition;
-            ga = JoinRules(taskSettings.metadataRules.ConvertAll(rule => rule.InternalRule));
-            NcQwL = JoinRules(taskSettings.deleteRules.ConvertAll(rule => rule.InternalRule));
-            ek = string.Join("; ", taskSettings.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
-            umLokZ = ga != string.Empty || NcQwL != string.Empty;
+            updateRuleFilter = JoinRules(taskSettings.metadataRules.ConvertAll(rule => rule.InternalRule));
+            deleteRuleFilter = JoinRules(taskSettings.deleteRules.ConvertAll(rule => rule.InternalRule));
+            ruleDisplayText = string.Join("; ", taskSettings.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
+            umLokZ = updateRuleFilter != string.Empty || deleteRuleFilter != string.Empty;
             arc = productService != null && productService.HasPermission;
             ei = new StringCollection();
             foreach (SharePointField field in targetList.Fields)
@@ -103,9 +103,9 @@ namespace Pelvera.SPListM.Updating
                 {
                     ei.Add(field.InternalName);
                 }
-                if (field.IsEditable && field.InternalName != c.s.sf() && !XDP31.Columns.Contains(field.InternalName + c.s.sh()))
+                if (field.IsEditable && field.InternalName != c.s.sf() && !ruleTable.Columns.Contains(field.InternalName + c.s.sh()))
                 {
-                    XDP31.Columns.Add(field.InternalName + c.s.sh(), field.Type == c.s.sg() ? typeof(DateTime) : field.Type == c.s.si() ? typeof(int) : field.Type == c.s.sj() ? typeof(double) : typeof(string));
+                    ruleTable.Columns.Add(field.InternalName + c.s.sh(), field.Type == c.s.sg() ? typeof(DateTime) : field.Type == c.s.si() ? typeof(int) : field.Type == c.s.sj() ? typeof(double) : typeof(string));
                 }
             }
         }
@@ -353,7 +353,7 @@ namespace Pelvera.SPListM.Updating
             bool updated = false;
             try
             {
-                if (eo == ItemActionOptions.Delete)
+                if (itemAction == ItemActionOptions.Delete)
                 {
                     updated = folder.Delete();
                 }
@@ -380,7 +380,7 @@ namespace Pelvera.SPListM.Updating
                 ZmeCY();
                 eaBt();
             }
-            if (processChildren && withStructure && eo != ItemActionOptions.Delete)
+            if (processChildren && withStructure && itemAction != ItemActionOptions.Delete)
             {
                 UpdateFolder(folder);
             }
@@ -400,7 +400,7 @@ namespace Pelvera.SPListM.Updating
             VQ4KzZ++;
             try
             {
-                if (eo == ItemActionOptions.Delete)
+                if (itemAction == ItemActionOptions.Delete)
                 {
                     RunItemAction(file);
                 }
@@ -563,7 +563,7 @@ namespace Pelvera.SPListM.Updating
         private void ht(RemoteObject item, bool useFileItem)
         {
             DataRow[] rows = taskSettings.Metadata.MixedActionOption ? GetMetadataRows(item.FullUrl) : null;
-            eo = ActionOf(rows != null && rows.Length != 0 ? rows[0] : null, useFileItem ? taskSettings.Metadata.ItemAction : taskSettings.Metadata.FolderAction);
+            itemAction = ActionOf(rows != null && rows.Length != 0 ? rows[0] : null, useFileItem ? taskSettings.Metadata.ItemAction : taskSettings.Metadata.FolderAction);
         }
 
         private DataRow[] hu(string itemKey)

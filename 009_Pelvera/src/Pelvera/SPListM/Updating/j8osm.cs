@@ -18,7 +18,7 @@ namespace Pelvera.SPListM.Updating
 	{
         /// <summary>
         /// Runs one item end to end: gates it (hy, then ib), then deletes it, removes its
-        /// attachments or updates it according to eo. Items rejected by hy only set ex and are not
+        /// attachments or updates it according to itemAction. Items rejected by hy only set ex and are not
         /// counted or logged here.
         /// </summary>
         private void ProcessItem(App.VersionHistory.RemoteObject2 item, string itemName, double itemSize)
@@ -35,9 +35,9 @@ namespace Pelvera.SPListM.Updating
                         // successes.
                         VQ4KzZ++;
 
-                        // eq is the rule outcome set by PrepareItem; when it is false the item is
+                        // rulePassed is the rule outcome set by PrepareItem; when it is false the item is
                         // counted as skipped (status 20) rather than failed.
-                        if (eq)
+                        if (rulePassed)
                         {
                             // es is set when required values are missing or mapping flagged a
                             // problem; such items get status -10 and no write is attempted.
@@ -46,11 +46,11 @@ namespace Pelvera.SPListM.Updating
                                 bWxRE = -10;
                                 dc = c.s.aaw();
                             }
-                            else if (eo == ItemActionOptions.Delete)
+                            else if (itemAction == ItemActionOptions.Delete)
                             {
                                 iu(item);
                             }
-                            else if (eo == ItemActionOptions.DeleteAttachments)
+                            else if (itemAction == ItemActionOptions.DeleteAttachments)
                             {
                                 b1ClYZ(item);
                             }
@@ -576,7 +576,7 @@ namespace Pelvera.SPListM.Updating
         {
             // Every per-item flag and value is cleared here so that nothing carries over from the
             // previous item; PrepareItem calls this before it reads any metadata.
-            eq = false;
+            rulePassed = false;
             es = false;
             er = false;
             et = false;
@@ -701,7 +701,7 @@ namespace Pelvera.SPListM.Updating
                 FillColumnValues(item);
             }
 
-            if (eo != ItemActionOptions.Delete)
+            if (itemAction != ItemActionOptions.Delete)
             {
                 if (useFileItem)
                 {
@@ -989,9 +989,9 @@ namespace Pelvera.SPListM.Updating
                     {
                         // Satisfied rules proceed only if import-on-satisfied is set in the rule
                         // settings that apply to this job, chosen as for unsatisfied rules.
-                        if ((taskInputMode == c.s.sb() && eo == ItemActionOptions.Delete) ? taskSettings.DeleteRuleSettings.ImportIfRuleSatisfied : taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
+                        if ((taskInputMode == c.s.sb() && itemAction == ItemActionOptions.Delete) ? taskSettings.DeleteRuleSettings.ImportIfRuleSatisfied : taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                         {
-                            eq = true;
+                            rulePassed = true;
                         }
                     }
                     else if (ruleResult == MetadataRuleValidationResult.NotSatisfied)
@@ -1000,41 +1000,41 @@ namespace Pelvera.SPListM.Updating
                         // DeleteRuleSettings; in every other case UpdateRuleSettings is used.
                         if (taskInputMode == c.s.sb())
                         {
-                            if (eo == ItemActionOptions.Delete)
+                            if (itemAction == ItemActionOptions.Delete)
                             {
                                 if (!taskSettings.DeleteRuleSettings.ImportIfRuleSatisfied)
                                 {
-                                    eq = true;
+                                    rulePassed = true;
                                 }
                             }
                             else if (!taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                             {
-                                eq = true;
+                                rulePassed = true;
                             }
                         }
                         else if (!taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                         {
-                            eq = true;
+                            rulePassed = true;
                         }
                     }
                     else if (ruleResult == MetadataRuleValidationResult.ErrorOccurred)
                     {
-                        eq = false;
+                        rulePassed = false;
                     }
                 }
                 else
                 {
                     // When rules are configured but umLokZ is off, ruleResult stays ErrorOccurred,
-                    // so eq stays false and the item gets status -704 with the message ek.
+                    // so rulePassed stays false and the item gets status -704 with the message ruleDisplayText.
                     umLokZ = false;
                 }
             }
             else
             {
-                eq = true;
+                rulePassed = true;
             }
 
-            if (!eq)
+            if (!rulePassed)
             {
                 if (ruleResult == MetadataRuleValidationResult.ErrorOccurred)
                 {
@@ -1046,7 +1046,7 @@ namespace Pelvera.SPListM.Updating
                     }
                     else
                     {
-                        xmw2z = ek;
+                        xmw2z = ruleDisplayText;
                     }
                 }
                 else
@@ -1066,7 +1066,7 @@ namespace Pelvera.SPListM.Updating
                 dc += c.s.zn();
             }
 
-            if (!eq || yVWHu)
+            if (!rulePassed || yVWHu)
             {
                 // A note is placed in front of the message for items with no batch row, and its
                 // wording depends on whether required values are also missing.
