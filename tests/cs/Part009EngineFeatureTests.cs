@@ -168,14 +168,14 @@ public class Part009EngineFeatureTests
         Assert.True(engine.CheckExistingFile(file));
         settings.FileOptions.Option = FileOptions.ExistingFileSettingsOptions.CreateNewVersion;
         Assert.False(engine.CheckExistingFile(file));
-        Assert.Equal(2, engine.bWxRE);
+        Assert.Equal(2, engine.recordStatus);
         Assert.Equal(1, engine.dn);
 
         // Checking it in fails here (no server): the file is not updated.
         settings.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.CheckIn;
         Assert.False(engine.CheckExistingFile(file));
-        Assert.Equal(-4, engine.bWxRE);
-        Assert.Equal("The file could not be checked in.", engine.dc);
+        Assert.Equal(-4, engine.recordStatus);
+        Assert.Equal("The file could not be checked in.", engine.recordText);
 
         Assert.True(engine.CheckExistingFile(Made<RemoteDocument>("mstrCheckedOutTo", "")));
     }

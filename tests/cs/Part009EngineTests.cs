@@ -159,11 +159,11 @@ public class Part009EngineTests
         Assert.True(engine.du);
         row["Action"] = "Archive";
         engine.UpdateRow(row);
-        Assert.Equal(-7, engine.bWxRE);
+        Assert.Equal(-7, engine.recordStatus);
         Assert.False(engine.du);
         row["Action"] = "Update";
         engine.UpdateRow(row);
-        Assert.Equal(-701, engine.bWxRE);
+        Assert.Equal(-701, engine.recordStatus);
     }
 
     [Fact]
@@ -220,16 +220,16 @@ public class Part009EngineTests
         j8osm engine = NewEngine(settings);
 
         engine.hi();
-        Assert.False(string.IsNullOrEmpty(engine.aYoSiZ));
+        Assert.False(string.IsNullOrEmpty(engine.metadataFileState));
         Assert.Null(engine.ooBIY);
         engine.W1Lgh();
-        Assert.False(string.IsNullOrEmpty(engine.eg));
+        Assert.False(string.IsNullOrEmpty(engine.batchFileState));
         Assert.Null(engine.mEDxvZ);
 
         // In the batch mode the rows are counted first: a batch file that can't be read stops the run.
         engine.taskInputMode = null;
         Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.FTcjlZ(); });
-        Assert.Equal(engine.eg, stop.Message);
+        Assert.Equal(engine.batchFileState, stop.Message);
     }
 
     [Fact]

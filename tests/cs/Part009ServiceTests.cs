@@ -212,12 +212,12 @@ public class Part009ServiceTests
             engine.percentPerRow = 50;
             engine.UpdateRow(batch.Rows.Add("Shared/a.docx", "Archive"));
             // A done item: status 1 (the engine records it once its update went through).
-            engine.dd = new DateTime(2024, 5, 6, 7, 8, 9);
-            engine.da = "Update";
-            engine.db = "Shared/b.docx";
-            engine.bWxRE = 1;
-            engine.dc = "Updated";
-            engine.xmw2z = "Title";
+            engine.recordTime = new DateTime(2024, 5, 6, 7, 8, 9);
+            engine.recordOperation = "Update";
+            engine.recordUrl = "Shared/b.docx";
+            engine.recordStatus = 1;
+            engine.recordText = "Updated";
+            engine.recordDetails = "Title";
             engine.ZmeCY();
             engine.rowIndex = 1;
             engine.eaBt();
@@ -226,7 +226,7 @@ public class Part009ServiceTests
             string[] tasks = File.ReadAllLines(Path.Combine(run, "Details", "Tasks.txt"));
             Assert.Equal(3, tasks.Length);
             Assert.Contains(",\"Shared/a.docx\",\"\",\"-7\",\"\",", tasks[1]);
-            Assert.Equal("\"" + engine.dd + "\",\"Shared/b.docx\",\"\",\"1\",\"\",\"Updated; Title\",\"\",\"\"", tasks[2]);
+            Assert.Equal("\"" + engine.recordTime + "\",\"Shared/b.docx\",\"\",\"1\",\"\",\"Updated; Title\",\"\",\"\"", tasks[2]);
             string[] failures = File.ReadAllLines(Path.Combine(run, "Details", "Failures.txt"));
             Assert.Equal(2, failures.Length);
             Assert.Equal(tasks[1], failures[1]);

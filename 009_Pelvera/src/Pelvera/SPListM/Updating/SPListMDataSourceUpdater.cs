@@ -621,9 +621,9 @@ namespace Pelvera.SPListM.Updating
                     catch (System.Exception ex)
                     {
                         succeeded = false;
-                        jv.bWxRE = -11;
-                        jv.dc = Properties.Resources.CannotModifyANewServerItem;
-                        jv.xmw2z = ex.Message;
+                        jv.recordStatus = -11;
+                        jv.recordText = Properties.Resources.CannotModifyANewServerItem;
+                        jv.recordDetails = ex.Message;
                         Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rj(), ex.Message);
                     }
                     finally
@@ -763,9 +763,9 @@ namespace Pelvera.SPListM.Updating
                         catch (System.Exception ex)
                         {
                             succeeded = false;
-                            kf.bWxRE = -12;
-                            kf.dc = c.s.ro();
-                            kf.xmw2z = ex.Message;
+                            kf.recordStatus = -12;
+                            kf.recordText = c.s.ro();
+                            kf.recordDetails = ex.Message;
                             Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rp(), ex.Message);
                         }
                         finally

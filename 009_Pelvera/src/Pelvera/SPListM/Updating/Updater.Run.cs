@@ -146,8 +146,8 @@ namespace Pelvera.SPListM.Updating
                 taskResult = taskFailureCount > 0 ? UpdateResult.Incomplete : UpdateResult.Complete;
             }
             sourceProcessingStatus = taskResult;
-            taskIdentifier = engine.eg;
-            taskActivityStatusDispTime = engine.aYoSiZ;
+            taskIdentifier = engine.batchFileState;
+            taskActivityStatusDispTime = engine.metadataFileState;
             taskActivityStatusDispTimeDuration = taskResult == UpdateResult.CouldntContinue;
             ReadEngineCounters();
         }
@@ -176,13 +176,13 @@ namespace Pelvera.SPListM.Updating
         internal void WriteLogRecord()
         {
             coInformation = engine.targetList;
-            processedTime = engine.dd;
-            operationName = engine.da;
-            sharePointPath = engine.db;
-            sourceFileName = engine.db;
+            processedTime = engine.recordTime;
+            operationName = engine.recordOperation;
+            sharePointPath = engine.recordUrl;
+            sourceFileName = engine.recordUrl;
             sourceReference = string.Empty;
-            sourceModifiedStatusId = engine.bWxRE;
-            currentRemarks = string.IsNullOrEmpty(engine.xmw2z) ? engine.dc : engine.dc + Message.DETAILS_SEPARATOR + engine.xmw2z;
+            sourceModifiedStatusId = engine.recordStatus;
+            currentRemarks = string.IsNullOrEmpty(engine.recordDetails) ? engine.recordText : engine.recordText + Message.DETAILS_SEPARATOR + engine.recordDetails;
             GetLibraryProcessDetails(engine.currentEntry);
             ReadEngineCounters();
             if (sourceModifiedStatusId < 0)
@@ -198,8 +198,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void ReportEngineProgress()
         {
-            CurrentDocumentFileSize = engine.ey;
-            overallProcessingCompletion = engine.MUwWw;
+            CurrentDocumentFileSize = engine.currentItemSize;
+            overallProcessingCompletion = engine.progressPercent;
             UpdateCopyStatus();
         }
     }

@@ -64,9 +64,9 @@ namespace Pelvera.SPListM.Updating
                                         // message plus the exception text are stored. The item is
                                         // then skipped.
                                         loaded = false;
-                                        kp.bWxRE = -11;
-                                        kp.dc = Properties.Resources.CannotModifyANewServerItem;
-                                        kp.xmw2z = ex.Message;
+                                        kp.recordStatus = -11;
+                                        kp.recordText = Properties.Resources.CannotModifyANewServerItem;
+                                        kp.recordDetails = ex.Message;
                                         Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                                     }
                                     finally
@@ -270,9 +270,9 @@ namespace Pelvera.SPListM.Updating
                     // A failure in either branch is recorded on ky with code -11 and the exception
                     // text. The item is then ignored.
                     loaded = false;
-                    ky.bWxRE = -11;
-                    ky.dc = Properties.Resources.CannotModifyANewServerItem;
-                    ky.xmw2z = ex.Message;
+                    ky.recordStatus = -11;
+                    ky.recordText = Properties.Resources.CannotModifyANewServerItem;
+                    ky.recordDetails = ex.Message;
                     Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                 }
                 finally

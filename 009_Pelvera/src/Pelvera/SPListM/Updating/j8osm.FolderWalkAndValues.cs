@@ -16,10 +16,10 @@ namespace Pelvera.SPListM.Updating
                 return;
             }
             j8osm.ListItemScanCollector request = null;
-            // da and db are set before eaBt runs, so they already describe this folder when it is
+            // recordOperation and recordUrl are set before eaBt runs, so they already describe this folder when it is
             // called.
-            da = c.s.agw();
-            db = item.FullUrl;
+            recordOperation = c.s.agw();
+            recordUrl = item.FullUrl;
             eaBt();
             try
             {
@@ -51,8 +51,8 @@ namespace Pelvera.SPListM.Updating
                 return result;
             }
             j8osm.k request = null;
-            da = c.s.agw();
-            db = item.FullUrl;
+            recordOperation = c.s.agw();
+            recordUrl = item.FullUrl;
             eaBt();
             try
             {
@@ -84,8 +84,8 @@ namespace Pelvera.SPListM.Updating
                 return;
             }
             j8osm.ListFolderCollector request = null;
-            da = c.s.agu();
-            db = item.FullUrl;
+            recordOperation = c.s.agu();
+            recordUrl = item.FullUrl;
             eaBt();
             try
             {
@@ -619,8 +619,8 @@ namespace Pelvera.SPListM.Updating
             dh = "";
             du = true;
             dx = string.Empty;
-            eg = "";
-            aYoSiZ = "";
+            batchFileState = "";
+            metadataFileState = "";
             eh = "";
             DHnxq = "";
             Z4Pz7Z = "";
@@ -690,7 +690,7 @@ namespace Pelvera.SPListM.Updating
         internal override bool __n5c1e09783da1c7be7dfb7583()
         {
             // The counter is reset before the preparation steps run again.
-            MUwWw = 0;
+            progressPercent = 0;
             gi();
             gn();
             go();
@@ -702,7 +702,7 @@ namespace Pelvera.SPListM.Updating
             // from hi. Without one, both names get sm() and n7MJd runs.
             if (taskSettings.Lookup.MetadataFile != "")
             {
-                aYoSiZ = "";
+                metadataFileState = "";
                 if (taskSettings.IsBatchFileUsedAsLookupFile)
                 {
                     hj(out rowCount);
@@ -714,8 +714,8 @@ namespace Pelvera.SPListM.Updating
             }
             else
             {
-                aYoSiZ = c.s.sm();
-                eg = c.s.sm();
+                metadataFileState = c.s.sm();
+                batchFileState = c.s.sm();
                 n7MJd();
             }
             if (taskInputMode == c.s.sb() || taskInputMode == c.s.ack())

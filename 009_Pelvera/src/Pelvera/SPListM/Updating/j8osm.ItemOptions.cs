@@ -290,23 +290,23 @@ namespace Pelvera.SPListM.Updating
             switch (taskSettings.FileOptions.UserCheckedOutAction)
             {
                 case Model.FileOptions.CheckedOutUserOptions.LeaveAsIs:
-                    bWxRE = 2;
-                    dc = Messages.CheckedOutFileSkipped();
+                    recordStatus = 2;
+                    recordText = Messages.CheckedOutFileSkipped();
                     dn++;
                     return false;
                 case Model.FileOptions.CheckedOutUserOptions.CheckIn:
                     checkedIn = ApplyMetadataWithFallback(file);
-                    dc = Messages.FileCheckedIn();
+                    recordText = Messages.FileCheckedIn();
                     break;
                 default:
                     checkedIn = SubmitItem(file);
-                    dc = Messages.CheckedOutFileOverwritten();
+                    recordText = Messages.CheckedOutFileOverwritten();
                     break;
             }
             if (!checkedIn)
             {
-                bWxRE = -4;
-                dc = Messages.CheckInFailed();
+                recordStatus = -4;
+                recordText = Messages.CheckInFailed();
                 return false;
             }
             file.ResetStatus();
@@ -324,31 +324,31 @@ namespace Pelvera.SPListM.Updating
             var text = string.Empty;
             try
             {
-                dd = DateTime.Now;
-                da = Message.ACTION_CREATE;
-                RemoteObject2 targetData = targetList.CreateItemEntry(db.Substring(db.LastIndexOf('/') + 1), db);
-                xmw2z = PZzPXZ(targetData, row, out es, true);
+                recordTime = DateTime.Now;
+                recordOperation = Message.ACTION_CREATE;
+                RemoteObject2 targetData = targetList.CreateItemEntry(recordUrl.Substring(recordUrl.LastIndexOf('/') + 1), recordUrl);
+                recordDetails = PZzPXZ(targetData, row, out es, true);
                 flag = !es && targetData.Update();
             }
             catch (Exception ex)
             {
                 flag = false;
                 text = ex.Message;
-                Logging.LogManager.GetInstance().WriteToLog(Message.UPDATER_SOURCE, Message.ACTION_CREATE, db, ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Message.UPDATER_SOURCE, Message.ACTION_CREATE, recordUrl, ex.Message);
             }
             finally
             {
                 if (!flag)
                 {
-                    bWxRE = -800;
-                    dc = Message.CREATE_FAILED;
-                    xmw2z = ho(xmw2z, text);
+                    recordStatus = -800;
+                    recordText = Message.CREATE_FAILED;
+                    recordDetails = ho(recordDetails, text);
                 }
                 else
                 {
-                    bWxRE = 1;
+                    recordStatus = 1;
                     WgTMFZ++;
-                    dc = Message.LOG_STATUS_SUCCESS;
+                    recordText = Message.LOG_STATUS_SUCCESS;
                     App.Core.EvalRestrictor.ConsumeImport();
                 }
                 ZmeCY();

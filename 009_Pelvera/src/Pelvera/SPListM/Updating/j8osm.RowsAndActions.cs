@@ -14,7 +14,7 @@ namespace Pelvera.SPListM.Updating
     /// <summary>
     /// The engine's state and the steps its other halves call: reading the metadata and batch
     /// files, the action and metadata of each item, and the update of folders, files and list
-    /// items. Each item ends with one record (ZmeCY): status bWxRE, text dc, details xmw2z.
+    /// items. Each item ends with one record (ZmeCY): status recordStatus, text recordText, details recordDetails.
     /// </summary>
     public partial class j8osm
     {
@@ -26,8 +26,8 @@ namespace Pelvera.SPListM.Updating
         /// <summary>The item's created and modified dates, its author, editor, content type, version, content type id, name and path, for the rule table.</summary>
         internal DateTime KUZEz, fe;
         internal string ff, Rvpqe, fh, WEw05, fg, qnBPAZ, AXP7rZ;
-        /// <summary>The state of the metadata file (aYoSiZ) and of the batch file (eg): c.s.sm() when valid, else the reason.</summary>
-        internal string aYoSiZ, eg;
+        /// <summary>The state of the metadata file (metadataFileState) and of the batch file (batchFileState): c.s.sm() when valid, else the reason.</summary>
+        internal string metadataFileState, batchFileState;
         /// <summary>Rule texts (ruleDisplayText), update and delete rule filters (updateRuleFilter, deleteRuleFilter) of the rule table ruleTable and its current row currentRuleRow.</summary>
         internal string ruleDisplayText, updateRuleFilter, deleteRuleFilter;
         internal DataTable ruleTable;
@@ -40,9 +40,9 @@ namespace Pelvera.SPListM.Updating
         internal SPContentApprovalStatusType fw;
         internal string fx, itg8QZ, LzuhVZ, fu;
         /// <summary>The item's record: operation, url, time, status, text and details.</summary>
-        internal string da, db, dc, xmw2z, df, de;
-        internal DateTime dd;
-        internal int bWxRE;
+        internal string recordOperation, recordUrl, recordText, recordDetails, itemId, entryUrl;
+        internal DateTime recordTime;
+        internal int recordStatus;
         /// <summary>Per item: rule passed (rulePassed), values missing (es), row found (et), label to record (ubryP), criteria (eu), name too long (yVWHu).</summary>
         internal bool rulePassed, es, et, ubryP, eu, ef, ex, yVWHu;
         internal DataRow fv;
@@ -57,8 +57,8 @@ namespace Pelvera.SPListM.Updating
         /// <summary>Attachments go through the service (it answered Verify).</summary>
         internal bool arc;
         /// <summary>Counters: items tried, skipped, updated, deleted; size updated; progress.</summary>
-        internal int VQ4KzZ, dn, WgTMFZ, dk, dq, MUwWw;
-        internal double di, ey;
+        internal int VQ4KzZ, dn, WgTMFZ, dk, dq, progressPercent;
+        internal double di, currentItemSize;
         /// <summary>The list row (folder entry) of the item being processed, or the folder; its XmlRequest holds the values.</summary>
         internal RemoteObject currentEntry;
 
@@ -124,7 +124,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void gn()
         {
-            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", taskInputMode, aYoSiZ, eg);
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", taskInputMode, metadataFileState, batchFileState);
         }
 
         /// <summary>
@@ -151,13 +151,13 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet);
-                aYoSiZ = c.s.sm();
+                metadataFileState = c.s.sm();
                 ooBIY = taskSettings.Lookup.DataSource;
                 SelectMetadataColumns(ooBIY);
             }
             catch (Exception exception)
             {
-                aYoSiZ = exception.Message.Trim();
+                metadataFileState = exception.Message.Trim();
                 Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hi", taskSettings.Lookup.MetadataFile, exception.Message);
             }
         }
@@ -172,14 +172,14 @@ namespace Pelvera.SPListM.Updating
             try
             {
                 taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet, out rows);
-                aYoSiZ = c.s.sm();
-                eg = c.s.sm();
+                metadataFileState = c.s.sm();
+                batchFileState = c.s.sm();
                 ooBIY = taskSettings.Lookup.DataSource;
                 SelectMetadataColumns(ooBIY);
             }
             catch (Exception exception)
             {
-                aYoSiZ = exception.Message.Trim();
+                metadataFileState = exception.Message.Trim();
                 Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hj", taskSettings.Lookup.MetadataFile, exception.Message);
             }
         }
@@ -231,7 +231,7 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Checks a batch file other than the metadata file: eg holds c.s.sm() when it has rows,
+        /// Checks a batch file other than the metadata file: batchFileState holds c.s.sm() when it has rows,
         /// else the reason; its rows are mEDxvZ.
         /// </summary>
         internal void W1Lgh()
@@ -242,11 +242,11 @@ namespace Pelvera.SPListM.Updating
             }
             try
             {
-                eg = taskSettings.UpdateItems.BatchValidation(taskSettings.BatchOptions.BatchFileName, taskSettings.BatchOptions.BatchSheetName, out mEDxvZ) ? c.s.sm() : c.s.sn();
+                batchFileState = taskSettings.UpdateItems.BatchValidation(taskSettings.BatchOptions.BatchFileName, taskSettings.BatchOptions.BatchSheetName, out mEDxvZ) ? c.s.sm() : c.s.sn();
             }
             catch (Exception exception)
             {
-                eg = exception.Message.Trim();
+                batchFileState = exception.Message.Trim();
                 Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "W1Lgh", taskSettings.BatchOptions.BatchFileName, exception.Message);
             }
         }
@@ -272,39 +272,39 @@ namespace Pelvera.SPListM.Updating
 
         internal override void UpdateRow(DataRow row)
         {
-            da = c.s.wm();
+            recordOperation = c.s.wm();
             fv = row;
             currentEntry = null;
-            db = row == null || !row.Table.Columns.Contains(Utils.TargetPath()) ? string.Empty : row[Utils.TargetPath()].ToString().Trim();
-            dd = DateTime.Now;
-            bWxRE = 0;
-            dc = xmw2z = string.Empty;
+            recordUrl = row == null || !row.Table.Columns.Contains(Utils.TargetPath()) ? string.Empty : row[Utils.TargetPath()].ToString().Trim();
+            recordTime = DateTime.Now;
+            recordStatus = 0;
+            recordText = recordDetails = string.Empty;
             ItemActionOptions action = ActionOf(row, taskSettings.Metadata.ItemAction);
             if (action == ItemActionOptions.None)
             {
-                bWxRE = -7;
+                recordStatus = -7;
             }
-            else if (db == string.Empty)
+            else if (recordUrl == string.Empty)
             {
-                bWxRE = -701;
+                recordStatus = -701;
             }
             else
             {
                 RemoteObjectType type = RemoteObjectType.Unknown;
-                object target = targetList.ResolveRemoteObject(db, ref type);
+                object target = targetList.ResolveRemoteObject(recordUrl, ref type);
                 if (type == RemoteObjectType.Folder)
                 {
-                    it((RemoteObject)target, db, taskSettings.FolderOptions.UpdateWithFolderStructure, 1, taskSettings.FolderOptions.UpdateFolderItems);
+                    it((RemoteObject)target, recordUrl, taskSettings.FolderOptions.UpdateWithFolderStructure, 1, taskSettings.FolderOptions.UpdateFolderItems);
                     return;
                 }
                 if (type == RemoteObjectType.File)
                 {
-                    ic((RemoteDocument)target, db, 1);
+                    ic((RemoteDocument)target, recordUrl, 1);
                     return;
                 }
                 if (type == RemoteObjectType.ListItem)
                 {
-                    ProcessItem((RemoteObject2)target, db, 1);
+                    ProcessItem((RemoteObject2)target, recordUrl, 1);
                     return;
                 }
                 if (targetList.BaseType != 1 && (action == ItemActionOptions.CreateNew || action == ItemActionOptions.UpdateOrCreate))
@@ -312,7 +312,7 @@ namespace Pelvera.SPListM.Updating
                     CreateNewItem(row);
                     return;
                 }
-                bWxRE = -702;
+                recordStatus = -702;
             }
             ZmeCY();
             eaBt();
@@ -371,8 +371,8 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception exception)
             {
-                bWxRE = -7;
-                xmw2z = exception.Message;
+                recordStatus = -7;
+                recordDetails = exception.Message;
             }
             finally
             {
@@ -408,23 +408,23 @@ namespace Pelvera.SPListM.Updating
                 {
                     // Required values missing, or a value that can't be applied: as for a list
                     // item, nothing is written.
-                    bWxRE = -10;
-                    dc = c.s.aaw();
+                    recordStatus = -10;
+                    recordText = c.s.aaw();
                 }
                 else
                 {
                     fm = file.CheckInComment;
                     if (CheckExistingFile(file))
                     {
-                        RecordResult(it(currentEntry.XmlRequest, out df, out de) && ApplyItemName(file, B7msN) && FinalizeFileItem(file));
+                        RecordResult(it(currentEntry.XmlRequest, out itemId, out entryUrl) && ApplyItemName(file, B7msN) && FinalizeFileItem(file));
                     }
                 }
                 AppendItemMessages();
             }
             catch (Exception exception)
             {
-                bWxRE = -7;
-                xmw2z = exception.Message;
+                recordStatus = -7;
+                recordDetails = exception.Message;
             }
             finally
             {
@@ -442,13 +442,13 @@ namespace Pelvera.SPListM.Updating
         {
             if (updated)
             {
-                bWxRE = 1;
+                recordStatus = 1;
                 WgTMFZ++;
                 App.Core.EvalRestrictor.ConsumeImport();
             }
-            else if (bWxRE == 0)
+            else if (recordStatus == 0)
             {
-                bWxRE = -7;
+                recordStatus = -7;
             }
         }
 
@@ -460,7 +460,7 @@ namespace Pelvera.SPListM.Updating
         {
             if (ubryP)
             {
-                xmw2z = ho(xmw2z, c.s.wq() + LzuhVZ);
+                recordDetails = ho(recordDetails, c.s.wq() + LzuhVZ);
             }
         }
 
@@ -478,7 +478,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private bool ib(RemoteObject2 item, double itemSize)
         {
-            ey = itemSize;
+            currentItemSize = itemSize;
             return canContinue;
         }
 
@@ -487,11 +487,11 @@ namespace Pelvera.SPListM.Updating
         /// version, as the file options say) with its system dates and users, else through the
         /// lists service.
         /// </summary>
-        private bool it(RemoteObject2 item, out string df, out string de)
+        private bool it(RemoteObject2 item, out string itemId, out string entryUrl)
         {
             RemoteObject2 values = currentEntry.XmlRequest;
-            de = currentEntry.FullUrl;
-            df = item.Id.ToString();
+            entryUrl = currentEntry.FullUrl;
+            itemId = item.Id.ToString();
             if (arc)
             {
                 productService.UpdateListItem(values, taskSettings.FileOptions.VersionSuppressRequired);
@@ -507,19 +507,19 @@ namespace Pelvera.SPListM.Updating
 
         private void iu(RemoteObject2 item)
         {
-            da = c.s.zb();
-            dd = DateTime.Now;
+            recordOperation = c.s.zb();
+            recordTime = DateTime.Now;
             if (item.Delete())
             {
-                bWxRE = 1;
+                recordStatus = 1;
                 dq++;
-                dc = c.s.ze();
+                recordText = c.s.ze();
                 App.Core.EvalRestrictor.ConsumeImport();
             }
             else
             {
-                bWxRE = -7;
-                dc = c.s.zc();
+                recordStatus = -7;
+                recordText = c.s.zc();
             }
         }
 
@@ -537,8 +537,8 @@ namespace Pelvera.SPListM.Updating
                     errors = ho(errors, error);
                 }
             }
-            bWxRE = errors == string.Empty ? 1 : -7;
-            xmw2z = errors;
+            recordStatus = errors == string.Empty ? 1 : -7;
+            recordDetails = errors;
         }
 
         /// <summary>
@@ -788,7 +788,7 @@ namespace Pelvera.SPListM.Updating
         internal void eaBt()
         {
             double done = rowCount > 0 ? (rowIndex + 1) * percentPerRow : itemsTotal > 0 ? itemsDone * 100 / itemsTotal : 0;
-            MUwWw = (int)Math.Min(100, Math.Max(0, done));
+            progressPercent = (int)Math.Min(100, Math.Max(0, done));
             if (host != null)
             {
                 host.ReportEngineProgress();
@@ -800,8 +800,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void ZmeCY()
         {
-            du = du && bWxRE >= 0;
-            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "ZmeCY", da, db, bWxRE, dc, xmw2z);
+            du = du && recordStatus >= 0;
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "ZmeCY", recordOperation, recordUrl, recordStatus, recordText, recordDetails);
             if (host != null)
             {
                 host.WriteLogRecord();

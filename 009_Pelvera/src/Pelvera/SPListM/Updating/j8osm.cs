@@ -43,8 +43,8 @@ namespace Pelvera.SPListM.Updating
                             // problem; such items get status -10 and no write is attempted.
                             if (es)
                             {
-                                bWxRE = -10;
-                                dc = c.s.aaw();
+                                recordStatus = -10;
+                                recordText = c.s.aaw();
                             }
                             else if (itemAction == ItemActionOptions.Delete)
                             {
@@ -60,7 +60,7 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     // Update the list item
                                     item.ResetStatus();
-                                    updated = it(item, out df, out de);
+                                    updated = it(item, out itemId, out entryUrl);
                                     item.ResetStatus();
                                     // Attachments are only added after the metadata update, and
                                     // only in the mode compared through wu(); the folder path list
@@ -76,18 +76,18 @@ namespace Pelvera.SPListM.Updating
                                         }
                                         else
                                         {
-                                            xmw2z = c.s.aax();
+                                            recordDetails = c.s.aax();
 
                                             Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aay(), c.s.aax());
                                         }
                                     }
-                                    // A successful update sets status 1 and adds ey to the running
+                                    // A successful update sets status 1 and adds currentItemSize to the running
                                     // total di.
                                     if (updated)
                                     {
-                                        bWxRE = 1;
+                                        recordStatus = 1;
 
-                                        di += ey;
+                                        di += currentItemSize;
                                         WgTMFZ++;
                                         dk++;
                                     }
@@ -106,10 +106,10 @@ namespace Pelvera.SPListM.Updating
                                     // step, marks the item -7 and overrides an earlier success.
                                     updated = false;
 
-                                    bWxRE = -7;
+                                    recordStatus = -7;
 
-                                    xmw2z = error.Message;
-                                    dc = c.s.aaz();
+                                    recordDetails = error.Message;
+                                    recordText = c.s.aaz();
 
                                     // Log that the list item was not updated successfully and the error message
                                     Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.aba(), error.Message);
@@ -117,18 +117,18 @@ namespace Pelvera.SPListM.Updating
                                 finally
                                 {
                                     item.ResetStatus();
-                                    // df is refreshed in the finally block, so it holds the item's
+                                    // itemId is refreshed in the finally block, so it holds the item's
                                     // current value even after an exception.
-                                    df = item.Id.ToString();
+                                    itemId = item.Id.ToString();
                                 }
                             }
                         }
                         else
                         {
                             updated = false;
-                            bWxRE = 20;
+                            recordStatus = 20;
 
-                            dc = c.s.abb();
+                            recordText = c.s.abb();
 
                             dn++;
                         }
@@ -139,10 +139,10 @@ namespace Pelvera.SPListM.Updating
                         // branches, which have no handler of their own.
                         updated = false;
 
-                        bWxRE = -7;
-                        xmw2z = error.Message;
+                        recordStatus = -7;
+                        recordDetails = error.Message;
 
-                        dc = c.s.aaz();
+                        recordText = c.s.aaz();
 
                         // Log that the list item was not updated successfully and the error message
                         Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.abc(), error.Message);
@@ -167,35 +167,35 @@ namespace Pelvera.SPListM.Updating
 
                             // Messages are joined with a terminator check, so that each message
                             // part ends with the wr() marker before the next part is appended.
-                            if (xmw2z != string.Empty && !xmw2z.EndsWith(c.s.wr()))
+                            if (recordDetails != string.Empty && !recordDetails.EndsWith(c.s.wr()))
                             {
-                                xmw2z += c.s.ws();
+                                recordDetails += c.s.ws();
                             }
-                            xmw2z = xmw2z + c.s.wq() + LzuhVZ;
+                            recordDetails = recordDetails + c.s.wq() + LzuhVZ;
 
                             gh(fv, LzuhVZ);
                         }
                         if (eu)
                         {
-                            if (xmw2z != string.Empty && !xmw2z.EndsWith(c.s.wr()))
+                            if (recordDetails != string.Empty && !recordDetails.EndsWith(c.s.wr()))
                             {
-                                xmw2z += c.s.ws();
+                                recordDetails += c.s.ws();
                             }
-                            xmw2z = xmw2z + c.s.wt() + fu;
+                            recordDetails = recordDetails + c.s.wt() + fu;
                         }
 
                         // itg8QZ holds a folder approval error from InitializeItemMetadata; it is
                         // merged into the message after the other parts.
                         if (itg8QZ != "")
                         {
-                            xmw2z = ho(xmw2z, c.s.abd() + itg8QZ);
+                            recordDetails = ho(recordDetails, c.s.abd() + itg8QZ);
                         }
 
                         // A positive status with a non-empty message means the item succeeded with
                         // warnings, so a suffix is added to the status text.
-                        if (bWxRE > 0 && xmw2z.Trim() != string.Empty)
+                        if (recordStatus > 0 && recordDetails.Trim() != string.Empty)
                         {
-                            dc += c.s.abe();
+                            recordText += c.s.abe();
                         }
 
                         // ZmeCY and eaBt run for every gated item, in this order, after all
@@ -224,7 +224,7 @@ namespace Pelvera.SPListM.Updating
             string fileMessage = string.Empty;
             try
             {
-                // Collected per-file messages are merged into xmw2z once at the end, so one bad
+                // Collected per-file messages are merged into recordDetails once at the end, so one bad
                 // file does not stop the rest of the list.
                 if (!string.IsNullOrEmpty(G9UG9))
                 {
@@ -257,8 +257,8 @@ namespace Pelvera.SPListM.Updating
                     }
                     if (messages.Length > 0)
                     {
-                        xmw2z = ho(xmw2z, c.s.yt() + messages.ToString());
-                        Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aav(), xmw2z);
+                        recordDetails = ho(recordDetails, c.s.yt() + messages.ToString());
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aav(), recordDetails);
                     }
                 }
             }
@@ -414,7 +414,7 @@ namespace Pelvera.SPListM.Updating
                     if (name.Contains(c.s.aab()))
                     {
                         // The refusal text is placed ahead of the existing message, not after it.
-                        xmw2z = ho(c.s.aak() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), xmw2z);
+                        recordDetails = ho(c.s.aak() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
                     }
                     else
                     {
@@ -422,7 +422,7 @@ namespace Pelvera.SPListM.Updating
 
                         if (succeeded)
                         {
-                            dc = c.s.aal() + App.Text.TextEncoder.FormatValue(name);
+                            recordText = c.s.aal() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -443,11 +443,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    bWxRE = -705;
-                    dc = c.s.aam() + App.Text.TextEncoder.FormatValue(name);
+                    recordStatus = -705;
+                    recordText = c.s.aam() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = ho(xmw2z, errorMessage);
+                        recordDetails = ho(recordDetails, errorMessage);
                     }
                 }
             }
@@ -463,7 +463,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        xmw2z = ho(c.s.aag() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), xmw2z);
+                        recordDetails = ho(c.s.aag() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
                     }
                     else
                     {
@@ -471,7 +471,7 @@ namespace Pelvera.SPListM.Updating
 
                         if (succeeded)
                         {
-                            dc = c.s.aai() + App.Text.TextEncoder.FormatValue(name);
+                            recordText = c.s.aai() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -490,11 +490,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    bWxRE = -705;
-                    dc = c.s.aaj() + App.Text.TextEncoder.FormatValue(name);
+                    recordStatus = -705;
+                    recordText = c.s.aaj() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = ho(xmw2z, errorMessage);
+                        recordDetails = ho(recordDetails, errorMessage);
                     }
                 }
             }
@@ -511,7 +511,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        xmw2z = ho(c.s.aac() + App.Text.TextEncoder.FormatValue(name) + c.s.aad(), xmw2z);
+                        recordDetails = ho(c.s.aac() + App.Text.TextEncoder.FormatValue(name) + c.s.aad(), recordDetails);
                     }
                     else
                     {
@@ -519,7 +519,7 @@ namespace Pelvera.SPListM.Updating
 
                         if (succeeded)
                         {
-                            dc = c.s.aae() + App.Text.TextEncoder.FormatValue(name);
+                            recordText = c.s.aae() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -538,11 +538,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    bWxRE = -705;
-                    dc = c.s.aaf() + App.Text.TextEncoder.FormatValue(name);
+                    recordStatus = -705;
+                    recordText = c.s.aaf() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = ho(xmw2z, errorMessage);
+                        recordDetails = ho(recordDetails, errorMessage);
                     }
                 }
             }
@@ -955,12 +955,12 @@ namespace Pelvera.SPListM.Updating
             gj(item);
             ht(item, useFileItem);
 
-            da = c.s.wm();
-            db = item.FullUrl;
-            bWxRE = 0;
-            xmw2z = "";
-            dc = "";
-            dd = System.DateTime.Now;
+            recordOperation = c.s.wm();
+            recordUrl = item.FullUrl;
+            recordStatus = 0;
+            recordDetails = "";
+            recordText = "";
+            recordTime = System.DateTime.Now;
 
             eaBt();
             ClearCurrentRow();
@@ -1038,32 +1038,32 @@ namespace Pelvera.SPListM.Updating
             {
                 if (ruleResult == MetadataRuleValidationResult.ErrorOccurred)
                 {
-                    bWxRE = -704;
-                    dc = c.s.zk();
+                    recordStatus = -704;
+                    recordText = c.s.zk();
                     if (umLokZ)
                     {
-                        xmw2z = ruleMessage;
+                        recordDetails = ruleMessage;
                     }
                     else
                     {
-                        xmw2z = ruleDisplayText;
+                        recordDetails = ruleDisplayText;
                     }
                 }
                 else
                 {
-                    bWxRE = 20;
-                    dc = c.s.zl();
+                    recordStatus = 20;
+                    recordText = c.s.zl();
                     dn++;
                 }
             }
 
             // An es item that was not already skipped or in error gets status -10 here, and is
             // never sent on for processing.
-            if (yVWHu && dc == "")
+            if (yVWHu && recordText == "")
             {
-                bWxRE = -10;
-                dc = c.s.zm();
-                dc += c.s.zn();
+                recordStatus = -10;
+                recordText = c.s.zm();
+                recordText += c.s.zn();
             }
 
             if (!rulePassed || yVWHu)
@@ -1108,11 +1108,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zj();
+                    recordDetails = c.s.zj();
 
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1142,11 +1142,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zi();
+                    recordDetails = c.s.zi();
 
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1193,10 +1193,10 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zh();
+                    recordDetails = c.s.zh();
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1227,10 +1227,10 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zg();
+                    recordDetails = c.s.zg();
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1247,9 +1247,9 @@ namespace Pelvera.SPListM.Updating
             string errorMessage = string.Empty;
             try
             {
-                dd = System.DateTime.Now;
-                da = c.s.zb();
-                db = item.ServerUrl;
+                recordTime = System.DateTime.Now;
+                recordOperation = c.s.zb();
+                recordUrl = item.ServerUrl;
 
                 item.ResetStatus();
                 succeeded = item.Delete();
@@ -1263,17 +1263,17 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zc();
+                    recordDetails = c.s.zc();
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
                 else
                 {
                     dq++;
-                    xmw2z = "";
-                    dc = c.s.ze();
+                    recordDetails = "";
+                    recordText = c.s.ze();
 
                     App.Core.EvalRestrictor.ConsumeImport();
                 }
