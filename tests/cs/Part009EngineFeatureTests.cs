@@ -35,7 +35,7 @@ public class Part009EngineFeatureTests
     private static void NextItem(j8osm engine, DataRow row)
     {
         typeof(j8osm).GetMethod("ResetItemState", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(engine, null);
-        engine.fv = row;
+        engine.metadataRow = row;
     }
 
     private static T Made<T>(params object[] fields)
@@ -98,7 +98,7 @@ public class Part009EngineFeatureTests
         Assert.Equal(DateTime.MinValue, file.Modified);
         Assert.Equal(SPSystemDateTimeKind.Local, file.ModifiedKind);
         Assert.True(engine.ubryP);
-        Assert.Contains("Modified", engine.LzuhVZ);
+        Assert.Contains("Modified", engine.mappingMessage);
 
         // Users go once one was read: none given means the current user; SharePointColumn reads none.
         settings.Metadata.ImportFileCreatedBy = true;
@@ -139,7 +139,7 @@ public class Part009EngineFeatureTests
         engine.SetContentType(item, true);
         Assert.Equal("Document", written("ContentType"));
         Assert.Equal("0x0101009A", written("ContentTypeId"));
-        Assert.False(engine.es);
+        Assert.False(engine.valuesMissing);
         Assert.Equal(ContentTypeSource.Specific, engine.eb.zDm7vZ["document"]);
 
         // The row's column names it: a document type doesn't suit a folder, an unknown name none.
@@ -149,11 +149,11 @@ public class Part009EngineFeatureTests
         rows.Columns.Add("Type");
         NextItem(engine, rows.Rows.Add("Document"));
         engine.SetContentType(item, false);
-        Assert.True(engine.es);
-        Assert.Contains("not available for folders", engine.LzuhVZ);
+        Assert.True(engine.valuesMissing);
+        Assert.Contains("not available for folders", engine.mappingMessage);
         NextItem(engine, rows.Rows.Add("Archive"));
         engine.SetContentType(item, false);
-        Assert.Contains("The folder content type Archive was not found.", engine.LzuhVZ);
+        Assert.Contains("The folder content type Archive was not found.", engine.mappingMessage);
         Assert.Equal(ContentTypeSource.LookupFile, engine.eb.zDm7vZ["Archive"]);
     }
 
@@ -169,7 +169,7 @@ public class Part009EngineFeatureTests
         settings.FileOptions.Option = FileOptions.ExistingFileSettingsOptions.CreateNewVersion;
         Assert.False(engine.CheckExistingFile(file));
         Assert.Equal(2, engine.recordStatus);
-        Assert.Equal(1, engine.dn);
+        Assert.Equal(1, engine.itemsSkipped);
 
         // Checking it in fails here (no server): the file is not updated.
         settings.FileOptions.UserCheckedOutAction = FileOptions.CheckedOutUserOptions.CheckIn;

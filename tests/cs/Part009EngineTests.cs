@@ -221,10 +221,10 @@ public class Part009EngineTests
 
         engine.hi();
         Assert.False(string.IsNullOrEmpty(engine.metadataFileState));
-        Assert.Null(engine.ooBIY);
+        Assert.Null(engine.metadataRows);
         engine.W1Lgh();
         Assert.False(string.IsNullOrEmpty(engine.batchFileState));
-        Assert.Null(engine.mEDxvZ);
+        Assert.Null(engine.batchRows);
 
         // In the batch mode the rows are counted first: a batch file that can't be read stops the run.
         engine.taskInputMode = null;

@@ -638,9 +638,9 @@ namespace Pelvera.SPListM.Updating
                             jv.ZmeCY();
                         }
                     }
-                    if ((jv.VQ4KzZ % 100) == 0)
+                    if ((jv.itemsTried % 100) == 0)
                     {
-                        Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rj(), c.s.ru() + jv.VQ4KzZ.ToString());
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.rj(), c.s.ru() + jv.itemsTried.ToString());
                     }
                 }
                 catch (System.Exception ex)

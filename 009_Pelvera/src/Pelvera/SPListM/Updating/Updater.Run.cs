@@ -163,10 +163,10 @@ namespace Pelvera.SPListM.Updating
 
         private void ReadEngineCounters()
         {
-            totalCount = engine.rowCount > 0 ? engine.rowCount : engine.VQ4KzZ;
-            processedCount = engine.VQ4KzZ;
-            filteredItems = engine.dn;
-            nonfilteredItems = engine.WgTMFZ;
+            totalCount = engine.rowCount > 0 ? engine.rowCount : engine.itemsTried;
+            processedCount = engine.itemsTried;
+            filteredItems = engine.itemsSkipped;
+            nonfilteredItems = engine.itemsUpdated;
         }
 
         /// <summary>
@@ -187,7 +187,7 @@ namespace Pelvera.SPListM.Updating
             ReadEngineCounters();
             if (sourceModifiedStatusId < 0)
             {
-                ExportLogTaskProcessResultActivity(engine.fv, Guid.NewGuid().ToString());
+                ExportLogTaskProcessResultActivity(engine.metadataRow, Guid.NewGuid().ToString());
             }
             LogTaskProcessResultActivity();
         }

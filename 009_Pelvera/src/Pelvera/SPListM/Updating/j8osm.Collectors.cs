@@ -87,11 +87,11 @@ namespace Pelvera.SPListM.Updating
                            
 
                                     // The counter is checked after every handled result, so a line
-                                    // is logged when VQ4KzZ is 0, 100, 200 and so on. A value of 0
+                                    // is logged when itemsTried is 0, 100, 200 and so on. A value of 0
                                     // also logs.
-                                    if (kp.VQ4KzZ % 100 == 0)
+                                    if (kp.itemsTried % 100 == 0)
                                     {
-                                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + kp.VQ4KzZ.ToString());
+                                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + kp.itemsTried.ToString());
                                     }
                       
                                 
@@ -298,10 +298,10 @@ namespace Pelvera.SPListM.Updating
                     }
                 }
 
-                    // Progress is logged at every multiple of 100 of ky.VQ4KzZ, including 0.
-                    if (ky.VQ4KzZ % 100 == 0)
+                    // Progress is logged at every multiple of 100 of ky.itemsTried, including 0.
+                    if (ky.itemsTried % 100 == 0)
                     {
-                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + ky.VQ4KzZ.ToString());
+                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + ky.itemsTried.ToString());
                     }
                 
             }

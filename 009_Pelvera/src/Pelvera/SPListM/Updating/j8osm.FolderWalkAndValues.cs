@@ -631,10 +631,10 @@ namespace Pelvera.SPListM.Updating
             aAgrYZ = "";
             VVec4Z = "";
             u0tZSZ = "";
-            G9UG9 = "";
+            attachmentPaths = "";
             itemAction = Model.ItemActionOptions.UpdateOrCreate;
             ep = true;
-            B7msN = string.Empty;
+            newItemName = string.Empty;
             rRgYy = string.Empty;
             umLokZ = true;
             YU5yFZ = System.DateTime.Now;
@@ -660,7 +660,7 @@ namespace Pelvera.SPListM.Updating
             BVbw8 = string.Empty;
             fl = string.Empty;
             t8jNQZ = string.Empty;
-            fm = string.Empty;
+            checkInComment = string.Empty;
             fn = string.Empty;
             fo = string.Empty;
             BP2AZ = string.Empty;
@@ -673,7 +673,7 @@ namespace Pelvera.SPListM.Updating
             Lg3ShZ = string.Empty;
             fs = string.Empty;
             ft = string.Empty;
-            LzuhVZ = "";
+            mappingMessage = "";
             fu = "";
             fw = Pelvera.SPListM.Updating.SPListMListManagement.SPContentApprovalStatusType.Pending;
             fx = "";

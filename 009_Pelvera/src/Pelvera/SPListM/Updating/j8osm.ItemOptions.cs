@@ -67,11 +67,11 @@ namespace Pelvera.SPListM.Updating
                     break;
                 case SystemDateUpdateOptions.MetadataFileColumn:
                     utcDate = localDate = DateTime.MinValue;
-                    if (fv == null)
+                    if (metadataRow == null)
                     {
                         return;
                     }
-                    value = fv[setting].ToString();
+                    value = metadataRow[setting].ToString();
                     break;
                 default:
                     return;
@@ -98,7 +98,7 @@ namespace Pelvera.SPListM.Updating
                 // Only failures from a metadata column are reported with the item.
                 if (option == SystemDateUpdateOptions.MetadataFileColumn)
                 {
-                    LzuhVZ = ho(LzuhVZ, string.Concat(Strings.Default.ItemErrorPrefix(), setting, Strings.Default.ColumnErrorSeparator(), ex.Message, Strings.Default.Space(), App.Text.TextEncoder.FormatValue(value)));
+                    mappingMessage = ho(mappingMessage, string.Concat(Strings.Default.ItemErrorPrefix(), setting, Strings.Default.ColumnErrorSeparator(), ex.Message, Strings.Default.Space(), App.Text.TextEncoder.FormatValue(value)));
                     ubryP = true;
                 }
             }
@@ -121,11 +121,11 @@ namespace Pelvera.SPListM.Updating
                     break;
                 case SystemUserUpdateOptions.MetadataFileColumn:
                     // With no metadata row the user keeps its earlier value and no error is recorded.
-                    if (fv == null)
+                    if (metadataRow == null)
                     {
                         return;
                     }
-                    user = fv[setting].ToString();
+                    user = metadataRow[setting].ToString();
                     break;
                 case SystemUserUpdateOptions.UseValueInLastVersion:
                     user = itemUser;
@@ -138,7 +138,7 @@ namespace Pelvera.SPListM.Updating
             if (!int.TryParse(userId, out id) || id <= 0)
             {
                 userId = "";
-                LzuhVZ = ho(LzuhVZ, notFound + App.Text.TextEncoder.FormatValue(user));
+                mappingMessage = ho(mappingMessage, notFound + App.Text.TextEncoder.FormatValue(user));
                 ubryP = true;
             }
         }
@@ -228,7 +228,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Sets the content type the task names for the item, or the one its row's column names
         /// (UseDefault keeps the item's own). An unknown name, or in a library a type not for
-        /// this kind of item (files take document types, folders any other), marks the item (es)
+        /// this kind of item (files take document types, folders any other), marks the item (valuesMissing)
         /// with the reason. Each name is recorded with its source for the parameter file.
         /// </summary>
         internal void SetContentType(IRemoteObject item, bool isFile)
@@ -236,7 +236,7 @@ namespace Pelvera.SPListM.Updating
             ContentTypeOptions option = isFile ? taskSettings.Metadata.FileContentTypeOption : taskSettings.Metadata.FolderContentTypeOption;
             string setting = isFile ? taskSettings.Metadata.FileContentType : taskSettings.Metadata.FolderContentType;
             string sErrorMessage = string.Empty;
-            string sContentTypeName = option == ContentTypeOptions.Specified ? setting : option == ContentTypeOptions.FromMetadata && fv != null ? fv[setting].ToString() : null;
+            string sContentTypeName = option == ContentTypeOptions.Specified ? setting : option == ContentTypeOptions.FromMetadata && metadataRow != null ? metadataRow[setting].ToString() : null;
             if (sContentTypeName == null)
             {
                 return;
@@ -269,8 +269,8 @@ namespace Pelvera.SPListM.Updating
             }
             if (sErrorMessage != string.Empty)
             {
-                es = true;
-                LzuhVZ = ho(LzuhVZ, UpdatingMessageConstants.SPLISTMHANDLER_CONTENTTYPEDETAIL + sErrorMessage);
+                valuesMissing = true;
+                mappingMessage = ho(mappingMessage, UpdatingMessageConstants.SPLISTMHANDLER_CONTENTTYPEDETAIL + sErrorMessage);
                 ubryP = true;
             }
         }
@@ -292,7 +292,7 @@ namespace Pelvera.SPListM.Updating
                 case Model.FileOptions.CheckedOutUserOptions.LeaveAsIs:
                     recordStatus = 2;
                     recordText = Messages.CheckedOutFileSkipped();
-                    dn++;
+                    itemsSkipped++;
                     return false;
                 case Model.FileOptions.CheckedOutUserOptions.CheckIn:
                     checkedIn = ApplyMetadataWithFallback(file);
@@ -327,8 +327,8 @@ namespace Pelvera.SPListM.Updating
                 recordTime = DateTime.Now;
                 recordOperation = Message.ACTION_CREATE;
                 RemoteObject2 targetData = targetList.CreateItemEntry(recordUrl.Substring(recordUrl.LastIndexOf('/') + 1), recordUrl);
-                recordDetails = PZzPXZ(targetData, row, out es, true);
-                flag = !es && targetData.Update();
+                recordDetails = PZzPXZ(targetData, row, out valuesMissing, true);
+                flag = !valuesMissing && targetData.Update();
             }
             catch (Exception ex)
             {
@@ -347,7 +347,7 @@ namespace Pelvera.SPListM.Updating
                 else
                 {
                     recordStatus = 1;
-                    WgTMFZ++;
+                    itemsUpdated++;
                     recordText = Message.LOG_STATUS_SUCCESS;
                     App.Core.EvalRestrictor.ConsumeImport();
                 }

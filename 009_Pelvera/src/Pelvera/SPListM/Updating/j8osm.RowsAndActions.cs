@@ -35,30 +35,30 @@ namespace Pelvera.SPListM.Updating
         internal bool fy, ZISES, umLokZ;
         /// <summary>The item's action.</summary>
         internal ItemActionOptions itemAction;
-        /// <summary>Attachment paths (G9UG9), new name (B7msN), check-in comment (fm) of the item.</summary>
-        internal string G9UG9, B7msN, fm;
+        /// <summary>Attachment paths (attachmentPaths), new name (newItemName), check-in comment (checkInComment) of the item.</summary>
+        internal string attachmentPaths, newItemName, checkInComment;
         internal SPContentApprovalStatusType fw;
-        internal string fx, itg8QZ, LzuhVZ, fu;
+        internal string fx, itg8QZ, mappingMessage, fu;
         /// <summary>The item's record: operation, url, time, status, text and details.</summary>
         internal string recordOperation, recordUrl, recordText, recordDetails, itemId, entryUrl;
         internal DateTime recordTime;
         internal int recordStatus;
-        /// <summary>Per item: rule passed (rulePassed), values missing (es), row found (et), label to record (ubryP), criteria (eu), name too long (yVWHu).</summary>
-        internal bool rulePassed, es, et, ubryP, eu, ef, ex, yVWHu;
-        internal DataRow fv;
-        /// <summary>The metadata rows (ooBIY) and the batch rows (mEDxvZ).</summary>
-        internal DataTable ooBIY, mEDxvZ;
+        /// <summary>Per item: rule passed (rulePassed), values missing (valuesMissing), row found (metadataRowFound), label to record (ubryP), criteria (eu), name too long (nameTooLong).</summary>
+        internal bool rulePassed, valuesMissing, metadataRowFound, ubryP, eu, ef, ex, nameTooLong;
+        internal DataRow metadataRow;
+        /// <summary>The metadata rows (metadataRows) and the batch rows (batchRows).</summary>
+        internal DataTable metadataRows, batchRows;
         internal List<DataColumn> metadataColumnsList = new List<DataColumn>();
         internal eVnf1Z eb;
         /// <summary>Names of the list's required fields.</summary>
-        internal StringCollection ei;
+        internal StringCollection requiredFields;
         internal Dictionary<string, SPGlobalAudience> dv;
         internal Dictionary<string, j8osm.LobSystemInfo> dw;
         /// <summary>Attachments go through the service (it answered Verify).</summary>
         internal bool arc;
         /// <summary>Counters: items tried, skipped, updated, deleted; size updated; progress.</summary>
-        internal int VQ4KzZ, dn, WgTMFZ, dk, dq, progressPercent;
-        internal double di, currentItemSize;
+        internal int itemsTried, itemsSkipped, itemsUpdated, dk, dq, progressPercent;
+        internal double sizeUpdated, currentItemSize;
         /// <summary>The list row (folder entry) of the item being processed, or the folder; its XmlRequest holds the values.</summary>
         internal RemoteObject currentEntry;
 
@@ -77,8 +77,8 @@ namespace Pelvera.SPListM.Updating
 
         internal void gm()
         {
-            VQ4KzZ = dn = WgTMFZ = dk = dq = 0;
-            di = 0;
+            itemsTried = itemsSkipped = itemsUpdated = dk = dq = 0;
+            sizeUpdated = 0;
             ef = false;
         }
 
@@ -96,12 +96,12 @@ namespace Pelvera.SPListM.Updating
             ruleDisplayText = string.Join("; ", taskSettings.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
             umLokZ = updateRuleFilter != string.Empty || deleteRuleFilter != string.Empty;
             arc = productService != null && productService.HasPermission;
-            ei = new StringCollection();
+            requiredFields = new StringCollection();
             foreach (SharePointField field in targetList.Fields)
             {
                 if (field.Required)
                 {
-                    ei.Add(field.InternalName);
+                    requiredFields.Add(field.InternalName);
                 }
                 if (field.IsEditable && field.InternalName != c.s.sf() && !ruleTable.Columns.Contains(field.InternalName + c.s.sh()))
                 {
@@ -144,7 +144,7 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Reads the whole metadata file (hi) as ooBIY and picks its metadata columns.
+        /// Reads the whole metadata file (hi) as metadataRows and picks its metadata columns.
         /// </summary>
         internal void hi()
         {
@@ -152,8 +152,8 @@ namespace Pelvera.SPListM.Updating
             {
                 taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet);
                 metadataFileState = c.s.sm();
-                ooBIY = taskSettings.Lookup.DataSource;
-                SelectMetadataColumns(ooBIY);
+                metadataRows = taskSettings.Lookup.DataSource;
+                SelectMetadataColumns(metadataRows);
             }
             catch (Exception exception)
             {
@@ -174,8 +174,8 @@ namespace Pelvera.SPListM.Updating
                 taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet, out rows);
                 metadataFileState = c.s.sm();
                 batchFileState = c.s.sm();
-                ooBIY = taskSettings.Lookup.DataSource;
-                SelectMetadataColumns(ooBIY);
+                metadataRows = taskSettings.Lookup.DataSource;
+                SelectMetadataColumns(metadataRows);
             }
             catch (Exception exception)
             {
@@ -232,7 +232,7 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Checks a batch file other than the metadata file: batchFileState holds c.s.sm() when it has rows,
-        /// else the reason; its rows are mEDxvZ.
+        /// else the reason; its rows are batchRows.
         /// </summary>
         internal void W1Lgh()
         {
@@ -242,7 +242,7 @@ namespace Pelvera.SPListM.Updating
             }
             try
             {
-                batchFileState = taskSettings.UpdateItems.BatchValidation(taskSettings.BatchOptions.BatchFileName, taskSettings.BatchOptions.BatchSheetName, out mEDxvZ) ? c.s.sm() : c.s.sn();
+                batchFileState = taskSettings.UpdateItems.BatchValidation(taskSettings.BatchOptions.BatchFileName, taskSettings.BatchOptions.BatchSheetName, out batchRows) ? c.s.sm() : c.s.sn();
             }
             catch (Exception exception)
             {
@@ -273,7 +273,7 @@ namespace Pelvera.SPListM.Updating
         internal override void UpdateRow(DataRow row)
         {
             recordOperation = c.s.wm();
-            fv = row;
+            metadataRow = row;
             currentEntry = null;
             recordUrl = row == null || !row.Table.Columns.Contains(Utils.TargetPath()) ? string.Empty : row[Utils.TargetPath()].ToString().Trim();
             recordTime = DateTime.Now;
@@ -349,7 +349,7 @@ namespace Pelvera.SPListM.Updating
             {
                 return false;
             }
-            VQ4KzZ++;
+            itemsTried++;
             bool updated = false;
             try
             {
@@ -359,7 +359,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 else
                 {
-                    updated = folder.CheckExists() && ApplyItemName(folder, B7msN);
+                    updated = folder.CheckExists() && ApplyItemName(folder, newItemName);
                     SPMetadataUpdateDetails details = SystemMetadata(false);
                     if (updated && arc && details.UpdateType != SPMetadataUpdateType.UpdateNone)
                     {
@@ -397,14 +397,14 @@ namespace Pelvera.SPListM.Updating
             {
                 return;
             }
-            VQ4KzZ++;
+            itemsTried++;
             try
             {
                 if (itemAction == ItemActionOptions.Delete)
                 {
                     RunItemAction(file);
                 }
-                else if (es)
+                else if (valuesMissing)
                 {
                     // Required values missing, or a value that can't be applied: as for a list
                     // item, nothing is written.
@@ -413,10 +413,10 @@ namespace Pelvera.SPListM.Updating
                 }
                 else
                 {
-                    fm = file.CheckInComment;
+                    checkInComment = file.CheckInComment;
                     if (CheckExistingFile(file))
                     {
-                        RecordResult(it(currentEntry.XmlRequest, out itemId, out entryUrl) && ApplyItemName(file, B7msN) && FinalizeFileItem(file));
+                        RecordResult(it(currentEntry.XmlRequest, out itemId, out entryUrl) && ApplyItemName(file, newItemName) && FinalizeFileItem(file));
                     }
                 }
                 AppendItemMessages();
@@ -443,7 +443,7 @@ namespace Pelvera.SPListM.Updating
             if (updated)
             {
                 recordStatus = 1;
-                WgTMFZ++;
+                itemsUpdated++;
                 App.Core.EvalRestrictor.ConsumeImport();
             }
             else if (recordStatus == 0)
@@ -453,14 +453,14 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// The item's messages (LzuhVZ: required columns, content type, system values) join its
+        /// The item's messages (mappingMessage: required columns, content type, system values) join its
         /// details, as ProcessItem does for list items.
         /// </summary>
         private void AppendItemMessages()
         {
             if (ubryP)
             {
-                recordDetails = ho(recordDetails, c.s.wq() + LzuhVZ);
+                recordDetails = ho(recordDetails, c.s.wq() + mappingMessage);
             }
         }
 
@@ -568,7 +568,7 @@ namespace Pelvera.SPListM.Updating
 
         private DataRow[] hu(string itemKey)
         {
-            return mEDxvZ == null ? null : mEDxvZ.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
+            return batchRows == null ? null : batchRows.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
         }
 
         /// <summary>
@@ -577,7 +577,7 @@ namespace Pelvera.SPListM.Updating
         private void iz(RemoteObject item)
         {
             string column = taskSettings.Metadata.AttachmentColumn;
-            G9UG9 = taskSettings.Metadata.AttachmentOption && fv != null && fv.Table.Columns.Contains(column) ? fv[column].ToString() : string.Empty;
+            attachmentPaths = taskSettings.Metadata.AttachmentOption && metadataRow != null && metadataRow.Table.Columns.Contains(column) ? metadataRow[column].ToString() : string.Empty;
         }
 
         /// <summary>
@@ -585,7 +585,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void ja(RemoteObject item)
         {
-            if (mEDxvZ != null)
+            if (batchRows != null)
             {
                 ReadLookupColumnValue(item.FullUrl);
             }
@@ -744,9 +744,9 @@ namespace Pelvera.SPListM.Updating
             {
                 return taskSettings.FileOptions.CheckInComments;
             }
-            if (fromOptions && taskSettings.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.FromMetadata && fv != null && fv.Table.Columns.Contains(taskSettings.FileOptions.CheckInComments))
+            if (fromOptions && taskSettings.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.FromMetadata && metadataRow != null && metadataRow.Table.Columns.Contains(taskSettings.FileOptions.CheckInComments))
             {
-                return fv[taskSettings.FileOptions.CheckInComments].ToString();
+                return metadataRow[taskSettings.FileOptions.CheckInComments].ToString();
             }
             return comment;
         }

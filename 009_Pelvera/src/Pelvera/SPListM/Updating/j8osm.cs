@@ -33,15 +33,15 @@ namespace Pelvera.SPListM.Updating
                         // The counter rises for every item that passes both gates, including those
                         // that end up skipped or failed, so it counts attempts rather than
                         // successes.
-                        VQ4KzZ++;
+                        itemsTried++;
 
                         // rulePassed is the rule outcome set by PrepareItem; when it is false the item is
                         // counted as skipped (status 20) rather than failed.
                         if (rulePassed)
                         {
-                            // es is set when required values are missing or mapping flagged a
+                            // valuesMissing is set when required values are missing or mapping flagged a
                             // problem; such items get status -10 and no write is attempted.
-                            if (es)
+                            if (valuesMissing)
                             {
                                 recordStatus = -10;
                                 recordText = c.s.aaw();
@@ -64,7 +64,7 @@ namespace Pelvera.SPListM.Updating
                                     item.ResetStatus();
                                     // Attachments are only added after the metadata update, and
                                     // only in the mode compared through wu(); the folder path list
-                                    // comes from G9UG9.
+                                    // comes from attachmentPaths.
                                     if (taskSettings.Metadata.AttachmentOption && taskInputMode == c.s.wu())
                                     {
                                         // When the check on targetList fails, the attachment step is
@@ -82,13 +82,13 @@ namespace Pelvera.SPListM.Updating
                                         }
                                     }
                                     // A successful update sets status 1 and adds currentItemSize to the running
-                                    // total di.
+                                    // total sizeUpdated.
                                     if (updated)
                                     {
                                         recordStatus = 1;
 
-                                        di += currentItemSize;
-                                        WgTMFZ++;
+                                        sizeUpdated += currentItemSize;
+                                        itemsUpdated++;
                                         dk++;
                                     }
                                     // dk is raised on success and then lowered again straight
@@ -130,7 +130,7 @@ namespace Pelvera.SPListM.Updating
 
                             recordText = c.s.abb();
 
-                            dn++;
+                            itemsSkipped++;
                         }
                     }
                     catch (System.Exception error)
@@ -152,14 +152,14 @@ namespace Pelvera.SPListM.Updating
                         // The size is added in finally, so itemsDone grows for every item that passed
                         // the gates, whether it failed or succeeded.
                         itemsDone += itemSize;
-                        // ubryP means the item has a mapping or required-column message in LzuhVZ;
+                        // ubryP means the item has a mapping or required-column message in mappingMessage;
                         // that text is appended to the item's message and recorded against the
-                        // metadata row fv.
+                        // metadata row metadataRow.
                         if (ubryP)
                         {
                             // ef ensures gn() runs at most once per job, and only for the first
-                            // item that actually matched a metadata row (et).
-                            if (!ef && et)
+                            // item that actually matched a metadata row (metadataRowFound).
+                            if (!ef && metadataRowFound)
                             {
                                 ef = true;
                                 gn();
@@ -171,9 +171,9 @@ namespace Pelvera.SPListM.Updating
                             {
                                 recordDetails += c.s.ws();
                             }
-                            recordDetails = recordDetails + c.s.wq() + LzuhVZ;
+                            recordDetails = recordDetails + c.s.wq() + mappingMessage;
 
-                            gh(fv, LzuhVZ);
+                            gh(metadataRow, mappingMessage);
                         }
                         if (eu)
                         {
@@ -211,7 +211,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
         /// <summary>
-        /// Adds every path in the semicolon-separated list G9UG9 as an attachment. A directory
+        /// Adds every path in the semicolon-separated list attachmentPaths as an attachment. A directory
         /// contributes all of its top-level files; any other entry is tried as a single file. Empty
         /// entries, for example from "a;;b" or a trailing ';', are skipped.
         /// </summary>
@@ -226,9 +226,9 @@ namespace Pelvera.SPListM.Updating
             {
                 // Collected per-file messages are merged into recordDetails once at the end, so one bad
                 // file does not stop the rest of the list.
-                if (!string.IsNullOrEmpty(G9UG9))
+                if (!string.IsNullOrEmpty(attachmentPaths))
                 {
-                    string[] paths = G9UG9.Split(new char[] { ';' });
+                    string[] paths = attachmentPaths.Split(new char[] { ';' });
                     foreach (string path in paths)
                     {
                         if (!string.IsNullOrEmpty(path))
@@ -577,9 +577,9 @@ namespace Pelvera.SPListM.Updating
             // Every per-item flag and value is cleared here so that nothing carries over from the
             // previous item; PrepareItem calls this before it reads any metadata.
             rulePassed = false;
-            es = false;
+            valuesMissing = false;
             er = false;
-            et = false;
+            metadataRowFound = false;
             ubryP = false;
             eu = false;
             ev = false;
@@ -595,10 +595,10 @@ namespace Pelvera.SPListM.Updating
             fq = c.s.vf();
             Lg3ShZ = string.Empty;
 
-            LzuhVZ = "";
+            mappingMessage = "";
             fu = "";
 
-            fv = null;
+            metadataRow = null;
 
             // Reset the content approval status and comments
             fw = SPContentApprovalStatusType.Pending;
@@ -618,25 +618,25 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                if (ooBIY != null)
+                if (metadataRows != null)
                 {
                     if (taskSettings.IsBatchFileUsedAsLookupFile)
                     {
                         // Rows[0] throws when the table is empty; the catch block then logs the
                         // error and null is returned.
-                        rows = new System.Data.DataRow[] { ooBIY.Rows[0] };
+                        rows = new System.Data.DataRow[] { metadataRows.Rows[0] };
                     }
                     else
                     {
                         // The key is passed through the escaping helper before it goes into the
                         // Select filter, so quote characters in item keys do not break the filter
                         // expression.
-                        rows = ooBIY.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
+                        rows = metadataRows.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
                     }
                 }
-                else if (taskInputMode == c.s.sb() && mEDxvZ != null && mEDxvZ.Rows.Count > 0)
+                else if (taskInputMode == c.s.sb() && batchRows != null && batchRows.Rows.Count > 0)
                 {
-                    rows = new System.Data.DataRow[] { mEDxvZ.Rows[0] };
+                    rows = new System.Data.DataRow[] { batchRows.Rows[0] };
                 }
             }
             catch (System.Exception error)
@@ -649,7 +649,7 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Matches the item to its batch row (et, fv), flags unmatched items when a batch file
+        /// Matches the item to its batch row (metadataRowFound, metadataRow), flags unmatched items when a batch file
         /// exists (ubryP), maps values, and works out the folder approval status and comment.
         /// Delete jobs skip everything after the item is loaded.
         /// </summary>
@@ -662,15 +662,15 @@ namespace Pelvera.SPListM.Updating
             {
                 if (rows != null && rows.Length != 0)
                 {
-                    et = true;
-                    fv = rows[0];
+                    metadataRowFound = true;
+                    metadataRow = rows[0];
                     // R18Bs runs only in the wu() mode; that is the only difference between the
                     // two branches.
-                    LoadCurrentRow(fv);
+                    LoadCurrentRow(metadataRow);
                 }
-                else if (ooBIY != null)
+                else if (metadataRows != null)
                 {
-                    et = false;
+                    metadataRowFound = false;
                     ubryP = true;
                 }
 
@@ -680,12 +680,12 @@ namespace Pelvera.SPListM.Updating
             {
                 if (rows != null && rows.Length != 0)
                 {
-                    et = true;
-                    fv = rows[0];
+                    metadataRowFound = true;
+                    metadataRow = rows[0];
                 }
-                else if (ooBIY != null)
+                else if (metadataRows != null)
                 {
-                    et = false;
+                    metadataRowFound = false;
                     ubryP = true;
                 }
 
@@ -712,20 +712,20 @@ namespace Pelvera.SPListM.Updating
                     Hd6Am(item);
                 }
 
-                if (et && fv != null)
+                if (metadataRowFound && metadataRow != null)
                 {
                     if (useFileItem)
                     {
-                        LzuhVZ = PZzPXZ(item.XmlRequest, fv, out es, true);
+                        mappingMessage = PZzPXZ(item.XmlRequest, metadataRow, out valuesMissing, true);
                     }
                     else
                     {
-                        LzuhVZ = PZzPXZ(item, fv, out es);
+                        mappingMessage = PZzPXZ(item, metadataRow, out valuesMissing);
                     }
 
                     // ubryP stays set once it is set; a mapping message sets it, and an empty one
                     // never clears it.
-                    ubryP = ubryP || LzuhVZ != string.Empty;
+                    ubryP = ubryP || mappingMessage != string.Empty;
                 }
 
                 iz(item);
@@ -804,36 +804,36 @@ namespace Pelvera.SPListM.Updating
             rows = null;
         }
         /// <summary>
-        /// Marks the item as failing (es) when a required column in the ei set has no default
+        /// Marks the item as failing (valuesMissing) when a required column in the requiredFields set has no default
         /// value, is not mapped in eb.ars, and is empty on the item. Each such column is added to
-        /// the message in LzuhVZ.
+        /// the message in mappingMessage.
         /// </summary>
         private void AddMissingRequiredColumns(App.VersionHistory.RemoteObject item)
         {
-            if (LzuhVZ != string.Empty && !LzuhVZ.EndsWith(c.s.wr()))
+            if (mappingMessage != string.Empty && !mappingMessage.EndsWith(c.s.wr()))
             {
-                LzuhVZ += c.s.ws();
+                mappingMessage += c.s.ws();
             }
 
             try
             {
-                if (ei != null)
+                if (requiredFields != null)
                 {
                     foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                     {
                         if (column != null && column.IsEditable
-                            && ei.Contains(column.InternalName) && column.DefaultValue == string.Empty
+                            && requiredFields.Contains(column.InternalName) && column.DefaultValue == string.Empty
                             && !eb.ars.ContainsValue(column) && item != null && IsColumnValueEmpty(item, column.InternalName))
                         {
-                            es = true;
+                            valuesMissing = true;
 
-                            if (LzuhVZ != string.Empty && !LzuhVZ.EndsWith(c.s.wr()))
+                            if (mappingMessage != string.Empty && !mappingMessage.EndsWith(c.s.wr()))
                             {
-                                LzuhVZ += c.s.wr();
+                                mappingMessage += c.s.wr();
                             }
 
-                            LzuhVZ = LzuhVZ + c.s.tq() + column.DisplayName + c.s.zu();
-                            ubryP = ubryP || LzuhVZ != string.Empty;
+                            mappingMessage = mappingMessage + c.s.tq() + column.DisplayName + c.s.zu();
+                            ubryP = ubryP || mappingMessage != string.Empty;
                         }
                     }
                 }
@@ -863,8 +863,8 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Sets B7msN from the zq() column of the lookup row, or to an empty string when there is
-        /// no row or column. DBNull becomes an empty string. On an exception, B7msN keeps its
+        /// Sets newItemName from the zq() column of the lookup row, or to an empty string when there is
+        /// no row or column. DBNull becomes an empty string. On an exception, newItemName keeps its
         /// previous value.
         /// </summary>
         private void ReadLookupColumnValue(string itemKey)
@@ -884,11 +884,11 @@ namespace Pelvera.SPListM.Updating
 
                 if (row != null && row.Table.Columns.IndexOf(c.s.zq()) != -1)
                 {
-                    B7msN = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
+                    newItemName = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
                 }
                 else
                 {
-                    B7msN = string.Empty;
+                    newItemName = string.Empty;
                 }
             }
             catch (System.Exception error)
@@ -920,11 +920,11 @@ namespace Pelvera.SPListM.Updating
 
                 if (row != null && row.Table.Columns.IndexOf(c.s.zq()) != -1)
                 {
-                    B7msN = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
+                    newItemName = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
                 }
                 else
                 {
-                    B7msN = string.Empty;
+                    newItemName = string.Empty;
                 }
             }
             catch (System.Exception error)
@@ -941,7 +941,7 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Resets and loads the per-item state, then decides from the rules whether to process the
-        /// item. Returns false for skipped, rule-error and es items, after ZmeCY has recorded them.
+        /// item. Returns false for skipped, rule-error and valuesMissing items, after ZmeCY has recorded them.
         /// </summary>
         private bool PrepareItem(App.VersionHistory.RemoteObject item, string itemName, bool useFileItem)
         {
@@ -1053,32 +1053,32 @@ namespace Pelvera.SPListM.Updating
                 {
                     recordStatus = 20;
                     recordText = c.s.zl();
-                    dn++;
+                    itemsSkipped++;
                 }
             }
 
-            // An es item that was not already skipped or in error gets status -10 here, and is
+            // An valuesMissing item that was not already skipped or in error gets status -10 here, and is
             // never sent on for processing.
-            if (yVWHu && recordText == "")
+            if (nameTooLong && recordText == "")
             {
                 recordStatus = -10;
                 recordText = c.s.zm();
                 recordText += c.s.zn();
             }
 
-            if (!rulePassed || yVWHu)
+            if (!rulePassed || nameTooLong)
             {
                 // A note is placed in front of the message for items with no batch row, and its
                 // wording depends on whether required values are also missing.
-                if (ubryP && !et && ooBIY != null)
+                if (ubryP && !metadataRowFound && metadataRows != null)
                 {
-                    if (es)
+                    if (valuesMissing)
                     {
-                        LzuhVZ = ho(c.s.zo(), LzuhVZ);
+                        mappingMessage = ho(c.s.zo(), mappingMessage);
                     }
                     else
                     {
-                        LzuhVZ = ho(c.s.zp(), LzuhVZ);
+                        mappingMessage = ho(c.s.zp(), mappingMessage);
                     }
                 }
 
@@ -1126,7 +1126,7 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                succeeded = item.ForceCheckIn(fm);
+                succeeded = item.ForceCheckIn(checkInComment);
             }
             catch (System.Web.Services.Protocols.SoapException error)
             {
@@ -1165,9 +1165,9 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                if (!string.IsNullOrEmpty(fm))
+                if (!string.IsNullOrEmpty(checkInComment))
                 {
-                    metadata = xNtNZZ(fm, true);
+                    metadata = xNtNZZ(checkInComment, true);
                 }
 
                 item.CheckIn(metadata, true);
@@ -1178,7 +1178,7 @@ namespace Pelvera.SPListM.Updating
                 succeeded = false;
 
                 // Retry without the first option
-                metadata = xNtNZZ(fm, false);
+                metadata = xNtNZZ(checkInComment, false);
                 try
                 {
                     item.CheckIn(metadata, false);
@@ -1210,9 +1210,9 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                if (!string.IsNullOrEmpty(fm))
+                if (!string.IsNullOrEmpty(checkInComment))
                 {
-                    metadata = xNtNZZ(fm, false);
+                    metadata = xNtNZZ(checkInComment, false);
                 }
 
                 item.CheckIn(metadata);
