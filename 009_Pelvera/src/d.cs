@@ -10,7 +10,7 @@ using Pelvera.SPListM.Updating.Model;
 /// <summary>
 /// Base of the list-updating engine (j8osm): the session on the site, the target list and the
 /// request/row loop. Run opens the list, lets the engine prepare (__n5c1e…) and check its
-/// metadata and batch files (FTcjlZ), then hands it each row of the items to update, or with no
+/// metadata and batch files (CheckSourceFiles), then hands it each row of the items to update, or with no
 /// rows the list's root folder, and lets it finish (__nbb30…). Cancel and the evaluation allowance
 /// (canContinue) end the loop.
 /// </summary>
@@ -76,7 +76,7 @@ public abstract class d
     /// Checks the metadata and batch files and counts the rows (rowCount); false when the rows must name
     /// their targets, so that the list is not walked.
     /// </summary>
-    internal virtual bool FTcjlZ()
+    internal virtual bool CheckSourceFiles()
     {
         return true;
     }
@@ -119,7 +119,7 @@ public abstract class d
             {
                 return;
             }
-            bool walkList = FTcjlZ();
+            bool walkList = CheckSourceFiles();
             if (rowCount > 0)
             {
                 while (canContinue && ++rowIndex < rowCount)

@@ -219,7 +219,7 @@ public class Part009EngineTests
         settings.BatchOptions.BatchSheetName = "Sheet1";
         j8osm engine = NewEngine(settings);
 
-        engine.hi();
+        engine.ReadMetadataFile();
         Assert.False(string.IsNullOrEmpty(engine.metadataFileState));
         Assert.Null(engine.metadataRows);
         engine.W1Lgh();
@@ -228,7 +228,7 @@ public class Part009EngineTests
 
         // In the batch mode the rows are counted first: a batch file that can't be read stops the run.
         engine.taskInputMode = null;
-        Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.FTcjlZ(); });
+        Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.CheckSourceFiles(); });
         Assert.Equal(engine.batchFileState, stop.Message);
     }
 

@@ -218,9 +218,9 @@ public class Part009ServiceTests
             engine.recordStatus = 1;
             engine.recordText = "Updated";
             engine.recordDetails = "Title";
-            engine.ZmeCY();
+            engine.WriteRecord();
             engine.rowIndex = 1;
-            engine.eaBt();
+            engine.ReportProgress();
             Assert.True(service.CloseTaskActivityPersistance());
 
             string[] tasks = File.ReadAllLines(Path.Combine(run, "Details", "Tasks.txt"));

@@ -615,7 +615,7 @@ namespace Pelvera.SPListM.Updating
                         listItem = drDtpZ.CreateFileEntry(result.FolderUrl, result.ParentUrl);
                         if (listItem.Exists())
                         {
-                            jv.ic(listItem, listItem.ServerUrl, 1);
+                            jv.ProcessFile(listItem, listItem.ServerUrl, 1);
                         }
                     }
                     catch (System.Exception ex)
@@ -635,7 +635,7 @@ namespace Pelvera.SPListM.Updating
                         }
                         if (succeeded == false)
                         {
-                            jv.ZmeCY();
+                            jv.WriteRecord();
                         }
                     }
                     if ((jv.itemsTried % 100) == 0)
@@ -757,7 +757,7 @@ namespace Pelvera.SPListM.Updating
                             if (folder.CheckExists() && kf.it(folder, jx, kf.taskSettings.FolderOptions.UpdateWithFolderStructure, 1, ke) == false)
                             {
                                 kf.itemsDone = kf.itemsDone + 1;
-                                kf.eaBt();
+                                kf.ReportProgress();
                             }
                         }
                         catch (System.Exception ex)
@@ -777,7 +777,7 @@ namespace Pelvera.SPListM.Updating
                             }
                             if (succeeded == false)
                             {
-                                kf.ZmeCY();
+                                kf.WriteRecord();
                             }
                         }
                     }

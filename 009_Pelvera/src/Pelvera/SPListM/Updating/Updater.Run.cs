@@ -11,7 +11,7 @@ namespace Pelvera.SPListM.Updating
     /// <summary>
     /// The task service (001's TaskActivityService): Updater's RunTask and CancelTask with
     /// LibraryHandlerConcern's activity files, around the engine (j8osm) on the task's list. The
-    /// engine hands each record (ZmeCY) and its progress (eaBt) to WriteLogRecord and
+    /// engine hands each record (WriteRecord) and its progress (ReportProgress) to WriteLogRecord and
     /// ReportEngineProgress.
     /// </summary>
     public partial class Updater
@@ -170,7 +170,7 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// The engine's record of one item (j8osm.ZmeCY): a line of the tasks file, and of the
+        /// The engine's record of one item (j8osm.WriteRecord): a line of the tasks file, and of the
         /// failure files when it failed (status below 0), then the statistics.
         /// </summary>
         internal void WriteLogRecord()
@@ -193,7 +193,7 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// The engine's progress (j8osm.eaBt) to the event source: the item by its size, the run in
+        /// The engine's progress (j8osm.ReportProgress) to the event source: the item by its size, the run in
         /// percent.
         /// </summary>
         internal void ReportEngineProgress()

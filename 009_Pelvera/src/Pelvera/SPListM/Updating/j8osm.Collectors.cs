@@ -39,7 +39,7 @@ namespace Pelvera.SPListM.Updating
                                 }
 
                                 // When kp.canContinue is false, an Update request is issued and the method
-                                // returns at once. Nothing is loaded, ZmeCY is not called and the
+                                // returns at once. Nothing is loaded, WriteRecord is not called and the
                                 // progress line is not written for this result.
                                 if (!kp.canContinue)
                                 {                                    
@@ -77,11 +77,11 @@ namespace Pelvera.SPListM.Updating
                                             view = null;
                                         }
 
-                                        // The view is disposed before ZmeCY runs. ZmeCY runs only
+                                        // The view is disposed before WriteRecord runs. WriteRecord runs only
                                         // when loading or applying the item threw.
                                         if (!loaded)
                                         {
-                                            kp.ZmeCY();
+                                            kp.WriteRecord();
                                         }
                                     }
                            
@@ -294,7 +294,7 @@ namespace Pelvera.SPListM.Updating
 
                     if (!loaded)
                     {
-                        ky.ZmeCY();
+                        ky.WriteRecord();
                     }
                 }
 

@@ -16,11 +16,11 @@ namespace Pelvera.SPListM.Updating
                 return;
             }
             j8osm.ListItemScanCollector request = null;
-            // recordOperation and recordUrl are set before eaBt runs, so they already describe this folder when it is
+            // recordOperation and recordUrl are set before ReportProgress runs, so they already describe this folder when it is
             // called.
             recordOperation = c.s.agw();
             recordUrl = item.FullUrl;
-            eaBt();
+            ReportProgress();
             try
             {
                 request = new j8osm.ListItemScanCollector(this, item, progress);
@@ -53,7 +53,7 @@ namespace Pelvera.SPListM.Updating
             j8osm.k request = null;
             recordOperation = c.s.agw();
             recordUrl = item.FullUrl;
-            eaBt();
+            ReportProgress();
             try
             {
                 request = new j8osm.k(this, item, progress);
@@ -86,7 +86,7 @@ namespace Pelvera.SPListM.Updating
             j8osm.ListFolderCollector request = null;
             recordOperation = c.s.agu();
             recordUrl = item.FullUrl;
-            eaBt();
+            ReportProgress();
             try
             {
                 request = new j8osm.ListFolderCollector(this, item, progress, flag);
@@ -680,8 +680,8 @@ namespace Pelvera.SPListM.Updating
             itg8QZ = "";
             updateRuleFilter = string.Empty;
             deleteRuleFilter = string.Empty;
-            // gk and gm run last, after every field above has its default.
-            gk();
+            // CreateRuleTable and gm run last, after every field above has its default.
+            CreateRuleTable();
             gm();
         }
         internal override void __nbb30a77463b4d9f9b2dba59f()
@@ -691,25 +691,25 @@ namespace Pelvera.SPListM.Updating
         {
             // The counter is reset before the preparation steps run again.
             progressPercent = 0;
-            gi();
-            gn();
+            ReadRunSettings();
+            LogFileStates();
             go();
             return true;
         }
-        internal override bool FTcjlZ()
+        internal override bool CheckSourceFiles()
         {
             // With a metadata file, the lookup comes from the batch file, which also sets rowCount, or
-            // from hi. Without one, both names get sm() and n7MJd runs.
+            // from ReadMetadataFile. Without one, both names get sm() and n7MJd runs.
             if (taskSettings.Lookup.MetadataFile != "")
             {
                 metadataFileState = "";
                 if (taskSettings.IsBatchFileUsedAsLookupFile)
                 {
-                    hj(out rowCount);
+                    ReadMetadataAsBatchFile(out rowCount);
                 }
                 else
                 {
-                    hi();
+                    ReadMetadataFile();
                 }
             }
             else
@@ -729,7 +729,7 @@ namespace Pelvera.SPListM.Updating
                     throw new System.Exception(errorMessage);
                 }
             }
-            gn();
+            LogFileStates();
             go();
             W1Lgh();
             rowIndex = -1;

@@ -98,7 +98,7 @@ namespace Pelvera.SPListM.Updating
                 // Only failures from a metadata column are reported with the item.
                 if (option == SystemDateUpdateOptions.MetadataFileColumn)
                 {
-                    mappingMessage = ho(mappingMessage, string.Concat(Strings.Default.ItemErrorPrefix(), setting, Strings.Default.ColumnErrorSeparator(), ex.Message, Strings.Default.Space(), App.Text.TextEncoder.FormatValue(value)));
+                    mappingMessage = JoinMessage(mappingMessage, string.Concat(Strings.Default.ItemErrorPrefix(), setting, Strings.Default.ColumnErrorSeparator(), ex.Message, Strings.Default.Space(), App.Text.TextEncoder.FormatValue(value)));
                     ubryP = true;
                 }
             }
@@ -138,7 +138,7 @@ namespace Pelvera.SPListM.Updating
             if (!int.TryParse(userId, out id) || id <= 0)
             {
                 userId = "";
-                mappingMessage = ho(mappingMessage, notFound + App.Text.TextEncoder.FormatValue(user));
+                mappingMessage = JoinMessage(mappingMessage, notFound + App.Text.TextEncoder.FormatValue(user));
                 ubryP = true;
             }
         }
@@ -270,7 +270,7 @@ namespace Pelvera.SPListM.Updating
             if (sErrorMessage != string.Empty)
             {
                 valuesMissing = true;
-                mappingMessage = ho(mappingMessage, UpdatingMessageConstants.SPLISTMHANDLER_CONTENTTYPEDETAIL + sErrorMessage);
+                mappingMessage = JoinMessage(mappingMessage, UpdatingMessageConstants.SPLISTMHANDLER_CONTENTTYPEDETAIL + sErrorMessage);
                 ubryP = true;
             }
         }
@@ -327,7 +327,7 @@ namespace Pelvera.SPListM.Updating
                 recordTime = DateTime.Now;
                 recordOperation = Message.ACTION_CREATE;
                 RemoteObject2 targetData = targetList.CreateItemEntry(recordUrl.Substring(recordUrl.LastIndexOf('/') + 1), recordUrl);
-                recordDetails = PZzPXZ(targetData, row, out valuesMissing, true);
+                recordDetails = MapMetadataRow(targetData, row, out valuesMissing, true);
                 flag = !valuesMissing && targetData.Update();
             }
             catch (Exception ex)
@@ -342,7 +342,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     recordStatus = -800;
                     recordText = Message.CREATE_FAILED;
-                    recordDetails = ho(recordDetails, text);
+                    recordDetails = JoinMessage(recordDetails, text);
                 }
                 else
                 {
@@ -351,8 +351,8 @@ namespace Pelvera.SPListM.Updating
                     recordText = Message.LOG_STATUS_SUCCESS;
                     App.Core.EvalRestrictor.ConsumeImport();
                 }
-                ZmeCY();
-                eaBt();
+                WriteRecord();
+                ReportProgress();
             }
         }
     }

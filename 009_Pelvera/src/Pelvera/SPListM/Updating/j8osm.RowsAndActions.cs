@@ -14,7 +14,7 @@ namespace Pelvera.SPListM.Updating
     /// <summary>
     /// The engine's state and the steps its other halves call: reading the metadata and batch
     /// files, the action and metadata of each item, and the update of folders, files and list
-    /// items. Each item ends with one record (ZmeCY): status recordStatus, text recordText, details recordDetails.
+    /// items. Each item ends with one record (WriteRecord): status recordStatus, text recordText, details recordDetails.
     /// </summary>
     public partial class j8osm
     {
@@ -63,9 +63,9 @@ namespace Pelvera.SPListM.Updating
         internal RemoteObject currentEntry;
 
         /// <summary>
-        /// The rule table: the item's own properties; gi adds a column per editable field.
+        /// The rule table: the item's own properties; ReadRunSettings adds a column per editable field.
         /// </summary>
-        internal void gk()
+        internal void CreateRuleTable()
         {
             ruleTable = new DataTable();
             foreach (string column in new string[] { c.s.ss(), c.s.st(), c.s.sv(), c.s.sw(), c.s.sx(), c.s.sy(), c.s.sz(), c.s.ta(), c.s.tb(), c.s.tc(), c.s.td() })
@@ -86,7 +86,7 @@ namespace Pelvera.SPListM.Updating
         /// Takes the run's settings: default action, rules, required fields, the field columns of
         /// the rule table and whether attachments go through the service.
         /// </summary>
-        internal void gi()
+        internal void ReadRunSettings()
         {
             itemAction = taskSettings.Metadata.ItemAction;
             fy = taskSettings.UpdateRuleSettings.ApplyImportCondition;
@@ -122,7 +122,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Logs the run's mode and the state of its metadata and batch files.
         /// </summary>
-        internal void gn()
+        internal void LogFileStates()
         {
             Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", taskInputMode, metadataFileState, batchFileState);
         }
@@ -144,9 +144,9 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Reads the whole metadata file (hi) as metadataRows and picks its metadata columns.
+        /// Reads the whole metadata file (ReadMetadataFile) as metadataRows and picks its metadata columns.
         /// </summary>
-        internal void hi()
+        internal void ReadMetadataFile()
         {
             try
             {
@@ -165,7 +165,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// The metadata file is also the batch file: read a page at a time, rows counts its rows.
         /// </summary>
-        internal void hj(out long rows)
+        internal void ReadMetadataAsBatchFile(out long rows)
         {
             rows = 0;
             taskSettings.Paginate = true;
@@ -299,7 +299,7 @@ namespace Pelvera.SPListM.Updating
                 }
                 if (type == RemoteObjectType.File)
                 {
-                    ic((RemoteDocument)target, recordUrl, 1);
+                    ProcessFile((RemoteDocument)target, recordUrl, 1);
                     return;
                 }
                 if (type == RemoteObjectType.ListItem)
@@ -314,8 +314,8 @@ namespace Pelvera.SPListM.Updating
                 }
                 recordStatus = -702;
             }
-            ZmeCY();
-            eaBt();
+            WriteRecord();
+            ReportProgress();
         }
 
         /// <summary>
@@ -377,8 +377,8 @@ namespace Pelvera.SPListM.Updating
             finally
             {
                 itemsDone += weight;
-                ZmeCY();
-                eaBt();
+                WriteRecord();
+                ReportProgress();
             }
             if (processChildren && withStructure && itemAction != ItemActionOptions.Delete)
             {
@@ -390,7 +390,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Updates or deletes a file of a document library.
         /// </summary>
-        internal void ic(RemoteDocument file, string url, int weight)
+        internal void ProcessFile(RemoteDocument file, string url, int weight)
         {
             currentEntry = targetList.CreateFolderEntry(file.FileName, file.Path);
             if (!canContinue || !PrepareItem(currentEntry, file.FileName, true))
@@ -429,8 +429,8 @@ namespace Pelvera.SPListM.Updating
             finally
             {
                 itemsDone += weight;
-                ZmeCY();
-                eaBt();
+                WriteRecord();
+                ReportProgress();
             }
         }
 
@@ -460,7 +460,7 @@ namespace Pelvera.SPListM.Updating
         {
             if (ubryP)
             {
-                recordDetails = ho(recordDetails, c.s.wq() + mappingMessage);
+                recordDetails = JoinMessage(recordDetails, c.s.wq() + mappingMessage);
             }
         }
 
@@ -526,7 +526,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Removes the item's attachments; their errors become the details.
         /// </summary>
-        private void b1ClYZ(RemoteObject2 item)
+        private void RemoveAttachments(RemoteObject2 item)
         {
             string errors = string.Empty;
             foreach (string name in new List<string>(item.ItemManager.CollectedNames))
@@ -534,7 +534,7 @@ namespace Pelvera.SPListM.Updating
                 string error = arc ? productService.RemoveAttachment(item, name) : item.ItemManager.Remove(name);
                 if (!string.IsNullOrEmpty(error))
                 {
-                    errors = ho(errors, error);
+                    errors = JoinMessage(errors, error);
                 }
             }
             recordStatus = errors == string.Empty ? 1 : -7;
@@ -658,12 +658,12 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        private string PZzPXZ(RemoteObject folder, DataRow row, out bool failed)
+        private string MapMetadataRow(RemoteObject folder, DataRow row, out bool failed)
         {
             return MapRowValues(folder, eb.arp, row, out failed);
         }
 
-        private string PZzPXZ(RemoteObject2 item, DataRow row, out bool failed, bool isFile)
+        private string MapMetadataRow(RemoteObject2 item, DataRow row, out bool failed, bool isFile)
         {
             return MapRowValues(item, isFile ? eb.aro : eb.arp, row, out failed);
         }
@@ -688,7 +688,7 @@ namespace Pelvera.SPListM.Updating
                 if (!string.IsNullOrEmpty(error))
                 {
                     failed = true;
-                    messages = ho(messages, error);
+                    messages = JoinMessage(messages, error);
                 }
             }
             return messages;
@@ -762,7 +762,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Joins value onto text with the separator, unless text is empty or already ends with one.
         /// </summary>
-        private string ho(string text, string value)
+        private string JoinMessage(string text, string value)
         {
             if (text != string.Empty && !text.EndsWith(c.s.wr()))
             {
@@ -774,7 +774,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Records a message against the metadata row.
         /// </summary>
-        private void gh(DataRow row, string message)
+        private void RecordRowMessage(DataRow row, string message)
         {
             if (row != null)
             {
@@ -785,7 +785,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Progress of the run in percent: rows done of rowCount, or items done of itemsTotal.
         /// </summary>
-        internal void eaBt()
+        internal void ReportProgress()
         {
             double done = rowCount > 0 ? (rowIndex + 1) * percentPerRow : itemsTotal > 0 ? itemsDone * 100 / itemsTotal : 0;
             progressPercent = (int)Math.Min(100, Math.Max(0, done));
@@ -798,7 +798,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Writes the item's record; a failed item (status below 0) clears du.
         /// </summary>
-        internal void ZmeCY()
+        internal void WriteRecord()
         {
             du = du && recordStatus >= 0;
             Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "ZmeCY", recordOperation, recordUrl, recordStatus, recordText, recordDetails);

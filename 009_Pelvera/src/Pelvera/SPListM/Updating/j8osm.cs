@@ -52,7 +52,7 @@ namespace Pelvera.SPListM.Updating
                             }
                             else if (itemAction == ItemActionOptions.DeleteAttachments)
                             {
-                                b1ClYZ(item);
+                                RemoveAttachments(item);
                             }
                             else
                             {
@@ -157,12 +157,12 @@ namespace Pelvera.SPListM.Updating
                         // metadata row metadataRow.
                         if (ubryP)
                         {
-                            // ef ensures gn() runs at most once per job, and only for the first
+                            // ef ensures LogFileStates() runs at most once per job, and only for the first
                             // item that actually matched a metadata row (metadataRowFound).
                             if (!ef && metadataRowFound)
                             {
                                 ef = true;
-                                gn();
+                                LogFileStates();
                             }
 
                             // Messages are joined with a terminator check, so that each message
@@ -173,7 +173,7 @@ namespace Pelvera.SPListM.Updating
                             }
                             recordDetails = recordDetails + c.s.wq() + mappingMessage;
 
-                            gh(metadataRow, mappingMessage);
+                            RecordRowMessage(metadataRow, mappingMessage);
                         }
                         if (eu)
                         {
@@ -188,7 +188,7 @@ namespace Pelvera.SPListM.Updating
                         // merged into the message after the other parts.
                         if (itg8QZ != "")
                         {
-                            recordDetails = ho(recordDetails, c.s.abd() + itg8QZ);
+                            recordDetails = JoinMessage(recordDetails, c.s.abd() + itg8QZ);
                         }
 
                         // A positive status with a non-empty message means the item succeeded with
@@ -198,10 +198,10 @@ namespace Pelvera.SPListM.Updating
                             recordText += c.s.abe();
                         }
 
-                        // ZmeCY and eaBt run for every gated item, in this order, after all
+                        // WriteRecord and ReportProgress run for every gated item, in this order, after all
                         // message text is final.
-                        ZmeCY();
-                        eaBt();
+                        WriteRecord();
+                        ReportProgress();
                     }
                 }
             }
@@ -257,7 +257,7 @@ namespace Pelvera.SPListM.Updating
                     }
                     if (messages.Length > 0)
                     {
-                        recordDetails = ho(recordDetails, c.s.yt() + messages.ToString());
+                        recordDetails = JoinMessage(recordDetails, c.s.yt() + messages.ToString());
                         Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aav(), recordDetails);
                     }
                 }
@@ -414,7 +414,7 @@ namespace Pelvera.SPListM.Updating
                     if (name.Contains(c.s.aab()))
                     {
                         // The refusal text is placed ahead of the existing message, not after it.
-                        recordDetails = ho(c.s.aak() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
+                        recordDetails = JoinMessage(c.s.aak() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
                     }
                     else
                     {
@@ -447,7 +447,7 @@ namespace Pelvera.SPListM.Updating
                     recordText = c.s.aam() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        recordDetails = ho(recordDetails, errorMessage);
+                        recordDetails = JoinMessage(recordDetails, errorMessage);
                     }
                 }
             }
@@ -463,7 +463,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        recordDetails = ho(c.s.aag() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
+                        recordDetails = JoinMessage(c.s.aag() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
                     }
                     else
                     {
@@ -494,7 +494,7 @@ namespace Pelvera.SPListM.Updating
                     recordText = c.s.aaj() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        recordDetails = ho(recordDetails, errorMessage);
+                        recordDetails = JoinMessage(recordDetails, errorMessage);
                     }
                 }
             }
@@ -511,7 +511,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        recordDetails = ho(c.s.aac() + App.Text.TextEncoder.FormatValue(name) + c.s.aad(), recordDetails);
+                        recordDetails = JoinMessage(c.s.aac() + App.Text.TextEncoder.FormatValue(name) + c.s.aad(), recordDetails);
                     }
                     else
                     {
@@ -542,7 +542,7 @@ namespace Pelvera.SPListM.Updating
                     recordText = c.s.aaf() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        recordDetails = ho(recordDetails, errorMessage);
+                        recordDetails = JoinMessage(recordDetails, errorMessage);
                     }
                 }
             }
@@ -716,11 +716,11 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (useFileItem)
                     {
-                        mappingMessage = PZzPXZ(item.XmlRequest, metadataRow, out valuesMissing, true);
+                        mappingMessage = MapMetadataRow(item.XmlRequest, metadataRow, out valuesMissing, true);
                     }
                     else
                     {
-                        mappingMessage = PZzPXZ(item, metadataRow, out valuesMissing);
+                        mappingMessage = MapMetadataRow(item, metadataRow, out valuesMissing);
                     }
 
                     // ubryP stays set once it is set; a mapping message sets it, and an empty one
@@ -941,7 +941,7 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Resets and loads the per-item state, then decides from the rules whether to process the
-        /// item. Returns false for skipped, rule-error and valuesMissing items, after ZmeCY has recorded them.
+        /// item. Returns false for skipped, rule-error and valuesMissing items, after WriteRecord has recorded them.
         /// </summary>
         private bool PrepareItem(App.VersionHistory.RemoteObject item, string itemName, bool useFileItem)
         {
@@ -962,7 +962,7 @@ namespace Pelvera.SPListM.Updating
             recordText = "";
             recordTime = System.DateTime.Now;
 
-            eaBt();
+            ReportProgress();
             ClearCurrentRow();
 
             if (useFileItem)
@@ -1074,15 +1074,15 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (valuesMissing)
                     {
-                        mappingMessage = ho(c.s.zo(), mappingMessage);
+                        mappingMessage = JoinMessage(c.s.zo(), mappingMessage);
                     }
                     else
                     {
-                        mappingMessage = ho(c.s.zp(), mappingMessage);
+                        mappingMessage = JoinMessage(c.s.zp(), mappingMessage);
                     }
                 }
 
-                ZmeCY();
+                WriteRecord();
                 return false;
             }
 
