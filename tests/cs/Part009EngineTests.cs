@@ -26,7 +26,7 @@ public class Part009EngineTests
     private static j8osm NewEngine(TaskSettings settings)
     {
         j8osm engine = new j8osm("http://127.0.0.1:9/sites/team", "Docs", new NetworkCredential("jdoe", "secret", "DOM"));
-        engine.dz = settings;
+        engine.taskSettings = settings;
         return engine;
     }
 
@@ -86,7 +86,7 @@ public class Part009EngineTests
             engine.Run(new TaskSettings(), null);
 
             Assert.Contains("/sites/team/Docs/_vti_bin/webs.asmx WebUrlFromPageUrl", asked);
-            Assert.Null(engine.ec);
+            Assert.Null(engine.targetList);
             Assert.Contains(File.ReadAllLines(log), delegate(string line) { return line.Contains("\tPelvera.SPListM.Updating.j8osm\tRun\t" + root + "/sites/team/Docs Docs "); });
         }
         finally
@@ -101,37 +101,37 @@ public class Part009EngineTests
     public void RulesDecideOnTheItemsRowAndCancelStopsTheRun()
     {
         j8osm engine = NewEngine(new TaskSettings());
-        engine.XDP31.Columns.Add("Status");
+        engine.ruleTable.Columns.Add("Status");
         string error = null;
         Func<string, string, MetadataRuleValidationResult> check = delegate(string status, string rule)
         {
             // Each item gets a new row of the rule table, as PrepareItem's fill does.
-            engine.qFzLeZ = engine.XDP31.NewRow();
-            engine.qFzLeZ["Status"] = status;
+            engine.currentRuleRow = engine.ruleTable.NewRow();
+            engine.currentRuleRow["Status"] = status;
             return Check(engine, rule, out error);
         };
-        engine.ZLQ3L = "documents";
-        engine.ga = j8osm.JoinRules(new List<string> { "Status = 'Final'", "", "Status <> 'Draft'" });
+        engine.taskInputMode = "documents";
+        engine.updateRuleFilter = j8osm.JoinRules(new List<string> { "Status = 'Final'", "", "Status <> 'Draft'" });
 
-        Assert.Equal("(Status = 'Final') AND (Status <> 'Draft')", engine.ga);
+        Assert.Equal("(Status = 'Final') AND (Status <> 'Draft')", engine.updateRuleFilter);
         Assert.Equal(MetadataRuleValidationResult.Satisfied, check("Final", "ValidateMetadataRule"));
         Assert.Equal(MetadataRuleValidationResult.NotSatisfied, check("Draft", "ValidateMetadataRule"));
-        engine.ga = "Missing = 1";
+        engine.updateRuleFilter = "Missing = 1";
         Assert.Equal(MetadataRuleValidationResult.ErrorOccurred, check("Final", "ValidateMetadataRule"));
         Assert.Contains("Missing", error);
 
         // The batch mode (its hidden name is null, like this mode) checks deletes against the delete rules.
-        engine.ZLQ3L = null;
-        engine.eo = ItemActionOptions.Delete;
-        engine.NcQwL = "Status = 'Draft'";
+        engine.taskInputMode = null;
+        engine.itemAction = ItemActionOptions.Delete;
+        engine.deleteRuleFilter = "Status = 'Draft'";
         Assert.Equal(MetadataRuleValidationResult.Satisfied, check("Draft", "ValidateMetadataRule"));
         Assert.Equal(MetadataRuleValidationResult.NotSatisfied, check("Final", "ValidateDeleteRule"));
-        engine.eo = ItemActionOptions.CreateNew;
+        engine.itemAction = ItemActionOptions.CreateNew;
         Assert.Equal(MetadataRuleValidationResult.ErrorOccurred, check("Draft", "ValidateMetadataRule"));
 
-        Assert.True(engine.ard);
+        Assert.True(engine.canContinue);
         engine.Cancel();
-        Assert.False(engine.ard);
+        Assert.False(engine.canContinue);
     }
 
     [Fact]
@@ -159,11 +159,11 @@ public class Part009EngineTests
         Assert.True(engine.du);
         row["Action"] = "Archive";
         engine.UpdateRow(row);
-        Assert.Equal(-7, engine.bWxRE);
+        Assert.Equal(-7, engine.recordStatus);
         Assert.False(engine.du);
         row["Action"] = "Update";
         engine.UpdateRow(row);
-        Assert.Equal(-701, engine.bWxRE);
+        Assert.Equal(-701, engine.recordStatus);
     }
 
     [Fact]
@@ -219,17 +219,17 @@ public class Part009EngineTests
         settings.BatchOptions.BatchSheetName = "Sheet1";
         j8osm engine = NewEngine(settings);
 
-        engine.hi();
-        Assert.False(string.IsNullOrEmpty(engine.aYoSiZ));
-        Assert.Null(engine.ooBIY);
+        engine.ReadMetadataFile();
+        Assert.False(string.IsNullOrEmpty(engine.metadataFileState));
+        Assert.Null(engine.metadataRows);
         engine.W1Lgh();
-        Assert.False(string.IsNullOrEmpty(engine.eg));
-        Assert.Null(engine.mEDxvZ);
+        Assert.False(string.IsNullOrEmpty(engine.batchFileState));
+        Assert.Null(engine.batchRows);
 
         // In the batch mode the rows are counted first: a batch file that can't be read stops the run.
-        engine.ZLQ3L = null;
-        Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.FTcjlZ(); });
-        Assert.Equal(engine.eg, stop.Message);
+        engine.taskInputMode = null;
+        Exception stop = Assert.ThrowsAny<Exception>(delegate { engine.CheckSourceFiles(); });
+        Assert.Equal(engine.batchFileState, stop.Message);
     }
 
     [Fact]

@@ -169,15 +169,15 @@ public class Part009ServiceTests
                 return service;
             };
 
-            NetworkCredential saved = (NetworkCredential)runAs(true).engine.dy.Credentials;
+            NetworkCredential saved = (NetworkCredential)runAs(true).engine.requestClient.Credentials;
             Assert.Equal("PART009", saved.Domain);
             Assert.Equal("saved", saved.Password);
             Assert.Contains("status PART009\\" + profile.Substring(8) + "|Running", events);
-            Assert.Same(given, runAs(false).engine.dy.Credentials);
+            Assert.Same(given, runAs(false).engine.requestClient.Credentials);
 
             task.DestinationSite.SaveCredential = false;
             Assert.True(task.Save());
-            Assert.Same(given, runAs(true).engine.dy.Credentials);
+            Assert.Same(given, runAs(true).engine.requestClient.Credentials);
         }
         finally
         {
@@ -200,33 +200,33 @@ public class Part009ServiceTests
             Assert.True(service.CreateTaskActivityPersistance(run));
             Run(service, name, false);
             j8osm engine = service.engine;
-            engine.dz.Metadata.MixedActionOption = true;
-            engine.dz.Metadata.ActionColumn = "Action";
+            engine.taskSettings.Metadata.MixedActionOption = true;
+            engine.taskSettings.Metadata.ActionColumn = "Action";
             DataTable batch = new DataTable();
             batch.Columns.Add("Path");
             batch.Columns.Add("Action");
 
             // A row whose action names none: -7, written to the failure files with its row.
-            engine.dt = 2;
-            engine.ds = 0;
-            engine.NEChGZ = 50;
+            engine.rowCount = 2;
+            engine.rowIndex = 0;
+            engine.percentPerRow = 50;
             engine.UpdateRow(batch.Rows.Add("Shared/a.docx", "Archive"));
             // A done item: status 1 (the engine records it once its update went through).
-            engine.dd = new DateTime(2024, 5, 6, 7, 8, 9);
-            engine.da = "Update";
-            engine.db = "Shared/b.docx";
-            engine.bWxRE = 1;
-            engine.dc = "Updated";
-            engine.xmw2z = "Title";
-            engine.ZmeCY();
-            engine.ds = 1;
-            engine.eaBt();
+            engine.recordTime = new DateTime(2024, 5, 6, 7, 8, 9);
+            engine.recordOperation = "Update";
+            engine.recordUrl = "Shared/b.docx";
+            engine.recordStatus = 1;
+            engine.recordText = "Updated";
+            engine.recordDetails = "Title";
+            engine.WriteRecord();
+            engine.rowIndex = 1;
+            engine.ReportProgress();
             Assert.True(service.CloseTaskActivityPersistance());
 
             string[] tasks = File.ReadAllLines(Path.Combine(run, "Details", "Tasks.txt"));
             Assert.Equal(3, tasks.Length);
             Assert.Contains(",\"Shared/a.docx\",\"\",\"-7\",\"\",", tasks[1]);
-            Assert.Equal("\"" + engine.dd + "\",\"Shared/b.docx\",\"\",\"1\",\"\",\"Updated; Title\",\"\",\"\"", tasks[2]);
+            Assert.Equal("\"" + engine.recordTime + "\",\"Shared/b.docx\",\"\",\"1\",\"\",\"Updated; Title\",\"\",\"\"", tasks[2]);
             string[] failures = File.ReadAllLines(Path.Combine(run, "Details", "Failures.txt"));
             Assert.Equal(2, failures.Length);
             Assert.Equal(tasks[1], failures[1]);

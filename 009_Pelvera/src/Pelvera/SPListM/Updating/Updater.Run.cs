@@ -11,7 +11,7 @@ namespace Pelvera.SPListM.Updating
     /// <summary>
     /// The task service (001's TaskActivityService): Updater's RunTask and CancelTask with
     /// LibraryHandlerConcern's activity files, around the engine (j8osm) on the task's list. The
-    /// engine hands each record (ZmeCY) and its progress (eaBt) to WriteLogRecord and
+    /// engine hands each record (WriteRecord) and its progress (ReportProgress) to WriteLogRecord and
     /// ReportEngineProgress.
     /// </summary>
     public partial class Updater
@@ -122,7 +122,7 @@ namespace Pelvera.SPListM.Updating
             {
                 engine.Run(settings, inputMode);
             }
-            coInformation = engine.ec;
+            coInformation = engine.targetList;
             associatedFieldSourceList = engine.eb;
             if (coInformation != null)
             {
@@ -146,8 +146,8 @@ namespace Pelvera.SPListM.Updating
                 taskResult = taskFailureCount > 0 ? UpdateResult.Incomplete : UpdateResult.Complete;
             }
             sourceProcessingStatus = taskResult;
-            taskIdentifier = engine.eg;
-            taskActivityStatusDispTime = engine.aYoSiZ;
+            taskIdentifier = engine.batchFileState;
+            taskActivityStatusDispTime = engine.metadataFileState;
             taskActivityStatusDispTimeDuration = taskResult == UpdateResult.CouldntContinue;
             ReadEngineCounters();
         }
@@ -163,43 +163,43 @@ namespace Pelvera.SPListM.Updating
 
         private void ReadEngineCounters()
         {
-            totalCount = engine.dt > 0 ? engine.dt : engine.VQ4KzZ;
-            processedCount = engine.VQ4KzZ;
-            filteredItems = engine.dn;
-            nonfilteredItems = engine.WgTMFZ;
+            totalCount = engine.rowCount > 0 ? engine.rowCount : engine.itemsTried;
+            processedCount = engine.itemsTried;
+            filteredItems = engine.itemsSkipped;
+            nonfilteredItems = engine.itemsUpdated;
         }
 
         /// <summary>
-        /// The engine's record of one item (j8osm.ZmeCY): a line of the tasks file, and of the
+        /// The engine's record of one item (j8osm.WriteRecord): a line of the tasks file, and of the
         /// failure files when it failed (status below 0), then the statistics.
         /// </summary>
         internal void WriteLogRecord()
         {
-            coInformation = engine.ec;
-            processedTime = engine.dd;
-            operationName = engine.da;
-            sharePointPath = engine.db;
-            sourceFileName = engine.db;
+            coInformation = engine.targetList;
+            processedTime = engine.recordTime;
+            operationName = engine.recordOperation;
+            sharePointPath = engine.recordUrl;
+            sourceFileName = engine.recordUrl;
             sourceReference = string.Empty;
-            sourceModifiedStatusId = engine.bWxRE;
-            currentRemarks = string.IsNullOrEmpty(engine.xmw2z) ? engine.dc : engine.dc + Message.DETAILS_SEPARATOR + engine.xmw2z;
+            sourceModifiedStatusId = engine.recordStatus;
+            currentRemarks = string.IsNullOrEmpty(engine.recordDetails) ? engine.recordText : engine.recordText + Message.DETAILS_SEPARATOR + engine.recordDetails;
             GetLibraryProcessDetails(engine.currentEntry);
             ReadEngineCounters();
             if (sourceModifiedStatusId < 0)
             {
-                ExportLogTaskProcessResultActivity(engine.fv, Guid.NewGuid().ToString());
+                ExportLogTaskProcessResultActivity(engine.metadataRow, Guid.NewGuid().ToString());
             }
             LogTaskProcessResultActivity();
         }
 
         /// <summary>
-        /// The engine's progress (j8osm.eaBt) to the event source: the item by its size, the run in
+        /// The engine's progress (j8osm.ReportProgress) to the event source: the item by its size, the run in
         /// percent.
         /// </summary>
         internal void ReportEngineProgress()
         {
-            CurrentDocumentFileSize = engine.ey;
-            overallProcessingCompletion = engine.MUwWw;
+            CurrentDocumentFileSize = engine.currentItemSize;
+            overallProcessingCompletion = engine.progressPercent;
             UpdateCopyStatus();
         }
     }

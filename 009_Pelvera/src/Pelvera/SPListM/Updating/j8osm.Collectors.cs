@@ -28,20 +28,20 @@ namespace Pelvera.SPListM.Updating
                                 loaded = true;
 
 
-                                // The first call only (kj is 0) seeds kp from this result. kp.ara
-                                // = kj++ stores the old value, so ara stays 0 and kj becomes 1.
+                                // The first call only (kj is 0) seeds kp from this result. kp.itemsDone
+                                // = kj++ stores the old value, so itemsDone stays 0 and kj becomes 1.
                                 // Later calls skip this block.
                                 if (kj == 0)
                                 {
-                                    kp.ara = 0;
-                                    kp.aqz = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
-                                    kp.ara = kj++;
+                                    kp.itemsDone = 0;
+                                    kp.itemsTotal = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
+                                    kp.itemsDone = kj++;
                                 }
 
-                                // When kp.ard is false, an Update request is issued and the method
-                                // returns at once. Nothing is loaded, ZmeCY is not called and the
+                                // When kp.canContinue is false, an Update request is issued and the method
+                                // returns at once. Nothing is loaded, WriteRecord is not called and the
                                 // progress line is not written for this result.
-                                if (!kp.ard)
+                                if (!kp.canContinue)
                                 {                                    
                                     kn.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                                     return;
@@ -64,9 +64,9 @@ namespace Pelvera.SPListM.Updating
                                         // message plus the exception text are stored. The item is
                                         // then skipped.
                                         loaded = false;
-                                        kp.bWxRE = -11;
-                                        kp.dc = Properties.Resources.CannotModifyANewServerItem;
-                                        kp.xmw2z = ex.Message;
+                                        kp.recordStatus = -11;
+                                        kp.recordText = Properties.Resources.CannotModifyANewServerItem;
+                                        kp.recordDetails = ex.Message;
                                         Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                                     }
                                     finally
@@ -77,21 +77,21 @@ namespace Pelvera.SPListM.Updating
                                             view = null;
                                         }
 
-                                        // The view is disposed before ZmeCY runs. ZmeCY runs only
+                                        // The view is disposed before WriteRecord runs. WriteRecord runs only
                                         // when loading or applying the item threw.
                                         if (!loaded)
                                         {
-                                            kp.ZmeCY();
+                                            kp.WriteRecord();
                                         }
                                     }
                            
 
                                     // The counter is checked after every handled result, so a line
-                                    // is logged when VQ4KzZ is 0, 100, 200 and so on. A value of 0
+                                    // is logged when itemsTried is 0, 100, 200 and so on. A value of 0
                                     // also logs.
-                                    if (kp.VQ4KzZ % 100 == 0)
+                                    if (kp.itemsTried % 100 == 0)
                                     {
-                                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + kp.VQ4KzZ.ToString());
+                                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + kp.itemsTried.ToString());
                                     }
                       
                                 
@@ -128,9 +128,9 @@ namespace Pelvera.SPListM.Updating
                 // ku and slfJ7 both start from the same dataCount.
                 ku = dataCount;
                 slfJ7 = dataCount;
-                kt = enclosingInstance.ara;
-                kw = enclosingInstance.ec.Context;
-                drDtpZ = enclosingInstance.ec;
+                kt = enclosingInstance.itemsDone;
+                kw = enclosingInstance.targetList.Context;
+                drDtpZ = enclosingInstance.targetList;
                 // The query is created once and returned by ViewQuery on every call.
                 kx = new App.VersionHistory.HistoryOptions();
                 kx.Label = "";
@@ -217,17 +217,17 @@ namespace Pelvera.SPListM.Updating
 
                 loaded = true;
 
-                // This seeds ky on the first call after OnPrepareCollect. ky.ara = ks++ leaves ara
+                // This seeds ky on the first call after OnPrepareCollect. ky.itemsDone = ks++ leaves itemsDone
                 // at 0 and sets ks to 1.
                 if (ks == 0)
                 {
-                    ky.ara = 0;
-                    ky.aqz = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
-                    ky.ara = ks++;
+                    ky.itemsDone = 0;
+                    ky.itemsTotal = ((App.SharePoint.Sync.FolderResult)e).ItemCount;
+                    ky.itemsDone = ks++;
                 }
 
                 
-                if (!ky.ard)
+                if (!ky.canContinue)
                 {                    
                     kw.RequestManager.ReleaseRequest(RequestType.CollectListItemWithXmlResult);
                     return;
@@ -270,9 +270,9 @@ namespace Pelvera.SPListM.Updating
                     // A failure in either branch is recorded on ky with code -11 and the exception
                     // text. The item is then ignored.
                     loaded = false;
-                    ky.bWxRE = -11;
-                    ky.dc = Properties.Resources.CannotModifyANewServerItem;
-                    ky.xmw2z = ex.Message;
+                    ky.recordStatus = -11;
+                    ky.recordText = Properties.Resources.CannotModifyANewServerItem;
+                    ky.recordDetails = ex.Message;
                     Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Exception - Affecting current item update - item ignored" , ex.Message);
                 }
                 finally
@@ -294,14 +294,14 @@ namespace Pelvera.SPListM.Updating
 
                     if (!loaded)
                     {
-                        ky.ZmeCY();
+                        ky.WriteRecord();
                     }
                 }
 
-                    // Progress is logged at every multiple of 100 of ky.VQ4KzZ, including 0.
-                    if (ky.VQ4KzZ % 100 == 0)
+                    // Progress is logged at every multiple of 100 of ky.itemsTried, including 0.
+                    if (ky.itemsTried % 100 == 0)
                     {
-                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + ky.VQ4KzZ.ToString());
+                        Logging.LogManager.GetInstance().WriteToLog(String.Concat(this.GetType().FullName, "." , System.Reflection.MethodBase.GetCurrentMethod().Name), "Processing", "Items processed: " + ky.itemsTried.ToString());
                     }
                 
             }

@@ -24,7 +24,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal void PrepareSystemValues(bool isFile)
         {
-            MetadataSettings metadata = dz.Metadata;
+            MetadataSettings metadata = taskSettings.Metadata;
             if (isFile ? metadata.ImportFileCreatedDate : metadata.ImportFolderCreatedDate)
             {
                 ReadSystemDate(isFile ? metadata.FileCreatedDateOptions : metadata.FolderCreatedDateOptions, isFile ? metadata.FileCreatedDate : metadata.FolderCreatedDate, KUZEz, ref qPBhn, ref fb);
@@ -67,16 +67,16 @@ namespace Pelvera.SPListM.Updating
                     break;
                 case SystemDateUpdateOptions.MetadataFileColumn:
                     utcDate = localDate = DateTime.MinValue;
-                    if (fv == null)
+                    if (metadataRow == null)
                     {
                         return;
                     }
-                    value = fv[setting].ToString();
+                    value = metadataRow[setting].ToString();
                     break;
                 default:
                     return;
             }
-            string dateTimeFormat = string.Concat(dz.Lookup.DateFormat, Strings.Default.Space(), dz.Lookup.TimeFormat);
+            string dateTimeFormat = string.Concat(taskSettings.Lookup.DateFormat, Strings.Default.Space(), taskSettings.Lookup.TimeFormat);
             try
             {
                 if (option == SystemDateUpdateOptions.MetadataFileColumn && dateTimeFormat.Trim() != "")
@@ -98,7 +98,7 @@ namespace Pelvera.SPListM.Updating
                 // Only failures from a metadata column are reported with the item.
                 if (option == SystemDateUpdateOptions.MetadataFileColumn)
                 {
-                    LzuhVZ = ho(LzuhVZ, string.Concat(Strings.Default.ItemErrorPrefix(), setting, Strings.Default.ColumnErrorSeparator(), ex.Message, Strings.Default.Space(), App.Text.TextEncoder.FormatValue(value)));
+                    mappingMessage = JoinMessage(mappingMessage, string.Concat(Strings.Default.ItemErrorPrefix(), setting, Strings.Default.ColumnErrorSeparator(), ex.Message, Strings.Default.Space(), App.Text.TextEncoder.FormatValue(value)));
                     ubryP = true;
                 }
             }
@@ -121,11 +121,11 @@ namespace Pelvera.SPListM.Updating
                     break;
                 case SystemUserUpdateOptions.MetadataFileColumn:
                     // With no metadata row the user keeps its earlier value and no error is recorded.
-                    if (fv == null)
+                    if (metadataRow == null)
                     {
                         return;
                     }
-                    user = fv[setting].ToString();
+                    user = metadataRow[setting].ToString();
                     break;
                 case SystemUserUpdateOptions.UseValueInLastVersion:
                     user = itemUser;
@@ -133,12 +133,12 @@ namespace Pelvera.SPListM.Updating
                 default:
                     return;
             }
-            userId = ec.Context.ResolveUserId(user, dz.Metadata.SystemUserIDQueryType);
+            userId = targetList.Context.ResolveUserId(user, taskSettings.Metadata.SystemUserIDQueryType);
             int id;
             if (!int.TryParse(userId, out id) || id <= 0)
             {
                 userId = "";
-                LzuhVZ = ho(LzuhVZ, notFound + App.Text.TextEncoder.FormatValue(user));
+                mappingMessage = JoinMessage(mappingMessage, notFound + App.Text.TextEncoder.FormatValue(user));
                 ubryP = true;
             }
         }
@@ -150,11 +150,11 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal SPMetadataUpdateDetails SystemMetadata(bool isFile)
         {
-            MetadataSettings metadata = dz.Metadata;
+            MetadataSettings metadata = taskSettings.Metadata;
             SPMetadataUpdateDetails updateDetails = new SPMetadataUpdateDetails();
             // Start from UpdateNone and OR in each kind below.
             updateDetails.UpdateType = SPMetadataUpdateType.UpdateNone;
-            updateDetails.SuppressVersion = dz.FileOptions.VersionSuppressRequired;
+            updateDetails.SuppressVersion = taskSettings.FileOptions.VersionSuppressRequired;
 
             // A file's approval goes with its check-in (FinalizeFileItem).
             if (!isFile && metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None && itg8QZ == "")
@@ -228,15 +228,15 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Sets the content type the task names for the item, or the one its row's column names
         /// (UseDefault keeps the item's own). An unknown name, or in a library a type not for
-        /// this kind of item (files take document types, folders any other), marks the item (es)
+        /// this kind of item (files take document types, folders any other), marks the item (valuesMissing)
         /// with the reason. Each name is recorded with its source for the parameter file.
         /// </summary>
         internal void SetContentType(IRemoteObject item, bool isFile)
         {
-            ContentTypeOptions option = isFile ? dz.Metadata.FileContentTypeOption : dz.Metadata.FolderContentTypeOption;
-            string setting = isFile ? dz.Metadata.FileContentType : dz.Metadata.FolderContentType;
+            ContentTypeOptions option = isFile ? taskSettings.Metadata.FileContentTypeOption : taskSettings.Metadata.FolderContentTypeOption;
+            string setting = isFile ? taskSettings.Metadata.FileContentType : taskSettings.Metadata.FolderContentType;
             string sErrorMessage = string.Empty;
-            string sContentTypeName = option == ContentTypeOptions.Specified ? setting : option == ContentTypeOptions.FromMetadata && fv != null ? fv[setting].ToString() : null;
+            string sContentTypeName = option == ContentTypeOptions.Specified ? setting : option == ContentTypeOptions.FromMetadata && metadataRow != null ? metadataRow[setting].ToString() : null;
             if (sContentTypeName == null)
             {
                 return;
@@ -248,12 +248,12 @@ namespace Pelvera.SPListM.Updating
                 {
                     eb.zDm7vZ.Add(sContentTypeName, option == ContentTypeOptions.Specified ? ContentTypeSource.Specific : ContentTypeSource.LookupFile);
                 }
-                ListItemData oSPContentType = ec.ContentTypes[sContentTypeName];
+                ListItemData oSPContentType = targetList.ContentTypes[sContentTypeName];
                 if (oSPContentType == null)
                 {
                     sErrorMessage = string.Format(ms.ReadLocalizedText(isFile ? "SPLISTMHANDLER_FILE_CONTENTTYPE_NOTFOUND" : "SPLISTMHANDLER_FOLDER_CONTENTTYPE_NOTFOUND"), sContentTypeName);
                 }
-                else if (ec.BaseType == 1 && oSPContentType.Id.StartsWith(Strings.Default.DocumentContentTypePrefix(), StringComparison.InvariantCultureIgnoreCase) != isFile)
+                else if (targetList.BaseType == 1 && oSPContentType.Id.StartsWith(Strings.Default.DocumentContentTypePrefix(), StringComparison.InvariantCultureIgnoreCase) != isFile)
                 {
                     sErrorMessage = string.Format(ms.ReadLocalizedText(isFile ? "SPLISTMHANDLER_CONTENTTYPE_FILENOTAVAILABLE" : "SPLISTMHANDLER_CONTENTTYPE_FOLDERNOTAVAILABLE"), sContentTypeName);
                 }
@@ -269,8 +269,8 @@ namespace Pelvera.SPListM.Updating
             }
             if (sErrorMessage != string.Empty)
             {
-                es = true;
-                LzuhVZ = ho(LzuhVZ, UpdatingMessageConstants.SPLISTMHANDLER_CONTENTTYPEDETAIL + sErrorMessage);
+                valuesMissing = true;
+                mappingMessage = JoinMessage(mappingMessage, UpdatingMessageConstants.SPLISTMHANDLER_CONTENTTYPEDETAIL + sErrorMessage);
                 ubryP = true;
             }
         }
@@ -282,31 +282,31 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal bool CheckExistingFile(RemoteDocument file)
         {
-            if (dz.FileOptions.Option != Model.FileOptions.ExistingFileSettingsOptions.CreateNewVersion || string.IsNullOrEmpty(file.CheckedOutTo))
+            if (taskSettings.FileOptions.Option != Model.FileOptions.ExistingFileSettingsOptions.CreateNewVersion || string.IsNullOrEmpty(file.CheckedOutTo))
             {
                 return true;
             }
             bool checkedIn;
-            switch (dz.FileOptions.UserCheckedOutAction)
+            switch (taskSettings.FileOptions.UserCheckedOutAction)
             {
                 case Model.FileOptions.CheckedOutUserOptions.LeaveAsIs:
-                    bWxRE = 2;
-                    dc = Messages.CheckedOutFileSkipped();
-                    dn++;
+                    recordStatus = 2;
+                    recordText = Messages.CheckedOutFileSkipped();
+                    itemsSkipped++;
                     return false;
                 case Model.FileOptions.CheckedOutUserOptions.CheckIn:
                     checkedIn = ApplyMetadataWithFallback(file);
-                    dc = Messages.FileCheckedIn();
+                    recordText = Messages.FileCheckedIn();
                     break;
                 default:
                     checkedIn = SubmitItem(file);
-                    dc = Messages.CheckedOutFileOverwritten();
+                    recordText = Messages.CheckedOutFileOverwritten();
                     break;
             }
             if (!checkedIn)
             {
-                bWxRE = -4;
-                dc = Messages.CheckInFailed();
+                recordStatus = -4;
+                recordText = Messages.CheckInFailed();
                 return false;
             }
             file.ResetStatus();
@@ -324,35 +324,35 @@ namespace Pelvera.SPListM.Updating
             var text = string.Empty;
             try
             {
-                dd = DateTime.Now;
-                da = Message.ACTION_CREATE;
-                RemoteObject2 targetData = ec.CreateItemEntry(db.Substring(db.LastIndexOf('/') + 1), db);
-                xmw2z = PZzPXZ(targetData, row, out es, true);
-                flag = !es && targetData.Update();
+                recordTime = DateTime.Now;
+                recordOperation = Message.ACTION_CREATE;
+                RemoteObject2 targetData = targetList.CreateItemEntry(recordUrl.Substring(recordUrl.LastIndexOf('/') + 1), recordUrl);
+                recordDetails = MapMetadataRow(targetData, row, out valuesMissing, true);
+                flag = !valuesMissing && targetData.Update();
             }
             catch (Exception ex)
             {
                 flag = false;
                 text = ex.Message;
-                Logging.LogManager.GetInstance().WriteToLog(Message.UPDATER_SOURCE, Message.ACTION_CREATE, db, ex.Message);
+                Logging.LogManager.GetInstance().WriteToLog(Message.UPDATER_SOURCE, Message.ACTION_CREATE, recordUrl, ex.Message);
             }
             finally
             {
                 if (!flag)
                 {
-                    bWxRE = -800;
-                    dc = Message.CREATE_FAILED;
-                    xmw2z = ho(xmw2z, text);
+                    recordStatus = -800;
+                    recordText = Message.CREATE_FAILED;
+                    recordDetails = JoinMessage(recordDetails, text);
                 }
                 else
                 {
-                    bWxRE = 1;
-                    WgTMFZ++;
-                    dc = Message.LOG_STATUS_SUCCESS;
+                    recordStatus = 1;
+                    itemsUpdated++;
+                    recordText = Message.LOG_STATUS_SUCCESS;
                     App.Core.EvalRestrictor.ConsumeImport();
                 }
-                ZmeCY();
-                eaBt();
+                WriteRecord();
+                ReportProgress();
             }
         }
     }

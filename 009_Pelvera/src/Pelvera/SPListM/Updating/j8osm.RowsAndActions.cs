@@ -14,7 +14,7 @@ namespace Pelvera.SPListM.Updating
     /// <summary>
     /// The engine's state and the steps its other halves call: reading the metadata and batch
     /// files, the action and metadata of each item, and the update of folders, files and list
-    /// items. Each item ends with one record (ZmeCY): status bWxRE, text dc, details xmw2z.
+    /// items. Each item ends with one record (WriteRecord): status recordStatus, text recordText, details recordDetails.
     /// </summary>
     public partial class j8osm
     {
@@ -26,59 +26,59 @@ namespace Pelvera.SPListM.Updating
         /// <summary>The item's created and modified dates, its author, editor, content type, version, content type id, name and path, for the rule table.</summary>
         internal DateTime KUZEz, fe;
         internal string ff, Rvpqe, fh, WEw05, fg, qnBPAZ, AXP7rZ;
-        /// <summary>The state of the metadata file (aYoSiZ) and of the batch file (eg): c.s.sm() when valid, else the reason.</summary>
-        internal string aYoSiZ, eg;
-        /// <summary>Rule texts (ek), update and delete rule filters (ga, NcQwL) of the rule table XDP31 and its current row qFzLeZ.</summary>
-        internal string ek, ga, NcQwL;
-        internal DataTable XDP31;
-        internal DataRow qFzLeZ;
+        /// <summary>The state of the metadata file (metadataFileState) and of the batch file (batchFileState): c.s.sm() when valid, else the reason.</summary>
+        internal string metadataFileState, batchFileState;
+        /// <summary>Rule texts (ruleDisplayText), update and delete rule filters (updateRuleFilter, deleteRuleFilter) of the rule table ruleTable and its current row currentRuleRow.</summary>
+        internal string ruleDisplayText, updateRuleFilter, deleteRuleFilter;
+        internal DataTable ruleTable;
+        internal DataRow currentRuleRow;
         internal bool fy, ZISES, umLokZ;
         /// <summary>The item's action.</summary>
-        internal ItemActionOptions eo;
-        /// <summary>Attachment paths (G9UG9), new name (B7msN), check-in comment (fm) of the item.</summary>
-        internal string G9UG9, B7msN, fm;
+        internal ItemActionOptions itemAction;
+        /// <summary>Attachment paths (attachmentPaths), new name (newItemName), check-in comment (checkInComment) of the item.</summary>
+        internal string attachmentPaths, newItemName, checkInComment;
         internal SPContentApprovalStatusType fw;
-        internal string fx, itg8QZ, LzuhVZ, fu;
+        internal string fx, itg8QZ, mappingMessage, fu;
         /// <summary>The item's record: operation, url, time, status, text and details.</summary>
-        internal string da, db, dc, xmw2z, df, de;
-        internal DateTime dd;
-        internal int bWxRE;
-        /// <summary>Per item: rule passed (eq), values missing (es), row found (et), label to record (ubryP), criteria (eu), name too long (yVWHu).</summary>
-        internal bool eq, es, et, ubryP, eu, ef, ex, yVWHu;
-        internal DataRow fv;
-        /// <summary>The metadata rows (ooBIY) and the batch rows (mEDxvZ).</summary>
-        internal DataTable ooBIY, mEDxvZ;
+        internal string recordOperation, recordUrl, recordText, recordDetails, itemId, entryUrl;
+        internal DateTime recordTime;
+        internal int recordStatus;
+        /// <summary>Per item: rule passed (rulePassed), values missing (valuesMissing), row found (metadataRowFound), label to record (ubryP), criteria (eu), name too long (nameTooLong).</summary>
+        internal bool rulePassed, valuesMissing, metadataRowFound, ubryP, eu, ef, ex, nameTooLong;
+        internal DataRow metadataRow;
+        /// <summary>The metadata rows (metadataRows) and the batch rows (batchRows).</summary>
+        internal DataTable metadataRows, batchRows;
         internal List<DataColumn> metadataColumnsList = new List<DataColumn>();
         internal eVnf1Z eb;
         /// <summary>Names of the list's required fields.</summary>
-        internal StringCollection ei;
+        internal StringCollection requiredFields;
         internal Dictionary<string, SPGlobalAudience> dv;
         internal Dictionary<string, j8osm.LobSystemInfo> dw;
         /// <summary>Attachments go through the service (it answered Verify).</summary>
         internal bool arc;
         /// <summary>Counters: items tried, skipped, updated, deleted; size updated; progress.</summary>
-        internal int VQ4KzZ, dn, WgTMFZ, dk, dq, MUwWw;
-        internal double di, ey;
+        internal int itemsTried, itemsSkipped, itemsUpdated, dk, dq, progressPercent;
+        internal double sizeUpdated, currentItemSize;
         /// <summary>The list row (folder entry) of the item being processed, or the folder; its XmlRequest holds the values.</summary>
         internal RemoteObject currentEntry;
 
         /// <summary>
-        /// The rule table: the item's own properties; gi adds a column per editable field.
+        /// The rule table: the item's own properties; ReadRunSettings adds a column per editable field.
         /// </summary>
-        internal void gk()
+        internal void CreateRuleTable()
         {
-            XDP31 = new DataTable();
+            ruleTable = new DataTable();
             foreach (string column in new string[] { c.s.ss(), c.s.st(), c.s.sv(), c.s.sw(), c.s.sx(), c.s.sy(), c.s.sz(), c.s.ta(), c.s.tb(), c.s.tc(), c.s.td() })
             {
-                XDP31.Columns.Add(column, typeof(string));
+                ruleTable.Columns.Add(column, typeof(string));
             }
-            XDP31.Columns.Add(c.s.su(), typeof(double));
+            ruleTable.Columns.Add(c.s.su(), typeof(double));
         }
 
         internal void gm()
         {
-            VQ4KzZ = dn = WgTMFZ = dk = dq = 0;
-            di = 0;
+            itemsTried = itemsSkipped = itemsUpdated = dk = dq = 0;
+            sizeUpdated = 0;
             ef = false;
         }
 
@@ -86,26 +86,26 @@ namespace Pelvera.SPListM.Updating
         /// Takes the run's settings: default action, rules, required fields, the field columns of
         /// the rule table and whether attachments go through the service.
         /// </summary>
-        internal void gi()
+        internal void ReadRunSettings()
         {
-            eo = dz.Metadata.ItemAction;
-            fy = dz.UpdateRuleSettings.ApplyImportCondition;
-            ZISES = dz.DeleteRuleSettings.ApplyImportCondition;
-            ga = JoinRules(dz.metadataRules.ConvertAll(rule => rule.InternalRule));
-            NcQwL = JoinRules(dz.deleteRules.ConvertAll(rule => rule.InternalRule));
-            ek = string.Join("; ", dz.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
-            umLokZ = ga != string.Empty || NcQwL != string.Empty;
-            arc = ee != null && ee.HasPermission;
-            ei = new StringCollection();
-            foreach (SharePointField field in ec.Fields)
+            itemAction = taskSettings.Metadata.ItemAction;
+            fy = taskSettings.UpdateRuleSettings.ApplyImportCondition;
+            ZISES = taskSettings.DeleteRuleSettings.ApplyImportCondition;
+            updateRuleFilter = JoinRules(taskSettings.metadataRules.ConvertAll(rule => rule.InternalRule));
+            deleteRuleFilter = JoinRules(taskSettings.deleteRules.ConvertAll(rule => rule.InternalRule));
+            ruleDisplayText = string.Join("; ", taskSettings.metadataRules.ConvertAll(rule => rule.DisplayRule).ToArray());
+            umLokZ = updateRuleFilter != string.Empty || deleteRuleFilter != string.Empty;
+            arc = productService != null && productService.HasPermission;
+            requiredFields = new StringCollection();
+            foreach (SharePointField field in targetList.Fields)
             {
                 if (field.Required)
                 {
-                    ei.Add(field.InternalName);
+                    requiredFields.Add(field.InternalName);
                 }
-                if (field.IsEditable && field.InternalName != c.s.sf() && !XDP31.Columns.Contains(field.InternalName + c.s.sh()))
+                if (field.IsEditable && field.InternalName != c.s.sf() && !ruleTable.Columns.Contains(field.InternalName + c.s.sh()))
                 {
-                    XDP31.Columns.Add(field.InternalName + c.s.sh(), field.Type == c.s.sg() ? typeof(DateTime) : field.Type == c.s.si() ? typeof(int) : field.Type == c.s.sj() ? typeof(double) : typeof(string));
+                    ruleTable.Columns.Add(field.InternalName + c.s.sh(), field.Type == c.s.sg() ? typeof(DateTime) : field.Type == c.s.si() ? typeof(int) : field.Type == c.s.sj() ? typeof(double) : typeof(string));
                 }
             }
         }
@@ -122,9 +122,9 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Logs the run's mode and the state of its metadata and batch files.
         /// </summary>
-        internal void gn()
+        internal void LogFileStates()
         {
-            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", ZLQ3L, aYoSiZ, eg);
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "gn", taskInputMode, metadataFileState, batchFileState);
         }
 
         /// <summary>
@@ -136,7 +136,7 @@ namespace Pelvera.SPListM.Updating
             {
                 eb.Dispose();
             }
-            eb = new eVnf1Z(ec, dz, metadataColumnsList, siteUrl, ec.Name);
+            eb = new eVnf1Z(targetList, taskSettings, metadataColumnsList, siteUrl, targetList.Name);
             if (dv == null)
             {
                 gu();
@@ -144,43 +144,43 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Reads the whole metadata file (hi) as ooBIY and picks its metadata columns.
+        /// Reads the whole metadata file (ReadMetadataFile) as metadataRows and picks its metadata columns.
         /// </summary>
-        internal void hi()
+        internal void ReadMetadataFile()
         {
             try
             {
-                dz.Lookup.Read(dz.Lookup.MetadataFile, dz.Lookup.MetadataSheet);
-                aYoSiZ = c.s.sm();
-                ooBIY = dz.Lookup.DataSource;
-                SelectMetadataColumns(ooBIY);
+                taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet);
+                metadataFileState = c.s.sm();
+                metadataRows = taskSettings.Lookup.DataSource;
+                SelectMetadataColumns(metadataRows);
             }
             catch (Exception exception)
             {
-                aYoSiZ = exception.Message.Trim();
-                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hi", dz.Lookup.MetadataFile, exception.Message);
+                metadataFileState = exception.Message.Trim();
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hi", taskSettings.Lookup.MetadataFile, exception.Message);
             }
         }
 
         /// <summary>
         /// The metadata file is also the batch file: read a page at a time, rows counts its rows.
         /// </summary>
-        internal void hj(out long rows)
+        internal void ReadMetadataAsBatchFile(out long rows)
         {
             rows = 0;
-            dz.Paginate = true;
+            taskSettings.Paginate = true;
             try
             {
-                dz.Lookup.Read(dz.Lookup.MetadataFile, dz.Lookup.MetadataSheet, out rows);
-                aYoSiZ = c.s.sm();
-                eg = c.s.sm();
-                ooBIY = dz.Lookup.DataSource;
-                SelectMetadataColumns(ooBIY);
+                taskSettings.Lookup.Read(taskSettings.Lookup.MetadataFile, taskSettings.Lookup.MetadataSheet, out rows);
+                metadataFileState = c.s.sm();
+                batchFileState = c.s.sm();
+                metadataRows = taskSettings.Lookup.DataSource;
+                SelectMetadataColumns(metadataRows);
             }
             catch (Exception exception)
             {
-                aYoSiZ = exception.Message.Trim();
-                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hj", dz.Lookup.MetadataFile, exception.Message);
+                metadataFileState = exception.Message.Trim();
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "hj", taskSettings.Lookup.MetadataFile, exception.Message);
             }
         }
 
@@ -193,10 +193,10 @@ namespace Pelvera.SPListM.Updating
             metadataColumnsList = new List<DataColumn>();
             foreach (DataColumn column in table.Columns)
             {
-                bool selected = dz.Lookup.Columns.Contains(column.ColumnName);
-                if (dz.Lookup.MetadataOption == MetadataOptions.ImportAll
-                    || (dz.Lookup.MetadataOption == MetadataOptions.ImportSelected && selected)
-                    || (dz.Lookup.MetadataOption == MetadataOptions.IgnoreSelected && !dz.Metadata.Columns.Contains(column.ColumnName)))
+                bool selected = taskSettings.Lookup.Columns.Contains(column.ColumnName);
+                if (taskSettings.Lookup.MetadataOption == MetadataOptions.ImportAll
+                    || (taskSettings.Lookup.MetadataOption == MetadataOptions.ImportSelected && selected)
+                    || (taskSettings.Lookup.MetadataOption == MetadataOptions.IgnoreSelected && !taskSettings.Metadata.Columns.Contains(column.ColumnName)))
                 {
                     metadataColumnsList.Add(column);
                 }
@@ -209,14 +209,14 @@ namespace Pelvera.SPListM.Updating
         internal void n7MJd()
         {
             DataTable table = new DataTable();
-            foreach (FolderMetadata metadata in dz.FolderMetadataColumns)
+            foreach (FolderMetadata metadata in taskSettings.FolderMetadataColumns)
             {
                 if (!table.Columns.Contains(metadata.ColumnName))
                 {
                     table.Columns.Add(metadata.ColumnName);
                 }
             }
-            foreach (FileMetadata metadata in dz.FileMetadataColumns)
+            foreach (FileMetadata metadata in taskSettings.FileMetadataColumns)
             {
                 if (!table.Columns.Contains(metadata.ColumnName))
                 {
@@ -231,23 +231,23 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Checks a batch file other than the metadata file: eg holds c.s.sm() when it has rows,
-        /// else the reason; its rows are mEDxvZ.
+        /// Checks a batch file other than the metadata file: batchFileState holds c.s.sm() when it has rows,
+        /// else the reason; its rows are batchRows.
         /// </summary>
         internal void W1Lgh()
         {
-            if (dz.BatchOptions.BatchFileName == "" || dz.IsBatchFileUsedAsLookupFile)
+            if (taskSettings.BatchOptions.BatchFileName == "" || taskSettings.IsBatchFileUsedAsLookupFile)
             {
                 return;
             }
             try
             {
-                eg = dz.UpdateItems.BatchValidation(dz.BatchOptions.BatchFileName, dz.BatchOptions.BatchSheetName, out mEDxvZ) ? c.s.sm() : c.s.sn();
+                batchFileState = taskSettings.UpdateItems.BatchValidation(taskSettings.BatchOptions.BatchFileName, taskSettings.BatchOptions.BatchSheetName, out batchRows) ? c.s.sm() : c.s.sn();
             }
             catch (Exception exception)
             {
-                eg = exception.Message.Trim();
-                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "W1Lgh", dz.BatchOptions.BatchFileName, exception.Message);
+                batchFileState = exception.Message.Trim();
+                Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "W1Lgh", taskSettings.BatchOptions.BatchFileName, exception.Message);
             }
         }
 
@@ -257,8 +257,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal ItemActionOptions ActionOf(DataRow row, ItemActionOptions fallback)
         {
-            string column = dz.Metadata.ActionColumn;
-            if (!dz.Metadata.MixedActionOption || row == null || string.IsNullOrEmpty(column) || !row.Table.Columns.Contains(column) || row[column].ToString().Trim() == "")
+            string column = taskSettings.Metadata.ActionColumn;
+            if (!taskSettings.Metadata.MixedActionOption || row == null || string.IsNullOrEmpty(column) || !row.Table.Columns.Contains(column) || row[column].ToString().Trim() == "")
             {
                 return fallback;
             }
@@ -272,50 +272,50 @@ namespace Pelvera.SPListM.Updating
 
         internal override void UpdateRow(DataRow row)
         {
-            da = c.s.wm();
-            fv = row;
+            recordOperation = c.s.wm();
+            metadataRow = row;
             currentEntry = null;
-            db = row == null || !row.Table.Columns.Contains(Utils.TargetPath()) ? string.Empty : row[Utils.TargetPath()].ToString().Trim();
-            dd = DateTime.Now;
-            bWxRE = 0;
-            dc = xmw2z = string.Empty;
-            ItemActionOptions action = ActionOf(row, dz.Metadata.ItemAction);
+            recordUrl = row == null || !row.Table.Columns.Contains(Utils.TargetPath()) ? string.Empty : row[Utils.TargetPath()].ToString().Trim();
+            recordTime = DateTime.Now;
+            recordStatus = 0;
+            recordText = recordDetails = string.Empty;
+            ItemActionOptions action = ActionOf(row, taskSettings.Metadata.ItemAction);
             if (action == ItemActionOptions.None)
             {
-                bWxRE = -7;
+                recordStatus = -7;
             }
-            else if (db == string.Empty)
+            else if (recordUrl == string.Empty)
             {
-                bWxRE = -701;
+                recordStatus = -701;
             }
             else
             {
                 RemoteObjectType type = RemoteObjectType.Unknown;
-                object target = ec.ResolveRemoteObject(db, ref type);
+                object target = targetList.ResolveRemoteObject(recordUrl, ref type);
                 if (type == RemoteObjectType.Folder)
                 {
-                    it((RemoteObject)target, db, dz.FolderOptions.UpdateWithFolderStructure, 1, dz.FolderOptions.UpdateFolderItems);
+                    it((RemoteObject)target, recordUrl, taskSettings.FolderOptions.UpdateWithFolderStructure, 1, taskSettings.FolderOptions.UpdateFolderItems);
                     return;
                 }
                 if (type == RemoteObjectType.File)
                 {
-                    ic((RemoteDocument)target, db, 1);
+                    ProcessFile((RemoteDocument)target, recordUrl, 1);
                     return;
                 }
                 if (type == RemoteObjectType.ListItem)
                 {
-                    ProcessItem((RemoteObject2)target, db, 1);
+                    ProcessItem((RemoteObject2)target, recordUrl, 1);
                     return;
                 }
-                if (ec.BaseType != 1 && (action == ItemActionOptions.CreateNew || action == ItemActionOptions.UpdateOrCreate))
+                if (targetList.BaseType != 1 && (action == ItemActionOptions.CreateNew || action == ItemActionOptions.UpdateOrCreate))
                 {
                     CreateNewItem(row);
                     return;
                 }
-                bWxRE = -702;
+                recordStatus = -702;
             }
-            ZmeCY();
-            eaBt();
+            WriteRecord();
+            ReportProgress();
         }
 
         /// <summary>
@@ -324,14 +324,14 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         internal override void UpdateFolder(RemoteObject folder)
         {
-            gt(folder, 1, !dz.FolderOptions.UpdateRootFolderOnly);
-            if (dz.FolderOptions.UpdateFolderStructureOnly || !ard)
+            gt(folder, 1, !taskSettings.FolderOptions.UpdateRootFolderOnly);
+            if (taskSettings.FolderOptions.UpdateFolderStructureOnly || !canContinue)
             {
                 return;
             }
-            if (ec.BaseType == 1)
+            if (targetList.BaseType == 1)
             {
-                dy.ExecuteRequest(RequestType.CollectListItemWithXmlResult, new ListItemCollector(this, folder, 1), false);
+                requestClient.ExecuteRequest(RequestType.CollectListItemWithXmlResult, new ListItemCollector(this, folder, 1), false);
             }
             else
             {
@@ -345,25 +345,25 @@ namespace Pelvera.SPListM.Updating
         internal bool it(RemoteObject folder, string relativeUrl, bool withStructure, int weight, bool processChildren)
         {
             currentEntry = folder;
-            if (!ard || !PrepareItem(folder, folder.DisplayName, false))
+            if (!canContinue || !PrepareItem(folder, folder.DisplayName, false))
             {
                 return false;
             }
-            VQ4KzZ++;
+            itemsTried++;
             bool updated = false;
             try
             {
-                if (eo == ItemActionOptions.Delete)
+                if (itemAction == ItemActionOptions.Delete)
                 {
                     updated = folder.Delete();
                 }
                 else
                 {
-                    updated = folder.CheckExists() && ApplyItemName(folder, B7msN);
+                    updated = folder.CheckExists() && ApplyItemName(folder, newItemName);
                     SPMetadataUpdateDetails details = SystemMetadata(false);
                     if (updated && arc && details.UpdateType != SPMetadataUpdateType.UpdateNone)
                     {
-                        ee.UpdateFolderMetadata(folder.FullUrl, details);
+                        productService.UpdateFolderMetadata(folder.FullUrl, details);
                     }
                 }
                 RecordResult(updated);
@@ -371,16 +371,16 @@ namespace Pelvera.SPListM.Updating
             }
             catch (Exception exception)
             {
-                bWxRE = -7;
-                xmw2z = exception.Message;
+                recordStatus = -7;
+                recordDetails = exception.Message;
             }
             finally
             {
-                ara += weight;
-                ZmeCY();
-                eaBt();
+                itemsDone += weight;
+                WriteRecord();
+                ReportProgress();
             }
-            if (processChildren && withStructure && eo != ItemActionOptions.Delete)
+            if (processChildren && withStructure && itemAction != ItemActionOptions.Delete)
             {
                 UpdateFolder(folder);
             }
@@ -390,47 +390,47 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Updates or deletes a file of a document library.
         /// </summary>
-        internal void ic(RemoteDocument file, string url, int weight)
+        internal void ProcessFile(RemoteDocument file, string url, int weight)
         {
-            currentEntry = ec.CreateFolderEntry(file.FileName, file.Path);
-            if (!ard || !PrepareItem(currentEntry, file.FileName, true))
+            currentEntry = targetList.CreateFolderEntry(file.FileName, file.Path);
+            if (!canContinue || !PrepareItem(currentEntry, file.FileName, true))
             {
                 return;
             }
-            VQ4KzZ++;
+            itemsTried++;
             try
             {
-                if (eo == ItemActionOptions.Delete)
+                if (itemAction == ItemActionOptions.Delete)
                 {
                     RunItemAction(file);
                 }
-                else if (es)
+                else if (valuesMissing)
                 {
                     // Required values missing, or a value that can't be applied: as for a list
                     // item, nothing is written.
-                    bWxRE = -10;
-                    dc = c.s.aaw();
+                    recordStatus = -10;
+                    recordText = c.s.aaw();
                 }
                 else
                 {
-                    fm = file.CheckInComment;
+                    checkInComment = file.CheckInComment;
                     if (CheckExistingFile(file))
                     {
-                        RecordResult(it(currentEntry.XmlRequest, out df, out de) && ApplyItemName(file, B7msN) && FinalizeFileItem(file));
+                        RecordResult(it(currentEntry.XmlRequest, out itemId, out entryUrl) && ApplyItemName(file, newItemName) && FinalizeFileItem(file));
                     }
                 }
                 AppendItemMessages();
             }
             catch (Exception exception)
             {
-                bWxRE = -7;
-                xmw2z = exception.Message;
+                recordStatus = -7;
+                recordDetails = exception.Message;
             }
             finally
             {
-                ara += weight;
-                ZmeCY();
-                eaBt();
+                itemsDone += weight;
+                WriteRecord();
+                ReportProgress();
             }
         }
 
@@ -442,25 +442,25 @@ namespace Pelvera.SPListM.Updating
         {
             if (updated)
             {
-                bWxRE = 1;
-                WgTMFZ++;
+                recordStatus = 1;
+                itemsUpdated++;
                 App.Core.EvalRestrictor.ConsumeImport();
             }
-            else if (bWxRE == 0)
+            else if (recordStatus == 0)
             {
-                bWxRE = -7;
+                recordStatus = -7;
             }
         }
 
         /// <summary>
-        /// The item's messages (LzuhVZ: required columns, content type, system values) join its
+        /// The item's messages (mappingMessage: required columns, content type, system values) join its
         /// details, as ProcessItem does for list items.
         /// </summary>
         private void AppendItemMessages()
         {
             if (ubryP)
             {
-                xmw2z = ho(xmw2z, c.s.wq() + LzuhVZ);
+                recordDetails = JoinMessage(recordDetails, c.s.wq() + mappingMessage);
             }
         }
 
@@ -469,8 +469,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private bool hy(RemoteObject2 item, string itemName, double itemSize)
         {
-            currentEntry = ec.CreateFolderEntry(item.Name, item.Path);
-            return ard && PrepareItem(currentEntry, itemName, true);
+            currentEntry = targetList.CreateFolderEntry(item.Name, item.Path);
+            return canContinue && PrepareItem(currentEntry, itemName, true);
         }
 
         /// <summary>
@@ -478,8 +478,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private bool ib(RemoteObject2 item, double itemSize)
         {
-            ey = itemSize;
-            return ard;
+            currentItemSize = itemSize;
+            return canContinue;
         }
 
         /// <summary>
@@ -487,18 +487,18 @@ namespace Pelvera.SPListM.Updating
         /// version, as the file options say) with its system dates and users, else through the
         /// lists service.
         /// </summary>
-        private bool it(RemoteObject2 item, out string df, out string de)
+        private bool it(RemoteObject2 item, out string itemId, out string entryUrl)
         {
             RemoteObject2 values = currentEntry.XmlRequest;
-            de = currentEntry.FullUrl;
-            df = item.Id.ToString();
+            entryUrl = currentEntry.FullUrl;
+            itemId = item.Id.ToString();
             if (arc)
             {
-                ee.UpdateListItem(values, dz.FileOptions.VersionSuppressRequired);
+                productService.UpdateListItem(values, taskSettings.FileOptions.VersionSuppressRequired);
                 SPMetadataUpdateDetails details = SystemMetadata(true);
                 if (details.UpdateType != SPMetadataUpdateType.UpdateNone)
                 {
-                    ee.UpdateListItemMetadata(values, details);
+                    productService.UpdateListItemMetadata(values, details);
                 }
                 return true;
             }
@@ -507,38 +507,38 @@ namespace Pelvera.SPListM.Updating
 
         private void iu(RemoteObject2 item)
         {
-            da = c.s.zb();
-            dd = DateTime.Now;
+            recordOperation = c.s.zb();
+            recordTime = DateTime.Now;
             if (item.Delete())
             {
-                bWxRE = 1;
+                recordStatus = 1;
                 dq++;
-                dc = c.s.ze();
+                recordText = c.s.ze();
                 App.Core.EvalRestrictor.ConsumeImport();
             }
             else
             {
-                bWxRE = -7;
-                dc = c.s.zc();
+                recordStatus = -7;
+                recordText = c.s.zc();
             }
         }
 
         /// <summary>
         /// Removes the item's attachments; their errors become the details.
         /// </summary>
-        private void b1ClYZ(RemoteObject2 item)
+        private void RemoveAttachments(RemoteObject2 item)
         {
             string errors = string.Empty;
             foreach (string name in new List<string>(item.ItemManager.CollectedNames))
             {
-                string error = arc ? ee.RemoveAttachment(item, name) : item.ItemManager.Remove(name);
+                string error = arc ? productService.RemoveAttachment(item, name) : item.ItemManager.Remove(name);
                 if (!string.IsNullOrEmpty(error))
                 {
-                    errors = ho(errors, error);
+                    errors = JoinMessage(errors, error);
                 }
             }
-            bWxRE = errors == string.Empty ? 1 : -7;
-            xmw2z = errors;
+            recordStatus = errors == string.Empty ? 1 : -7;
+            recordDetails = errors;
         }
 
         /// <summary>
@@ -562,13 +562,13 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void ht(RemoteObject item, bool useFileItem)
         {
-            DataRow[] rows = dz.Metadata.MixedActionOption ? GetMetadataRows(item.FullUrl) : null;
-            eo = ActionOf(rows != null && rows.Length != 0 ? rows[0] : null, useFileItem ? dz.Metadata.ItemAction : dz.Metadata.FolderAction);
+            DataRow[] rows = taskSettings.Metadata.MixedActionOption ? GetMetadataRows(item.FullUrl) : null;
+            itemAction = ActionOf(rows != null && rows.Length != 0 ? rows[0] : null, useFileItem ? taskSettings.Metadata.ItemAction : taskSettings.Metadata.FolderAction);
         }
 
         private DataRow[] hu(string itemKey)
         {
-            return mEDxvZ == null ? null : mEDxvZ.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
+            return batchRows == null ? null : batchRows.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
         }
 
         /// <summary>
@@ -576,8 +576,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void iz(RemoteObject item)
         {
-            string column = dz.Metadata.AttachmentColumn;
-            G9UG9 = dz.Metadata.AttachmentOption && fv != null && fv.Table.Columns.Contains(column) ? fv[column].ToString() : string.Empty;
+            string column = taskSettings.Metadata.AttachmentColumn;
+            attachmentPaths = taskSettings.Metadata.AttachmentOption && metadataRow != null && metadataRow.Table.Columns.Contains(column) ? metadataRow[column].ToString() : string.Empty;
         }
 
         /// <summary>
@@ -585,7 +585,7 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void ja(RemoteObject item)
         {
-            if (mEDxvZ != null)
+            if (batchRows != null)
             {
                 ReadLookupColumnValue(item.FullUrl);
             }
@@ -618,8 +618,8 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private string jf(bool forFile)
         {
-            ContentApprovalStatusOptions option = forFile ? dz.Metadata.FileContentApprovalStatus : dz.Metadata.FolderContentApprovalStatus;
-            if (option == ContentApprovalStatusOptions.None || (ec.EnableModeration && arc))
+            ContentApprovalStatusOptions option = forFile ? taskSettings.Metadata.FileContentApprovalStatus : taskSettings.Metadata.FolderContentApprovalStatus;
+            if (option == ContentApprovalStatusOptions.None || (targetList.EnableModeration && arc))
             {
                 return string.Empty;
             }
@@ -631,9 +631,9 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private void Hd6Am(RemoteObject folder)
         {
-            if (dz.DocumentMetadata() == GlobalConstants.SelectedMetadata)
+            if (taskSettings.DocumentMetadata() == GlobalConstants.SelectedMetadata)
             {
-                foreach (FolderMetadata metadata in dz.FolderMetadataColumns)
+                foreach (FolderMetadata metadata in taskSettings.FolderMetadataColumns)
                 {
                     folder.SetQueryParam(metadata.InternalName, metadata.Value);
                 }
@@ -642,11 +642,11 @@ namespace Pelvera.SPListM.Updating
 
         private void Hd6Am(RemoteObject2 item, bool isFile)
         {
-            if (dz.DocumentMetadata() == GlobalConstants.SelectedMetadata)
+            if (taskSettings.DocumentMetadata() == GlobalConstants.SelectedMetadata)
             {
                 if (isFile)
                 {
-                    foreach (FileMetadata metadata in dz.FileMetadataColumns)
+                    foreach (FileMetadata metadata in taskSettings.FileMetadataColumns)
                     {
                         item.SetQueryParam(metadata.InternalName, metadata.Value);
                     }
@@ -658,12 +658,12 @@ namespace Pelvera.SPListM.Updating
             }
         }
 
-        private string PZzPXZ(RemoteObject folder, DataRow row, out bool failed)
+        private string MapMetadataRow(RemoteObject folder, DataRow row, out bool failed)
         {
             return MapRowValues(folder, eb.arp, row, out failed);
         }
 
-        private string PZzPXZ(RemoteObject2 item, DataRow row, out bool failed, bool isFile)
+        private string MapMetadataRow(RemoteObject2 item, DataRow row, out bool failed, bool isFile)
         {
             return MapRowValues(item, isFile ? eb.aro : eb.arp, row, out failed);
         }
@@ -688,7 +688,7 @@ namespace Pelvera.SPListM.Updating
                 if (!string.IsNullOrEmpty(error))
                 {
                     failed = true;
-                    messages = ho(messages, error);
+                    messages = JoinMessage(messages, error);
                 }
             }
             return messages;
@@ -740,13 +740,13 @@ namespace Pelvera.SPListM.Updating
         /// </summary>
         private string xNtNZZ(string comment, bool fromOptions)
         {
-            if (fromOptions && dz.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.Specified)
+            if (fromOptions && taskSettings.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.Specified)
             {
-                return dz.FileOptions.CheckInComments;
+                return taskSettings.FileOptions.CheckInComments;
             }
-            if (fromOptions && dz.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.FromMetadata && fv != null && fv.Table.Columns.Contains(dz.FileOptions.CheckInComments))
+            if (fromOptions && taskSettings.FileOptions.DefaultCheckInCommentOption == CheckInCommentOptions.FromMetadata && metadataRow != null && metadataRow.Table.Columns.Contains(taskSettings.FileOptions.CheckInComments))
             {
-                return fv[dz.FileOptions.CheckInComments].ToString();
+                return metadataRow[taskSettings.FileOptions.CheckInComments].ToString();
             }
             return comment;
         }
@@ -762,7 +762,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Joins value onto text with the separator, unless text is empty or already ends with one.
         /// </summary>
-        private string ho(string text, string value)
+        private string JoinMessage(string text, string value)
         {
             if (text != string.Empty && !text.EndsWith(c.s.wr()))
             {
@@ -774,7 +774,7 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Records a message against the metadata row.
         /// </summary>
-        private void gh(DataRow row, string message)
+        private void RecordRowMessage(DataRow row, string message)
         {
             if (row != null)
             {
@@ -783,12 +783,12 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Progress of the run in percent: rows done of dt, or items done of aqz.
+        /// Progress of the run in percent: rows done of rowCount, or items done of itemsTotal.
         /// </summary>
-        internal void eaBt()
+        internal void ReportProgress()
         {
-            double done = dt > 0 ? (ds + 1) * NEChGZ : aqz > 0 ? ara * 100 / aqz : 0;
-            MUwWw = (int)Math.Min(100, Math.Max(0, done));
+            double done = rowCount > 0 ? (rowIndex + 1) * percentPerRow : itemsTotal > 0 ? itemsDone * 100 / itemsTotal : 0;
+            progressPercent = (int)Math.Min(100, Math.Max(0, done));
             if (host != null)
             {
                 host.ReportEngineProgress();
@@ -798,10 +798,10 @@ namespace Pelvera.SPListM.Updating
         /// <summary>
         /// Writes the item's record; a failed item (status below 0) clears du.
         /// </summary>
-        internal void ZmeCY()
+        internal void WriteRecord()
         {
-            du = du && bWxRE >= 0;
-            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "ZmeCY", da, db, bWxRE, dc, xmw2z);
+            du = du && recordStatus >= 0;
+            Logging.LogManager.GetInstance().WriteToLog(GetType().FullName, "ZmeCY", recordOperation, recordUrl, recordStatus, recordText, recordDetails);
             if (host != null)
             {
                 host.WriteLogRecord();

@@ -18,7 +18,7 @@ namespace Pelvera.SPListM.Updating
 	{
         /// <summary>
         /// Runs one item end to end: gates it (hy, then ib), then deletes it, removes its
-        /// attachments or updates it according to eo. Items rejected by hy only set ex and are not
+        /// attachments or updates it according to itemAction. Items rejected by hy only set ex and are not
         /// counted or logged here.
         /// </summary>
         private void ProcessItem(App.VersionHistory.RemoteObject2 item, string itemName, double itemSize)
@@ -33,26 +33,26 @@ namespace Pelvera.SPListM.Updating
                         // The counter rises for every item that passes both gates, including those
                         // that end up skipped or failed, so it counts attempts rather than
                         // successes.
-                        VQ4KzZ++;
+                        itemsTried++;
 
-                        // eq is the rule outcome set by PrepareItem; when it is false the item is
+                        // rulePassed is the rule outcome set by PrepareItem; when it is false the item is
                         // counted as skipped (status 20) rather than failed.
-                        if (eq)
+                        if (rulePassed)
                         {
-                            // es is set when required values are missing or mapping flagged a
+                            // valuesMissing is set when required values are missing or mapping flagged a
                             // problem; such items get status -10 and no write is attempted.
-                            if (es)
+                            if (valuesMissing)
                             {
-                                bWxRE = -10;
-                                dc = c.s.aaw();
+                                recordStatus = -10;
+                                recordText = c.s.aaw();
                             }
-                            else if (eo == ItemActionOptions.Delete)
+                            else if (itemAction == ItemActionOptions.Delete)
                             {
                                 iu(item);
                             }
-                            else if (eo == ItemActionOptions.DeleteAttachments)
+                            else if (itemAction == ItemActionOptions.DeleteAttachments)
                             {
-                                b1ClYZ(item);
+                                RemoveAttachments(item);
                             }
                             else
                             {
@@ -60,35 +60,35 @@ namespace Pelvera.SPListM.Updating
                                 {
                                     // Update the list item
                                     item.ResetStatus();
-                                    updated = it(item, out df, out de);
+                                    updated = it(item, out itemId, out entryUrl);
                                     item.ResetStatus();
                                     // Attachments are only added after the metadata update, and
                                     // only in the mode compared through wu(); the folder path list
-                                    // comes from G9UG9.
-                                    if (dz.Metadata.AttachmentOption && ZLQ3L == c.s.wu())
+                                    // comes from attachmentPaths.
+                                    if (taskSettings.Metadata.AttachmentOption && taskInputMode == c.s.wu())
                                     {
-                                        // When the check on ec fails, the attachment step is
+                                        // When the check on targetList fails, the attachment step is
                                         // skipped and a warning is appended instead of stopping
                                         // the update.
-                                        if (ec != null && ec.EnableAttachments)
+                                        if (targetList != null && targetList.EnableAttachments)
                                         {
                                             AddAttachments(item);
                                         }
                                         else
                                         {
-                                            xmw2z = c.s.aax();
+                                            recordDetails = c.s.aax();
 
                                             Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aay(), c.s.aax());
                                         }
                                     }
-                                    // A successful update sets status 1 and adds ey to the running
-                                    // total di.
+                                    // A successful update sets status 1 and adds currentItemSize to the running
+                                    // total sizeUpdated.
                                     if (updated)
                                     {
-                                        bWxRE = 1;
+                                        recordStatus = 1;
 
-                                        di += ey;
-                                        WgTMFZ++;
+                                        sizeUpdated += currentItemSize;
+                                        itemsUpdated++;
                                         dk++;
                                     }
                                     // dk is raised on success and then lowered again straight
@@ -106,10 +106,10 @@ namespace Pelvera.SPListM.Updating
                                     // step, marks the item -7 and overrides an earlier success.
                                     updated = false;
 
-                                    bWxRE = -7;
+                                    recordStatus = -7;
 
-                                    xmw2z = error.Message;
-                                    dc = c.s.aaz();
+                                    recordDetails = error.Message;
+                                    recordText = c.s.aaz();
 
                                     // Log that the list item was not updated successfully and the error message
                                     Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.aba(), error.Message);
@@ -117,20 +117,20 @@ namespace Pelvera.SPListM.Updating
                                 finally
                                 {
                                     item.ResetStatus();
-                                    // df is refreshed in the finally block, so it holds the item's
+                                    // itemId is refreshed in the finally block, so it holds the item's
                                     // current value even after an exception.
-                                    df = item.Id.ToString();
+                                    itemId = item.Id.ToString();
                                 }
                             }
                         }
                         else
                         {
                             updated = false;
-                            bWxRE = 20;
+                            recordStatus = 20;
 
-                            dc = c.s.abb();
+                            recordText = c.s.abb();
 
-                            dn++;
+                            itemsSkipped++;
                         }
                     }
                     catch (System.Exception error)
@@ -139,69 +139,69 @@ namespace Pelvera.SPListM.Updating
                         // branches, which have no handler of their own.
                         updated = false;
 
-                        bWxRE = -7;
-                        xmw2z = error.Message;
+                        recordStatus = -7;
+                        recordDetails = error.Message;
 
-                        dc = c.s.aaz();
+                        recordText = c.s.aaz();
 
                         // Log that the list item was not updated successfully and the error message
                         Logging.LogManager.GetInstance().WriteToLog(c.s.ri(), c.s.abc(), error.Message);
                     }
                     finally
                     {
-                        // The size is added in finally, so ara grows for every item that passed
+                        // The size is added in finally, so itemsDone grows for every item that passed
                         // the gates, whether it failed or succeeded.
-                        ara += itemSize;
-                        // ubryP means the item has a mapping or required-column message in LzuhVZ;
+                        itemsDone += itemSize;
+                        // ubryP means the item has a mapping or required-column message in mappingMessage;
                         // that text is appended to the item's message and recorded against the
-                        // metadata row fv.
+                        // metadata row metadataRow.
                         if (ubryP)
                         {
-                            // ef ensures gn() runs at most once per job, and only for the first
-                            // item that actually matched a metadata row (et).
-                            if (!ef && et)
+                            // ef ensures LogFileStates() runs at most once per job, and only for the first
+                            // item that actually matched a metadata row (metadataRowFound).
+                            if (!ef && metadataRowFound)
                             {
                                 ef = true;
-                                gn();
+                                LogFileStates();
                             }
 
                             // Messages are joined with a terminator check, so that each message
                             // part ends with the wr() marker before the next part is appended.
-                            if (xmw2z != string.Empty && !xmw2z.EndsWith(c.s.wr()))
+                            if (recordDetails != string.Empty && !recordDetails.EndsWith(c.s.wr()))
                             {
-                                xmw2z += c.s.ws();
+                                recordDetails += c.s.ws();
                             }
-                            xmw2z = xmw2z + c.s.wq() + LzuhVZ;
+                            recordDetails = recordDetails + c.s.wq() + mappingMessage;
 
-                            gh(fv, LzuhVZ);
+                            RecordRowMessage(metadataRow, mappingMessage);
                         }
                         if (eu)
                         {
-                            if (xmw2z != string.Empty && !xmw2z.EndsWith(c.s.wr()))
+                            if (recordDetails != string.Empty && !recordDetails.EndsWith(c.s.wr()))
                             {
-                                xmw2z += c.s.ws();
+                                recordDetails += c.s.ws();
                             }
-                            xmw2z = xmw2z + c.s.wt() + fu;
+                            recordDetails = recordDetails + c.s.wt() + fu;
                         }
 
                         // itg8QZ holds a folder approval error from InitializeItemMetadata; it is
                         // merged into the message after the other parts.
                         if (itg8QZ != "")
                         {
-                            xmw2z = ho(xmw2z, c.s.abd() + itg8QZ);
+                            recordDetails = JoinMessage(recordDetails, c.s.abd() + itg8QZ);
                         }
 
                         // A positive status with a non-empty message means the item succeeded with
                         // warnings, so a suffix is added to the status text.
-                        if (bWxRE > 0 && xmw2z.Trim() != string.Empty)
+                        if (recordStatus > 0 && recordDetails.Trim() != string.Empty)
                         {
-                            dc += c.s.abe();
+                            recordText += c.s.abe();
                         }
 
-                        // ZmeCY and eaBt run for every gated item, in this order, after all
+                        // WriteRecord and ReportProgress run for every gated item, in this order, after all
                         // message text is final.
-                        ZmeCY();
-                        eaBt();
+                        WriteRecord();
+                        ReportProgress();
                     }
                 }
             }
@@ -211,7 +211,7 @@ namespace Pelvera.SPListM.Updating
             }
         }
         /// <summary>
-        /// Adds every path in the semicolon-separated list G9UG9 as an attachment. A directory
+        /// Adds every path in the semicolon-separated list attachmentPaths as an attachment. A directory
         /// contributes all of its top-level files; any other entry is tried as a single file. Empty
         /// entries, for example from "a;;b" or a trailing ';', are skipped.
         /// </summary>
@@ -224,11 +224,11 @@ namespace Pelvera.SPListM.Updating
             string fileMessage = string.Empty;
             try
             {
-                // Collected per-file messages are merged into xmw2z once at the end, so one bad
+                // Collected per-file messages are merged into recordDetails once at the end, so one bad
                 // file does not stop the rest of the list.
-                if (!string.IsNullOrEmpty(G9UG9))
+                if (!string.IsNullOrEmpty(attachmentPaths))
                 {
-                    string[] paths = G9UG9.Split(new char[] { ';' });
+                    string[] paths = attachmentPaths.Split(new char[] { ';' });
                     foreach (string path in paths)
                     {
                         if (!string.IsNullOrEmpty(path))
@@ -257,8 +257,8 @@ namespace Pelvera.SPListM.Updating
                     }
                     if (messages.Length > 0)
                     {
-                        xmw2z = ho(xmw2z, c.s.yt() + messages.ToString());
-                        Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aav(), xmw2z);
+                        recordDetails = JoinMessage(recordDetails, c.s.yt() + messages.ToString());
+                        Logging.LogManager.GetInstance().WriteToLog(c.s.xx(), c.s.aav(), recordDetails);
                     }
                 }
             }
@@ -333,7 +333,7 @@ namespace Pelvera.SPListM.Updating
                     // uploaded.
                     using (stream = System.IO.File.Open(file.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read))
                     {
-                        // The byte-array upload through ee is used only when arc is set and the
+                        // The byte-array upload through productService is used only when arc is set and the
                         // length fits in an int, because ReadBytes takes an int count. Larger
                         // files, or arc being false, use the stream upload instead.
                         if (int.MaxValue > stream.Length && arc)
@@ -342,7 +342,7 @@ namespace Pelvera.SPListM.Updating
                             {
                                 content = reader.ReadBytes((int)stream.Length);
 
-                                message = ee.AddAttachment(item, file.Name, content);
+                                message = productService.AddAttachment(item, file.Name, content);
 
                                 if (!string.IsNullOrEmpty(message))
                                 {
@@ -414,7 +414,7 @@ namespace Pelvera.SPListM.Updating
                     if (name.Contains(c.s.aab()))
                     {
                         // The refusal text is placed ahead of the existing message, not after it.
-                        xmw2z = ho(c.s.aak() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), xmw2z);
+                        recordDetails = JoinMessage(c.s.aak() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
                     }
                     else
                     {
@@ -422,7 +422,7 @@ namespace Pelvera.SPListM.Updating
 
                         if (succeeded)
                         {
-                            dc = c.s.aal() + App.Text.TextEncoder.FormatValue(name);
+                            recordText = c.s.aal() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -443,11 +443,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    bWxRE = -705;
-                    dc = c.s.aam() + App.Text.TextEncoder.FormatValue(name);
+                    recordStatus = -705;
+                    recordText = c.s.aam() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = ho(xmw2z, errorMessage);
+                        recordDetails = JoinMessage(recordDetails, errorMessage);
                     }
                 }
             }
@@ -463,7 +463,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        xmw2z = ho(c.s.aag() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), xmw2z);
+                        recordDetails = JoinMessage(c.s.aag() + App.Text.TextEncoder.FormatValue(name) + c.s.aah(), recordDetails);
                     }
                     else
                     {
@@ -471,7 +471,7 @@ namespace Pelvera.SPListM.Updating
 
                         if (succeeded)
                         {
-                            dc = c.s.aai() + App.Text.TextEncoder.FormatValue(name);
+                            recordText = c.s.aai() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -490,11 +490,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    bWxRE = -705;
-                    dc = c.s.aaj() + App.Text.TextEncoder.FormatValue(name);
+                    recordStatus = -705;
+                    recordText = c.s.aaj() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = ho(xmw2z, errorMessage);
+                        recordDetails = JoinMessage(recordDetails, errorMessage);
                     }
                 }
             }
@@ -511,7 +511,7 @@ namespace Pelvera.SPListM.Updating
                 {
                     if (name.Contains(c.s.aab()))
                     {
-                        xmw2z = ho(c.s.aac() + App.Text.TextEncoder.FormatValue(name) + c.s.aad(), xmw2z);
+                        recordDetails = JoinMessage(c.s.aac() + App.Text.TextEncoder.FormatValue(name) + c.s.aad(), recordDetails);
                     }
                     else
                     {
@@ -519,7 +519,7 @@ namespace Pelvera.SPListM.Updating
 
                         if (succeeded)
                         {
-                            dc = c.s.aae() + App.Text.TextEncoder.FormatValue(name);
+                            recordText = c.s.aae() + App.Text.TextEncoder.FormatValue(name);
                         }
                     }
                 }
@@ -538,11 +538,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    bWxRE = -705;
-                    dc = c.s.aaf() + App.Text.TextEncoder.FormatValue(name);
+                    recordStatus = -705;
+                    recordText = c.s.aaf() + App.Text.TextEncoder.FormatValue(name);
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = ho(xmw2z, errorMessage);
+                        recordDetails = JoinMessage(recordDetails, errorMessage);
                     }
                 }
             }
@@ -551,21 +551,21 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Commits a checked-out file that is not yet committed. When file approval is on and
-        /// ee.aqv holds, approval is set to Pending with comment fx before the commit.
+        /// productService.aqv holds, approval is set to Pending with comment fx before the commit.
         /// </summary>
         private bool FinalizeFileItem(App.VersionHistory.RemoteDocument item)
         {
             bool succeeded = true;
             if (item.Exists() && !string.IsNullOrEmpty(item.CheckedOutTo))
             {
-                if (ee != null && ee.HasPermission && ec.EnableModeration && dz.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
+                if (productService != null && productService.HasPermission && targetList.EnableModeration && taskSettings.Metadata.FileContentApprovalStatus != ContentApprovalStatusOptions.None)
                 {
                     SPMetadataUpdateDetails details = new SPMetadataUpdateDetails();
                     details.UpdateType = SPMetadataUpdateType.UpdateApprovalStatus;
                     details.ApprovalStatusType = SPContentApprovalStatusType.Pending;
                     details.Comment = fx;
 
-                    ee.UpdateFileMetadata(item.ServerUrl, details);
+                    productService.UpdateFileMetadata(item.ServerUrl, details);
                 }
                 succeeded = CommitFile(item);
             }
@@ -576,10 +576,10 @@ namespace Pelvera.SPListM.Updating
         {
             // Every per-item flag and value is cleared here so that nothing carries over from the
             // previous item; PrepareItem calls this before it reads any metadata.
-            eq = false;
-            es = false;
+            rulePassed = false;
+            valuesMissing = false;
             er = false;
-            et = false;
+            metadataRowFound = false;
             ubryP = false;
             eu = false;
             ev = false;
@@ -595,10 +595,10 @@ namespace Pelvera.SPListM.Updating
             fq = c.s.vf();
             Lg3ShZ = string.Empty;
 
-            LzuhVZ = "";
+            mappingMessage = "";
             fu = "";
 
-            fv = null;
+            metadataRow = null;
 
             // Reset the content approval status and comments
             fw = SPContentApprovalStatusType.Pending;
@@ -618,25 +618,25 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                if (ooBIY != null)
+                if (metadataRows != null)
                 {
-                    if (dz.IsBatchFileUsedAsLookupFile)
+                    if (taskSettings.IsBatchFileUsedAsLookupFile)
                     {
                         // Rows[0] throws when the table is empty; the catch block then logs the
                         // error and null is returned.
-                        rows = new System.Data.DataRow[] { ooBIY.Rows[0] };
+                        rows = new System.Data.DataRow[] { metadataRows.Rows[0] };
                     }
                     else
                     {
                         // The key is passed through the escaping helper before it goes into the
                         // Select filter, so quote characters in item keys do not break the filter
                         // expression.
-                        rows = ooBIY.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
+                        rows = metadataRows.Select(string.Format(c.s.zz(), App.Text.TextEncoder.FormatValue(itemKey)));
                     }
                 }
-                else if (ZLQ3L == c.s.sb() && mEDxvZ != null && mEDxvZ.Rows.Count > 0)
+                else if (taskInputMode == c.s.sb() && batchRows != null && batchRows.Rows.Count > 0)
                 {
-                    rows = new System.Data.DataRow[] { mEDxvZ.Rows[0] };
+                    rows = new System.Data.DataRow[] { batchRows.Rows[0] };
                 }
             }
             catch (System.Exception error)
@@ -649,7 +649,7 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Matches the item to its batch row (et, fv), flags unmatched items when a batch file
+        /// Matches the item to its batch row (metadataRowFound, metadataRow), flags unmatched items when a batch file
         /// exists (ubryP), maps values, and works out the folder approval status and comment.
         /// Delete jobs skip everything after the item is loaded.
         /// </summary>
@@ -658,19 +658,19 @@ namespace Pelvera.SPListM.Updating
             System.Data.DataRow[] rows = null;
             rows = GetMetadataRows(item.FullUrl);
 
-            if (ZLQ3L == c.s.wu())
+            if (taskInputMode == c.s.wu())
             {
                 if (rows != null && rows.Length != 0)
                 {
-                    et = true;
-                    fv = rows[0];
+                    metadataRowFound = true;
+                    metadataRow = rows[0];
                     // R18Bs runs only in the wu() mode; that is the only difference between the
                     // two branches.
-                    LoadCurrentRow(fv);
+                    LoadCurrentRow(metadataRow);
                 }
-                else if (ooBIY != null)
+                else if (metadataRows != null)
                 {
-                    et = false;
+                    metadataRowFound = false;
                     ubryP = true;
                 }
 
@@ -680,12 +680,12 @@ namespace Pelvera.SPListM.Updating
             {
                 if (rows != null && rows.Length != 0)
                 {
-                    et = true;
-                    fv = rows[0];
+                    metadataRowFound = true;
+                    metadataRow = rows[0];
                 }
-                else if (ooBIY != null)
+                else if (metadataRows != null)
                 {
-                    et = false;
+                    metadataRowFound = false;
                     ubryP = true;
                 }
 
@@ -701,7 +701,7 @@ namespace Pelvera.SPListM.Updating
                 FillColumnValues(item);
             }
 
-            if (eo != ItemActionOptions.Delete)
+            if (itemAction != ItemActionOptions.Delete)
             {
                 if (useFileItem)
                 {
@@ -712,20 +712,20 @@ namespace Pelvera.SPListM.Updating
                     Hd6Am(item);
                 }
 
-                if (et && fv != null)
+                if (metadataRowFound && metadataRow != null)
                 {
                     if (useFileItem)
                     {
-                        LzuhVZ = PZzPXZ(item.XmlRequest, fv, out es, true);
+                        mappingMessage = MapMetadataRow(item.XmlRequest, metadataRow, out valuesMissing, true);
                     }
                     else
                     {
-                        LzuhVZ = PZzPXZ(item, fv, out es);
+                        mappingMessage = MapMetadataRow(item, metadataRow, out valuesMissing);
                     }
 
                     // ubryP stays set once it is set; a mapping message sets it, and an empty one
                     // never clears it.
-                    ubryP = ubryP || LzuhVZ != string.Empty;
+                    ubryP = ubryP || mappingMessage != string.Empty;
                 }
 
                 iz(item);
@@ -741,7 +741,7 @@ namespace Pelvera.SPListM.Updating
                     // Determine the folder approval status
                     if (itg8QZ == "")
                     {
-                        switch (dz.Metadata.FolderContentApprovalStatus)
+                        switch (taskSettings.Metadata.FolderContentApprovalStatus)
                         {
                             case ContentApprovalStatusOptions.None:
                                 itg8QZ = "";
@@ -753,7 +753,7 @@ namespace Pelvera.SPListM.Updating
                                 // itg8QZ when it names no status. With no matching row, nothing changes.
                                 if (rows != null && rows.Length != 0)
                                 {
-                                    itg8QZ = jc(rows[0][dz.Metadata.FolderContentApprovalStatusColumnName].ToString(), true);
+                                    itg8QZ = jc(rows[0][taskSettings.Metadata.FolderContentApprovalStatusColumnName].ToString(), true);
                                     fx = "";
                                 }
                                 break;
@@ -761,15 +761,15 @@ namespace Pelvera.SPListM.Updating
                                 itg8QZ = "";
                                 // Every other option value is cast directly, which relies on the
                                 // option enum values lining up with SPContentApprovalStatusType.
-                                fw = (SPContentApprovalStatusType)dz.Metadata.FolderContentApprovalStatus;
+                                fw = (SPContentApprovalStatusType)taskSettings.Metadata.FolderContentApprovalStatus;
                                 fx = "";
                                 break;
                         }
 
                         // Determine the approval comment
-                        if (dz.Metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None)
+                        if (taskSettings.Metadata.FolderContentApprovalStatus != ContentApprovalStatusOptions.None)
                         {
-                            switch (dz.Metadata.FolderApproverCommentsOption)
+                            switch (taskSettings.Metadata.FolderApproverCommentsOption)
                             {
                                 case ApproverCommentOptions.None:
                                     fx = "";
@@ -780,11 +780,11 @@ namespace Pelvera.SPListM.Updating
                                         // The comment is read from the column named by
                                         // FolderContentApprovalStatusComment; the default branch
                                         // uses the same setting as literal text.
-                                        fx = rows[0][dz.Metadata.FolderContentApprovalStatusComment].ToString();
+                                        fx = rows[0][taskSettings.Metadata.FolderContentApprovalStatusComment].ToString();
                                     }
                                     break;
                                 default:
-                                    fx = dz.Metadata.FolderContentApprovalStatusComment;
+                                    fx = taskSettings.Metadata.FolderContentApprovalStatusComment;
                                     break;
                             }
                         }
@@ -804,36 +804,36 @@ namespace Pelvera.SPListM.Updating
             rows = null;
         }
         /// <summary>
-        /// Marks the item as failing (es) when a required column in the ei set has no default
+        /// Marks the item as failing (valuesMissing) when a required column in the requiredFields set has no default
         /// value, is not mapped in eb.ars, and is empty on the item. Each such column is added to
-        /// the message in LzuhVZ.
+        /// the message in mappingMessage.
         /// </summary>
         private void AddMissingRequiredColumns(App.VersionHistory.RemoteObject item)
         {
-            if (LzuhVZ != string.Empty && !LzuhVZ.EndsWith(c.s.wr()))
+            if (mappingMessage != string.Empty && !mappingMessage.EndsWith(c.s.wr()))
             {
-                LzuhVZ += c.s.ws();
+                mappingMessage += c.s.ws();
             }
 
             try
             {
-                if (ei != null)
+                if (requiredFields != null)
                 {
-                    foreach (App.VersionHistory.SharePointField column in ec.Fields)
+                    foreach (App.VersionHistory.SharePointField column in targetList.Fields)
                     {
                         if (column != null && column.IsEditable
-                            && ei.Contains(column.InternalName) && column.DefaultValue == string.Empty
+                            && requiredFields.Contains(column.InternalName) && column.DefaultValue == string.Empty
                             && !eb.ars.ContainsValue(column) && item != null && IsColumnValueEmpty(item, column.InternalName))
                         {
-                            es = true;
+                            valuesMissing = true;
 
-                            if (LzuhVZ != string.Empty && !LzuhVZ.EndsWith(c.s.wr()))
+                            if (mappingMessage != string.Empty && !mappingMessage.EndsWith(c.s.wr()))
                             {
-                                LzuhVZ += c.s.wr();
+                                mappingMessage += c.s.wr();
                             }
 
-                            LzuhVZ = LzuhVZ + c.s.tq() + column.DisplayName + c.s.zu();
-                            ubryP = ubryP || LzuhVZ != string.Empty;
+                            mappingMessage = mappingMessage + c.s.tq() + column.DisplayName + c.s.zu();
+                            ubryP = ubryP || mappingMessage != string.Empty;
                         }
                     }
                 }
@@ -863,8 +863,8 @@ namespace Pelvera.SPListM.Updating
         }
 
         /// <summary>
-        /// Sets B7msN from the zq() column of the lookup row, or to an empty string when there is
-        /// no row or column. DBNull becomes an empty string. On an exception, B7msN keeps its
+        /// Sets newItemName from the zq() column of the lookup row, or to an empty string when there is
+        /// no row or column. DBNull becomes an empty string. On an exception, newItemName keeps its
         /// previous value.
         /// </summary>
         private void ReadLookupColumnValue(string itemKey)
@@ -884,11 +884,11 @@ namespace Pelvera.SPListM.Updating
 
                 if (row != null && row.Table.Columns.IndexOf(c.s.zq()) != -1)
                 {
-                    B7msN = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
+                    newItemName = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
                 }
                 else
                 {
-                    B7msN = string.Empty;
+                    newItemName = string.Empty;
                 }
             }
             catch (System.Exception error)
@@ -920,11 +920,11 @@ namespace Pelvera.SPListM.Updating
 
                 if (row != null && row.Table.Columns.IndexOf(c.s.zq()) != -1)
                 {
-                    B7msN = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
+                    newItemName = System.DBNull.Value.Equals(row[c.s.zq()]) ? "" : row[c.s.zq()].ToString();
                 }
                 else
                 {
-                    B7msN = string.Empty;
+                    newItemName = string.Empty;
                 }
             }
             catch (System.Exception error)
@@ -941,7 +941,7 @@ namespace Pelvera.SPListM.Updating
 
         /// <summary>
         /// Resets and loads the per-item state, then decides from the rules whether to process the
-        /// item. Returns false for skipped, rule-error and es items, after ZmeCY has recorded them.
+        /// item. Returns false for skipped, rule-error and valuesMissing items, after WriteRecord has recorded them.
         /// </summary>
         private bool PrepareItem(App.VersionHistory.RemoteObject item, string itemName, bool useFileItem)
         {
@@ -955,14 +955,14 @@ namespace Pelvera.SPListM.Updating
             gj(item);
             ht(item, useFileItem);
 
-            da = c.s.wm();
-            db = item.FullUrl;
-            bWxRE = 0;
-            xmw2z = "";
-            dc = "";
-            dd = System.DateTime.Now;
+            recordOperation = c.s.wm();
+            recordUrl = item.FullUrl;
+            recordStatus = 0;
+            recordDetails = "";
+            recordText = "";
+            recordTime = System.DateTime.Now;
 
-            eaBt();
+            ReportProgress();
             ClearCurrentRow();
 
             if (useFileItem)
@@ -989,100 +989,100 @@ namespace Pelvera.SPListM.Updating
                     {
                         // Satisfied rules proceed only if import-on-satisfied is set in the rule
                         // settings that apply to this job, chosen as for unsatisfied rules.
-                        if ((ZLQ3L == c.s.sb() && eo == ItemActionOptions.Delete) ? dz.DeleteRuleSettings.ImportIfRuleSatisfied : dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                        if ((taskInputMode == c.s.sb() && itemAction == ItemActionOptions.Delete) ? taskSettings.DeleteRuleSettings.ImportIfRuleSatisfied : taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                         {
-                            eq = true;
+                            rulePassed = true;
                         }
                     }
                     else if (ruleResult == MetadataRuleValidationResult.NotSatisfied)
                     {
                         // In sb() mode, the rule settings for a delete job are taken from
                         // DeleteRuleSettings; in every other case UpdateRuleSettings is used.
-                        if (ZLQ3L == c.s.sb())
+                        if (taskInputMode == c.s.sb())
                         {
-                            if (eo == ItemActionOptions.Delete)
+                            if (itemAction == ItemActionOptions.Delete)
                             {
-                                if (!dz.DeleteRuleSettings.ImportIfRuleSatisfied)
+                                if (!taskSettings.DeleteRuleSettings.ImportIfRuleSatisfied)
                                 {
-                                    eq = true;
+                                    rulePassed = true;
                                 }
                             }
-                            else if (!dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                            else if (!taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                             {
-                                eq = true;
+                                rulePassed = true;
                             }
                         }
-                        else if (!dz.UpdateRuleSettings.ImportIfRuleSatisfied)
+                        else if (!taskSettings.UpdateRuleSettings.ImportIfRuleSatisfied)
                         {
-                            eq = true;
+                            rulePassed = true;
                         }
                     }
                     else if (ruleResult == MetadataRuleValidationResult.ErrorOccurred)
                     {
-                        eq = false;
+                        rulePassed = false;
                     }
                 }
                 else
                 {
                     // When rules are configured but umLokZ is off, ruleResult stays ErrorOccurred,
-                    // so eq stays false and the item gets status -704 with the message ek.
+                    // so rulePassed stays false and the item gets status -704 with the message ruleDisplayText.
                     umLokZ = false;
                 }
             }
             else
             {
-                eq = true;
+                rulePassed = true;
             }
 
-            if (!eq)
+            if (!rulePassed)
             {
                 if (ruleResult == MetadataRuleValidationResult.ErrorOccurred)
                 {
-                    bWxRE = -704;
-                    dc = c.s.zk();
+                    recordStatus = -704;
+                    recordText = c.s.zk();
                     if (umLokZ)
                     {
-                        xmw2z = ruleMessage;
+                        recordDetails = ruleMessage;
                     }
                     else
                     {
-                        xmw2z = ek;
+                        recordDetails = ruleDisplayText;
                     }
                 }
                 else
                 {
-                    bWxRE = 20;
-                    dc = c.s.zl();
-                    dn++;
+                    recordStatus = 20;
+                    recordText = c.s.zl();
+                    itemsSkipped++;
                 }
             }
 
-            // An es item that was not already skipped or in error gets status -10 here, and is
+            // An valuesMissing item that was not already skipped or in error gets status -10 here, and is
             // never sent on for processing.
-            if (yVWHu && dc == "")
+            if (nameTooLong && recordText == "")
             {
-                bWxRE = -10;
-                dc = c.s.zm();
-                dc += c.s.zn();
+                recordStatus = -10;
+                recordText = c.s.zm();
+                recordText += c.s.zn();
             }
 
-            if (!eq || yVWHu)
+            if (!rulePassed || nameTooLong)
             {
                 // A note is placed in front of the message for items with no batch row, and its
                 // wording depends on whether required values are also missing.
-                if (ubryP && !et && ooBIY != null)
+                if (ubryP && !metadataRowFound && metadataRows != null)
                 {
-                    if (es)
+                    if (valuesMissing)
                     {
-                        LzuhVZ = ho(c.s.zo(), LzuhVZ);
+                        mappingMessage = JoinMessage(c.s.zo(), mappingMessage);
                     }
                     else
                     {
-                        LzuhVZ = ho(c.s.zp(), LzuhVZ);
+                        mappingMessage = JoinMessage(c.s.zp(), mappingMessage);
                     }
                 }
 
-                ZmeCY();
+                WriteRecord();
                 return false;
             }
 
@@ -1108,11 +1108,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zj();
+                    recordDetails = c.s.zj();
 
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1126,7 +1126,7 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                succeeded = item.ForceCheckIn(fm);
+                succeeded = item.ForceCheckIn(checkInComment);
             }
             catch (System.Web.Services.Protocols.SoapException error)
             {
@@ -1142,11 +1142,11 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zi();
+                    recordDetails = c.s.zi();
 
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1165,9 +1165,9 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                if (!string.IsNullOrEmpty(fm))
+                if (!string.IsNullOrEmpty(checkInComment))
                 {
-                    metadata = xNtNZZ(fm, true);
+                    metadata = xNtNZZ(checkInComment, true);
                 }
 
                 item.CheckIn(metadata, true);
@@ -1178,7 +1178,7 @@ namespace Pelvera.SPListM.Updating
                 succeeded = false;
 
                 // Retry without the first option
-                metadata = xNtNZZ(fm, false);
+                metadata = xNtNZZ(checkInComment, false);
                 try
                 {
                     item.CheckIn(metadata, false);
@@ -1193,10 +1193,10 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zh();
+                    recordDetails = c.s.zh();
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1210,9 +1210,9 @@ namespace Pelvera.SPListM.Updating
 
             try
             {
-                if (!string.IsNullOrEmpty(fm))
+                if (!string.IsNullOrEmpty(checkInComment))
                 {
-                    metadata = xNtNZZ(fm, false);
+                    metadata = xNtNZZ(checkInComment, false);
                 }
 
                 item.CheckIn(metadata);
@@ -1227,10 +1227,10 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zg();
+                    recordDetails = c.s.zg();
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
             }
@@ -1247,9 +1247,9 @@ namespace Pelvera.SPListM.Updating
             string errorMessage = string.Empty;
             try
             {
-                dd = System.DateTime.Now;
-                da = c.s.zb();
-                db = item.ServerUrl;
+                recordTime = System.DateTime.Now;
+                recordOperation = c.s.zb();
+                recordUrl = item.ServerUrl;
 
                 item.ResetStatus();
                 succeeded = item.Delete();
@@ -1263,17 +1263,17 @@ namespace Pelvera.SPListM.Updating
             {
                 if (!succeeded)
                 {
-                    xmw2z = c.s.zc();
+                    recordDetails = c.s.zc();
                     if (errorMessage != string.Empty)
                     {
-                        xmw2z = xmw2z + c.s.zd() + errorMessage;
+                        recordDetails = recordDetails + c.s.zd() + errorMessage;
                     }
                 }
                 else
                 {
                     dq++;
-                    xmw2z = "";
-                    dc = c.s.ze();
+                    recordDetails = "";
+                    recordText = c.s.ze();
 
                     App.Core.EvalRestrictor.ConsumeImport();
                 }
