@@ -1057,7 +1057,7 @@ namespace Pelvera.SPListM.Updating
                 }
             }
 
-            // An valuesMissing item that was not already skipped or in error gets status -10 here, and is
+            // A valuesMissing item that was not already skipped or in error gets status -10 here, and is
             // never sent on for processing.
             if (nameTooLong && recordText == "")
             {
