@@ -3,7 +3,7 @@ using System.Data;
 using System.Globalization;
 namespace Pelvera.SPListM.Updating
 {
-    public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
+    public partial class j8osm : d, IUpdateEngine
     {
         bool IsCompatibleType(string valueType, string columnType)
         {

@@ -7,7 +7,7 @@ using Pelvera.SPListM.Updating.SPListMListManagement;
 
 namespace Pelvera.SPListM.Updating
 {
-    public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
+    public partial class j8osm : d, IUpdateEngine
     {
            private partial class ListItemScanCollector : App.SharePoint.Sync.IPrepareCollectable
                 {

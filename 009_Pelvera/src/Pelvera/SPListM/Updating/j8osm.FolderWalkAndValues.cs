@@ -2,7 +2,7 @@ using Pelvera.SPListM.Updating.BdcResolveManagement;
 
 namespace Pelvera.SPListM.Updating
 {
-	public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
+	public partial class j8osm : d, IUpdateEngine
 	{
         internal void gr(App.VersionHistory.RemoteObject item, double progress)
         {

@@ -14,7 +14,7 @@ using Pelvera.SPListM.Updating.Model;
 
 namespace Pelvera.SPListM.Updating
 {
-	public partial class j8osm : d, __n0b908ba614f01a12a4faf90b.C0mct
+	public partial class j8osm : d, IUpdateEngine
 	{
         /// <summary>
         /// Runs one item end to end: gates it (hy, then ib), then deletes it, removes its
