@@ -170,6 +170,7 @@ Public Class ProfileManagerForm
             SetDisplayState()
 
         End If
+        addSPProfileForm.Dispose()
     End Sub
 
     Private Sub Me_RemoveButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
