@@ -80,6 +80,7 @@ Partial Public Class UserContextDialog : Implements IContextDialog
         Dim profileDialog As ProfileManagerForm
         profileDialog = New ProfileManagerForm
         profileDialog.ShowDialog(Me)
+        profileDialog.Dispose()
         ' Rebinds after the manager closes, whatever its result, so profiles added or removed
         ' there appear in the list.
         BindProfile()
