@@ -646,8 +646,9 @@ Partial Friend Class FinishView
     ''' <summary>
     ''' Removes one marker character, and only where AddBracket puts it: at the start of the first
     ''' rule, at position 4 just after the connector for later rules, or at the end for a closer.
-    ''' Presence is tested on the internal rule and the same positions are cut from the display
-    ''' rule, so both texts must keep the same layout.
+    ''' A marker is removed only when both texts hold it there, and the same positions are cut
+    ''' from both. A later flow rule whose internal rule holds only appended markers loses its
+    ''' first character there instead.
     ''' </summary>
     Private Sub RemoveBracket(ByVal isPrefix As Boolean)
         Try
@@ -661,18 +662,23 @@ Partial Friend Class FinishView
                 rule = ItemText.InternalRule
                 If isPrefix = True Then
                     If selectedIndex = 0 Then
-                        If rule.StartsWith(StringTable.TextAt2412Len2()) Then
+                        If rule.StartsWith(StringTable.TextAt2412Len2()) AndAlso content.StartsWith(StringTable.TextAt2412Len2()) Then
                             content = content.Substring(1)
                             rule = rule.Substring(1)
                         End If
                     Else
-                        If rule.IndexOf(StringTable.TextAt2412Len2(), 4, 1) <> -1 Then
+                        If rule.Length <= 4 Then
+                            If rule.StartsWith(StringTable.TextAt2412Len2()) AndAlso content.IndexOf(StringTable.TextAt2412Len2(), 4, 1) <> -1 Then
+                                content = content.Substring(0, 4) + content.Substring(5)
+                                rule = rule.Substring(1)
+                            End If
+                        ElseIf rule.IndexOf(StringTable.TextAt2412Len2(), 4, 1) <> -1 AndAlso content.IndexOf(StringTable.TextAt2412Len2(), 4, 1) <> -1 Then
                             content = content.Substring(0, 4) + content.Substring(5)
                             rule = rule.Substring(0, 4) + rule.Substring(5)
                         End If
                     End If
                 Else
-                    If rule.EndsWith(StringTable.TextAt2512Len2()) Then
+                    If rule.EndsWith(StringTable.TextAt2512Len2()) AndAlso content.EndsWith(StringTable.TextAt2512Len2()) Then
                         content = content.Substring(0, content.Length - 1)
                         rule = rule.Substring(0, rule.Length - 1)
                     End If
@@ -701,12 +707,14 @@ Partial Friend Class FinishView
                 ' Strips the connector from the rule that has just become first, so the list still
                 ' never starts with one. Both connectors are taken as 4 characters long, the same
                 ' width that AddBracket and RemoveBracket skip over.
-                If ItemText.InternalRule.StartsWith(StringTable.TextAt17930Len8()) Then
-                    ItemText.InternalRule = ItemText.InternalRule.Substring(4)
+                If ItemText.DisplayRule.StartsWith(StringTable.TextAt17930Len8()) OrElse ItemText.DisplayRule.StartsWith(StringTable.TextAt58584Len8()) Then
+                    If ItemText.InternalRule.StartsWith(StringTable.TextAt17930Len8()) OrElse ItemText.InternalRule.StartsWith(StringTable.TextAt58584Len8()) Then
+                        ItemText.InternalRule = ItemText.InternalRule.Substring(4)
+                    End If
                     ItemText.DisplayRule = ItemText.DisplayRule.Substring(4)
-                ElseIf ItemText.InternalRule.StartsWith(StringTable.TextAt58584Len8()) Then
-                    ItemText.InternalRule = ItemText.InternalRule.Substring(4)
-                    ItemText.DisplayRule = ItemText.DisplayRule.Substring(4)
+                    If Not ItemText.SubRule Is Nothing Then
+                        ItemText.SubRule.Relation = ""
+                    End If
                 End If
                 RuleList.Items(0) = ItemText
                 RuleList.SelectedIndex = 0
@@ -799,10 +807,11 @@ Partial Friend Class FinishView
     ''' the current field selection is lost.
     ''' </summary>
     Private Sub SubRuleButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SubRuleButton.Click
-        Dim add As New BdcSearch.FieldNameMappingDialog(currentTask)
-        If add.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            LoadFieldChoices(currentTask)
-        End If
+        Using add As New BdcSearch.FieldNameMappingDialog(currentTask)
+            If add.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                LoadFieldChoices(currentTask)
+            End If
+        End Using
     End Sub
 
     ''' <summary>
