@@ -435,7 +435,7 @@ Public Class MetadataOptionsPage
         Try
             ' The list combo is reset to its first column before the Case picks a radio.
             ' SetComboValue moves it on only when the option reads from a column.
-            DateListCombo.SelectedIndex = 0
+            If DateListCombo.Items.Count > 0 Then DateListCombo.SelectedIndex = 0
             Select Case option1
                 Case SystemDateUpdateOptions.None
                     DateDefaultRadio.Checked = True
@@ -461,7 +461,7 @@ Public Class MetadataOptionsPage
     End Sub
     Private Sub GetUser(ByVal option1 As SystemUserUpdateOptions, ByVal uservalue1 As String)
         Try
-            UserCombo.SelectedIndex = 0
+            If UserCombo.Items.Count > 0 Then UserCombo.SelectedIndex = 0
             Select Case option1
                 Case SystemUserUpdateOptions.None
                     UserDefaultRadio.Checked = True
@@ -485,7 +485,7 @@ Public Class MetadataOptionsPage
     End Sub
     Private Sub GetContentType(ByVal option1 As ContentTypeOptions, ByVal contentval As String)
         Try
-            ContentTypeCombo.SelectedIndex = 0
+            If ContentTypeCombo.Items.Count > 0 Then ContentTypeCombo.SelectedIndex = 0
             Select Case option1
                 Case ContentTypeOptions.UseDefault
                     ContentTypeDefaultRadio.Checked = True
@@ -509,7 +509,7 @@ Public Class MetadataOptionsPage
             ' Both combos start at their first entry. Only the branch that matches the saved
             ' option moves one of them.
             ApprovalStatusCombo.SelectedIndex = 0
-            ApprovalCombo.SelectedIndex = 0
+            If ApprovalCombo.Items.Count > 0 Then ApprovalCombo.SelectedIndex = 0
             Select Case option1
                 Case ContentApprovalStatusOptions.None
                     ApprovalPendingRadio.Checked = True
@@ -550,7 +550,7 @@ Public Class MetadataOptionsPage
     End Sub
     Private Sub GetApprovalCommentsVal(ByVal option1 As ApproverCommentOptions, ByVal commentVal As String)
         Try
-            CommentCombo.SelectedIndex = 0
+            If CommentCombo.Items.Count > 0 Then CommentCombo.SelectedIndex = 0
             Select Case option1
                 Case ApproverCommentOptions.None
                     CommentNoneRadio.Checked = True
