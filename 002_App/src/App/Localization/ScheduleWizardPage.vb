@@ -190,10 +190,12 @@ Namespace App.Localization
                 If objFrmPassword.ShowDialog(Me.FindForm()) = DialogResult.OK Then
                     Me.IsDirty = True
                     objFrmPassword.DoDataExchange(False)
+                    objFrmPassword.Dispose()
                     objFrmPassword = Nothing
                     SaveToTask()
                     Return True
                 Else
+                    objFrmPassword.Dispose()
                     objFrmPassword = Nothing
                     Return False
                 End If
@@ -401,7 +403,7 @@ Namespace App.Localization
             End If
             If scheduleSettings.ScheduleSettings.HasEndDate And scheduleSettings.ScheduleSettings.EndDate <> "" And scheduleSettings.ScheduleSettings.EndDate <> StringTable.TextAt45412Len20() Then
                 ' An end date earlier than the start date is left out of the summary.
-                If DateDiff(DateInterval.Day, CDate(scheduleSettings.ScheduleSettings.StartDate), CDate(scheduleSettings.ScheduleSettings.EndDate)) >= 0 And scheduleSettings.ScheduleSettings.HasEndDate Then
+                If (scheduleSettings.ScheduleSettings.StartDate = "" OrElse DateDiff(DateInterval.Day, CDate(scheduleSettings.ScheduleSettings.StartDate), CDate(scheduleSettings.ScheduleSettings.EndDate)) >= 0) And scheduleSettings.ScheduleSettings.HasEndDate Then
                     strDetail = strDetail & StringTable.TextAt45324Len24() & CDate(scheduleSettings.ScheduleSettings.EndDate).ToShortDateString()
                 End If
             End If
@@ -723,6 +725,7 @@ Namespace App.Localization
             scheduleSettings.ScheduleSettings.HasPasswordChanged = True
             objFrmPassword.DoDataExchange(False)
         End If
+        objFrmPassword.Dispose()
         objFrmPassword = Nothing
     End Sub
     Private Sub AdvancedButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdvancedButton.Click
@@ -735,6 +738,7 @@ Namespace App.Localization
             objFrmAdvanced.DoDataExchange(False)
             SetDetailsGridText()
         End If
+        objFrmAdvanced.Dispose()
         objFrmAdvanced = Nothing
     End Sub
     Private Sub SelectMonthsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectMonthsButton.Click
@@ -745,6 +749,7 @@ Namespace App.Localization
             objFrmMonths.DoDataExchange(False)
             SetDetailsGridText()
         End If
+        objFrmMonths.Dispose()
         objFrmMonths = Nothing
     End Sub
     Private Sub AnyCheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SundayCheck.CheckedChanged, SaturdayCheck.CheckedChanged, FridayCheck.CheckedChanged, ThursdayCheck.CheckedChanged, WednesdayCheck.CheckedChanged, TuesdayCheck.CheckedChanged, MondayCheck.CheckedChanged
