@@ -142,6 +142,11 @@ Partial Friend Class FieldValuePickerForm
                 Next
             Else
 
+                If Not _allowMultiple Then
+                    FieldValuesListBox.SelectedIndex = FieldValuesListBox.FindStringExact(_selectedFieldNames)
+                    Return
+                End If
+
                 selectedItemIndex = FieldValuesCheckedListBox.FindStringExact(_selectedFieldNames)
 
                 If selectedItemIndex >= 0 Then
