@@ -182,10 +182,12 @@ Partial Public Class ScheduleTaskPage
                     ' This is called only after OK, so the dialog's values are taken only when the
                     ' user confirms.
                     dialog.DoDataExchange(False)
+                    dialog.Dispose()
                     dialog = Nothing
                     ApplyTaskSettings()
                     Return True
                 End If
+                dialog.Dispose()
                 dialog = Nothing
                 Return False
             End If
@@ -297,6 +299,7 @@ Partial Public Class ScheduleTaskPage
             taskSettings.ScheduleSettings.HasPasswordChanged = True
             dialog.DoDataExchange(False)
         End If
+        dialog.Dispose()
         dialog = Nothing
     End Sub
 
@@ -309,6 +312,7 @@ Partial Public Class ScheduleTaskPage
             dialog.DoDataExchange(False)
             DisplayScheduleDateTime()
         End If
+        dialog.Dispose()
         dialog = Nothing
     End Sub
 
@@ -320,6 +324,7 @@ Partial Public Class ScheduleTaskPage
             dialog.DoDataExchange(False)
             DisplayScheduleDateTime()
         End If
+        dialog.Dispose()
         dialog = Nothing
     End Sub
 
@@ -495,9 +500,9 @@ Partial Public Class ScheduleTaskPage
 
             If taskSettings.ScheduleSettings.HasEndDate And (taskSettings.ScheduleSettings.EndDate <> "") _
                 And (taskSettings.ScheduleSettings.EndDate <> StringTable.TextAt45412Len20()) Then
-                ' The end date is shown only when it is on or after the start date. DateDiff in
+                ' With a start date, the end date is shown only when it is on or after it. DateDiff in
                 ' days must be 0 or more.
-                If DateDiff(DateInterval.Day, CDate(taskSettings.ScheduleSettings.StartDate), CDate(taskSettings.ScheduleSettings.EndDate)) >= 0 And taskSettings.ScheduleSettings.HasEndDate Then
+                If (taskSettings.ScheduleSettings.StartDate = "" OrElse DateDiff(DateInterval.Day, CDate(taskSettings.ScheduleSettings.StartDate), CDate(taskSettings.ScheduleSettings.EndDate)) >= 0) And taskSettings.ScheduleSettings.HasEndDate Then
                     summary += StringTable.TextAt45324Len24() & CDate(taskSettings.ScheduleSettings.EndDate).ToShortDateString
                 End If
             End If
