@@ -246,6 +246,9 @@ Namespace My
                     If (component Is Nothing) Then
                         missingCount += 1
                         missingComponents.Append(TextResources.ListBullet() + progId + TextResources.LineBreak())
+                    ElseIf Global.System.Runtime.InteropServices.Marshal.IsComObject(component) Then
+                        Global.System.Runtime.InteropServices.Marshal.FinalReleaseComObject(component)
+                        component = Nothing
                     End If
                 Catch ex As Exception
                     missingCount += 1
