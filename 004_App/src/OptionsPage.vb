@@ -69,10 +69,10 @@ Friend Class OptionsPage
             ' The progress page tests these flags: FlagOne or FlagThree for tasks, FlagTwo for
             ' credentials, FlagThree for temporary files.
             selectedOptions.FlagOne = CleanTasksCheckBox.Checked
-            selectedOptions.FlagTwo = CleanFilesCheckBox.Checked
+            selectedOptions.FlagTwo = CleanCredentialsCheckBox.Checked
 
             selectedOptions.FlagThree = SelectAllCheckBox.Checked
-            selectedOptions.FlagFour = CleanCredentialsCheckBox.Checked
+            selectedOptions.FlagFour = CleanFilesCheckBox.Checked
 
 
         Catch ex As Exception

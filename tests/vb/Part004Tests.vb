@@ -71,7 +71,7 @@ Public Class Part004Tests
         page.SelectAllCheckBox.Checked = True
         Assert.True(page.CleanTasksCheckBox.Checked)
         Assert.False(page.CleanTasksCheckBox.Enabled)
-        page.CleanFilesCheckBox.Checked = True
+        page.CleanCredentialsCheckBox.Checked = True
         Assert.True(page.IsDirty)
         Assert.True(page.Validate())
         page.Save()
