@@ -44,6 +44,7 @@ Namespace Tasks
                     ' Relies on OnLoad having created a PageNavigator.
                     CType(Navigator, PageNavigator).ExecuteInstall()
                 Catch ex As Exception
+                    showConnectionDialog = True
                     Logging.LogManager.GetInstance().WriteToLog("TaskDialog", EmbeddedStrings.FinishErrorMessage(), ex.Message)
                     MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
