@@ -229,7 +229,7 @@ Public Class ExportForm
 
             System.IO.File.WriteAllText(Me.ExportAsTextBox.Text.Trim, exportableUrls, System.Text.Encoding.Unicode)
         End If
-        Me.exportStream = New System.IO.FileStream(Me.ExportAsTextBox.Text, FileMode.Append)
+        Me.exportStream = New System.IO.FileStream(Me.ExportAsTextBox.Text.Trim, FileMode.Append)
         ' The encoding must match the header's; since the stream is already past the header, the
         ' writer adds no second byte-order mark.
         Me.exportWriter = New System.IO.StreamWriter(exportStream, System.Text.Encoding.Unicode)
@@ -254,6 +254,11 @@ Public Class ExportForm
 #Region "Export Thread Callback"
 
     Private Sub ExportCallback(ByVal itemUrl As String, ByVal itemValue As String)
+        If Me.InvokeRequired Then
+            Me.Invoke(New ListCollectionFactory.ColumnValueChangedHandler(AddressOf ExportCallback), itemUrl, itemValue)
+            Return
+        End If
+
         ' If the delimiter is absent, IndexOf gives -1, so the count is 0 and nothing is removed;
         ' otherwise everything up to and including the first delimiter goes.
         itemValue = itemValue.Remove(0, itemValue.IndexOf(Strings.PathDelimiter()) + 1)
@@ -392,8 +397,8 @@ Public Class ExportForm
                 If Me.FileOpenCheckBox.Checked = True And listFactory.LastError = String.Empty Then
                     Me.ExportProcessLabel.Text = Strings.OpeningFileStatus()
                     Try
-                        If System.IO.File.Exists(Me.ExportAsTextBox.Text) Then
-                            System.Diagnostics.Process.Start(Me.ExportAsTextBox.Text)
+                        If System.IO.File.Exists(Me.ExportAsTextBox.Text.Trim) Then
+                            System.Diagnostics.Process.Start(Me.ExportAsTextBox.Text.Trim)
                         Else
                             System.Windows.Forms.MessageBox.Show(Strings.FileMissingPrefix() & App.Text.TextEncoder.FormatValue(Me.ExportAsTextBox.Text) & Strings.FileMissingSuffix(), "Pelvera Browser", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
@@ -431,6 +436,10 @@ Public Class ExportForm
 
 
     Private Sub StartExportProgress(ByVal enableProgress As Boolean)
+        If Me.InvokeRequired Then
+            Me.Invoke(New ListCollectionFactory.EnabledChangedHandler(AddressOf StartExportProgress), enableProgress)
+            Return
+        End If
         Me.ExportButton.Visible = False
         Me.ExportButton.Enabled = False
         Me.ExportProgressBar.Visible = enableProgress
@@ -547,6 +556,7 @@ Public Class ExportForm
 
     Private Sub ExportButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportButton.Click
         progressPercent = 0
+        progressCount = 0
         exportedCount = 0
         ' Stop is enabled later by StartExportProgress, not here.
         Me.StopExportButton.Enabled = False
