@@ -99,9 +99,9 @@ Namespace Menus
                     Try
                         m_rawUrl = titleResult.Name
                         m_title = titleResult.Value
-                        ' The relative URL is the raw URL, so the node text is the raw URL
-                        ' whichever way UseDisplayName is set.
-                        m_relativeUrl = m_rawUrl
+                        ' Name is the web's title and Value its URL, as ResultCollection reads them,
+                        ' so the node text is the title when UseDisplayName is set and the URL otherwise.
+                        m_relativeUrl = m_title
                         m_nodeIndex = (m_nodeIndex + 1)
                         m_browser.processStatusUpdater.SetCancelEnabled(True)
                         m_browser.processStatusUpdater.UpdateStatus((App.Login.Strings.LoadingFolderStatus + (m_title + App.Login.Strings.StatusSuffix)), CInt(((CType(m_nodeIndex, Double) _
