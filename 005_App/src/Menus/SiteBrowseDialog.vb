@@ -150,9 +150,11 @@ Public Class SiteBrowseDialog : Inherits System.Windows.Forms.Form
 
     Private Sub ViewSites_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles ExplorerView.AfterSelect
         If Not e.Node Is Nothing Then
-            ' Only SiteNode selections change the OK state. Other node types leave it as it was.
+            ' Other node types are treated as no site selected.
             If TypeOf e.Node Is SiteNode Then
                 Me.UpdateOkButton(CType(e.Node, SiteNode))
+            Else
+                Me.UpdateOkButton(Nothing)
             End If
         End If
     End Sub
