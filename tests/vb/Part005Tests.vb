@@ -162,6 +162,18 @@ Public Class Part005Tests
             Assert.Equal({"doc10", "doc100", "doc9"}, list.Column(0))
             list.PressCtrlA()
             Assert.Equal(3, list.SelectedItems.Count)
+
+            ' Each list keeps its own order, so a first click in another list sorts ascending.
+            Using other As New ResultsList()
+                host.Controls.Add(other)
+                other.View = View.Details
+                other.AddColumn(New SortableColumnHeader("Name", 100, SortMode.Descending))
+                other.AddColumn(New SortableColumnHeader("Size", 100, SortMode.Descending))
+                other.AddSite(New SiteNode(AccessFlags.Option512, "b"), "1")
+                other.AddSite(New SiteNode(AccessFlags.Option512, "a"), "2")
+                other.ClickHeader(0)
+                Assert.Equal({"a", "b"}, other.Column(0))
+            End Using
         End Using
     End Sub
 

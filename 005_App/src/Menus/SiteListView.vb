@@ -68,6 +68,9 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
     ''' </summary>
     Friend Property SourceTree() As SharePointTreeView
 
+    ' The sorter from the last header click in this list, or Nothing after a reload.
+    Private lastSorter As ColumnSorter
+
 #End Region
 
 #Region " Add site to listview "
@@ -162,6 +165,7 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
         ' Clear removes both items and columns. Afterwards the list holds one empty Name column,
         ' 250 wide.
         Me.Clear()
+        lastSorter = Nothing
         Me.View = View.Details
         Me.AddColumn(New SortableColumnHeader(App.Login.Strings.NameColumnText(), 250, SortMode.Descending))
     End Sub
@@ -221,7 +225,8 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
         Try
             ' A header that is not a SortableColumnHeader makes the cast throw, so the list is not
             ' resorted. Setting ListViewItemSorter starts the sort.
-            Me.ListViewItemSorter = New ColumnSorter(e.Column, CType(Me.Columns(e.Column), SortableColumnHeader).SortMode)
+            lastSorter = New ColumnSorter(e.Column, CType(Me.Columns(e.Column), SortableColumnHeader).SortMode, lastSorter)
+            Me.ListViewItemSorter = lastSorter
         Catch ex As System.Exception
             Global.Logging.LogManager.GetInstance().WriteToLog(App.Login.Strings.SiteListViewLogSource(), App.Login.Strings.ColumnClickError(), ex.Message)
         Finally
@@ -241,9 +246,9 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
         ' Specifies the column type
         Private columnMode As SortMode = SortMode.Descending
         ' Sets the previously clicked column.
-        Private Shared lastColumn As Integer = -1
+        Private lastColumn As Integer = -1
         ' Sets the sort order to Ascending
-        Private Shared ascending As Boolean = True
+        Private ascending As Boolean = True
 
         Public Sub New()
             MyBase.New()
@@ -253,14 +258,21 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
             MyBase.New()
             sortColumn = column
             columnMode = columnType
-            ' Clicking column 1 sorts ascending, clicking it again sorts descending, and clicking
-            ' column 2 sorts ascending again.
+            ' A new sorter sorts ascending; the overload that takes the previous sorter reverses
+            ' the order when the same column is clicked again.
             If lastColumn = sortColumn Then
                 ascending = Not (ascending)
             Else
                 ascending = True
             End If
             lastColumn = sortColumn
+        End Sub
+
+        Public Sub New(ByVal column As Integer, ByVal columnType As SortMode, ByVal previous As ColumnSorter)
+            Me.New(column, columnType)
+            If previous IsNot Nothing AndAlso previous.lastColumn = column Then
+                ascending = Not previous.ascending
+            End If
         End Sub
 
         Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
