@@ -77,9 +77,9 @@ Partial Public Class PageSearcher
                 End If
                 Dim AllProperties As Dictionary(Of String, Hashtable) = _clientHelper.Authenticator.GetRecordsByKey(request.Url, ItemRelativeUrl)
                 Dim VersionNode As XmlElement
-                ' AllProps is declared outside the loop and is only replaced when the file-name
-                ' attribute matches a rule. A version without that attribute, or with a name that
-                ' has no matching key, is reported with the previous version's properties.
+                ' AllProps is declared outside the loop and is reset for each version. A version
+                ' without the file-name attribute, or with a name that has no matching key, is
+                ' reported with no properties.
                 Dim AllProps As Hashtable = Nothing
                 Dim IsNewItemProperty As Boolean = True
                 Dim Index As Integer = 0
@@ -87,6 +87,7 @@ Partial Public Class PageSearcher
                 For Each VersionNode In Versions
                     ' A failure on one version is logged, and the loop carries on with the next.
                     Try
+                        AllProps = Nothing
                         ' Check for file by version property
                         If VersionNode.HasAttribute(Decompressor.bit()) Then
                             Dim FileName As String = VersionNode.Attributes(Decompressor.bit()).Value
