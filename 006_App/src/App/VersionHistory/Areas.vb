@@ -79,15 +79,16 @@ Public Class Area2
 
     Public ReadOnly Property SubAreas() As AreaCollection
         Get
-            ' The first read sends the request and caches the collection. Later reads return that
+            ' The first successful read sends the request and caches the collection. Later reads return that
             ' same collection, even if empty, and never ask the server again.
             If _subAreas Is Nothing Then
-                ' The collection is assigned before the request. If the request throws, later
-                ' reads get this partly filled collection and do not retry.
-                _subAreas = New AreaCollection(Me)
+                ' The collection is cached only after the request completes. If the request throws,
+                ' nothing is cached and the next read sends the request again.
+                Dim areas As New AreaCollection(Me)
                 ' The collection is passed as the collect target, so sub-areas arrive through its
                 ' OnCollect.
-                Me._client.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectSubArea, _subAreas, False)
+                Me._client.ExecuteRequest(Pelvera.Office.SharePoint.Remoting.RequestManagement.RequestType.CollectSubArea, areas, False)
+                _subAreas = areas
             End If
             Return _subAreas
         End Get
