@@ -290,9 +290,9 @@ Namespace App.VersionHistory
 
 				oMeta = _parent.ParentList
 				listGuid = oMeta.Id
-				' Dates read back from the property sets are parsed with the list's language. The
-				' second argument, False, means user overrides of that culture are not applied.
-				ci = New System.Globalization.CultureInfo(oMeta.LanguageCode, False)
+				' Dates read back from the property sets are parsed with the thread culture, the
+				' same culture CStr uses when it turns the stored DateTime into text.
+				ci = System.Globalization.CultureInfo.CurrentCulture
 				itemid = _parent(Decompressor.IdField()).ToString()
 
 
@@ -328,7 +328,7 @@ Namespace App.VersionHistory
 							ps = _parent.RawFields
 							' This relies on LoadItemHistory having already written the modified
 							' date under ModifiedDateTimeKey. Without it, ContainsKey fails and no
-							' past value is applied. The stored date is parsed with the list's
+							' past value is applied. The stored date is parsed with the thread
 							' culture and treated as UTC.
 							If Not ps Is Nothing AndAlso ps.ContainsKey(Decompressor.ModifiedDateTimeKey()) AndAlso DateTime.TryParse(CStr(ps(Decompressor.ModifiedDateTimeKey())), ci, DateTimeStyles.AdjustToUniversal Or DateTimeStyles.AssumeUniversal, factualModifiedDate) Then
 								' Passing True picks the earliest row modified on or after this
@@ -550,7 +550,7 @@ Namespace App.VersionHistory
 						Dim subfield As XmlElement = DirectCast(childnodelist.Current, XmlElement)
 						Try
 							inputDate = ServiceClient.ParseDateTime(subfield.Attributes(Decompressor.ModifiedField()).Value)
-							Modified_x0020_Val = CStr(IIf(Not (subfield.Attributes(fieldName).Value Is DBNull.Value), subfield.Attributes(fieldName).Value, ""))
+							Modified_x0020_Val = subfield.GetAttribute(fieldName)
 						Catch ex As Exception
 							Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.GeneralLogSource(), Decompressor.FieldVersionTableErrorKey(), ex.Message)
 							inputDate = DateTime.UtcNow
