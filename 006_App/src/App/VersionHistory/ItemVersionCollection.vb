@@ -56,7 +56,7 @@ Namespace App.VersionHistory
         ''' </summary>
         Public ReadOnly Property ItemID() As Integer Implements IItemCollection.ItemID
             Get
-                Return _parent.ListType
+                Return CInt(_parent(Decompressor.ListItemIdKey()).ToString())
             End Get
         End Property
 
@@ -733,6 +733,7 @@ InternalExit:
             ' counter Count, which is the first node, and the version items read 1, 2 and so on,
             ' starting from the last node.
             For Each _xcdrXmlChildNode As XmlElement In pViewFieldCollection.ChildNodes
+                _Version = String.Empty
                 Try
                     _modTime = ServiceClient.ParseDateTime(_xcdrXmlChildNode.Attributes(Decompressor.ModifiedAttribute()).Value)
                     ' A node without this attribute throws here. The catch logs it, and the row is
