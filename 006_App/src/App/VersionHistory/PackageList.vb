@@ -38,7 +38,7 @@ Namespace App.VersionHistory
         Friend Function AddItem(ByVal objDocument As RemoteDocument) As Integer
             ' Documents are appended in call order with no duplicate check, so the same document
             ' can be added twice.
-            InnerList.Add(objDocument)
+            Return InnerList.Add(objDocument)
 
         End Function
 
