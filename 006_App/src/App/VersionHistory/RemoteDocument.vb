@@ -725,7 +725,7 @@ Namespace App.VersionHistory
 
             ' The name must not already be among the collection's keys; only then is the value
             ' added.
-            If (Array.IndexOf(Me.mobjParameters.AllKeys, name) = -1) Then
+            If Not Array.Exists(Me.mobjParameters.AllKeys, Function(k) String.Compare(k, name, True, CultureInfo.InvariantCulture) = 0) Then
                 Me.mobjParameters.Set(name, value)
 
             End If
