@@ -21,7 +21,7 @@ Public Class FolderCollection
     End Property
 
     Friend Function AddFolder(ByVal folder As RemoteObject) As Integer
-        InnerList.Add(folder)
+        Return InnerList.Add(folder)
     End Function
 End Class
 
@@ -760,7 +760,8 @@ Partial Public Class SharePointList
 
         _requireCheckout = PermissionParser.ParseBool(properties.RequireCheckout, _requireCheckout)
 
-        _version = PermissionParser.ParseBool(properties.Version, _version)
+        Dim parsedVersion As Integer
+        If Integer.TryParse(properties.Version, parsedVersion) Then _version = parsedVersion
 
     End Sub
 
