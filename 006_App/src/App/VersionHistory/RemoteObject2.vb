@@ -474,6 +474,8 @@ Namespace App.VersionHistory
 			If Context.RequestManager.Authenticator.SubmitListRequest(Context.Url, ToRelativePath(Path)) Then
 				mStatus = RemoteObjectStatus.NotVerified
 				mExists = False
+				mFields = Nothing
+				mFieldsLoaded = False
 				Return True
 			End If
 			Return False
