@@ -74,9 +74,13 @@ Namespace App.VersionHistory
                 w = Me.Context.RequestManager.Collector
                 webUrl = Me.Context.Url
 
-                ' Only the remote definition is deleted. The role stays in this collection's inner
-                ' list, so lookups here can still find it.
+                ' The remote definition is deleted first. The matching role is then taken out of
+                ' this collection's inner list, so lookups here no longer find it.
                 w.RemoveRole(webUrl, role.Name)
+                Dim existing As RoleDefinition = Me.Item(role.Name)
+                If Not existing Is Nothing Then
+                    Me.InnerList.Remove(existing)
+                End If
                 result = True
             Catch ex As Exception
                 ' Any service failure is logged and reported as False, never thrown.
