@@ -1,4 +1,7 @@
+Imports System.Collections
 Imports System.Net
+Imports System.Reflection
+Imports System.Runtime.Serialization
 Imports App.SharePoint.Sync
 Imports App.VersionHistory
 Imports Pelvera.Office.SharePoint.Remoting.PeopleManagement
@@ -255,6 +258,29 @@ Public Class Part006Tests
         Dim both As Pelvera.Office.SharePoint.Remoting.SPRights = Pelvera.Office.SharePoint.Remoting.SPRights.AddListItems Or Pelvera.Office.SharePoint.Remoting.SPRights.ApplyStyleSheets
         Assert.Equal(Pelvera.Office.SharePoint.Remoting.SPBasePermissions.AddListItems Or Pelvera.Office.SharePoint.Remoting.SPBasePermissions.ApplyStyleSheets, PermissionParser.ToBasePermissions(both))
     End Sub
+
+    ' Copying a list: a column's update schema carries the source's definition (a safe copy keeps
+    ' the target's own), and the list version that an update returns is kept as a number.
+    <Fact>
+    Public Sub ColumnCopiesAndListUpdatesKeepTheirValues()
+        Dim target As SharePointField = Column("Old"), source As SharePointField = Column("New")
+        Dim update As Pelvera.Office.SharePoint.Remoting.Schema.FieldUpdateSchema = target.GetUpdateSchema(source, RemoteObjectCopyType.Equivalent)
+        Assert.Equal("New", update.DisplayName)
+        Assert.Equal({"A"}, update.Choices)
+        Assert.Equal("Old", target.GetUpdateSchema(source, RemoteObjectCopyType.DataLossSafe).DisplayName)
+
+        Dim list = CType(FormatterServices.GetUninitializedObject(GetType(SharePointList)), SharePointList)
+        GetType(SharePointList).GetMethod("ApplyListProperties", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New Pelvera.Office.SharePoint.Remoting.Schema.ListPropertiesSchema With {.Version = "3"}})
+        Assert.Equal(3, list.Version)
+    End Sub
+
+    Private Shared Function Column(ByVal displayName As String) As SharePointField
+        Dim field = CType(FormatterServices.GetUninitializedObject(GetType(SharePointField)), SharePointField)
+        GetType(SharePointField).GetField("m_strFieldInternalName", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(field, "Col")
+        GetType(SharePointField).GetField("m_strFieldDisplayName", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(field, displayName)
+        GetType(SharePointField).GetField("m_strChoices", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(field, New Specialized.StringCollection From {"A"})
+        Return field
+    End Function
 
     ' J13: the sub-areas of a portal area, each with its web address below the site collection.
     <Fact>

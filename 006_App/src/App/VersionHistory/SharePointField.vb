@@ -122,12 +122,18 @@ Namespace App.VersionHistory
                 update.Group = source.Group
                 update.Type = source.Type
                 update.FromBaseType = source.FromBaseType
-                update.Choices.AddRange(source.Choices)
+                If source.Choices IsNot Nothing Then
+                    For Each choice As String In source.Choices
+                        update.Choices.Add(choice)
+                    Next
+                End If
 
             ElseIf (copy = RemoteObjectCopyType.DataLossSafe) Then
 
                 update = GetUpdateSchema(Me, RemoteObjectCopyType.Equivalent)
             End If
+
+            Return update
 
         End Function
 
