@@ -702,6 +702,7 @@ Namespace App.VersionHistory
                     '1. Retrieve the member views.
                     For Each ViewObject As ListView In diff
                         Dim ViewSchemaObject As Pelvera.Office.SharePoint.Remoting.Schema.ViewDescriptor
+                        ExecutionFlag = True
                         Try
                             ' Build the view schema from the view object
                             ViewSchemaObject = New Pelvera.Office.SharePoint.Remoting.Schema.ViewDescriptor()
