@@ -440,7 +440,7 @@ Namespace Pelvera.Office.SharePoint.Remoting.Schema
             Me.Name = Name
             Me.Description = Description
             Me.OwnerId = OwnerId
-            Me.OwnerIsUser = True
+            Me.OwnerIsUser = OwnerIsUser
         End Sub
     End Class
 
@@ -490,7 +490,7 @@ Namespace Pelvera.Office.SharePoint.Remoting.Schema
         End Sub
     End Class
     <Serializable()> _
-    Friend Class RoleInfoDescriptor
+    Public Class RoleInfoDescriptor
         <System.Xml.Serialization.XmlArray("GetRoleInfo"), System.Xml.Serialization.XmlArrayItem("Role")> _
         Public RoleInfo As New List(Of XRole)
     End Class
