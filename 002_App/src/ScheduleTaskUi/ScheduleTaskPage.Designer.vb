@@ -372,10 +372,12 @@ Partial Public Class ScheduleTaskPage
         Me.DayOfMonthLabel.Text = StringTable.TextAt11852Len30()
         Me.DayOfMonthBox.Location = New System.Drawing.Point(64, 24)
         Me.DayOfMonthBox.Maximum = New Decimal(New Integer() {31, 0, 0, 0})
+        Me.DayOfMonthBox.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.DayOfMonthBox.Name = StringTable.TextAt6048Len22()
         Me.DayOfMonthBox.Size = New System.Drawing.Size(56, 21)
         Me.DayOfMonthBox.TabIndex = 1
         Me.DayOfMonthBox.Tag = StringTable.TextAt64Len2()
+        Me.DayOfMonthBox.Value = New Decimal(New Integer() {1, 0, 0, 0})
         Me.DayOfMonthRadio.Checked = True
         Me.DayOfMonthRadio.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.DayOfMonthRadio.Location = New System.Drawing.Point(20, 24)
