@@ -83,6 +83,7 @@ Public Class CredentialsDialog
     Private Sub ProfileBrowseButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ProfileBrowseButton.Click
         Dim credentialProfileform As New ProfileManagerForm
         credentialProfileform.ShowDialog(Me)
+        credentialProfileform.Dispose()
         ' The list is reloaded because profiles may have been added or removed in the manager
         ' form.
         populateProfileList()
