@@ -594,18 +594,18 @@ Public Class RuleEditorForm
                     If index = 0 Then
                         ' For the first rule a bracket is removed only at position 0, which is
                         ' where ReOrderRule puts it.
-                        If actualRule.StartsWith(StringTable.TextAt2412Len2()) Then
+                        If actualRule.StartsWith(StringTable.TextAt2412Len2()) AndAlso displayRule.StartsWith(StringTable.TextAt2412Len2()) Then
                             displayRule = displayRule.Substring(1)
                             actualRule = actualRule.Substring(1)
                         End If
-                    ElseIf actualRule.IndexOf(StringTable.TextAt2412Len2(), 4, 1) <> -1 Then
+                    ElseIf actualRule.IndexOf(StringTable.TextAt2412Len2(), 4, 1) <> -1 AndAlso displayRule.IndexOf(StringTable.TextAt2412Len2(), 4, 1) <> -1 Then
                         displayRule = displayRule.Substring(0, 4) + displayRule.Substring(5)
                         actualRule = actualRule.Substring(0, 4) + actualRule.Substring(5)
                     End If
                 Else
                     ' One trailing TextAt2512Len2 is removed per click, matching ReOrderRule,
                     ' which appends it at the end.
-                    If actualRule.EndsWith(StringTable.TextAt2512Len2()) Then
+                    If actualRule.EndsWith(StringTable.TextAt2512Len2()) AndAlso displayRule.EndsWith(StringTable.TextAt2512Len2()) Then
                         displayRule = displayRule.Substring(0, displayRule.Length - 1)
                         actualRule = actualRule.Substring(0, actualRule.Length - 1)
                     End If
