@@ -97,19 +97,19 @@ Namespace Menus
                 titleResult = result
                 Try
                     Try
-                        m_rawUrl = titleResult.Name
-                        m_title = titleResult.Value
+                        m_webTitle = titleResult.Name
+                        m_webUrl = titleResult.Value
                         ' Name is the web's title and Value its URL, as ResultCollection reads them,
                         ' so the node text is the title when UseDisplayName is set and the URL otherwise.
-                        m_relativeUrl = m_title
+                        m_relativeUrl = m_webUrl
                         m_nodeIndex = (m_nodeIndex + 1)
                         m_browser.processStatusUpdater.SetCancelEnabled(True)
-                        m_browser.processStatusUpdater.UpdateStatus((App.Login.Strings.LoadingFolderStatus + (m_title + App.Login.Strings.StatusSuffix)), CInt(((CType(m_nodeIndex, Double) _
+                        m_browser.processStatusUpdater.UpdateStatus((App.Login.Strings.LoadingFolderStatus + (m_webUrl + App.Login.Strings.StatusSuffix)), CInt(((CType(m_nodeIndex, Double) _
                                                         / CType(m_browser._progressTotal, Double)) _
                                                         * CType(100, Double))))
-                        m_currentNode = New SiteNode(AccessFlags.Title, CType(IIf(m_browser.UseDisplayName, m_rawUrl, m_relativeUrl), String), m_title)
+                        m_currentNode = New SiteNode(AccessFlags.Title, CType(IIf(m_browser.UseDisplayName, m_webTitle, m_relativeUrl), String), m_webUrl)
                         m_currentNode.Nodes.Add(New SiteNode(AccessFlags.TmpNode, App.Login.Strings.TemporaryNodeText))
-                        m_currentNode.ToolTipText = (App.Login.Strings.ToolTipTitleLabel + (m_title + (App.Login.Strings.ToolTipNameLabel + (m_rawUrl + (App.Login.Strings.ToolTipUrlLabel + m_relativeUrl)))))
+                        m_currentNode.ToolTipText = (App.Login.Strings.ToolTipTitleLabel + (m_webUrl + (App.Login.Strings.ToolTipNameLabel + (m_webTitle + (App.Login.Strings.ToolTipUrlLabel + m_relativeUrl)))))
                         m_currentNode.SetNodeType(AccessFlags.Title)
                         m_browser.Invoke(New AddNodeHandler(AddressOf m_parentItem.Nodes.Add), New Object() {m_currentNode})
                         If m_browser.IsResultsActive Then
@@ -140,9 +140,9 @@ Namespace Menus
 
             Private m_nodeIndex As Integer = 0
 
-            Private m_rawUrl As String
+            Private m_webTitle As String
 
-            Private m_title As String
+            Private m_webUrl As String
 
             Private m_relativeUrl As String
         End Class
