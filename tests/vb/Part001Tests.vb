@@ -53,7 +53,7 @@ Public Class Part001Tests
     End Sub
 
     ''' <summary>
-    ''' J1 as a user starts it: the task is found in the store, then the licence check (002's
+    ''' As a user starts it: the task is found in the store, then the licence check (002's
     ''' EvaluationRunner, as the console's) finds no licence component and, reading its hidden
     ''' message, throws; the crash handler logs it and the run ends before any record.
     ''' </summary>
@@ -69,7 +69,7 @@ Public Class Part001Tests
 
     ''' <summary>
     ''' The arguments: their count, a task name, the task in the store's list, ignored and invalid
-    ''' switches, and the dry-run marker of the task type (J5).
+    ''' switches, and the dry-run marker of the task type.
     ''' </summary>
     <Fact>
     Public Sub ArgumentsNameATaskOfTheListAndItsSwitches()
@@ -138,7 +138,7 @@ Public Class Part001Tests
     End Sub
 
     ''' <summary>
-    ''' J2 behind the licence check: the progress window runs a saved task through 009's service.
+    ''' Behind the licence check: the progress window runs a saved task through 009's service.
     ''' The task's site is a closed local port, so the run is incomplete; the run record, the
     ''' activity folder (named by the run key) and the exit code tell so.
     ''' </summary>

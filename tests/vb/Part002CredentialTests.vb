@@ -23,7 +23,7 @@ Public Class Part002CredentialTests
     End Sub
 
     ''' <summary>
-    ''' J22: OK with a named user (DOMAIN\user) and a password to keep stores the user's profile;
+    ''' OK with a named user (DOMAIN\user) and a password to keep stores the user's profile;
     ''' a name beginning with a backslash is refused with a hidden message.
     ''' </summary>
     <Fact>
@@ -48,7 +48,7 @@ Public Class Part002CredentialTests
     End Sub
 
     ''' <summary>
-    ''' J23 and J14: the profile list and the metadata file viewer build, and stop when shown: the
+    ''' The profile list and the metadata file viewer build, and stop when shown: the
     ''' key of the work their busy indicator runs is hidden.
     ''' </summary>
     <Fact>

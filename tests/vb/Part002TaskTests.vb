@@ -20,7 +20,7 @@ Public Class Part002TaskTests
     End Sub
 
     ''' <summary>
-    ''' J18: the copy looks the source up in the task table whose name is hidden; the read throws,
+    ''' The copy looks the source up in the task table whose name is hidden; the read throws,
     ''' and so does the log entry of the failure (its texts are hidden too), so nothing is copied.
     ''' </summary>
     <Fact>
@@ -44,7 +44,7 @@ Public Class Part002TaskTests
     End Sub
 
     ''' <summary>
-    ''' J19: the task summary starts its page with markup that is hidden.
+    ''' The task summary starts its page with markup that is hidden.
     ''' </summary>
     <Fact>
     Public Sub TaskSummaryStopsAtItsHiddenMarkup()

@@ -15,7 +15,7 @@ Public Class Part002WizardTests
     Inherits OwnFolders
 
     ''' <summary>
-    ''' J1/J2 as the console starts them: ShowWizard first runs the wizard's licence check
+    ''' As the console starts them: ShowWizard first runs the wizard's licence check
     ''' (EvaluationRunner), whose licence component ProgId and error message are hidden.
     ''' </summary>
     <Fact>

@@ -33,8 +33,8 @@ Public Class Part004Tests
     End Sub
 
     ''' <summary>
-    ''' J1, started as a user starts it: the data store is checked (its folder made) and the
-    ''' error log opened in it. The start then stops making the wizard form (see J2) and shows
+    ''' Started as a user starts it: the data store is checked (its folder made) and the
+    ''' error log opened in it. The start then stops making the wizard form and shows
     ''' that error in the crash handler's message box, so the process is ended here.
     ''' </summary>
     <Fact>
@@ -57,7 +57,7 @@ Public Class Part004Tests
     End Sub
 
     ''' <summary>
-    ''' J2: the wizard form takes its banner logo from My.Resources, whose base name
+    ''' The wizard form takes its banner logo from My.Resources, whose base name
     ''' (EmbeddedStrings.ResourceBaseName) is hidden, and the navigator's view names are hidden,
     ''' so Start finds no first page. The options page, which sets what the cleanup does, works.
     ''' </summary>
@@ -85,7 +85,7 @@ Public Class Part004Tests
     End Sub
 
     ''' <summary>
-    ''' J3, the progress page's worker with every option: the stored profiles go (007 keeps them
+    ''' The progress page's worker with every option: the stored profiles go (007 keeps them
     ''' as Win32Password credentials). The tasks step reads the store's task table under a hidden
     ''' name (EmbeddedStrings.TextAt402Len8) and stops there, before the data-folder step; that
     ''' step on its own removes the data folders.

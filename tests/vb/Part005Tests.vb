@@ -61,7 +61,7 @@ Public Class Part005Tests
         Return CType(Activator.CreateInstance(GetType(T), BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, args, Nothing), T)
     End Function
 
-    ' J1: the runner's login box. A name starting with a backslash is refused with a message; a
+    ' The runner's login box. A name starting with a backslash is refused with a message; a
     ' valid one closes the box with OK. The credential splits the name by SplitUserName, which
     ' stops at the hidden backslash text (Strings.qn): the password stays, the name is empty.
     <Fact>
@@ -88,7 +88,7 @@ Public Class Part005Tests
         End Using
     End Sub
 
-    ' J2: exporting a column of a list to CSV. Choosing the URL option loads the list's columns
+    ' Exporting a column of a list to CSV. Choosing the URL option loads the list's columns
     ' behind the busy indicator: 006's session resolves the web of the typed address (decoded)
     ' over the wire, then stops at its hidden server-version request (String.Format gets no
     ' format); the error is shown and kept as the factory's LastError, no column is loaded and
@@ -113,7 +113,7 @@ Public Class Part005Tests
         End Using
     End Sub
 
-    ' J3 and J5: the SharePoint tree reads its image list under a hidden resource key
+    ' The SharePoint tree reads its image list under a hidden resource key
     ' (Strings.yw), so the control, and the site picker dialog built on it, stop in
     ' InitializeComponent.
     <Fact>
@@ -140,7 +140,7 @@ Public Class Part005Tests
         End Function
     End Class
 
-    ' J4: the results list. Rows come in as the tree adds them; a header click sorts by that
+    ' The results list. Rows come in as the tree adds them; a header click sorts by that
     ' column, numbers as numbers, and a second click turns the order round; Ctrl+A selects all.
     <Fact>
     Public Sub ResultsListSortsNumbersAsNumbersAndTurnsTheOrderRound()
@@ -177,7 +177,7 @@ Public Class Part005Tests
         End Using
     End Sub
 
-    ' J6: the people picker reads its image list under a hidden resource key (Strings.aet), so
+    ' The people picker reads its image list under a hidden resource key (Strings.aet), so
     ' it stops in InitializeComponent, before its search (which 006 does in full) can run.
     <Fact>
     Public Sub PeoplePickerStopsAtItsHiddenImageListKey()
@@ -197,7 +197,7 @@ Public Class Part005Tests
         End Sub
     End Class
 
-    ' J7: the lookup value picker. Its first activation asks sitedata.asmx for the list's items;
+    ' The lookup value picker. Its first activation asks sitedata.asmx for the list's items;
     ' 006 then cuts the answer at a hidden marker and logs under a hidden source, so no row
     ' comes back. Of rows handed in as 006 hands them, the ticked ones give their items' ids, in
     ' their order.
@@ -225,7 +225,7 @@ Public Class Part005Tests
         End Using
     End Sub
 
-    ' J8: the CAML filter editor. Initialize lays out the ten operators and the Where root; the
+    ' The CAML filter editor. Initialize lays out the ten operators and the Where root; the
     ' list's fields are asked of lists.asmx, where 006 stops at the hidden name of the fields
     ' element. Given a field, the And button puts a condition under the root, then both
     ' conditions under an And; ExportXml writes the CAML (and shows it). The field's names are
@@ -260,7 +260,7 @@ Public Class Part005Tests
         End Using
     End Sub
 
-    ' J9: a menu item for a list view shows the view's name, is checked for the default view and
+    ' A menu item for a list view shows the view's name, is checked for the default view and
     ' calls its handler. 006 makes views only in its plain view request, which no request type
     ' asks for and whose attribute names are hidden, so the test makes the view itself.
     <Fact>

@@ -103,7 +103,7 @@ Public Class Part006Tests
         End Property
     End Class
 
-    ' J15: the web and the site collection of a page, through webs.asmx and sitedata.asmx.
+    ' The web and the site collection of a page, through webs.asmx and sitedata.asmx.
     <Fact>
     Public Sub UrlHelpersResolveWebSiteAndRelativePath()
         Using server As New Part006SoapServer()
@@ -121,7 +121,7 @@ Public Class Part006Tests
         End Using
     End Sub
 
-    ' J9: people search; every principal carries the number found.
+    ' People search; every principal carries the number found.
     <Fact>
     Public Sub PeopleSearchReportsEachPrincipalWithTheTotal()
         Using server As New Part006SoapServer()
@@ -144,12 +144,12 @@ Public Class Part006Tests
         End Using
     End Sub
 
-    ' J1: opening a session resolves the web of the address over the wire, then asks the
+    ' Opening a session resolves the web of the address over the wire, then asks the
     ' server's version by RPC, whose envelope, method and tag names are hidden strings: the job
-    ' stops there (String.Format gets no format). The jobs that start from an opened web (J2
-    ' find by URL, J4 folder contents, J5 documents, J6 list items, J11 lists, J12 sub-webs, J17
-    ' profiles) stop at the same point. Forms sign-in is skipped: the authentication proxy's
-    ' operation names are hidden too.
+    ' stops there (String.Format gets no format). The jobs that start from an opened web (find
+    ' by URL, folder contents, documents, list items, lists, sub-webs, profiles) stop at the
+    ' same point. Forms sign-in is skipped: the authentication proxy's operation names are
+    ' hidden too.
     <Fact>
     Public Sub OpenSessionResolvesTheWebThenStopsAtTheHiddenVersionRequest()
         Using server As New Part006SoapServer()
@@ -164,7 +164,7 @@ Public Class Part006Tests
         End Using
     End Sub
 
-    ' J3: the views of a list, each as its raw view element.
+    ' The views of a list, each as its raw view element.
     <Fact>
     Public Sub ViewCollectionReportsEveryViewElement()
         Using server As New Part006SoapServer()
@@ -183,7 +183,7 @@ Public Class Part006Tests
         End Using
     End Sub
 
-    ' J7: file versions. GetVersions goes out; matching the versions to the RPC records starts
+    ' File versions. GetVersions goes out; matching the versions to the RPC records starts
     ' with a hidden path prefix, and the failure is logged under a hidden log source: stops there.
     <Fact>
     Public Sub FileVersionsStopAfterGetVersionsAtAHiddenPrefix()
@@ -201,7 +201,7 @@ Public Class Part006Tests
         End Using
     End Sub
 
-    ' J8: the users of a web. The user and group proxy invokes its operations by hidden names,
+    ' The users of a web. The user and group proxy invokes its operations by hidden names,
     ' so nothing reaches the server.
     <Fact>
     Public Sub GroupUsersStopBeforeTheWireAtHiddenOperationNames()
@@ -249,7 +249,7 @@ Public Class Part006Tests
         End Property
     End Class
 
-    ' J10: a SharePoint 2003 role's rights become base permissions for the copy: the full mask
+    ' A SharePoint 2003 role's rights become base permissions for the copy: the full mask
     ' stays full, and otherwise each right that is wholly present adds its permissions.
     <Fact>
     Public Sub RightsMapToBasePermissions()
@@ -282,7 +282,7 @@ Public Class Part006Tests
         Return field
     End Function
 
-    ' J13: the sub-areas of a portal area, each with its web address below the site collection.
+    ' The sub-areas of a portal area, each with its web address below the site collection.
     <Fact>
     Public Sub SubAreasAreCollectedBelowTheSiteCollection()
         Using server As New Part006SoapServer()
@@ -308,7 +308,7 @@ Public Class Part006Tests
         End Using
     End Sub
 
-    ' J14: search. The search services' addresses below a web are hidden strings (and so is the
+    ' Search. The search services' addresses below a web are hidden strings (and so is the
     ' log source the failure is written under), so a scope request stops before the wire; a
     ' search request that starts cancelled does not run.
     <Fact>
@@ -366,7 +366,7 @@ Public Class Part006Tests
         End Property
     End Class
 
-    ' J16: the attachments of a list item, one URL each.
+    ' The attachments of a list item, one URL each.
     <Fact>
     Public Sub AttachmentsAreReportedByUrl()
         Using server As New Part006SoapServer()
