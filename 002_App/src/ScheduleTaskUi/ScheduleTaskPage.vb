@@ -374,8 +374,8 @@ Partial Public Class ScheduleTaskPage
         FrequencyCombo.SelectedIndex = 0
         ' The default start time is 300 seconds, or five minutes, after now.
         StartTimePicker.Value = DateAdd(DateInterval.Second, 300, DateTime.Now)
-        DaysIntervalBox.Value = CDec(CStr(1))
-        WeeksIntervalBox.Value = CDec(CStr(1))
+        DaysIntervalBox.Value = 1
+        WeeksIntervalBox.Value = 1
         MondayCheck.Checked = True
         TuesdayCheck.Checked = False
         WednesdayCheck.Checked = False
@@ -384,11 +384,11 @@ Partial Public Class ScheduleTaskPage
         SaturdayCheck.Checked = False
         SundayCheck.Checked = False
         DayOfMonthRadio.Checked = True
-        DayOfMonthBox.Value = CDec(CStr(1))
+        DayOfMonthBox.Value = 1
         WeekPartCombo.SelectedIndex = 0
         WeekDaysCombo.SelectedIndex = 0
         StartDatePicker.Value = Now
-        IdleIntervalBox.Value = CDec(CStr(10))
+        IdleIntervalBox.Value = 10
 
     End Sub
 

@@ -33,7 +33,7 @@ Namespace Menus
                         ' Catch reports it.
                         m_browser.processStatusUpdater.UpdateStatus((App.Login.Strings.LoadingSiteStatus + (areasResult.Title + App.Login.Strings.StatusSuffix)), CInt(((CType(m_nodeIndex, Double) _
                                                         / CType(m_browser._progressTotal, Double)) _
-                                                        * CType(100, Double))))
+                                                        * 100)))
                         ' IIf evaluates both arguments; both are plain strings here, so that has
                         ' no side effect.
                         m_currentNode = New SiteNode(AccessFlags.Web, CType(IIf(m_browser.UseDisplayName, areasResult.Title, areasResult.Url), String), areasResult.Id, areasResult.Url, App.Login.Strings.PathSeparator, App.Login.Strings.PathSeparator)
@@ -106,7 +106,7 @@ Namespace Menus
                         m_browser.processStatusUpdater.SetCancelEnabled(True)
                         m_browser.processStatusUpdater.UpdateStatus((App.Login.Strings.LoadingFolderStatus + (m_webUrl + App.Login.Strings.StatusSuffix)), CInt(((CType(m_nodeIndex, Double) _
                                                         / CType(m_browser._progressTotal, Double)) _
-                                                        * CType(100, Double))))
+                                                        * 100)))
                         m_currentNode = New SiteNode(AccessFlags.Title, CType(IIf(m_browser.UseDisplayName, m_webTitle, m_relativeUrl), String), m_webUrl)
                         m_currentNode.Nodes.Add(New SiteNode(AccessFlags.TmpNode, App.Login.Strings.TemporaryNodeText))
                         m_currentNode.ToolTipText = (App.Login.Strings.ToolTipTitleLabel + (m_webUrl + (App.Login.Strings.ToolTipNameLabel + (m_webTitle + (App.Login.Strings.ToolTipUrlLabel + m_relativeUrl)))))

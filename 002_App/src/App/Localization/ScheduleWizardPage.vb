@@ -289,8 +289,8 @@ Namespace App.Localization
         RunTypeCombo.SelectedIndex = 0
         ' Default start is 300 seconds from now, e.g. 10:00:00 becomes 10:05:00.
         StartTimePicker.Value = DateAdd(DateInterval.Second, 300, Date.Now)
-        DaysIntervalBox.Value = CDec(CStr(1))
-        WeeksIntervalBox.Value = CDec(CStr(1))
+        DaysIntervalBox.Value = 1
+        WeeksIntervalBox.Value = 1
         MondayCheck.Checked = True
         TuesdayCheck.Checked = False
         WednesdayCheck.Checked = False
@@ -299,11 +299,11 @@ Namespace App.Localization
         SaturdayCheck.Checked = False
         SundayCheck.Checked = False
         MonthlyDayRadio.Checked = True
-        DayOfMonthBox.Value = CDec(CStr(1))
+        DayOfMonthBox.Value = 1
         WeekPartCombo.SelectedIndex = 0
         WeekDayCombo.SelectedIndex = 0
         OnceDatePicker.Value = Now
-        IdleIntervalBox.Value = CDec(CStr(10))
+        IdleIntervalBox.Value = 10
 
     End Sub
 
