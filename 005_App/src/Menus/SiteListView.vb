@@ -245,8 +245,6 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
         Private sortColumn As Integer = 0
         ' Specifies the column type
         Private columnMode As SortMode = SortMode.Descending
-        ' Sets the previously clicked column.
-        Private lastColumn As Integer = -1
         ' Sets the sort order to Ascending
         Private ascending As Boolean = True
 
@@ -254,24 +252,16 @@ Public Class SiteListView : Inherits System.Windows.Forms.ListView
             MyBase.New()
         End Sub
 
-        Public Sub New(ByVal column As Integer, ByVal columnType As SortMode)
+        Public Sub New(ByVal column As Integer, ByVal columnType As SortMode, ByVal previous As ColumnSorter)
             MyBase.New()
             sortColumn = column
             columnMode = columnType
-            ' A new sorter sorts ascending; the overload that takes the previous sorter reverses
-            ' the order when the same column is clicked again.
-            If lastColumn = sortColumn Then
-                ascending = Not (ascending)
+            ' A click sorts ascending; clicking the same column again, as the list's previous
+            ' sorter shows, turns the order round.
+            If previous IsNot Nothing AndAlso previous.sortColumn = sortColumn Then
+                ascending = Not (previous.ascending)
             Else
                 ascending = True
-            End If
-            lastColumn = sortColumn
-        End Sub
-
-        Public Sub New(ByVal column As Integer, ByVal columnType As SortMode, ByVal previous As ColumnSorter)
-            Me.New(column, columnType)
-            If previous IsNot Nothing AndAlso previous.lastColumn = column Then
-                ascending = Not previous.ascending
             End If
         End Sub
 
