@@ -799,7 +799,7 @@ Partial Public Class RemoteObject
         Name = EncodingHelpers.EncodeFieldName(Name)
 
         ' The value is only written when no key equal to the encoded name exists yet.
-        If Not Array.Exists(m_Overrides.AllKeys, Function(k) String.Equals(k, Name, StringComparison.InvariantCultureIgnoreCase)) Then
+        If Not Array.Exists(m_Overrides.AllKeys, Function(k) String.Compare(k, Name, True, CultureInfo.InvariantCulture) = 0) Then
             m_Overrides.Set(Name, Value)
         End If
 
