@@ -726,13 +726,14 @@ namespace Pelvera.SPListM.Services
         }
 
         [WebMethod]
+        [SoapHeader("UpdaterHeader", Direction=SoapHeaderDirection.In)]
         public System.Boolean OverwriteCheckIn(System.String itemUrl, System.String comments)
         {
             System.Boolean checkedIn = false;
             SPWeb web = SPContext.Current.Web;
             SPFile file = null;
             try {
-                if (web != null) {
+                if (this.IsAuthorizedListItemUpdate() && web != null) {
                     file = web.GetFile(itemUrl);
                     if (file != null) {
                         if (file.CheckOutStatus != SPFile.SPCheckOutStatus.None) {
@@ -1022,8 +1023,9 @@ namespace Pelvera.SPListM.Services
 
         private Boolean IsAuthorizedListItemUpdate()
         {
-            // Item and attachment calls carry a fixed token with no update type, so any request
-            // code is taken; the ticket and the parity are checked as for the other updates.
+            // Item and attachment calls carry a fixed token with no update type, and a check-in
+            // the last header set, so any request code is taken; the ticket and the parity are
+            // checked as for the other updates.
             return this.IsAuthorizedUpdate(UpdaterHeader != null ? this.GetRequestCode(UpdaterHeader.RequestToken) : 0, Int32.MinValue, Int32.MaxValue);
         }
 

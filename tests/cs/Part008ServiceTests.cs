@@ -112,11 +112,11 @@ public class Part008ServiceTests : IClassFixture<Part008Host>
     }
 
     [Fact]
-    public void OverwriteCheckInChecksTheFileIn()
+    public void OverwriteCheckInStopsAtTheTicketCheck()
     {
-        SPMetadataUpdaterService client = Client();
-        Assert.True(client.OverwriteCheckIn("/Shared Documents/Budget.xlsx", "Imported"));
-        Assert.ThrowsAny<SoapException>(() => client.OverwriteCheckIn("/Shared Documents/Budget.xlsx", "Again"));
+        // The method wraps what it throws in a client fault of the message alone.
+        SoapException fault = Assert.ThrowsAny<SoapException>(() => Client().OverwriteCheckIn("/Shared Documents/Budget.xlsx", "Imported"));
+        Assert.Equal(SoapException.ClientFaultCode, fault.Code);
     }
 
     [Fact]

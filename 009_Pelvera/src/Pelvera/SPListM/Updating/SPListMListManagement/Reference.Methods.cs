@@ -120,6 +120,7 @@ namespace Pelvera.SPListM.Updating.SPListMListManagement {
         }
         
         /// <remarks/>
+        [System.Web.Services.Protocols.SoapHeaderAttribute("SPMetadataUpdaterHeaderValue")]
         [System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://schemas.microsoft.com/sharepoint/soap/OverwriteCheckIn", RequestNamespace="http://schemas.microsoft.com/sharepoint/soap/", ResponseNamespace="http://schemas.microsoft.com/sharepoint/soap/", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)]
         public bool OverwriteCheckIn(string itemUrl, string comments) {
             object[] results = this.Invoke("OverwriteCheckIn", new object[] {
