@@ -302,6 +302,11 @@ public class Part009ServiceTests
                 Assert.Equal("The list was not updated: the SharePoint list is not valid.", updater.Result.Message);
                 Assert.True(updater.Result.Created);
             }
+            // An aborted run that left the list updated in part is no success.
+            ForwardMessages.Update_List_Types aborted = new ForwardMessages.Update_List_Types();
+            aborted.ErrorStatus = "The operation was aborted.";
+            aborted.CreatedOrOverwittenCompletely = false;
+            Assert.False(new UpdateList(aborted).Result);
         }
         finally
         {

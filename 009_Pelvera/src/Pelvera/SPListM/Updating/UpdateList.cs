@@ -41,11 +41,11 @@ namespace Pelvera.SPListM.Updating
 			// GetErrorMessage matches on DestinationURL, so it holds the status code until the
 			// message is chosen.
 			DestinationURL = info.ErrorStatus;
-			// Counts as success only when no exception was raised and either the status is NoError
-			// or the list was not created or overwritten completely.
+			// Counts as success only when no exception was raised, the status is NoError and the
+			// list was created or overwritten completely.
 			Result = ((!info.ThereIsAnyException) &&
-				((info.ErrorStatus == ErrorStatus.ErrorStatusValues.NoError) ||
-				(!info.CreatedOrOverwittenCompletely)));
+				((info.ErrorStatus == ErrorStatus.ErrorStatusValues.NoError) &&
+				(info.CreatedOrOverwittenCompletely)));
 			// Overwritten by GetErrorMessage, which sets it from the status match rather than from
 			// Result.
 			Created = Result;
