@@ -153,7 +153,7 @@ Public Class Part003Tests
     ''' <summary>
     ''' Copy Task (RunAsTaskForm) checks the new name against the task list and the reserved
     ''' names before it hands the copy to the task wizard's copier (002 TaskCopier), which stops at
-    ''' its hidden task-table name: the dialog still closes with OK and nothing is copied.
+    ''' its hidden task-table name: nothing is copied and the dialog does not close with OK.
     ''' </summary>
     <Fact>
     Public Sub CopyTaskChecksTheNewName()
@@ -168,7 +168,7 @@ Public Class Part003Tests
             destination.Text = "Weekly copy"
             copyForm.AcceptButton.PerformClick()
             Assert.Equal("Weekly copy", copyForm.DestinationName)
-            Assert.Equal(DialogResult.OK, copyForm.DialogResult)
+            Assert.Equal(DialogResult.None, copyForm.DialogResult)
         End Using
         Assert.False(Directory.Exists(Path.Combine(CredentialNameSplitter.UserApplicationPath, "Weekly copy")))
     End Sub

@@ -135,13 +135,12 @@ Public Class RunAsTaskForm
                 ' The duplicating message is logged before the copy, so it appears even when the
                 ' copy fails.
                 CopyTasks.CopyTask(SourceName, DestinationName, RunAsName, Password)
+                ' Only a copy that went through closes the dialog with OK. A failed copy is
+                ' logged and the dialog stays open.
+                Me.DialogResult = DialogResult.OK
             Catch ex As Exception
                 Dim ReportActivity As Global.Logging.Logger = Global.Logging.LogManager.GetInstance()
                 ReportActivity.WriteToLog(CommonStrings.ErrorLabel, CommonStrings.CheckLogFile, SourceName, ex.Message)
-            Finally
-                ' This runs even when the copy throws, so the dialog always closes with OK once
-                ' validation passes. A failed copy shows up only in the log, never in the result.
-                Me.DialogResult = DialogResult.OK
             End Try
         End If
     End Sub
