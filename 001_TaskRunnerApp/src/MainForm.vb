@@ -225,15 +225,20 @@ Partial Public Class MainForm
 
         Finally
             ' This block always runs, even on abort. The record is saved before persistence is
-            ' closed, and the application exits last.
+            ' closed, and the exit is handed to the UI thread last, so the form's closing runs
+            ' there and never waits on this thread. A window closed already needs no exit.
             Logging.LogManager.GetInstance().WriteToLog(StringResources.FormName(), StringResources.RunTaskLogTag(), Program._lastError)
             Program.SaveRunRecord(Program._lastError, True)
             _replicationManager.CloseTaskActivityPersistance()
-            deInitializeRunner()
+            If Me.IsHandleCreated Then
+                Me.BeginInvoke(deInitializeRunner)
+            End If
         End Try
     End Sub
 
     Private Sub DeinitializeTaskRunner()
+        ' The task thread has ended or is ending, so closing does not ask to cancel it.
+        taskThread.Join()
         Me.runStopwatch.Stop()
         Application.Exit()
     End Sub
