@@ -484,11 +484,12 @@ Namespace App.SharePoint.Sync
 
             Private Sub RequestNextBatch()
                 ' The source is notified before every batch, even when the host has been
-                ' cancelled.
+                ' cancelled. A cancelled host sends no request, so the waiter is released here.
                 _collectionSource.OnPrepareCollect()
                 Try
                     If _host.Cancelled Then
                         Me.Cancel()
+                        Me._completedEvent.Set()
                         Return
                     End If
                     ' Each request asks for at most 50 rows; the _pageSize read during preparation
