@@ -1340,7 +1340,8 @@ Namespace App.SharePoint.Sync
                     fieldType = String.Empty
                     fieldValue = String.Empty
 
-                    ' Entries that fail these bounds are skipped without any value being added.
+                    ' Entries that fail these bounds are skipped without any value being added: the
+                    ' table moves on to the next marker, or ends when there is none.
                     If (indexof_nextField >= 0 And indexof_valueStart >= 0 And indexof_valueEnd >= 0 And indexof_valueEnd <= flTable.Length) Then
                         fieldName = flTable.Substring(6, indexof_valueEnd)
 
@@ -1379,6 +1380,10 @@ Namespace App.SharePoint.Sync
                         ' Set replaces any earlier value for the same name, so the last occurrence
                         ' wins.
                         file_foder.Set(fieldName.Trim, fieldValue.Trim)
+                    ElseIf indexof_nextField >= 0 Then
+                        flTable = flTable.Substring(indexof_nextField)
+                    Else
+                        flTable = ""
                     End If
 
                 Catch ex As System.Exception
