@@ -324,7 +324,7 @@ Public Class ActivityLogForm
     Private Sub Worker_CancelRequested(ByVal sender As Object, ByVal args As Wizard.ActionEventArgs) Handles Worker.CancelRequested
         m_CancelBackgroundThread = True
         ' A cancel request only sets m_CancelBackgroundThread. The load reads that flag after its
-        ' loop, only to decide on the placeholder row.
+        ' loop, only to decide on the placeholder row; the clear-all loop stops on it.
         args.SetCancel(False)
     End Sub
 #End Region
@@ -532,9 +532,9 @@ Public Class ActivityLogForm
             End If
 
             ' This runs in Finally, so the first remaining row is selected after a failed load
-            ' too.
+            ' too. The selection is made on the UI thread, where SelectionChanged is handled.
             If (Me.ActivityGrid.Rows.Count > 0) Then
-                Me.ActivityGrid.Rows(0).Selected = True
+                Me.ActivityGrid.Invoke(New UpdateOptionsOnUIThread(Sub() Me.ActivityGrid.Rows(0).Selected = True))
             End If
             GridViewHelper.LockWindowUpdate(IntPtr.Zero)
             UpdateOnUIThread()
@@ -578,6 +578,10 @@ Public Class ActivityLogForm
             Worker.SetCancelEnabled(True)
 
             For Each drCurrent In drDTActivityLog
+                ' A cancel request stops the clear before the next entry.
+                If m_CancelBackgroundThread Then
+                    Exit For
+                End If
                 ActivityLogTaskName = CStr(drCurrent(TextResources.TaskNameField()))
                 dtActivityLogStartTime = CDate(drCurrent(TextResources.StartTimeField()))
 
@@ -598,8 +602,8 @@ Public Class ActivityLogForm
 
             m_iCurRow = 0
             m_iMailCount = 0
-            ' The grid and item IDs are cleared after the loop even if some deletions failed. This
-            ' step is skipped when an exception leaves the loop.
+            ' The grid and item IDs are cleared after the loop even if some deletions failed or
+            ' the clear was cancelled. This step is skipped when an exception leaves the loop.
             GridViewHelper.ClearRows(Me.ActivityGrid)
             m_oItemIDs.Clear()
         Catch ex As Exception
