@@ -257,6 +257,11 @@ Public Class Part005Tests
             Dim condition As String = "<FieldRef Name="""" /><Value Type=""Text"">{0}</Value>"
             Assert.Equal("<Where><And><Eq>" & String.Format(condition, "Open") & "</Eq><Eq>" & String.Format(condition, "Done") & "</Eq></And></Where>", editor.ExportXml())
             Assert.Equal(1, closer.Count)
+
+            ' A third condition joins the And that is already there.
+            editor.ValueTextBox.Text = "Late"
+            editor.AddButton.PerformClick()
+            Assert.Equal("<Where><And><Eq>" & String.Format(condition, "Late") & "</Eq><And><Eq>" & String.Format(condition, "Open") & "</Eq><Eq>" & String.Format(condition, "Done") & "</Eq></And></And></Where>", editor.ExportXml())
         End Using
     End Sub
 

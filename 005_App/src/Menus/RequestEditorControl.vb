@@ -181,7 +181,7 @@ Public Class RequestEditorControl
                         existingOperator.Nodes.Insert(0, selectedChildNode)
                         existingOperator.Nodes.Insert(1, firstChild)
                         selectedNode.Nodes.Insert(0, existingOperator)
-                    ElseIf firstChild.Text = Login.Strings.TagOpen() & nodetext & Login.Strings.TagClose() Then
+                    ElseIf firstChild.Text = nodetext Then
                         firstChild.Nodes.Insert(0, selectedChildNode)
                     Else
                         ' Otherwise the condition goes under the first child's next sibling. With
