@@ -377,8 +377,8 @@ Public Class BdcSearchForm
             objLOB = bdcSource.FindRecords(lobSystemField, varSearchTitle, varSearchValue, varSearchKey)
             If Not objLOB Is Nothing Then
 
-                ' recordCount and the grid are updated only when records come back; when Nothing
-                ' is returned, they keep the previous search's values.
+                ' recordCount and the grid are filled here when records come back; when Nothing
+                ' is returned, the Else below empties them.
                 recordCount = objLOB.Length
                 ClearGrid(RecordsGrid)
                 ' Columns are built from the first record only: one for the primary field, then
@@ -462,6 +462,9 @@ Public Class BdcSearchForm
 
                 Next
 
+            Else
+                recordCount = 0
+                ClearGrid(RecordsGrid)
             End If
 
         Catch ex As Exception
