@@ -596,6 +596,10 @@ Partial Public Class MetadataUpdateForm
         settings.Metadata.FolderModifiedDateOptions = SystemDateUpdateOptions.None
         settings.Metadata.FolderModifiedDate = ""
 
+        settings.Metadata.ImportFileCreatedBy = False
+        settings.Metadata.FileCreatedByOptions = SystemUserUpdateOptions.None
+        settings.Metadata.FileCreatedBy = ""
+
         settings.Metadata.ImportFolderCreatedBy = False
         settings.Metadata.FolderCreatedByOptions = SystemUserUpdateOptions.None
         settings.Metadata.FolderCreatedBy = ""
