@@ -20,10 +20,9 @@ Namespace App.VersionHistory
             End Get
         End Property
         Public Sub CreateGroup(ByVal groupName As String, ByVal owner As Principal, ByVal defaultUser As SiteUser, ByVal groupDescription As String)
-            ' owner and defaultUser must not be Nothing. Only owner.Id and
-            ' defaultUser.IsDomainGroup are sent, and no other field of defaultUser reaches the
-            ' request.
-            _searcher.AddGroup(_context.Url, New XGroupAdd(groupName, groupDescription, owner.Id, defaultUser.IsDomainGroup))
+            ' owner and defaultUser must not be Nothing. owner.Id and defaultUser's login are
+            ' sent.
+            _searcher.AddGroup(_context.Url, New XGroupAdd(groupName, groupDescription, owner.Id, defaultUser.IsDomainGroup) With {.DefaultUserLoginName = defaultUser.LoginName})
         End Sub
     End Class
 End Namespace
