@@ -726,10 +726,13 @@ Namespace App.VersionHistory
                         Finally
                             If (ExecutionFlag = True) Then
                                 ' This server call sits in the Finally block, so it runs only
-                                ' after the schema build for this view succeeded. An exception
-                                ' thrown here leaves the Finally block, reaches the outer Catch,
-                                ' and ends the loop, so the remaining views in diff are not sent.
-                                Me.m_ParentSPList.RequestManager.Collector.AddView(Me.m_ParentSPList.Context.Url, Me.m_ParentSPList.Id.ToString(), ViewObject.Title, ViewSchemaObject)
+                                ' after the schema build for this view succeeded. A failed call
+                                ' is logged, and the loop goes on with the remaining views.
+                                Try
+                                    Me.m_ParentSPList.RequestManager.Collector.AddView(Me.m_ParentSPList.Context.Url, Me.m_ParentSPList.Id.ToString(), ViewObject.Title, ViewSchemaObject)
+                                Catch ex As Exception
+                                    Global.Logging.LogManager.GetInstance().WriteToLog(App.Resources.Decompressor.bbg(), App.Resources.Decompressor.bbh(), ex.Message)
+                                End Try
                             End If
                         End Try
                     Next
