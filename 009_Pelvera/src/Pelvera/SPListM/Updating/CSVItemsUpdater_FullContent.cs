@@ -820,6 +820,8 @@ namespace Pelvera.SPListM.Updating
                         {
                             createdError = Resources.RS_DateError_Prefix + ex.Message + Resources.RS_DateError_Value + this.dsConfiguration.Metadata.FileCreatedDate + Resources.RS_DateError_Suffix;
                             this.CreatedDate = DateTime.MinValue;
+                            this.SystemDateErrors = this.AppendMessage(this.SystemDateErrors, createdError);
+                            this.HasSystemDateErrors = this.HasSystemDateErrors || this.SystemDateErrors != string.Empty;
                         }
                         break;
                     case SystemDateUpdateOptions.MetadataFileColumn:
@@ -884,6 +886,8 @@ namespace Pelvera.SPListM.Updating
                         {
                             modifiedError = Resources.RS_DateError_Prefix + ex.Message + Resources.RS_DateError_Value + this.dsConfiguration.Metadata.FileModifiedDate + Resources.RS_DateError_Suffix;
                             this.ModifiedDate = DateTime.MinValue;
+                            this.SystemDateErrors = this.AppendMessage(this.SystemDateErrors, modifiedError);
+                            this.HasSystemDateErrors = this.HasSystemDateErrors || this.SystemDateErrors != string.Empty;
                         }
                         break;
                     case SystemDateUpdateOptions.MetadataFileColumn:

@@ -56,6 +56,8 @@ namespace Pelvera.SPListM.Updating
 										Strings.Default.DateParseErrorValueLabel(), _ConnSPList.Metadata.FileCreatedDate,
 										Strings.Default.DateParseErrorSuffix());
 									_CreatedDate = DateTime.MinValue;
+									_LookupErrors = AppendToLog(_LookupErrors, createdError);
+									_LookupErrorsFound = _LookupErrorsFound || _LookupErrors != string.Empty;
 								}
 								break;
 							case SystemDateUpdateOptions.MetadataFileColumn:
@@ -85,9 +87,10 @@ namespace Pelvera.SPListM.Updating
 											Strings.Default.ColumnErrorSeparator(), ex.Message,
 											Strings.Default.Space(), ValueFormatter.Format(createdValue));
 										_CreatedDate = DateTime.MinValue;
-										// Only failures from a metadata column are appended to the
-										// lookup log. Any error on the flag is sticky, so once an
-										// error has been recorded _LookupErrorsFound stays true.
+										// Failures are appended to the lookup log, as those of a
+										// specified value are. Any error on the flag is sticky, so
+										// once an error has been recorded _LookupErrorsFound stays
+										// true.
 										_LookupErrors = AppendToLog(_LookupErrors, createdError);
 										_LookupErrorsFound = _LookupErrorsFound || _LookupErrors != string.Empty;
 									}
@@ -119,6 +122,8 @@ namespace Pelvera.SPListM.Updating
 										Strings.Default.DateParseErrorValueLabel(), _ConnSPList.Metadata.FileModifiedDate,
 										Strings.Default.DateParseErrorSuffix());
 									_ModifiedDate = DateTime.MinValue;
+									_LookupErrors = AppendToLog(_LookupErrors, modifiedError);
+									_LookupErrorsFound = _LookupErrorsFound || _LookupErrors != string.Empty;
 								}
 								break;
 							case SystemDateUpdateOptions.MetadataFileColumn:
@@ -209,6 +214,8 @@ namespace Pelvera.SPListM.Updating
 										Strings.Default.DateParseErrorValueLabel(), _ConnSPList.Metadata.FolderCreatedDate,
 										Strings.Default.DateParseErrorSuffix());
 									_CreatedDate_Folder = DateTime.MinValue;
+									_LookupErrors = AppendToLog(_LookupErrors, createdError);
+									_LookupErrorsFound = _LookupErrorsFound || _LookupErrors != string.Empty;
 								}
 								break;
 							case SystemDateUpdateOptions.MetadataFileColumn:
@@ -266,6 +273,8 @@ namespace Pelvera.SPListM.Updating
 										Strings.Default.DateParseErrorValueLabel(), _ConnSPList.Metadata.FolderModifiedDate,
 										Strings.Default.DateParseErrorSuffix());
 									_ModifiedDate_Folder = DateTime.MinValue;
+									_LookupErrors = AppendToLog(_LookupErrors, modifiedError);
+									_LookupErrorsFound = _LookupErrorsFound || _LookupErrors != string.Empty;
 								}
 								break;
 							case SystemDateUpdateOptions.MetadataFileColumn:

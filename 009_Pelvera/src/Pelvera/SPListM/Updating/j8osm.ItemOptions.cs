@@ -47,7 +47,8 @@ namespace Pelvera.SPListM.Updating
         /// One date: none (DateTime.MinValue: the service stamps the time of the update), the
         /// task's value, the value of the row's column (read in the metadata file's date and time
         /// format when it has one), or the item's own (UseValueInLastVersion). SharePointColumn
-        /// leaves it as it is. A date read from the row that can't be parsed is reported.
+        /// leaves it as it is. A date read from the row or given by the task that can't be parsed
+        /// is reported.
         /// </summary>
         private void ReadSystemDate(SystemDateUpdateOptions option, string setting, DateTime itemDate, ref DateTime utcDate, ref DateTime localDate)
         {
@@ -95,12 +96,16 @@ namespace Pelvera.SPListM.Updating
             catch (Exception ex)
             {
                 utcDate = localDate = DateTime.MinValue;
-                // Only failures from a metadata column are reported with the item.
+                // A failure is reported with the item, that of a metadata column with its name.
                 if (option == SystemDateUpdateOptions.MetadataFileColumn)
                 {
                     mappingMessage = JoinMessage(mappingMessage, string.Concat(Strings.Default.ItemErrorPrefix(), setting, Strings.Default.ColumnErrorSeparator(), ex.Message, Strings.Default.Space(), App.Text.TextEncoder.FormatValue(value)));
-                    ubryP = true;
                 }
+                else
+                {
+                    mappingMessage = JoinMessage(mappingMessage, string.Concat(Strings.Default.DateParseErrorPrefix(), ex.Message, Strings.Default.DateParseErrorValueLabel(), value, Strings.Default.DateParseErrorSuffix()));
+                }
+                ubryP = true;
             }
         }
 
