@@ -169,7 +169,7 @@ Namespace App.Localization
                 Me.ClearButton.Enabled = True
                 Me.CountLabel.Text = ""
 
-                If GetControlText(Me.FilePathTextBox) = "" Then
+                If GetControlText(Me.FilePathTextBox) <> "" Then
                     BindColumns()
                 End If
 
