@@ -40,12 +40,13 @@ Namespace WizardNavigation
         End Function
 
         Public Sub ExecuteInstall()
-            ' Errors are only logged here, so the caller's Catch never sees them and no message
-            ' box appears.
+            ' Errors are logged here and passed on, so the caller's Catch lets the dialog close
+            ' again and shows them.
             Try
                 SetDeleteParametersView.StartWork()
             Catch ex As Exception
                 Logging.LogManager.GetInstance().WriteToLog(EmbeddedStrings.NavigatorLogSource(), EmbeddedStrings.ExecuteErrorMessage(), ex.Message)
+                Throw
             End Try
         End Sub
 
