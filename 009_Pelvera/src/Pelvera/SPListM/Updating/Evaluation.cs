@@ -916,6 +916,10 @@ namespace Pelvera.SPListM.Updating
             catch (Exception ex)
             {
                 Logger.GetSingleTon().WriteToLog(Literal.OperationFailed, Literal.PatNeg, ex.Message);
+                itemErrorCode = -800;
+                errorMsgDescription = itemActionOpt == ItemActionOptions.CreateNew ? Message.ItemCreateAction : Message.ItemUpdateAction;
+                tempErrorMsg = ex.Message;
+                GetTaskArgumentsStatus();
             }
         }
         private void PerformUpdationByFolderAction(ItemActionOptions itemActionOpt, RemoteNode updateTarget)
