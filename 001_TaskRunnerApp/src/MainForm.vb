@@ -222,7 +222,8 @@ Partial Public Class MainForm
             Environment.ExitCode = CInt(result)
         Catch ex As Exception
             Logging.LogManager.GetInstance().WriteToLog(StringResources.FormName(), StringResources.RunTaskLogTag(), ex.Message)
-
+            Program._lastError = StringResources.FatalErrorStatus()
+            Environment.ExitCode = CInt(RunTaskResult.Incomplete)
         Finally
             ' This block always runs, even on abort. The record is saved before persistence is
             ' closed, and the exit is handed to the UI thread last, so the form's closing runs
