@@ -1529,8 +1529,8 @@ Namespace App.SharePoint.Sync
         End Property
 
         ''' <summary>
-        ''' Each pass hands the whole remaining text, from the next record marker on, to
-        ''' ParseRecordIntoTable. Records are returned in reply order.
+        ''' Each pass cuts the next record at its first closing marker, closes it again with the
+        ''' fixed text and hands it to ParseRecordIntoTable. Records are returned in reply order.
         ''' </summary>
         Public Function GetRecords(ByVal _wssSvr As String, ByVal listName As String) As List(Of Hashtable)
 
@@ -1550,8 +1550,12 @@ Namespace App.SharePoint.Sync
                     Exit While
                 End If
                 fields = fields.Substring(pos)
+                pos = fields.IndexOf(Decompressor.cfg())
+                If (-1 = pos) Then
+                    Exit While
+                End If
                 Dim props As New Hashtable
-                ParseRecordIntoTable(fields, props)
+                ParseRecordIntoTable(fields.Substring(0, pos) & Decompressor.cfh(), props)
                 retval.Add(props)
             End While
             Return retval
