@@ -245,19 +245,18 @@ Partial Public Class PageSearcher
                         Global.Logging.LogManager.GetInstance().WriteToLog(Decompressor.TextAt18878Len46(), Decompressor.TextAt26134Len58(), Decompressor.TextAt13480Len74(), ex.Message)
                     End Try
 
-                    ' These are declared once for all items and are not reset per item. A field
-                    ' that is missing or empty in one item keeps the value from the item before
-                    ' it.
+                    ' These are declared once for all items and reset at the start of each item,
+                    ' so a field that is missing or empty in one item stays empty.
                     Dim pr, subject, cc As String
                     Dim dt1, dt2 As DateTime
-                    pr = String.Empty
-                    subject = String.Empty
-                    cc = String.Empty
-                    dt1 = DateTime.MinValue
-                    dt2 = DateTime.MinValue
 
                     If (Not _cachedNodes Is Nothing) Then
                         For index As Integer = 0 To _cachedNodes.Count - 1
+                            pr = String.Empty
+                            subject = String.Empty
+                            cc = String.Empty
+                            dt1 = DateTime.MinValue
+                            dt2 = DateTime.MinValue
                             Try
                                 Dim oNode As XmlElement
                                 oNode = CType(_cachedNodes.Item(index), XmlElement)
@@ -297,8 +296,7 @@ Partial Public Class PageSearcher
 
                                 ' Only the text before the first space is parsed, so "A B" becomes
                                 ' "A". Convert.ToDateTime uses the current culture. If parsing
-                                ' fails, dt1 keeps its earlier value, which is MinValue or the
-                                ' previous item's date.
+                                ' fails, dt1 stays MinValue.
                                 If (_fieldValues.ContainsKey(Decompressor.TextAt10168Len14()) AndAlso Not String.IsNullOrEmpty(_fieldValues(Decompressor.TextAt10168Len14()))) Then
                                     Dim s As String = _fieldValues(Decompressor.TextAt10168Len14())
                                     Try
@@ -341,8 +339,7 @@ Partial Public Class PageSearcher
 
                                 End If
 
-                                ' Built from the values gathered so far, including values left
-                                ' over from earlier items.
+                                ' Built from this item's values.
                                 Dim coll As New DatedSearchResult(cc, subject, dt1, dt2, pr)
                                 coll.Rank = _resultCrc
                                 _searchEngine.OnCollect(coll)
