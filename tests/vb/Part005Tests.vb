@@ -92,12 +92,15 @@ Public Class Part005Tests
     ' behind the busy indicator: 006's session resolves the web of the typed address (decoded)
     ' over the wire, then stops at its hidden server-version request (String.Format gets no
     ' format); the error is shown and kept as the factory's LastError, no column is loaded and
-    ' the option is unchecked again, so the export's own checks stop there.
+    ' the option is unchecked again, so the export's own checks stop there. The files option
+    ' gives the traversal that leaves the folders' values out and keeps the files.
     <Fact>
     Public Sub ExportFormLoadsColumnsThroughASessionThatStopsAtTheHiddenVersionRequest()
         Using server As New Part006SoapServer(), closer As New MessageBoxCloser(), export As New ExportForm(Path.GetTempPath())
             server.Answer("WebUrlFromPageUrl", "<WebUrlFromPageUrlResponse xmlns=""" & Sp & """><WebUrlFromPageUrlResult>" & server.Root & "/sites/team</WebUrlFromPageUrlResult></WebUrlFromPageUrlResponse>")
             export.Show()
+            export.TraversalOptionComboBox.SelectedIndex = 2
+            Assert.Equal(StatusKind.ItemName, export.GetType().GetField("traversalStatus", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(export))
             export.SourceUrlTextBox.Text = server.Root & "/sites/team/Shared%20Documents/"
 
             export.AbsoluteUrlRadioButton.Checked = True

@@ -11,7 +11,7 @@ End Enum
 
 ''' <summary>
 ''' The export's traversal. None stops the walk at the first level of folders; Running (also
-''' FoldersRecursive) leaves the files out.
+''' FoldersRecursive) leaves the files out; ItemName (the files) leaves the folders' values out.
 ''' </summary>
 Public Enum StatusKind As Integer
     Unknown = 0

@@ -515,7 +515,7 @@ Public Class ExportForm
             traversalStatus = StatusKind.FoldersRecursive
         ElseIf Me.TraversalOptionComboBox.SelectedIndex = 2 Then
             Me.TraversalDescriptionLabel.Text = Strings.TraversalFilesDescription()
-            traversalStatus = StatusKind.Running
+            traversalStatus = StatusKind.ItemName
         ElseIf Me.TraversalOptionComboBox.SelectedIndex = 3 Then
             Me.TraversalDescriptionLabel.Text = Strings.TraversalAllDescription()
             traversalStatus = StatusKind.AllItems

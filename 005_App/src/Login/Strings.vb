@@ -477,7 +477,7 @@ Namespace Login
             Return "All folders and files of the library, at every level."
         End Function
         Friend Shared Function TraversalFilesDescription() As String
-            Return "The files of the top level only."
+            Return "The files in the folders at every level."
         End Function
         Friend Shared Function TraversalLevel1AllDescription() As String
             Return "The folders at every level."
