@@ -191,9 +191,10 @@ Namespace ActivityLogViewer
                     m_Objects = Nothing
                 End If
                 OnProcessStatusUpdate(gcCompletedCleanLists, 0)
-                ' Invoke blocks the worker until EnableControls(True) has run on the UI thread.
-                Me.Invoke(m_UpdateCompletedDelegate, New Object() {True})
                 Cursor = Cursors.Default
+                ' Invoke blocks the worker until EnableControls(True) has run on the UI thread. The
+                ' worker touches the dialog no more after it, as Close may then dispose it.
+                Me.Invoke(m_UpdateCompletedDelegate, New Object() {True})
             End Try
         End Sub
 
